@@ -1,0 +1,55 @@
+Partial Class frmMonitor
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents ShapeContainer51 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer50 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer49 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer48 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer47 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer46 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer45 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer44 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer43 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer42 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer41 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer40 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer39 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer38 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer37 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer36 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer35 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer34 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer33 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer32 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer31 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer30 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer29 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer28 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer27 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer26 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer25 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer24 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer23 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer22 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer21 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer20 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer19 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer18 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer17 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer16 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer15 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer14 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer13 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer12 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer11 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer10 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer9 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer8 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer7 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer6 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer5 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer4 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer3 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+End Class

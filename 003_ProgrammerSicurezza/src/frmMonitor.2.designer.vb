@@ -1,0 +1,85 @@
+Partial Class frmMonitor
+    Inherits System.Windows.Forms.Form
+
+#Region "Controlli creati utilizzando Progettazione"
+    Public WithEvents _shpStato1_61 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_61 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_60 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_60 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_59 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_59 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_58 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_58 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_57 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_57 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_56 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_56 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato1_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato6_55 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _ObjFrame_55 As System.Windows.Forms.GroupBox
+	Public WithEvents _shpStato6_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato7_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato8_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato9_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato10_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato5_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato4_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato3_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato2_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Public WithEvents _shpStato1_54 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+#End Region
+
+End Class

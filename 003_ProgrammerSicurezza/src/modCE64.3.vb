@@ -1,0 +1,36 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO.Ports
+Imports ProtocolloTelegestione
+Imports RepositoryBrowser
+Imports CE64Repository
+
+Imports ProgrammerSicurezza.CentraleControls
+Imports Pelromex.Utils
+Imports CE64Driver
+
+Partial Module modCE64
+
+#Region "Invio dati"
+
+    ''' <summary>
+    ''' Families other than VistaPro and ST08 fall through the Select, so nothing is sent for them.
+    ''' </summary>
+    Private Sub InvioCompleto()
+        Select Case fmainform.FamigliaCentrale
+            Case Pelromex.Utils.PanelFamily.VistaPro
+                InvioCompletoVP()
+            Case Pelromex.Utils.PanelFamily.ST08
+                SM_invio.InvioCompletoSM()
+        End Select
+    End Sub
+
+#End Region
+#Region "MetodiDiRisposta"
+#End Region
+#Region "FunzioniGenericheIntensive"
+
+#End Region
+
+End Module

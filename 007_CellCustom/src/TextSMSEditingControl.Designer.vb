@@ -1,0 +1,3 @@
+Partial Class TextSMSEditingControl
+    Inherits cellBaseControl
+End Class
