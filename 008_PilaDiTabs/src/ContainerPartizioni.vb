@@ -1,7 +1,7 @@
 Public Class ContainerPartizioni
     'PANNELLO CONTENITORE DELLE VARIE LISTE
-    Event selectedItemChanged(ByVal it, ByVal sender, ByVal e As System.Windows.Forms.MouseEventArgs)
-    Event selectedPartitionChanged(ByVal n, ByVal sender, ByVal e As System.Windows.Forms.DragEventArgs)
+    Event selectedItemChanged(ByVal it As Object, ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Event selectedPartitionChanged(ByVal n As Object, ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
     Event MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Private imlst As ImageList = Nothing
@@ -28,7 +28,7 @@ Public Class ContainerPartizioni
         End Set
     End Property
 
-    Public Sub addPartizione(ByVal nome As String, ByVal numero As String, Optional ByVal obj = Nothing)
+    Public Sub addPartizione(ByVal nome As String, ByVal numero As String, Optional ByVal obj As Object = Nothing)
         If obj Is Nothing = False Then
             Partizioni.Add(obj, "" + numero)
         End If
@@ -118,7 +118,7 @@ Public Class ContainerPartizioni
         Call UpdateGUI()
     End Sub
 
-    Public Sub addItem(ByVal numPart As Short, ByVal numIt As Short, ByVal nome As String, Optional ByVal obj = Nothing, Optional ByVal idImg As Short = -1)
+    Public Sub addItem(ByVal numPart As Short, ByVal numIt As Short, ByVal nome As String, Optional ByVal obj As Object = Nothing, Optional ByVal idImg As Short = -1)
         Dim ctrl As New ListViewItem 'NUOVO ELEMENTO DELLA LISTA
         Dim lv As ListView = ListViewCollection("" & numPart)
         ' A duplicate part/item key is ignored silently. The list lookup above still throws if
