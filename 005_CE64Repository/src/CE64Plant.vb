@@ -675,7 +675,7 @@ Public Class CE64Plant
         xDoc = New XmlDocument
         ' Load always reads Config.XML in the folder, so a plant saved under another name through
         ' Save's nfile is not found here.
-        Dim filename = fullpath & "\" & "Config.XML"
+        Dim filename = Path.Combine(fullpath, "Config.XML")
         If IO.File.Exists(filename) Then        ' Si existe el grupo...
             ' Malformed XML throws from here to the caller. There is no Try in this method.
             xDoc.Load(filename)

@@ -41,15 +41,23 @@ Public Class CE64Repository
 #End Region
 
 #Region "functions"
+    ''' <summary>
+    ''' The folder that holds the plants. Empty (the default) means the user's
+    ''' LocalApplicationData\Programmer Sicurezza\Repository; any other value is used as given, so a
+    ''' test or a tool can point the repository at a folder of its own.
+    ''' </summary>
+    Public Shared Property RepositoryFolder As String = String.Empty
+
     Private Shared Function GetRepositoryFolder() As String
-        Dim sFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Programmer Sicurezza\Repository"
+        If Not String.IsNullOrEmpty(RepositoryFolder) Then Return RepositoryFolder
+        Dim sFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Programmer Sicurezza", "Repository")
         Return sFolder
     End Function
 
     Public Shared Sub SuFile(ByVal tracciaMessage As String)
         Dim sIniFolder As String = GetRepositoryFolder()
         ' One file per day, appended to. The folder is not created here.
-        Using w As System.IO.StreamWriter = System.IO.File.AppendText(sIniFolder & "\" & "Log__" & Date.Now.ToString("dd_MM_yyyy") & ".txt")
+        Using w As System.IO.StreamWriter = System.IO.File.AppendText(IO.Path.Combine(sIniFolder, "Log__" & Date.Now.ToString("dd_MM_yyyy") & ".txt"))
             Log(tracciaMessage, w)
         End Using
     End Sub
@@ -71,10 +79,10 @@ Public Class CE64Repository
         Dim ris As Boolean = False
         folder_name = GetRepositoryFolder()
         If String.IsNullOrEmpty(folder_name) Then
-            Exit Function
+            Return False
         End If
         ' Key "A1" gives "...\Repository\PSPLANT_A1".
-        folder_name = folder_name & "\" & sPlantFolderPrefix & plant_key
+        folder_name = IO.Path.Combine(folder_name, sPlantFolderPrefix & plant_key)
         '
         If Not IO.Directory.Exists(folder_name) Then
             If create_if_not_present Then
@@ -89,9 +97,7 @@ Public Class CE64Repository
             If files.Length <> 0 Then
                 ' Only the first XML file found is used. Example: "...\PSPLANT_A1\Config.XML"
                 ' gives "Config".
-                base_file_name = files(0).Replace(".XML", "")
-                Dim index As Integer = base_file_name.LastIndexOf("\")
-                base_file_name = base_file_name.Substring(index + 1, base_file_name.Length - index - 1)
+                base_file_name = IO.Path.GetFileName(files(0)).Replace(".XML", "")
                 ris = True
             End If
         End If
@@ -105,18 +111,18 @@ Public Class CE64Repository
 
         Try
             Dim sIniFolder As String = GetRepositoryFolder()
-            If String.IsNullOrEmpty(sIniFolder) Then Exit Function
+            If String.IsNullOrEmpty(sIniFolder) Then Return 0
 
             Dim dirs As String() = IO.Directory.GetDirectories(sIniFolder, sPlantFolderPrefix & "*.*")
             If dirs.Length > 0 Then
-                For Each dir In dirs
-                    Dim folder As String = dir.Substring(dir.LastIndexOf("\") + 1)
+                For Each plantDir As String In dirs
+                    Dim folder As String = IO.Path.GetFileName(plantDir)
                     ' Example: folder "PSPLANT_A1" gives key "A1".
                     Dim key As String = folder.Replace(sPlantFolderPrefix, String.Empty)
                     Dim plant As New CE64Plant(key)
                     ' Plants whose Load returns False are skipped. Any exception ends loading, and
                     ' the count loaded so far is returned.
-                    If plant.Load(dir) Then listOfPlants.Add(key, plant)
+                    If plant.Load(plantDir) Then listOfPlants.Add(key, plant)
                 Next
             End If
 
@@ -144,7 +150,7 @@ Public Class CE64Repository
                 If String.IsNullOrEmpty(newfol) Then Return False
 
                 ' A caller-supplied folder is used as given, with no per-plant PSPLANT_ subfolder.
-                If cartella = "" Then newfol = newfol & "\" & sPlantFolderPrefix & listOfPlants.Values(pl).Key
+                If cartella = "" Then newfol = IO.Path.Combine(newfol, sPlantFolderPrefix & listOfPlants.Values(pl).Key)
 
                 If listOfPlants.Values(pl).Removed Then
                     ' A plant flagged Removed has its folder deleted with all contents only here,
