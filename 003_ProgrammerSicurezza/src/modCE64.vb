@@ -177,14 +177,20 @@ Partial Module modCE64
             ht = New Hashtable()
             ht.Add("portName", "RemoteProgrammerSicurezza")
             ht.Add("exclusiveAddressUse", False)
+            ht.Add("secure", False)
             ipcCh = New IpcServerChannel(ht, Nothing)
-            ipcCh.IsSecured = False
             ChannelServices.RegisterChannel(ipcCh, False)
             RemotingConfiguration.RegisterWellKnownServiceType(GetType(Configuration), "ConfigurationRemoteInterfaceURI", System.Runtime.Remoting.WellKnownObjectMode.Singleton)
             srvEntries = RemotingConfiguration.GetRegisteredWellKnownServiceTypes()
         Catch ex As Exception
             Dim msg As String = ex.Message
         End Try
+    End Sub
+
+    Private Sub RegisterApplicationIntoRegistry()
+        ' Registra il percorso e la versione del programma nelle impostazioni
+        SaveSetting("CE64T", "Settings", "Path", My.Application.Info.DirectoryPath)
+        SaveSetting("CE64T", "Settings", "Version", My.Application.Info.Version.ToString())
     End Sub
 
     Private Sub GetCommandLineArguments()
