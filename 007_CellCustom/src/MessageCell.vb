@@ -14,7 +14,9 @@ Public Class MessageCell
 
     ' Init Editing
     Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As System.Windows.Forms.DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        ' Mono's text box cell swaps any other editor for its own text box here, so the base
+        ' runs only for a text box editor.
+        If TypeOf DataGridView.EditingControl Is TextBox Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
 
         ' text view selected

@@ -22,7 +22,7 @@ Partial Class TextSMSEditingControl
         End Get
         Set(ByVal value As Object)
             Try
-                Me.Text = ""
+                Me.Text = value
             Catch
             End Try
         End Set

@@ -16,7 +16,7 @@ Partial Class WordsEditingControl
         End Get
         Set(ByVal value As Object)
             Try
-                Me.Text = ""
+                Me.Text = value
             Catch
             End Try
         End Set

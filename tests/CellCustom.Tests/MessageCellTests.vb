@@ -1,0 +1,53 @@
+Imports System.Windows.Forms
+Imports CellCustom
+Imports Xunit
+
+Public Class MessageCellTests
+
+    ' Edits the first cell of a one-column grid of MessageCells in the given mode, as a user
+    ' would: the grid begins the edit, the user changes the editor, the grid ends the edit.
+    Private Shared Function Modifica(ByVal modo As Byte, ByVal iniziale As String, ByVal azione As Action(Of Control)) As Object
+        Using f As New Form(), g As New DataGridView()
+            Dim col As New DataGridViewColumn(New MessageCell())
+            g.Columns.Add(col)
+            g.Rows.Add()
+            Dim cella As MessageCell = g.Rows(0).Cells(0)
+            cella.selectedMode = modo
+            cella.Value = iniziale
+            f.Controls.Add(g)
+            f.Show()
+            ' Mono builds the form's binding context on first use, and a new one ends any edit.
+            Assert.NotNull(f.BindingContext)
+            Dim errori = 0
+            AddHandler g.DataError, Sub(s, e) errori += 1
+            g.CurrentCell = cella
+            Assert.True(g.BeginEdit(True))
+            azione(g.EditingControl)
+            Assert.True(g.EndEdit())
+            Assert.Equal(0, errori)
+            Return g.Rows(0).Cells(0).Value
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ATypedSmsCommitsToTheCell()
+        Dim v = Modifica(cellBaseControl.MODE_TEXT, "vecchio",
+            Sub(ed)
+                Assert.Equal("vecchio", ed.Text)
+                ed.Controls.OfType(Of TextBox)().Single().Text = "Allarme in casa"
+            End Sub)
+        Assert.Equal("Allarme in casa", v)
+    End Sub
+
+    <Fact>
+    Public Sub WordsChosenInTheListsCommitJoinedByDashes()
+        Dim v = Modifica(cellBaseControl.MODE_COMBO, "",
+            Sub(ed)
+                Dim liste = ed.Controls.OfType(Of ComboBox)().ToDictionary(Function(c) c.Name)
+                liste("ComboBox1").SelectedIndex = 1
+                liste("ComboBox3").SelectedIndex = 3
+            End Sub)
+        Assert.Equal("Nessuna voce-UNO-Nessuna voce-TRE-Nessuna voce", v)
+    End Sub
+
+End Class
