@@ -105,6 +105,7 @@ Partial Class frmDocument
         Me.txtUpFile = New System.Windows.Forms.TextBox
         Me.fraPorts = New System.Windows.Forms.GroupBox
         Me._lblPort_0 = New System.Windows.Forms.Label
+        Me._lblPort_4 = New System.Windows.Forms.Label
         Me.txtApp = New System.Windows.Forms.TextBox
         Me.fraNetSett = New System.Windows.Forms.GroupBox
         Me.txtdns = New System.Windows.Forms.TextBox
