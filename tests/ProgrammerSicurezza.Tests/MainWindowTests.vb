@@ -1,0 +1,79 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' Starts the main window the way modCE64.Main does (language from the settings, the default
+''' frmMain instance as fmainform) and works it from its menus.
+''' </summary>
+Public Class MainWindowFixture
+    Implements IDisposable
+
+    Public ReadOnly Main As frmMain
+
+    Public Sub New()
+        ' The driver seeds its Parametri folder from CE64DRV beside the program.
+        Directory.CreateDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CE64DRV"))
+        modCE64.LclOptions.CreatePlant = -1
+        modMain.IDLingua = 0
+        modCE64.SetupCultureInfo(modMain.IDLingua)
+        modCE64.fmainform = ProgrammerSicurezza.My.MyProject.Forms.frmMain
+        Main = modCE64.fmainform
+        Main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Dispose()
+    End Sub
+End Class
+
+Public Class MainWindowTests
+    Implements IClassFixture(Of MainWindowFixture)
+
+    Private ReadOnly Main As frmMain
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsItalianMenusToolbarsAndStatusBar()
+        Assert.True(Main.IsMdiContainer)
+        Assert.Equal("File", Main.mnuFile.Text)
+        Assert.Equal("Nuovo", Main.mnuNuovo.Text)
+        Assert.Equal("Connessioni", Main.mnuConnessioni.Text)
+        Assert.Equal("Connetti", Main.cmdMainConnect.Text)
+        Assert.Equal("Nuovo ...", Main._tlbStandard_Button1.ToolTipText)
+        Assert.Equal(8, Main.sbStatusBar.Items.Count)
+        Assert.True(Main.tlbStandard.Visible And Main.tlbVisualizza.Visible And Main.tlbConnessione.Visible)
+        Assert.True(Main.CicloLocale.Enabled)
+        Assert.NotNull(Main.LclCE64DRv)
+        Assert.EndsWith("Parametri\", modCE64.NEW_DRV_PATH)
+    End Sub
+
+    <Fact>
+    Public Sub LanguageMenuSwitchesTheWindowTexts()
+        Main.mnuSetLingua(2).PerformClick()
+        Assert.Equal("Fichier", Main.mnuFile.Text)
+        Assert.True(Main.mnuSetLingua(2).Checked)
+        Main.mnuSetLingua(1).PerformClick()
+        Assert.Equal("File", Main.mnuFile.Text)
+        Assert.Equal("Open...", Main.mnuApri.Text)
+        Main.mnuSetLingua(0).PerformClick()
+        Assert.Equal("Apri...", Main.mnuApri.Text)
+        Assert.Equal("0", GetSetting("CE64T", "Settings", "Lingua", ""))
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarsMenuHidesAndShowsAToolbar()
+        Main.mnuToolBars(2).PerformClick()
+        Assert.False(Main.tlbVisualizza.Visible)
+        Assert.False(Main.mnuToolBars(2).Checked)
+        Main.mnuToolBars(2).PerformClick()
+        Assert.True(Main.tlbVisualizza.Visible)
+        Assert.True(Main.mnuToolBars(2).Checked)
+    End Sub
+
+End Class
