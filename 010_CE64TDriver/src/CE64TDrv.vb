@@ -66,7 +66,7 @@ Public Class CE64TDrv
     Private SemaforoCiclo As Boolean
     ''' <summary>
     ''' After an upload, B0 to B7 hold the parameter bytes b(1) to b(8); after a download, B1 to B4
-    ''' are written from the Par fields.
+    ''' hold Par1 to Par4.
     ''' </summary>
     Public B0 As Byte
     Public B1 As Byte
@@ -91,8 +91,8 @@ Public Class CE64TDrv
 
     Public Event evCE64TDrvAggiornaStato(ByVal Connessione As Boolean, ByVal Sessione As Short, ByVal RisultatoConnessione As Short, ByVal RisultatoAutenticazione As Short, ByVal UtenteCorrente As Short, ByVal TipoSessione As Short, ByVal Porta As String)
     ''' <summary>
-    ''' Tipo is 0 after an upload is handed over and 1 after a download. For uploads the three
-    ''' values passed are b(1), b(2) and b(3); for downloads they are the opcode, Par1 and Par2.
+    ''' Tipo is 0 after an upload is handed over and 1 after a download. Both pass the opcode,
+    ''' then Par1 and Par2 (for uploads, as sent in b(1) and b(2)).
     ''' </summary>
     Public Event evCE64TDrvDiag(ByVal Tipo As Byte, ByVal CodOP As OpCodeConst, ByVal Par1 As Byte, ByVal Par2 As Byte)
 
@@ -236,6 +236,26 @@ Public Class CE64TDrv
     End Structure
 
     ''' <summary>
+    ''' The session the driver reports in evCE64TDrvAggiornaStato (TipoSessione): none or
+    ''' programming, remote keypad, monitor. The values of CE64TTipoInterfacciaSessione.
+    ''' </summary>
+    Public Enum CE64TDrvTipoSessione As Short
+        S_NessunaSessione = 0
+        S_Tastiera = 1
+        S_Monitor = 2
+    End Enum
+
+    ''' <summary>
+    ''' The kind of link a session switch lands on, compared with CE64TDrvTipoInterfacciaSessione:
+    ''' the programming link (telephone or serial), the remote keypad, the monitor.
+    ''' </summary>
+    Public Enum LclPortType As Short
+        letelefono = 0
+        leLescIP = 1
+        leMonIP = 2
+    End Enum
+
+    ''' <summary>
     ''' Codici delle richieste UpLoad (scarico centrale)
     ''' </summary>
     ''' <remarks></remarks>
@@ -334,6 +354,20 @@ Public Class CE64TDrv
         O_MPE_STRUCT_R = 4097
         '*******************************************
 
+        ' Steps of the program's send and read sequences that answer no opcode of the panel.
+        ' The program keeps them in CE64TDrvRichiestaPendenteUp/Dn between ticks; they lie above
+        ' the byte range, so the tick never sends them (they are never queued as requests).
+        '*******************************************
+        ''' <summary>A complete send asked for, before its first step.</summary>
+        cnsInvioCompletoCE = 256
+        ''' <summary>The first step of a complete send: the modules' state (KeybPres.dat).</summary>
+        cnsInvioMODinamico = 257
+        ''' <summary>A complete send asked for by remote management: it starts at cnsInvioMODinamico.</summary>
+        TEL_X_COMPLETA = 257
+        ''' <summary>After a send, the read of the panel that checks it.</summary>
+        cnsDataRequest = 258
+        '*******************************************
+
     End Enum
 #End Region
 
@@ -369,7 +403,7 @@ Public Class CE64TDrv
 
         PathCfgOld = My.Application.Info.DirectoryPath + "\Log.cfg"
 
-        PathWorker = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\Programmer Sicurezza\Repository\Parametri"
+        PathWorker = PathParametri()
         PathCfgNew = PathWorker + "\Log.cfg"
 
         ' Runs only when Parametri does not exist yet. It creates the folder with a Backup
@@ -377,10 +411,11 @@ Public Class CE64TDrv
         ' Parametri already exists nothing is copied, even when files are missing. GetFiles throws
         ' DirectoryNotFoundException when CE64DRV is absent.
         If Not (Directory.Exists(PathWorker)) Then
+            Dim PathCE64DRV As String = CartellaCE64DRV()
             MkDir(PathWorker)
             MkDir(PathWorker + "\Backup")
 
-            For Each filename As String In System.IO.Directory.GetFiles(My.Application.Info.DirectoryPath + "\CE64DRV\", "*.dat")
+            For Each filename As String In System.IO.Directory.GetFiles(PathCE64DRV, "*.dat")
                 File.Copy(filename, PathWorker + "\" + System.IO.Path.GetFileName(filename))
             Next
 
@@ -408,6 +443,26 @@ Public Class CE64TDrv
         ' though the timer is already enabled.
         setSemCcl(1)
     End Sub
+
+    ''' <summary>
+    ''' The CE64DRV folder shipped beside the program. When the program runs from a copy of this
+    ''' assembly elsewhere (a shadow copy), the folder is looked for beside the assembly's original
+    ''' file too.
+    ''' </summary>
+    Private Shared Function CartellaCE64DRV() As String
+        Dim accanto As String = My.Application.Info.DirectoryPath + "\CE64DRV\"
+        If Directory.Exists(accanto) Then Return accanto
+        Dim originale As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(CE64TDrv).Assembly.CodeBase).LocalPath), "CE64DRV")
+        If Directory.Exists(originale) Then Return originale
+        Return accanto
+    End Function
+
+    ''' <summary>
+    ''' The driver's working folder, where the .dat files of CE64DRV are copied on the first run.
+    ''' </summary>
+    Public Shared Function PathParametri() As String
+        Return Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\Programmer Sicurezza\Repository\Parametri"
+    End Function
 
     Public Sub New()
 
@@ -1259,7 +1314,7 @@ Public Class CE64TDrv
 
     Public ReadOnly Property CE64DRVMonitorModuloAusiliariSupervisione() As String
         Get
-            CE64DRVMonitorModuloAusiliariSupervisione = mCE64TDrv.MonitorModuloUsciteSupervisione
+            CE64DRVMonitorModuloAusiliariSupervisione = mCE64TDrv.MonitorModuloAusiliariSupervisione
         End Get
     End Property
 
@@ -2795,7 +2850,7 @@ Public Class CE64TDrv
                 B7 = b(8)
                 RichiestaUpLoad = OpCodeConst.O_EMPTY
                 ' solleva il comando di conferma invio comando per il driver
-                RaiseEvent evCE64TDrvDiag(0, CType(b(1), OpCodeConst), b(2), b(3))
+                RaiseEvent evCE64TDrvDiag(0, CType(b(0), OpCodeConst), b(1), b(2))
             Else
                 CE64TDrvRichiestaPendenteUp = OpCodeConst.O_EMPTY
             End If
@@ -2958,9 +3013,8 @@ Public Class CE64TDrv
                 CE64TDrvRichiestaPendenteDn = RichiestaDnLoad
                 B1 = Par1
                 B2 = Par2
-                B2 = Par3
-                B3 = Par4
-                B4 = Par5
+                B3 = Par3
+                B4 = Par4
                 RichiestaDnLoad = OpCodeConst.O_EMPTY
                 ' solleva il comando di conferma invio comando per il driver
                 RaiseEvent evCE64TDrvDiag(1, CE64TDrvRichiestaPendenteDn, Par1, Par2)
@@ -3098,7 +3152,7 @@ Public Class CE64TDrv
                 ' send retry on the next tick.
                 RichiestaUpLoad = OpCodeConst.O_EMPTY
                 ' solleva il comando di conferma invio comando per il driver
-                RaiseEvent evCE64TDrvDiag(0, CType(b(1), OpCodeConst), b(2), b(3))
+                RaiseEvent evCE64TDrvDiag(0, CType(b(0), OpCodeConst), b(1), b(2))
             Else
                 ' On failure only the public flag is cleared; RichiestaUpLoad is kept for the
                 ' retry.
@@ -3145,9 +3199,8 @@ Public Class CE64TDrv
                 CE64TDrvRichiestaPendenteDn = RichiestaDnLoad
                 B1 = Par1
                 B2 = Par2
-                B2 = Par3
-                B3 = Par4
-                B4 = Par5
+                B3 = Par3
+                B4 = Par4
                 RichiestaDnLoad = OpCodeConst.O_EMPTY
                 ' solleva il comando di conferma invio comando per il driver
                 RaiseEvent evCE64TDrvDiag(1, CE64TDrvRichiestaPendenteDn, Par1, Par2)
@@ -3203,9 +3256,23 @@ Public Class CE64TDrv
     End Function
 
 
+    ''' <summary>
+    ''' Queues the keys pressed on the remote keypad: writes CE64TDrvNomeFile (or Keys.dat in the
+    ''' driver's folder when no name is set) as O_KEY_PRESSED, the keypad address and the four key
+    ''' codes, the 6 bytes the next tick sends.
+    ''' </summary>
     Public Sub CE64TDrvKeyPressed(ByVal AddrKey As Byte, ByVal Key0 As Byte, ByVal Key1 As Byte, ByVal Key2 As Byte, ByVal Key3 As Byte)
         ' Questo viene trasmesso solo dalla tastiera interattiva
 
+        If String.IsNullOrEmpty(CE64TDrvNomeFile) Then
+            CE64TDrvNomeFile = Path.Combine(PathParametri(), "Keys.dat")
+        End If
+        File.WriteAllBytes(CE64TDrvNomeFile, New Byte() {CByte(OpCodeConst.O_KEY_PRESSED), AddrKey, Key0, Key1, Key2, Key3})
+        Par1 = AddrKey
+        Par2 = Key0
+        Par3 = Key1
+        Par4 = Key2
+        Par5 = Key3
         RichiestaDnLoad = OpCodeConst.O_KEY_PRESSED
 
     End Sub
