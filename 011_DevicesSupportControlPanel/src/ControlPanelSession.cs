@@ -5,7 +5,6 @@ using System.Text;
 using System.Net.Sockets;
 using System.Threading;
 using DevicesSupport.ControlPanel.Security;
-using DevicesSupport.ControlPanel.Authentication;
 using System.Net;
 using DevicesSupport.ControlPanel.Logging;
 using DevicesSupport.ControlPanel.Protocol;
@@ -74,6 +73,11 @@ namespace DevicesSupport.ControlPanel
         private NetworkStream m_MonitorStream;
         private NetworkStream m_CommandStream;
         private NetworkStream m_ConfigurationStream;
+        private XmlMessageReader m_CommandReader;
+
+        // One command and its reply at a time on the command connection: ControlPanelArm and the
+        // monitor's refresh share it.
+        private readonly Object m_CommandMutex = new Object();
 
         private IList<string> m_ArmablePartitions;
         private IList<string> m_UnarmablePartitions;
@@ -254,9 +258,15 @@ namespace DevicesSupport.ControlPanel
 
                 v_Command.OPERATION = v_Oper;
 
-                sendCommandAndGetResponse(v_Command, m_CommandStream, true);
-
-                return true;
+                // The panel answers a command with a STATUS: true only when it accepted the command.
+                STATUS v_Reply = sendCommandAndGetResponse(v_Command, m_CommandStream, true);
+                if (v_Reply == null)
+                {
+                    m_error_string = "No reply to the command";
+                    return false;
+                }
+                m_error_string = v_Reply.ST_TXT ?? "";
+                return v_Reply.ST_CODE != null && v_Reply.ST_CODE.Equals(ST_CODE_OK);
             }
             return false;
         }
@@ -348,7 +358,7 @@ namespace DevicesSupport.ControlPanel
         {
             if (m_MonitorActive)
             {
-                performSession(true, SessionType.MonitorSession);
+                m_MonitorActive = performSession(true, SessionType.MonitorSession);
             }
         }
 
@@ -356,7 +366,7 @@ namespace DevicesSupport.ControlPanel
         {
             if (m_CommandActive)
             {
-                performSession(true, SessionType.CommandSession);
+                m_CommandActive = performSession(true, SessionType.CommandSession);
             }
         }
 
@@ -364,7 +374,7 @@ namespace DevicesSupport.ControlPanel
         {
             if (m_ConfigurationActive)
             {
-                performSession(true, SessionType.ConfigurationSession);
+                m_ConfigurationActive = performSession(true, SessionType.ConfigurationSession);
             }
         }
 
@@ -395,13 +405,21 @@ namespace DevicesSupport.ControlPanel
             m_ConfigurationActive = false;
         }
 
-        private void performSession(bool isLogin, SessionType typeOfSession)
+        // True when the login and its connection succeeded (for a logout: when the panel accepted it).
+        private bool performSession(bool isLogin, SessionType typeOfSession)
         {
-            if (connectAndDoAuthSession(isLogin, typeOfSession))
+            bool done = connectAndDoAuthSession(isLogin, typeOfSession);
+            if (done)
             {
                 if (isLogin)
                 {
-                    openSockets(typeOfSession);
+                    done = openSockets(typeOfSession);
+                    if (!done)
+                    {
+                        // Logged in but the connection could not be opened: close the session again.
+                        connectAndDoAuthSession(false, typeOfSession);
+                        closeSockets(typeOfSession);
+                    }
                 }
             }
 
@@ -410,6 +428,7 @@ namespace DevicesSupport.ControlPanel
                 // Assert !isLogin
                 closeSockets(typeOfSession);
             }
+            return done;
         }
 
         private bool connectAndDoAuthSession(bool isLogin, SessionType typeOfSession)
@@ -447,6 +466,8 @@ namespace DevicesSupport.ControlPanel
             }
             catch (Exception e)
             {
+                // The connection itself failed: say why, rather than keep an older error.
+                m_error_string = e.Message;
                 Logger.lockTrace("Error", e);
             }
 
@@ -467,6 +488,7 @@ namespace DevicesSupport.ControlPanel
                     sendAuthSessionMessage(v_Monitor, m_MonitorSessionID);
 
                     Thread monitorThread = new Thread(handleMonitorClientComm);
+                    monitorThread.IsBackground = true;
                     monitorThread.Start(v_Monitor);
                 }
 
@@ -488,7 +510,8 @@ namespace DevicesSupport.ControlPanel
             DateTime v_NextRefreshTime = DateTime.Now.AddSeconds(DEFAULT_MONITOR_REFERSH_PERIOD_S);
 
             String v_RemoteAddress = v_Monitor.Client.RemoteEndPoint.ToString();
-            byte[] v_Bytes = new byte[4096];
+            // The panel may push two documents in one segment, or one in two: read whole documents.
+            XmlMessageReader v_Reader = new XmlMessageReader(v_MonitorStream);
 
             v_MonitorStream.ReadTimeout = DEFAULT_TCP_RECEIVE_TIMEOUT_MS;
 
@@ -496,10 +519,10 @@ namespace DevicesSupport.ControlPanel
 
             while (true)
             {
-                int monitorCount = 0;
+                string v_MsgString = null;
                 try
                 {
-                    monitorCount = v_MonitorStream.Read(v_Bytes, 0, v_Bytes.Length);
+                    v_MsgString = v_Reader.ReadMessage();
                 }
                 catch (Exception e)
                 {
@@ -507,12 +530,14 @@ namespace DevicesSupport.ControlPanel
                     {
                         SocketError socketError = ((SocketException)e.InnerException).SocketErrorCode;
 
-                        if (socketError == SocketError.Interrupted || socketError == SocketError.TimedOut)
+                        if (socketError == SocketError.Interrupted)
                         {
                             // Do nothing, just try to re-read...
                             continue;
                         }
-                        else if (socketError == SocketError.WouldBlock)
+                        // A receive time-out is TimedOut on .NET Framework and WouldBlock on Mono:
+                        // both are the quiet time in which the status is refreshed.
+                        else if (socketError == SocketError.WouldBlock || socketError == SocketError.TimedOut)
                         {
                             if (DateTime.Now > v_NextRefreshTime)
                             {
@@ -534,13 +559,12 @@ namespace DevicesSupport.ControlPanel
                     break;
                 }
 
-                if (monitorCount == 0)
+                if (v_MsgString == null)
                 {
                     Logger.lockTrace("Client disconnected");
                     break;
                 }
 
-                string v_MsgString = Encoding.UTF8.GetString(v_Bytes, 0, monitorCount);
                 Logger.lockTrace("Got data from remote (" + v_RemoteAddress + "):" + Environment.NewLine + v_MsgString);
 
                 handleMonitorMessage(v_MsgString);
@@ -552,7 +576,7 @@ namespace DevicesSupport.ControlPanel
         private bool handleEventMessage(string messageStr)
         {
             IMonitor v_MonitorNotifier = m_MonitorNotifier;
-            if (v_MonitorNotifier != null)
+            if (v_MonitorNotifier != null && XmlMessageReader.RootName(messageStr) == "EVENT")
             {
                 try
                 {
@@ -566,7 +590,8 @@ namespace DevicesSupport.ControlPanel
                             break;
                     }
 
-                    IEvent ev = new GenericEvent(EventType.Status, v_MonitorEvent.EVENT_TYPE.TYPE.ToString(), status, v_MonitorEvent);
+                    string v_Text = (v_MonitorEvent.EVENT_TYPE != null) ? v_MonitorEvent.EVENT_TYPE.TYPE.ToString() : "";
+                    IEvent ev = new GenericEvent(EventType.Status, v_Text, status, v_MonitorEvent);
                     v_MonitorNotifier.NotifyEvent(ev);
 
                     return true;
@@ -602,7 +627,7 @@ namespace DevicesSupport.ControlPanel
         private bool handleStatusMessage(string messageStr)
         {
             IMonitor v_MonitorNotifier = m_MonitorNotifier;
-            if (v_MonitorNotifier != null)
+            if (v_MonitorNotifier != null && XmlMessageReader.RootName(messageStr) == "STATUS")
             {
                 try
                 {
@@ -612,7 +637,7 @@ namespace DevicesSupport.ControlPanel
                     notifyLinesStatus(v_MonitorNotifier, v_MonitorStatus.LINE);
 
                     // Send the full text as a status with empty bool
-                    if (v_MonitorStatus.FROM.DEVICE_TYPE == FROMDEVICE_TYPE.FR_CE_A1_L64_Defender64T)
+                    if (v_MonitorStatus.FROM != null && v_MonitorStatus.FROM.DEVICE_TYPE == FROMDEVICE_TYPE.FR_CE_A1_L64_Defender64T)
                     {
                         IEvent ev = new GenericEvent(EventType.Status, v_MonitorStatus.Serialize(), false, v_MonitorStatus);
                         v_MonitorNotifier.NotifyEvent(ev);
@@ -709,7 +734,7 @@ namespace DevicesSupport.ControlPanel
             return tcp;
         }
 
-        private void openSockets(SessionType typeOfSession)
+        private bool openSockets(SessionType typeOfSession)
         {
             switch (typeOfSession)
             {
@@ -719,15 +744,16 @@ namespace DevicesSupport.ControlPanel
                     {
                         m_MonitorStream = m_MonitorClient.GetStream();
                     }
-                    break;
+                    return m_MonitorClient != null;
 
                 case SessionType.CommandSession:
                     m_CommandClient = openCommandSocket();
                     if (m_CommandClient != null)
                     {
                         m_CommandStream = m_CommandClient.GetStream();
+                        m_CommandReader = new XmlMessageReader(m_CommandStream);
                     }
-                    break;
+                    return m_CommandClient != null;
 
                 case SessionType.ConfigurationSession:
                     m_ConfigurationClient = openConfigurationSocket();
@@ -735,8 +761,9 @@ namespace DevicesSupport.ControlPanel
                     {
                         m_ConfigurationStream = m_ConfigurationClient.GetStream();
                     }
-                    break;
+                    return m_ConfigurationClient != null;
             }
+            return false;
         }
 
         private void closeSockets(SessionType typeOfSession)
@@ -767,6 +794,7 @@ namespace DevicesSupport.ControlPanel
                         m_CommandStream.Close();
                         m_CommandStream = null;
                     }
+                    m_CommandReader = null;
                     break;
 
                 case SessionType.ConfigurationSession:
@@ -908,13 +936,26 @@ namespace DevicesSupport.ControlPanel
 
         private SESSION getResponseSession(NetworkStream authClientStream)
         {
-            byte[] authRespBytes = new byte[4096];
-            int bytesRecevied = authClientStream.Read(authRespBytes, 0, authRespBytes.Length);
-            if (bytesRecevied > 0)
+            // The reply is read up to the end of its document, however the stream splits it.
+            String respStr = new XmlMessageReader(authClientStream).ReadMessage();
+            if (respStr != null)
             {
-                String respStr = Encoding.UTF8.GetString(authRespBytes, 0, bytesRecevied);
                 Logger.lockTrace("Got response session: " + Environment.NewLine + respStr);
                 return SESSION.Deserialize(respStr);
+            }
+
+            Logger.lockTrace("Cannot read response data");
+
+            return null;
+        }
+
+        private STATUS getResponseStatus(XmlMessageReader commandReader)
+        {
+            String respStr = commandReader.ReadMessage();
+            if (respStr != null)
+            {
+                Logger.lockTrace("Got command response: " + Environment.NewLine + respStr);
+                return STATUS.Deserialize(respStr);
             }
 
             Logger.lockTrace("Cannot read response data");
@@ -952,7 +993,8 @@ namespace DevicesSupport.ControlPanel
             return null;
         }
 
-        private SESSION sendCommandAndGetResponse(COMMAND command, NetworkStream commandClientStream, bool getResponse)
+        // The panel answers a COMMAND with a STATUS document.
+        private STATUS sendCommandAndGetResponse(COMMAND command, NetworkStream commandClientStream, bool getResponse)
         {
             if (command == null) 
             {
@@ -984,13 +1026,25 @@ namespace DevicesSupport.ControlPanel
 
             try
             {
-                Logger.lockTrace("Going to send command: " + Environment.NewLine + commandStr);
-
-                commandClientStream.Write(reqBytes, 0, reqBytes.Length);
-
-                if (getResponse)
+                lock (m_CommandMutex)
                 {
-                    return getResponseSession(commandClientStream);
+                    Logger.lockTrace("Going to send command: " + Environment.NewLine + commandStr);
+
+                    XmlMessageReader v_Reader = m_CommandReader;
+                    if (v_Reader == null)
+                    {
+                        return null;
+                    }
+
+                    commandClientStream.Write(reqBytes, 0, reqBytes.Length);
+
+                    // The reply is always read, so that it cannot be taken for the reply to the
+                    // next command on this connection.
+                    STATUS v_Reply = getResponseStatus(v_Reader);
+                    if (getResponse)
+                    {
+                        return v_Reply;
+                    }
                 }
             }
             catch (Exception e)
@@ -1084,7 +1138,10 @@ namespace DevicesSupport.ControlPanel
             request.AUTH = curSessionId;
 
             CONNECTION v_Connection = createConnectionForSessionType(login, typeOfSession);
-            request.CONNECTION.Add(v_Connection);
+            if (v_Connection != null)
+            {
+                request.CONNECTION.Add(v_Connection);
+            }
 
             SERVICES v_Services = new SERVICES();
 
@@ -1177,7 +1234,8 @@ namespace DevicesSupport.ControlPanel
             for (int i = 0; i < textToEncrypt.Length; i++)
             {
                 newSource = Code[i];
-                newSource ^= cArray[i];
+                // The key repeats, so a code longer than the key does not run past its end.
+                newSource ^= cArray[i % cArray.Length];
                 TextToEncrypt.Append(newSource);
             }
 
@@ -1189,7 +1247,8 @@ namespace DevicesSupport.ControlPanel
             {
                 int value = Convert.ToInt32(letter);
 
-                s += String.Format("{0:X}", value);
+                // Two digits at least, so that the text can be read back two digits at a time.
+                s += String.Format("{0:X2}", value);
             }
 
             return s;
@@ -1252,7 +1311,22 @@ namespace DevicesSupport.ControlPanel
         {
             lock (m_SessionMutex)
             {
-                if (m_CommandStream == null)
+                if (!m_MonitorActive)
+                {
+                    return false;
+                }
+
+                if (m_CommandStream != null)
+                {
+                    // A command session is open: refresh on it.
+                    COMMAND refreshCommand = new COMMAND();
+                    refreshCommand.AUTH = getAuthenticationToken(getAuthenticationKey(), m_CommandSessionID);
+                    refreshCommand.OPERATION = new OPERATION();
+                    refreshCommand.OPERATION.TYPE = OPERATIONTYPE.REFRESH;
+
+                    return sendCommandAndGetResponse(refreshCommand, m_CommandStream, true) != null;
+                }
+                else
                 {
                     m_CommandActive = true;
                     startCommandSession();

@@ -20,6 +20,8 @@ namespace DevicesSupport.ControlPanel.Logging
 			// between message and stack trace.
 			lock (m_LogMutex) {
 				System.Console.WriteLine (str);
+				// The message says what failed; the stack alone does not.
+				System.Console.WriteLine (ex.GetType ().Name + ": " + ex.Message);
 				System.Console.WriteLine (ex.StackTrace);
 			}
 		}

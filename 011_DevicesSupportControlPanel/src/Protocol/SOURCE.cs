@@ -1,0 +1,10 @@
+namespace DevicesSupport.ControlPanel.Protocol {
+    using System.Xml.Serialization;
+
+    /// <remarks/>
+    public enum SOURCE {
+
+        /// <remarks/>
+        NETWORK,
+    }
+}
