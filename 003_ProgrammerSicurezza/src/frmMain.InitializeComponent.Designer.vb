@@ -594,6 +594,7 @@ Partial Friend Class frmMain
         'tlbStandard
         '
         Me.tlbStandard.Dock = System.Windows.Forms.DockStyle.None
+        Me.tlbStandard.Location = New System.Drawing.Point(3, 0)
         Me.tlbStandard.ImageList = Me.ImgStandard
         Me.tlbStandard.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._tlbStandard_Button1, Me._tlbStandard_Button2, Me._tlbStandard_Button3, Me._tlbStandard_Button4, Me._tlbStandard_Button5, Me._tlbStandard_Button6, Me._tlbStandard_Button7, Me.ToolStripButton1, Me.tspRepository})
         Me.tlbStandard.Name = "tlbStandard"
@@ -681,6 +682,7 @@ Partial Friend Class frmMain
         'tlbVisualizza
         '
         Me.tlbVisualizza.Dock = System.Windows.Forms.DockStyle.None
+        Me.tlbVisualizza.Location = New System.Drawing.Point(190, 0)
         Me.tlbVisualizza.ImageList = Me.ImgStandard
         Me.tlbVisualizza.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._tlbVisualizza_Button1, Me._tlbVisualizza_Button2, Me._tlbVisualizza_Button3, Me._tlbVisualizza_Button4})
         Me.tlbVisualizza.Name = "tlbVisualizza"
@@ -716,6 +718,7 @@ Partial Friend Class frmMain
         'tlbConnessione
         '
         Me.tlbConnessione.Dock = System.Windows.Forms.DockStyle.None
+        Me.tlbConnessione.Location = New System.Drawing.Point(300, 0)
         Me.tlbConnessione.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmbPort, Me.cmbBps, Me.chkModem, Me.cmdOption, Me.cmdMainConnect, Me.cmdChSessione, Me.cmdConnessione, Me.cmdLogin})
         Me.tlbConnessione.Name = "tlbConnessione"
         '
@@ -773,6 +776,7 @@ Partial Friend Class frmMain
         'tlbGauge
         '
         Me.tlbGauge.Dock = System.Windows.Forms.DockStyle.None
+        Me.tlbGauge.Location = New System.Drawing.Point(760, 0)
         Me.tlbGauge.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.lblGauge1, Me.prgBarGauge1})
         Me.tlbGauge.Name = "tlbGauge"
         '
