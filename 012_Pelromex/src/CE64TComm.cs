@@ -441,6 +441,7 @@ namespace Pelromex
         {
             ILink link = m_Link;
             if (link == null) throw new IOException("link closed");
+            if (payload == null) payload = new byte[0];
             byte[] frame = CE64TFrame.Build(type, payload);
             Log(">> " + (char)type + " " + Hex(payload, 16));
             link.Discard();

@@ -159,6 +159,66 @@ Public Class DriverOverTcpTests
         End Using
     End Sub
 
+    ''' <summary>The keypad's two lines as 003's LeggiStatoTastiera reads them: the second character of each pair.</summary>
+    Private Shared Function Lcd(ByVal line As String) As String
+        Dim text As String = ""
+        For i As Integer = 1 To Len(line) Step 2
+            text &= Mid(line, i + 1, 1)
+        Next
+        Return text.TrimEnd()
+    End Function
+
+    <Fact>
+    Public Sub KeysPressedOnTheRemoteKeypadArmTheAreaTheMonitorThenShows()
+        Using panel As New StandInPanel(PanelCode)
+            Dim drv As CE64TDrv = TcpDriver(panel, PanelCode)
+            Dim keypadFile As String = TempFile("StatoKeyb.dat")
+            Dim keysFile As String = TempFile("KeyPressed.dat")
+            Try
+                drv.CE64TDrvTipoInterfacciaSessione = CE64TTipoInterfacciaSessione.CE64TSesRS232Tast
+                drv.CE64TDrvIndirizzoTastiera = 1
+                Assert.True(drv.CE64TDrvApriConnessione() > 0, drv.CE64TDevGetConnResult())
+                OpenSession(drv)
+                Dim readKeypad As Func(Of String) =
+                    Function()
+                        drv.CE64TDrvNomeFile = keypadFile
+                        drv.CE64TDrvStatoTastiera(CByte(drv.CE64TDrvIndirizzoTastiera))
+                        Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_STATO_KEYB AndAlso
+                                                          drv.CE64TDrvRisultatoRichiesta = 3), "the keypad was not read")
+                        drv.CE64TDrvResetRisultatoRichiesta.ToString()
+                        drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_EMPTY
+                        Return Lcd(drv.CE64TDrvKeybLCD1()) & "|" & Lcd(drv.CE64TDrvKeybLCD2())
+                    End Function
+                Assert.Equal("A1 UNARMED|ENTER CODE", readKeypad())
+                Assert.Equal(0, drv.CE64TDrvKeybLed() And 1)
+
+                ' The code, then Enter (13), as 003's InviaTasto sends them.
+                drv.CE64TDrvNomeFile = keysFile
+                drv.CE64TDrvKeyPressed(CByte(drv.CE64TDrvIndirizzoTastiera), AscW("2"c), AscW("4"c), AscW("6"c), AscW("8"c))
+                Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteDn = CE64TDrv.OpCodeConst.O_KEY_PRESSED AndAlso
+                                                  drv.CE64TDrvRisultatoRichiesta = 3), "the keys were not sent")
+                drv.CE64TDrvResetRisultatoRichiesta.ToString()
+                Assert.Equal("A1 UNARMED|CODE ****", readKeypad())
+                drv.CE64TDrvKeyPressed(CByte(drv.CE64TDrvIndirizzoTastiera), AscW("1"c), AscW("0"c), 13, 0)
+                Assert.True(PumpUntil(Function() drv.CE64TDrvRisultatoRichiesta = 3), "the keys were not sent")
+                drv.CE64TDrvResetRisultatoRichiesta.ToString()
+                Assert.Equal("A1 TOTAL ARMED|ENTER CODE", readKeypad())
+                Assert.Equal(1, drv.CE64TDrvKeybLed() And 1)
+
+                ' Switched to the monitor, the driver polls the panel: area 1 armed (33).
+                drv.CE64TDrvTipoInterfacciaSessione = CE64TTipoInterfacciaSessione.CE64TSesRS232Mon
+                Assert.Equal(0S, drv.CE64TDrvCambiaSessione())
+                Assert.True(PumpUntil(Function() drv.CE64TDrvTipoInterfacciaCentraleCorrente = CE64TDrv.CE64TDrvTipoSessione.S_Monitor AndAlso
+                                                  drv.CE64DRVMonitorCentraleStatoAree.StartsWith(ChrW(1) & ChrW(33))),
+                            "the monitor did not show the area armed: " & panel.ErrorLog)
+            Finally
+                drv.Dispose()
+                File.Delete(keypadFile)
+                File.Delete(keysFile)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AWrongPanelCodeEndsInTheRefusedState()
         Using panel As New StandInPanel(PanelCode)
