@@ -77,8 +77,8 @@ Public Class CE64TDrv
     Public B6 As Byte
     Public B7 As Byte
     ''' <summary>
-    ''' File name handed to both ScaricoDati and InvioDati. It is never assigned in this class, so
-    ''' set it before the tick that serves the request.
+    ''' File name handed to both ScaricoDati and InvioDati. Set it before the tick that serves the
+    ''' request; this class assigns it only in CE64TDrvKeyPressed, when it is empty.
     ''' </summary>
     Public CE64TDrvNomeFile As String
     ''' <summary>
@@ -354,6 +354,25 @@ Public Class CE64TDrv
         O_MPE_STRUCT_R = 4097
         '*******************************************
 
+        ' The program's send and read steps are the opcodes above: the step that handles a reply
+        ' is the opcode the driver last sent (CE64TDrvRichiestaPendenteUp/Dn). By 003's step names:
+        '   O_EMPTY: Nessuno, Nop, cnsNoAction          O_COM_LIN_ALL: StatoLinee, cnsInvioNomi
+        '   O_PO_STRUCT: ProgOrario, cnsInvioFeste       O_COMB_OPT_STRUCT: Dialler, cnsInvioRubrica
+        '   O_SW_VERSION: VERS, ReShVerGlobal            O_CRC_REQ: VERS_FW
+        '   O_SERIALS_MOD: SERIALS                       O_CHIAVI_EL: CHIAVI, cnsInviaChiaviElettroniche
+        '   O_MODULI_STRUCT: MODULI_ESP, ReShBr16tol, cnsInvioInfoModInputServer
+        '   O_NOMI: NOMI_UT, LeggiNomi, ReShBr10tol, cnsInvioInfoModOutput
+        '   O_AREA_STRUCT: AREA, ReShAr1tol, cnsInvioArea   O_AREE_STRUCT_ALL: Aree
+        '   O_PART_STRUCT: PARTIZIONE, cnsInvioPartizione   O_KEYB_STRUCT: TASTIERA, ReShBr9tol, cnsInvioTastiera
+        '   O_MOD_IN_OUT_STRUCT: MODULI_IO, cnsInvioModuliIO   O_LINEA_STRUCT: LINEA, cnsInvioLinea
+        '   O_USCITA_STRUCT: USCITA, cnsInvioUscita      O_USER_STRUCT: UTENTE, cnsInvioUtente
+        '   O_FEST_STRUCT: FESTA, cnsInvioAzioni         O_ACTION_STRUCT_AREA: AZIONI, cnsInvioDialler
+        '   O_ENABLE_ADMIN: cnsInvioProgOrario           O_RUBRICA_STRUCT: RUBRICA, cnsInvioNoStop
+        '   O_CANALE_STRUCT: cnsInvioCanale              O_CANALE_AD_STRUCT: cnsInvioCanaleEstensione
+        '   O_MEM_EV_100: LeggiEventi                    O_MEM_EV: API_READ_MEM_FILE_EVT_GRP
+        '   O_EEPROM: BackUpEEPROM, CE64TOpCode32KeyboardScaricoBackUp
+        '   O_EEPROM_B: BackUpEEPROM_NP, CE64TOpCode135KeyboardScaricoBackUpNP_enhanced
+        '   O_END_SCARICO: ALLINEAMENTO
         ' Steps of the program's send and read sequences that answer no opcode of the panel.
         ' The program keeps them in CE64TDrvRichiestaPendenteUp/Dn between ticks; they lie above
         ' the byte range, so the tick never sends them (they are never queued as requests).
