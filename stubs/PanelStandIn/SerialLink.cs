@@ -10,7 +10,8 @@ namespace PanelStandIn
     /// configuration port, on a serial line. On this machine the line is one end of a
     /// pseudo-terminal pair made by socat; the driver opens the other end as its COM port.
     /// No login comes first on a serial line: the code of the exchange's own session request is
-    /// the only check. The port is opened again when the driver's side goes away.
+    /// the only check. The port is opened again when the driver's side goes away; a device that
+    /// cannot be opened is told once on the log.
     /// </summary>
     public static class SerialLink
     {
@@ -37,6 +38,17 @@ namespace PanelStandIn
                 try
                 {
                     port.Open();
+                }
+                catch (Exception e)
+                {
+                    // Mono's SerialPort asks a device for its modem lines, which a pseudo-terminal
+                    // does not have: it cannot open one end of a socat pair ("Inappropriate ioctl
+                    // for device"). The panel then has no serial port.
+                    Log.Write("serial: cannot open " + device + ": " + e.Message);
+                    return;
+                }
+                try
+                {
                     Log.Write("serial: " + device + " open at " + baud);
                     ConfigurationConnection connection = new ConfigurationConnection(port.BaseStream, null, "serial " + device, port);
                     new ConfigurationHandler(server.State, server.Settings).Serve(connection);
