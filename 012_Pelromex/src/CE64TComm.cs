@@ -821,7 +821,7 @@ namespace Pelromex
 
         private void Upload(byte[] req, int replyLen, string file)
         {
-            short back = m_Ciclo == FASE_CONNECT ? FASE_CONNECT : m_Ciclo;
+            short back = m_Ciclo;
             try
             {
                 m_Ciclo = FASE_SCARICO_DATI;
