@@ -686,17 +686,17 @@ Partial Friend Class frmMain
         If BkgrndActivity = True Then Exit Sub
         StampaImpianto(0)
         ' ImageKey records the last mode chosen, and the main button click repeats that mode.
-        _tlbStandard_Button5.ImageKey = "Anteprima"
+        _tlbStandard_Button5.ImageKey = "Stampa"
     End Sub
     Private Sub _tlbStandard_Button5_ButtonMenu2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _tlbStandard_Button5_ButtonMenu2.Click
         If BkgrndActivity = True Then Exit Sub
         StampaImpianto(1)
-        _tlbStandard_Button5.ImageKey = "Stampa"
+        _tlbStandard_Button5.ImageKey = "Anteprima"
     End Sub
     Private Sub _tlbStandard_Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _tlbStandard_Button5.ButtonClick
         If BkgrndActivity = True Then Exit Sub
-        ' Any key other than "Anteprima" prints (mode 1).
-        If _tlbStandard_Button5.ImageKey = "Anteprima" Then
+        ' Any key other than "Stampa" previews (mode 1).
+        If _tlbStandard_Button5.ImageKey = "Stampa" Then
             StampaImpianto(0)
         Else
             StampaImpianto(1)
