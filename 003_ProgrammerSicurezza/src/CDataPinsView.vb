@@ -38,7 +38,7 @@ Public Class CDataPinsView
         Set(ByVal Value As Integer)
             Try
                 ' Selects column 0 of the given row; any failure leaves the selection unchanged.
-                CurrentCell = Me(0, Value)
+                CurrentCell = Me.Item(0, Value)
             Catch ex As Exception
 
             End Try

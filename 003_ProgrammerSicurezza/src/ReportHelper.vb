@@ -127,7 +127,7 @@ Partial Class ReportHelper
     ''' other's document and title. The pairs are CentraleAreaUtente/CentraleAreaUtenti ("AX"),
     ''' CentraleDialler/CentraleDiallers ("D") and CentraleAreaLed/UsciteEventi ("U").
     ''' </summary>
-    Public Shared Sub ShowReport(ByVal currentReportType As ReportType, ByVal pCallerForm As frmMain, ByVal preview As Boolean, ByVal paramValue As Integer?)
+    Public Shared Sub ShowReport(ByVal currentReportType As ReportType, ByVal pCallerForm As frmMain, ByVal preview As Boolean, Optional ByVal paramValue As Integer? = Nothing)
         Dim reporthFullFilename As String = ReportFilenames.Item(currentReportType)
         ' The window key is "C", then the current panel number as text, then the report's suffix,
         ' so each panel keeps its own window per report.

@@ -287,7 +287,7 @@ Partial Friend Class frmDocument
                             ' Characters 2-3 of the text hold the line number: Left 3, then Right
                             ' 2, so "x07..." gives 7. Text with no number there makes the
                             ' conversion throw.
-                            LclLinea.InAndCon = CType(Microsoft.VisualBasic.CStr(Microsoft.VisualBasic.Strings.Right(Microsoft.VisualBasic.Strings.Left(cmbInAndCon.Text, 3), 2)), Short)
+                            LclLinea.InAndCon = CType(CStr(Microsoft.VisualBasic.Strings.Right(Microsoft.VisualBasic.Strings.Left(cmbInAndCon.Text, 3), 2)), Short)
                     End Select
                 Case Pelromex.Utils.PanelFamily.MPX
                     Select Case cmbInAndCon.Text
@@ -323,7 +323,7 @@ Partial Friend Class frmDocument
                                     tmpLinea.InAndCon = 0
                                 End If
                             End If
-                            LclLinea.InAndCon = CType(Microsoft.VisualBasic.CStr(Microsoft.VisualBasic.Strings.Right(Microsoft.VisualBasic.Strings.Left(cmbInAndCon.Text, 3), 2)), Short)
+                            LclLinea.InAndCon = CType(CStr(Microsoft.VisualBasic.Strings.Right(Microsoft.VisualBasic.Strings.Left(cmbInAndCon.Text, 3), 2)), Short)
                             If CentraleCorrente Is Nothing = False Then
                                 Try
                                     tmpLinea = CentraleCorrente.Linee("L" & Microsoft.VisualBasic.Compatibility.VB6.Format(LclLinea.InAndCon, "00"))

@@ -68,16 +68,16 @@ Partial Friend Class frmDocument
 
             ' Relies on ItemCorr holding the selection set in lsvwDocument_SelectedIndexChanged.
             ' The index is the last two characters of its name, so "L07" gives 7.
-            Item = CInt(Val(Right(ItemCorr.Name, 2)))
+            Item = CInt(Val(Strings.Right(ItemCorr.Name, 2)))
 
 
             'qui fa l'aggiunta ai due treeview
 
-            Select Case Left(ItemCorr.Name, 1)
+            Select Case Strings.Left(ItemCorr.Name, 1)
                 Case "A"
                     LclArea = CentraleCorrente.Aree.Item(Item)
                     'Aggiunge i nodi alle Aree. Dovra gestirne anche le esclusioni
-                    If Left(NodoCorrente.Name, 1) = "Y" Then
+                    If Strings.Left(NodoCorrente.Name, 1) = "Y" Then
                         'qui si definisce l'Area
                         LclArea.Definita = True
                         'Verifica se un utente relazionato esiste
@@ -86,13 +86,13 @@ Partial Friend Class frmDocument
                         If LclUtente IsNot Nothing Then LclUtente.Attivo = LclArea.Definita
                         LclArea.AggiungiNodo(trvwCentrale, NodoCorrente, OperatoreCorrente.Livello, OperatoreCorrente.Opzioni)
                     Else
-                        NoArea = CByte(Right(NodoCorrente.Name, 2))
+                        NoArea = CByte(Strings.Right(NodoCorrente.Name, 2))
                         ' Bit for the target area. Area 3 gives 2 ^ 2 = 4.
                         APar = CLng(2 ^ (NoArea - 1))
                         If (LclArea.Definita) And (LclArea.Dipendenza > 0) Then
                             'qui gestisce le dipendenze tra Aree
                             Dim NoPart As Short
-                            NoPart = CShort(Right(NodoCorrente.Parent.Name, 2))
+                            NoPart = CShort(Strings.Right(NodoCorrente.Parent.Name, 2))
                             ' Adds the area only if the dependency mask has the partition's bit.
                             ' Partition 2 tests mask 2, so a Dipendenza of 6 passes and 5 does
                             ' not.
@@ -114,9 +114,9 @@ Partial Friend Class frmDocument
                     LclPartizione = CentraleCorrente.Partizioni.Item(Item)
                     'Aggiunge i nodi alle Partizioni da gestirne anche le dipendenze non le Accensioni
                     'solo per visualizzazione
-                    If Left(NodoCorrente.Name, 2) = "PA" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "PA" Then
                         'Se area associata aggiungi la partizione
-                        LclPartizione.Area = CByte(CInt(Right(NodoCorrente.Name, 2)))
+                        LclPartizione.Area = CByte(CInt(Strings.Right(NodoCorrente.Name, 2)))
                         LclPartizione.Assegnata = True
                         LclPartizione.AggiungiNodo(trvwCentrale, NodoCorrente, CPartizione.Relationship.Child)
                     Else
@@ -131,10 +131,10 @@ Partial Friend Class frmDocument
                     With LclLinea
                         ' Dropping on an area node clears every partition bit and sets only the
                         ' area.
-                        If Left(NodoCorrente.Name, 2) = "LA" Then 'questo vuol dire che siamo in presenza di Setup Wls aree
+                        If Strings.Left(NodoCorrente.Name, 2) = "LA" Then 'questo vuol dire che siamo in presenza di Setup Wls aree
                             .Partizione = 0
-                            .Area = CShort(CInt(Right(NodoCorrente.Name, 2)))
-                        ElseIf Left(NodoCorrente.Name, 1) = "P" Then 'siamo in presenza delle partizioni
+                            .Area = CShort(CInt(Strings.Right(NodoCorrente.Name, 2)))
+                        ElseIf Strings.Left(NodoCorrente.Name, 1) = "P" Then 'siamo in presenza delle partizioni
                             ' A "PA" node is an area, so dropping the line there unassigns it.
                             If Mid(NodoCorrente.Name, 2, 1) <> "A" Then
                                 LclPartDaAdd = CentraleCorrente.Partizioni.Item(NodoCorrente.Name)
@@ -163,7 +163,7 @@ Partial Friend Class frmDocument
                     End With
                 Case "I"
 
-                    If Left(NodoCorrente.Name, 2) = "IY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "IY" Then
                         ' Module entries are looked up at Item + 1. Areas, partitions, lines,
                         ' outputs and users use Item as it stands.
                         LclModulo = CentraleCorrente.ModuliInput.Item(Item + 1)
@@ -174,7 +174,7 @@ Partial Friend Class frmDocument
                     'Chiamato AD_IN
                 Case "O"
                     LclModulo = CentraleCorrente.ModuliOutput.Item(Item + 1)
-                    If Left(NodoCorrente.Name, 2) = "OY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "OY" Then
                         Aggiungi_MOD_OUT(LclModulo, NodoCorrente, trvwHardWare)
                     Else
                         Exit Sub
@@ -182,7 +182,7 @@ Partial Friend Class frmDocument
                     'Chiamato Ad_OUT
                 Case "T"
                     LclTastiera = CentraleCorrente.Tastiere.Item(Item + 1)
-                    If Left(NodoCorrente.Name, 2) = "TY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "TY" Then
                         With LclTastiera
                             .Presente = True
                             .Escluso = False
@@ -199,7 +199,7 @@ Partial Friend Class frmDocument
                     End If
                 Case "C"
                     LclInseritore = CentraleCorrente.Inseritori.Item(Item + 1)
-                    If Left(NodoCorrente.Name, 2) = "CY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "CY" Then
                         With LclInseritore
                             .Presente = True
                             '******************************************************
@@ -212,7 +212,7 @@ Partial Friend Class frmDocument
                     End If
                 Case "H"
                     LclModuloAudio = CentraleCorrente.ModuliAudio.Item(Item + 1)
-                    If Left(NodoCorrente.Name, 2) = "HY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "HY" Then
                         With LclModuloAudio
                             .Presente = True
                             '******************************************************
@@ -225,9 +225,9 @@ Partial Friend Class frmDocument
                     End If
                 Case "U"
                     LclUscita = CentraleCorrente.Uscite.Item(Item)
-                    If Left(NodoCorrente.Name, 2) = "OA" Then 'setup dell'associazione delle uscite all'area
-                        LclUscita.Area = CShort(CInt(Right(NodoCorrente.Name, 2)))
-                    ElseIf Left(NodoCorrente.Name, 2) = "UY" Then 'setup delle uscite per modulo programmabile
+                    If Strings.Left(NodoCorrente.Name, 2) = "OA" Then 'setup dell'associazione delle uscite all'area
+                        LclUscita.Area = CShort(CInt(Strings.Right(NodoCorrente.Name, 2)))
+                    ElseIf Strings.Left(NodoCorrente.Name, 2) = "UY" Then 'setup delle uscite per modulo programmabile
                         ' 255 marks outputs that belong to the programmable module rather than to
                         ' an area.
                         LclUscita.Area = 255 'deve essere identificata DALL'area 255
@@ -241,15 +241,15 @@ Partial Friend Class frmDocument
                     LclUscita.AggiungiNodo(trvwCentrale, NodoCorrente)
 
                 Case "X"
-                    If Left(NodoCorrente.Name, 2) = "XA" Then 'setup dell'associazione degli utenti all'area
+                    If Strings.Left(NodoCorrente.Name, 2) = "XA" Then 'setup dell'associazione degli utenti all'area
                         LclUtente = CentraleCorrente.Utenti.Item(Item)
                         If LclUtente IsNot Nothing Then
-                            LclUtente.Area = CShort(CInt(Right(NodoCorrente.Name, 2)))
+                            LclUtente.Area = CShort(CInt(Strings.Right(NodoCorrente.Name, 2)))
                             ' Area is assigned first, so the code carries the new area. Area 2,
                             ' user 5 gives "2050000".
                             LclUtente.Codice = StringToBytesArray("" & LclUtente.Area & VB6.Format(LclUtente.Numero, "00") & "0000")
                         End If
-                    ElseIf Left(NodoCorrente.Name, 2) = "XY" Then
+                    ElseIf Strings.Left(NodoCorrente.Name, 2) = "XY" Then
                         ' In the XY branch LclUtente is not looked up. It keeps whatever the form
                         ' field held from its last assignment.
                         If ItemCorr.Name = "XTA" Then 'setup dell'utente tecnico presente dall'accensione
@@ -271,7 +271,7 @@ Partial Friend Class frmDocument
                     LclAzione = CentraleCorrente.Azioni.Item(ItemCorr.Name)
                     ' The action is only attached when the node's two-digit area equals the
                     ' action's Area. Otherwise nothing changes, but the node is still sorted.
-                    If (Left(NodoCorrente.Name, 2) = "GA") AndAlso (LclAzione.Area = CInt(Right(NodoCorrente.Name, 2))) Then
+                    If (Strings.Left(NodoCorrente.Name, 2) = "GA") AndAlso (LclAzione.Area = CInt(Strings.Right(NodoCorrente.Name, 2))) Then
                         LclAzione.Definita = True
                         LclAzione.Tipo = 2
                         LclAzione.AggiungiNodo(trvwCentrale, NodoCorrente)
@@ -283,8 +283,8 @@ Partial Friend Class frmDocument
                         Case Pelromex.Utils.PanelFamily.DEFENDER
                             LclCanale = CentraleCorrente.Canali.Item(ItemCorr.Name)
                             If LclCanale IsNot Nothing Then
-                                If Left(NodoCorrente.Name, 2) = "NA" Then
-                                    LclCanale.Area = CByte(CInt(Right(NodoCorrente.Name, 2)))
+                                If Strings.Left(NodoCorrente.Name, 2) = "NA" Then
+                                    LclCanale.Area = CByte(CInt(Strings.Right(NodoCorrente.Name, 2)))
                                 Else
                                     ' Presente is numeric here: 0 clears and 1 sets.
                                     LclCanale.Presente = 0
@@ -300,7 +300,7 @@ Partial Friend Class frmDocument
                             If ColUsciteAssociabili IsNot Nothing Then
                                 LclCanale = ColUsciteAssociabili.Item(ItemCorr.Name)
                                 If Not LclCanale Is Nothing Then
-                                    If Left(NodoCorrente.Name, 2) = "NA" Then
+                                    If Strings.Left(NodoCorrente.Name, 2) = "NA" Then
                                         ' SPECIALIST reads the area from characters 3 and 4.
                                         ' DEFENDER takes the last two characters.
                                         LclCanale.Area = CByte(CShort(Mid(NodoCorrente.Name, 3, 2)))
@@ -318,8 +318,8 @@ Partial Friend Class frmDocument
                         Case Pelromex.Utils.PanelFamily.DEFENDER
                             LclConnessione = CentraleCorrente.Connessioni.Item(ItemCorr.Name)
                             If LclConnessione IsNot Nothing Then
-                                If Left(NodoCorrente.Name, 2) = "RA" Then
-                                    LclConnessione.Area = CByte(Right(NodoCorrente.Name, 2))
+                                If Strings.Left(NodoCorrente.Name, 2) = "RA" Then
+                                    LclConnessione.Area = CByte(Strings.Right(NodoCorrente.Name, 2))
                                 Else
                                     ' Any node other than "RA" clears the connection's area
                                     ' without adding a node.
@@ -330,13 +330,13 @@ Partial Friend Class frmDocument
                             End If
                         Case Pelromex.Utils.PanelFamily.SPECIALIST
                             ' The last character of the entry name selects the external module.
-                            MPE = CentraleCorrente.GetMPE(CInt(Val(Right(ItemCorr.Name, 1))))
+                            MPE = CentraleCorrente.GetMPE(CInt(Val(Strings.Right(ItemCorr.Name, 1))))
                             ' Only modules flagged IsCombinatore are cast to CCTBUS.
                             If (MPE IsNot Nothing) AndAlso MPE.IsCombinatore Then
                                 LclConnessione = CType(MPE, CCTBUS).Connessioni.Item(ItemCorr.Name)
 
                                 If LclConnessione IsNot Nothing Then
-                                    If Left(NodoCorrente.Name, 2) = "RA" Then
+                                    If Strings.Left(NodoCorrente.Name, 2) = "RA" Then
                                         LclConnessione.Area = CByte(Mid(NodoCorrente.Name, 3, 2))
                                     Else
                                         LclConnessione.Area = 0
@@ -351,7 +351,7 @@ Partial Friend Class frmDocument
                 Case "W"
                     ' GetMPE receives Item without the + 1 used for the other modules.
                     LclModuloEsterno = CentraleCorrente.GetMPE(Item)
-                    If Left(NodoCorrente.Name, 2) = "WY" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = "WY" Then
                         LclModuloEsterno.Presente = True
                         LclModuloEsterno.Escluso = False
                         LclModuloEsterno.AggiungiNodo(trvwHardWare, NodoCorrente)
@@ -361,7 +361,7 @@ Partial Friend Class frmDocument
                 Case "k", "s", "u", "t"
                     ' The target must be the entry's own prefix letter followed by "A". A "k"
                     ' entry needs a "kA" node.
-                    If Left(NodoCorrente.Name, 2) = Left(ItemCorr.Name, 1) & "A" Then
+                    If Strings.Left(NodoCorrente.Name, 2) = Strings.Left(ItemCorr.Name, 1) & "A" Then
                         ' The fifth character of the entry name selects the module.
                         MPE = CentraleCorrente.GetMPE(CInt(Mid(ItemCorr.Name, 5, 1)))
                         If IsNothing(MPE) Then
@@ -370,7 +370,7 @@ Partial Friend Class frmDocument
                         ' Only modules with Tipo 2 are cast to CModuloWL.
                         If MPE.Tipo = 2 Then 'funziona solo con moduli Wl
                             'trova la parziazione su wl 
-                            DispositivoWL = DirectCast(MPE, CModuloWL).GetDevice(Left(ItemCorr.Name, 3))
+                            DispositivoWL = DirectCast(MPE, CModuloWL).GetDevice(Strings.Left(ItemCorr.Name, 3))
                             DirectCast(MPE, CModuloWL).AddDevice(DispositivoWL)
                             ' Defaults and the tree node are applied only to devices that are
                             ' Definito after AddDevice.
@@ -422,7 +422,7 @@ Partial Friend Class frmDocument
 
             ' Areas, partitions and users are not re-sorted here. Every branch that reaches this
             ' line sorts the children of the target node.
-            If (Left(ItemCorr.Name, 1) <> "A") And (Left(ItemCorr.Name, 1) <> "P") And (Left(ItemCorr.Name, 1) <> "X") Then SortTreeNodeCollection(NodoCorrente)
+            If (Strings.Left(ItemCorr.Name, 1) <> "A") And (Strings.Left(ItemCorr.Name, 1) <> "P") And (Strings.Left(ItemCorr.Name, 1) <> "X") Then SortTreeNodeCollection(NodoCorrente)
             InitListaSottoNodi()
         End If
     End Sub

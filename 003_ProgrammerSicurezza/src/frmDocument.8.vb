@@ -43,8 +43,8 @@ Partial Friend Class frmDocument
 	Friend WithEvents TipoSensore As System.Windows.Forms.DataGridViewTextBoxColumn
 	Friend WithEvents SensoreWLLinea As System.Windows.Forms.DataGridViewTextBoxColumn
 	Public WithEvents _optMPE_5 As System.Windows.Forms.RadioButton
-	Friend WithEvents grdModuloIN As ProtocolloTelegestione.CDataPinsView
-	Friend WithEvents grdModuloOUT As ProtocolloTelegestione.CDataPinsView
+	Friend WithEvents grdModuloIN As CDataPinsView
+	Friend WithEvents grdModuloOUT As CDataPinsView
 	Friend WithEvents DownUtenteUscita As System.Windows.Forms.Button
 	Friend WithEvents UpUtenteUscita As System.Windows.Forms.Button
 	Friend WithEvents DownUtentePartizioneNew As System.Windows.Forms.Button
@@ -59,7 +59,7 @@ Partial Friend Class frmDocument
 	''' Declared WithEvents so the Handles clause on ftp_Update attaches to whatever instance is
 	''' assigned here.
 	''' </summary>
-	Friend WithEvents ftp As FTPmod
+	Friend WithEvents ftp As New FTPmod
 
     Public Sub ftp_Update(ByRef e As UpdateEventArgs) Handles ftp.Update
         getFTPState(e.EventArgs)

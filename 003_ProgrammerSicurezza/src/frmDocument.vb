@@ -1,16 +1,6 @@
 Partial Class frmDocument
 	Inherits System.Windows.Forms.Form
-	''' <summary>
-	''' These six pickers are created with each instance, outside InitializeComponent.
-	''' </summary>
-	Dim AxDTPicker1 As New System.Windows.Forms.DateTimePicker
-	Dim AxDTPicker2 As New System.Windows.Forms.DateTimePicker
-	Dim AxDTPicker3 As New System.Windows.Forms.DateTimePicker
-	Dim AxDTPicker4 As New System.Windows.Forms.DateTimePicker
-	Dim AxDTPicker5 As New System.Windows.Forms.DateTimePicker
-	Dim AxDTPicker6 As New System.Windows.Forms.DateTimePicker
 	Dim InNameEditing As Boolean = False
-    Dim ftp As New FTPmod
     Dim scritturaOK As Boolean = False
     ''' <summary>
     ''' There are twelve codes, 9001 to 9012, held in ascending order.

@@ -116,7 +116,7 @@ Partial Module modCE64
 
                             strMsg = GetLocaleString(IDLingua, "str" & 1658)
                             Call fmainform.ScriviCaption(strMsg)
-                            fmainform.ScaricaProgOrario(NEW_DRV_PATH & "ProgOr.dat", 0)
+                            fmainform.ScaricaProgOrario(NEW_DRV_PATH & "ProgOr.dat", 0, 0, 0)
 
                         Else
 
@@ -514,7 +514,7 @@ Partial Module modCE64
                 If PrimoAccesso = True Then
                     strMsg = GetLocaleString(IDLingua, "str" & 1631)
                     Call fmainform.ScriviCaption(strMsg)
-                    fmainform.ScaricaInfoModuli(NEW_DRV_PATH & "KeybPres.dat", 0)
+                    fmainform.ScaricaInfoModuli(NEW_DRV_PATH & "KeybPres.dat", 0, 0, 0)
                     pp = 0
                     PrimoAccesso = False
                 Else
@@ -568,7 +568,7 @@ Partial Module modCE64
 
                                 strMsg = GetLocaleString(IDLingua, "str" & 1631 + intTipoModulo)
                                 Call fmainform.ScriviCaption(strMsg)
-                                fmainform.ScaricaInfoModuli(NNomeFile, intTipoModulo)
+                                fmainform.ScaricaInfoModuli(NNomeFile, 0, intTipoModulo, 0)
 
                             Else
 
@@ -1168,7 +1168,7 @@ Partial Module modCE64
 
                                         'OK. L'ho trovato!
 
-                                        fmainform.ScaricaModuliIO(NEW_DRV_PATH & "ModIO.dat", NumeroDaScaricare, 2 + TipoDaScaricare)
+                                        fmainform.ScaricaModuliIO(NEW_DRV_PATH & "ModIO.dat", NumeroDaScaricare, 2 + TipoDaScaricare, 0)
 
                                         PrimoAccesso = False
                                         Exit While
@@ -1209,7 +1209,7 @@ Partial Module modCE64
 
                                         'OK. L'ho trovato!
 
-                                        fmainform.ScaricaModuliIO(NEW_DRV_PATH & "ModIO.dat", NumeroDaScaricare, 2 + TipoDaScaricare)
+                                        fmainform.ScaricaModuliIO(NEW_DRV_PATH & "ModIO.dat", NumeroDaScaricare, 2 + TipoDaScaricare, 0)
 
                                         PrimoAccesso = False
                                         Exit While
@@ -1267,7 +1267,7 @@ Partial Module modCE64
                                         If obj2.Presente = True Then
 
 
-                                            fmainform.ScaricaModuliIO(NNomeFile, NumeroDaScaricare, 2 + TipoDaScaricare)
+                                            fmainform.ScaricaModuliIO(NNomeFile, NumeroDaScaricare, 2 + TipoDaScaricare, 0)
 
                                             j = 1
 
@@ -1307,7 +1307,7 @@ Partial Module modCE64
                                     If obj2 IsNot Nothing Then
 
                                         If obj2.Presente = True Then
-                                            fmainform.ScaricaModuliIO(NNomeFile, NumeroDaScaricare, 2 + TipoDaScaricare)
+                                            fmainform.ScaricaModuliIO(NNomeFile, NumeroDaScaricare, 2 + TipoDaScaricare, 0)
 
                                             j = 1
 
@@ -1679,8 +1679,8 @@ Partial Module modCE64
                 '=================================
                 '     SCARICO DATI UTENTI
                 '=================================
+                Dim obj7 As CUtente
                 If PrimoAccesso = True Then
-                    Dim obj7 As CUtente
                     NumeroDaScaricare = ListStep(1, Contatore)
 
                     If NumeroDaScaricare < NMAX_UTENTI Then

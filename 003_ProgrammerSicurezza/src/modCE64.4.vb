@@ -65,10 +65,10 @@ Partial Module modCE64
         'Ø	InvioParzialeDinamico
         Select Case fmainform.ReqDaEvadereDn
 
-            Case fmainform.OpCodeConst.cnsInvioCompletoCE
+            Case OpCodeConst.cnsInvioCompletoCE
 
 
-            Case fmainform.OpCodeConst.cnsInvioMODinamico
+            Case OpCodeConst.cnsInvioMODinamico
             
                 ' ScriviInfoModuli runs before ToBeSent_Modules(0) is tested, so it is called on
                 ' every entry to this step, whether or not anything is sent.
@@ -107,24 +107,24 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioMODinamico
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioMODinamico
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             Count = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioMODinamico
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioMODinamico
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
 
@@ -132,11 +132,11 @@ Partial Module modCE64
                     CentraleCorrente.ToBeSent_Modules(0) = False
                 Else
                     ' Parametro1 = 0 on the next line makes the module-info step start at Count 1.
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModInputServer
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
                     fmainform.Parametro1 = 0
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioInfoModInputServer
+            Case OpCodeConst.cnsInvioInfoModInputServer
                 ' Count is a Byte, so Parametro1 + 1 must fit in 0 to 255. The chain below moves
                 ' forward from this value in a single call: each stage either sends, when its flag
                 ' is set, or raises Count to the next stage. For example, Parametro1 = 0 with
@@ -275,24 +275,24 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModInputServer
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             Count = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModInputServer
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
@@ -320,32 +320,32 @@ Partial Module modCE64
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
                                     Count = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModInputServer
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModInputServer
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNomi
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioNomi
+            Case OpCodeConst.cnsInvioNomi
                 'Invia Nomi
                 '//////////
                 Count = 0
@@ -366,32 +366,32 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNomi
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNomi
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModOutput
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
                     ' Parametro1 = 0 on the next line makes the name step start at Count 1.
                     fmainform.Parametro1 = 0
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioInfoModOutput
+            Case OpCodeConst.cnsInvioInfoModOutput
                 ' Count is a Byte, as in the input-module step. Stages 1 and 2 test and clear the
                 ' same flags, 2 and 4, so a send at Count 1 leaves nothing for stage 2.
                 ' NomiParca.dat goes out only when the step is entered at Count 2 with one of
@@ -501,25 +501,25 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModOutput
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
 
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             Count = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModOutput
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
@@ -541,33 +541,33 @@ Partial Module modCE64
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
                                     Count = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModOutput
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioInfoModOutput
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInviaChiaviElettroniche
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
                     End If
                 End If
 
 
-            Case fmainform.OpCodeConst.cnsInviaChiaviElettroniche
+            Case OpCodeConst.cnsInviaChiaviElettroniche
                 'Invio Key 
                 '////////
                 NumeroDaScaricare = 0
@@ -589,32 +589,32 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInviaChiaviElettroniche
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInviaChiaviElettroniche
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
 
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioArea
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
                 End If
 
 
-            Case fmainform.OpCodeConst.cnsInvioArea
+            Case OpCodeConst.cnsInvioArea
                 'Invio Area
                 '/////////
                 VerificaCorretta = False
@@ -645,23 +645,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioArea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioArea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         ' This is set even when the file check failed, so a failed item also ends
@@ -695,13 +695,13 @@ Partial Module modCE64
                                 If N_Attempt <= 5 Then
                                     MessaggioOperativo = GetLocaleString(IDLingua, "str" & CStr(1685)) & VB6.Format(NumeroDaScaricare + 1, "00") & " ..."
                                     fmainform.ScriviCaption(MessaggioOperativo)
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioArea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
                                     NumeroDaScaricare = Costanti.NMAX_AREE
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
@@ -709,22 +709,22 @@ Partial Module modCE64
                             If N_Attempt <= 5 Then
                                 MessaggioOperativo = GetLocaleString(IDLingua, "str" & CStr(1685)) & VB6.Format(NumeroDaScaricare + 1, "00") & " ..."
                                 fmainform.ScriviCaption(MessaggioOperativo)
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioArea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
                                 NumeroDaScaricare = Costanti.NMAX_AREE
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioPartizione
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
                     End If
 
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioPartizione
+            Case OpCodeConst.cnsInvioPartizione
                 'Invio Partizione
                 '////////////////
                 VerificaCorretta = False
@@ -745,23 +745,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioPartizione
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioPartizione
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -788,33 +788,33 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioPartizione
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
                                     NumeroDaScaricare = Costanti.NMAX_PARTIZIONI
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioPartizione
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
                                 NumeroDaScaricare = Costanti.NMAX_PARTIZIONI
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioTastiera
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioTastiera
+            Case OpCodeConst.cnsInvioTastiera
                 'Invio Tastiera
                 '//////////////
                 VerificaCorretta = False
@@ -835,23 +835,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioTastiera
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioTastiera
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -887,33 +887,33 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioTastiera
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
                                     NumeroDaScaricare = Costanti.NMAX_TASTIERE
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioTastiera
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
                                 NumeroDaScaricare = Costanti.NMAX_TASTIERE
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioModuliIO
+            Case OpCodeConst.cnsInvioModuliIO
                 'Invio Moduli I/O
                 '////////////////
                 If TipoDaScaricare = 0 Then
@@ -942,23 +942,23 @@ Partial Module modCE64
                                 Else
                                     N_Attempt = N_Attempt + 1
                                     If N_Attempt <= 5 Then
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
                                         AzioneSelezionata = 0
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                     End If
                                 End If
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                             VerificaCorretta = True
@@ -991,12 +991,12 @@ Partial Module modCE64
                                     If N_Attempt <= 5 Then
                                         TipoDaScaricare = 0
                                         NumeroDaScaricare = Costanti.NMAX_MODULI_INPUT
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
                                         AzioneSelezionata = 0
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                     End If
                                 End If
 
@@ -1006,11 +1006,11 @@ Partial Module modCE64
                                     TipoDaScaricare = 0
                                     NumeroDaScaricare = Costanti.NMAX_MODULI_INPUT
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
 
                             End If
@@ -1076,23 +1076,23 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                         Else
                                             N_Attempt = 0
                                             fmainform.VisualizzaGaugeBar(False)
                                             AzioneSelezionata = 0
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                         End If
                                     End If
                                 Else
                                     N_Attempt = N_Attempt + 1
                                     If N_Attempt <= 5 Then
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
                                         AzioneSelezionata = 0
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                     End If
                                 End If
                                 VerificaCorretta = True
@@ -1126,12 +1126,12 @@ Partial Module modCE64
                                     If N_Attempt <= 5 Then
                                         TipoDaScaricare = 1
                                         NumeroDaScaricare = Costanti.NMAX_MODULI_OUTPUT
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
                                         AzioneSelezionata = 0
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                     End If
                                 End If
                             Else
@@ -1139,23 +1139,23 @@ Partial Module modCE64
                                 If N_Attempt <= 5 Then
                                     TipoDaScaricare = 1
                                     NumeroDaScaricare = Costanti.NMAX_MODULI_OUTPUT
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
 
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
 
                                 End If
                             End If
                         Else
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioLinea
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
                         End If
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioLinea
+            Case OpCodeConst.cnsInvioLinea
                 'Invio Linea
                 '////////////
                 VerificaCorretta = False
@@ -1183,23 +1183,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioLinea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioLinea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -1229,34 +1229,34 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioLinea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
                                     NumeroDaScaricare = Costanti.NMAX_LINEE
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioLinea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
                                 NumeroDaScaricare = Costanti.NMAX_LINEE
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUscita
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
                     End If
 
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioUscita
+            Case OpCodeConst.cnsInvioUscita
                 'Invio Uscita
                 '////////////
                 VerificaCorretta = False
@@ -1281,23 +1281,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUscita
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUscita
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -1328,34 +1328,34 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUscita
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
                                     NumeroDaScaricare = Costanti.NMAX_USCITE
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUscita
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
                                 NumeroDaScaricare = Costanti.NMAX_USCITE
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUtente
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
                     End If
 
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioUtente
+            Case OpCodeConst.cnsInvioUtente
                 'Invio Utente
                 '///////////
                 While NumeroDaScaricare < Costanti.NMAX_UTENTI + 9
@@ -1423,23 +1423,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUtente
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUtente
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -1466,33 +1466,33 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUtente
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
                                     NumeroDaScaricare = Costanti.NMAX_UTENTI + 10
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioUtente
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
                                 NumeroDaScaricare = Costanti.NMAX_UTENTI + 10
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioProgOrario
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioProgOrario
+            Case OpCodeConst.cnsInvioProgOrario
                 'Invio Programmatore Orario
                 '/////////////////////////
                 NumeroDaScaricare = 0
@@ -1517,30 +1517,30 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioProgOrario
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioProgOrario
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioFeste
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioFeste
+            Case OpCodeConst.cnsInvioFeste
                 'Invio Festivita'
                 '///////////////
                 NumeroDaScaricare = 0
@@ -1561,29 +1561,29 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioFeste
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioFeste
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioAzioni
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioAzioni
+            Case OpCodeConst.cnsInvioAzioni
                 'Invio Azioni
                 '////////////
                 NumeroDaScaricare = 0
@@ -1629,32 +1629,32 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioAzioni
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioAzioni
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                 End If
 
             ' This step first carries on with the actions for areas 1 to NMAX_AREE - 1, one area
             ' per call. Only after that does it start the channels.
-            Case fmainform.OpCodeConst.cnsInvioDialler
+            Case OpCodeConst.cnsInvioDialler
 
 
                 VerificaCorretta = False
@@ -1696,23 +1696,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -1743,7 +1743,7 @@ Partial Module modCE64
                                         fmainform.ScriviCaption(MessaggioOperativo)
                                         fmainform.InviaCanaleAD(NumeroDaScaricare, NomeFile, MessaggioOperativo)
                                     Else
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                                         NumeroDaScaricare = Costanti.NMAX_AREE
                                     End If
                                 Else
@@ -1754,13 +1754,13 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                                             NumeroDaScaricare = Costanti.NMAX_AREE
                                         Else
                                             N_Attempt = 0
                                             fmainform.VisualizzaGaugeBar(False)
                                             AzioneSelezionata = 0
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                         End If
                                     End If
                                 End If
@@ -1773,23 +1773,23 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioDialler
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
                                 NumeroDaScaricare = Costanti.NMAX_AREE
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanale
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
                     End If
                 End If
 
             ' Both request codes run the same channel scan over indices 1 to NMAX_CANALI - 1. The
             ' dialler follows once the scan finds nothing left.
-            Case fmainform.OpCodeConst.cnsInvioCanale, fmainform.OpCodeConst.cnsInvioCanaleEstensione    '---
+            Case OpCodeConst.cnsInvioCanale, OpCodeConst.cnsInvioCanaleEstensione    '---
 
                 'Invio Canale estensione (Kedrii)
                 VerificaCorretta = False
@@ -1810,7 +1810,7 @@ Partial Module modCE64
                                         fmainform.ScriviCaption(MessaggioOperativo)
                                         fmainform.InviaCanaleAD(NumeroDaScaricare, NomeFile, MessaggioOperativo)
                                     Else
-                                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanaleEstensione
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanaleEstensione
                                     End If
                                 Else
                                     If FileLen(NomeFile) = 38 Then
@@ -1820,12 +1820,12 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanale
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
                                         Else
                                             N_Attempt = 0
                                             fmainform.VisualizzaGaugeBar(False)
                                             AzioneSelezionata = 0
-                                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                         End If
                                     End If
                                 End If
@@ -1838,12 +1838,12 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanale
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -1873,33 +1873,33 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanale
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
                                     NumeroDaScaricare = Costanti.NMAX_CANALI
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioCanale
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
                                 NumeroDaScaricare = Costanti.NMAX_CANALI
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioRubrica
+                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
                     End If
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioRubrica
+            Case OpCodeConst.cnsInvioRubrica
                 NumeroDaScaricare = 0
                 ' This sends phonebook entry 0, key "R01". The remaining entries follow in
                 ' cnsInvioNoStop, one per call.
@@ -1920,30 +1920,30 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioRubrica
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioRubrica
+                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
+                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
                 End If
 
-            Case fmainform.OpCodeConst.cnsInvioNoStop
+            Case OpCodeConst.cnsInvioNoStop
                 ' While the connection loop runs, it sets RitardoTimer back to 0 on each pass.
                 ' Once every connection is done, NumeroDaScaricare stays at NMAX_CONN - 1 and the
                 ' loop no longer runs. That is what lets the wait counter set in the final phase
@@ -1974,23 +1974,23 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                                 End If
                             End If
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
                                 AzioneSelezionata = 0
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_EMPTY
                             End If
                         End If
                         VerificaCorretta = True
@@ -2036,8 +2036,8 @@ Partial Module modCE64
                                 ' come back here while the timer runs. NumeroDaScaricare stays at
                                 ' NMAX_CONN - 1, so the connection loop is skipped and
                                 ' RitardoTimer keeps its value.
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
-                                fmainform.ReqDaEvadereUp = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                                 fmainform.tlbConnessione.Enabled = False
                                 ' The end test below needs Secondi to pass RitardoTimer, so with
@@ -2130,8 +2130,8 @@ Partial Module modCE64
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
                                 RitardoTimer = 1
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
-                                fmainform.ReqDaEvadereUp = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                             Else
                                 RitardoTimer = 3
@@ -2171,8 +2171,8 @@ Partial Module modCE64
                                 RitardoTimer = 5
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
-                                fmainform.ReqDaEvadereDn = fmainform.OpCodeConst.cnsInvioNoStop
-                                fmainform.ReqDaEvadereUp = fmainform.OpCodeConst.cnsNoAction
+                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                             End If
                             ' Without a verification request, this fires on the call after the
@@ -2190,7 +2190,7 @@ Partial Module modCE64
                                 ' and ReqDaEvadereUp hands over to cnsDataRequest, with
                                 ' AzioneSelezionata set to 1.
                                 fmainform.ReqDaEvadereDn = 0
-                                fmainform.ReqDaEvadereUp = fmainform.OpCodeConst.cnsDataRequest
+                                fmainform.ReqDaEvadereUp = OpCodeConst.cnsDataRequest
                                 fmainform.tlbConnessione.Enabled = True
                                 BloccaChildForm(True)
 
@@ -2211,7 +2211,7 @@ Partial Module modCE64
                                 ' From here on RitardoTimer holds a time of day, not a count like
                                 ' the values used above. Timer is the number of seconds since
                                 ' midnight, so this value is one second after now.
-                                RitardoTimer = Timer + 1
+                                RitardoTimer = DateAndTime.Timer + 1
                                 ' This works the same as VerificaModuli Or RichiestaDiVerifica. It
                                 ' must be read before RichiestaDiVerifica is cleared on the next
                                 ' line, or a pending verification request would be lost.
