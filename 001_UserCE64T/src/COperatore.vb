@@ -35,6 +35,16 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 		CE64TModificabile = 3
 		CE64TGenerico = 4
 		CE64TNessuno = 5
+		' Levels the program (003, frmMain's menus) names that have no counterpart above: appended,
+		' so no value above moves. No combo or setting holds them; nothing else fixes their values.
+		CE64TLivelloTecnico = 6
+		CE64TLivelloImpiantista = 7
+		CE64TLivelloManutentore = 8
+		CE64TLivelloCasaCostruttrice = 9
+		CE64TLivelloProduzione = 10
+		CE64TLivelloAssistenza = 11
+		CE64TLivelloSupervisor = 12
+		CE64TLivelloDG = 13
 	End Enum
 
 	Public NomeApp As String

@@ -1017,7 +1017,7 @@ Friend Class CArea
 
         NuovoNodo = NodoArea
 
-        If opLivello = CE64TLivelli.livTecnico Then
+        If opLivello = CE64TLivelli.CE64TInstallatore Then
 
 
             If Pelromex.Utils.Is_DEFENDER_HYBRID(fmainform.Modello) Then
@@ -1358,7 +1358,7 @@ Friend Class CArea
             End If
 
 
-        ElseIf opLivello = CE64TLivelli.livAdmin Or opLivello = CE64TLivelli.livUtente Then
+        ElseIf opLivello = CE64TLivelli.CE64TAmministratore Or opLivello = CE64TLivelli.CE64TModificabile Then
             'utente è private per ora se sei go sei sempre go
 
             'sono in admin o utente 1
@@ -1499,7 +1499,7 @@ Friend Class CArea
 
         ' Lines are attached only at technician level. FindNode searches the whole tree, so the
         ' "P" partition nodes must already exist, or the line is passed Nothing as its parent.
-        If opLivello = CE64TLivelli.livTecnico And Not mParent Is Nothing Then
+        If opLivello = CE64TLivelli.CE64TInstallatore And Not mParent Is Nothing Then
             'LINEE SU CENTRALE
             For Each LineaC In mParent.Linee
                 NodoModule = Nothing

@@ -307,11 +307,11 @@ Partial Friend Class frmDocument
                 IndexTemp = 0
                 ' For the panel and area pages, the page panel is shown only to an operator at the
                 ' Installatore level. All other pages leave EnableCommand True.
-                EnableCommand = OperatoreCorrente.Livello = COperatore.CE64TLivelli.Installatore
+                EnableCommand = OperatoreCorrente.Livello = COperatore.CE64TLivelli.CE64TInstallatore
 
             Case "A" 'Area
                 IndexTemp = 1
-                EnableCommand = OperatoreCorrente.Livello = COperatore.CE64TLivelli.Installatore
+                EnableCommand = OperatoreCorrente.Livello = COperatore.CE64TLivelli.CE64TInstallatore
 
             Case "P" 'Partizione (XA-OA-P)
 

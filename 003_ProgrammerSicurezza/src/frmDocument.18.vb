@@ -293,7 +293,7 @@ Partial Friend Class frmDocument
 
         ' Only ADMIN sees the hardware tree. Other levels get an emptied tree, and
         ' mMainTreeInitInProgress is still raised around the clear.
-        If OperatoreCorrente.Livello <> COperatore.CE64TLivelli.ADMIN Then
+        If OperatoreCorrente.Livello <> COperatore.CE64TLivelli.CE64TAmministratore Then
             mMainTreeInitInProgress = True
             trvwHardWare.BeginUpdate()
             trvwHardWare.Nodes.Clear()

@@ -37,7 +37,7 @@ Partial Friend Class frmDocument
             ' number.
             Case "Y" 'oggetto centrale
                 If tvwCorr.Name = "trvwCentrale" Then
-                    If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.Installatore Then
+                    If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore Then
                         If CentraleCorrente.PrimaAreaLibera Is Nothing Then
                             lclAdd = False
                         Else

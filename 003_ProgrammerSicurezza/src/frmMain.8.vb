@@ -369,7 +369,7 @@ Partial Friend Class frmMain
             ' 1024, and any other level the same four bits with reports filtered by
             ' OperatoreCorrente.Opzioni. The call order below sets the order in which reports are
             ' shown.
-            If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.COSTRUTTORE Then
+            If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster Then
 
                 If (OpzioniReport And 16) <> 0 Then
                     ' In this pattern the report is shown once if at least one element qualifies;
@@ -521,7 +521,7 @@ Partial Friend Class frmMain
                 End If
 
             Else
-                If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.INSTALLATORE Then
+                If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore Then
 
                     If (OpzioniReport And 32) <> 0 Then
                         ReportHelper.ShowReport(ReportHelper.ReportType.CentraleAree, Me, bAnt)

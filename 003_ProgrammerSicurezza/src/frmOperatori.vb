@@ -14,15 +14,15 @@ Partial Friend Class frmOperatori
 		Dim j As UserCE64T.COperatore.CE64TLivelli
 		Dim NodoLivello As TreeNode
 		
-		For j = 0 To UserCE64T.COperatore.CE64TLivelli.CE64T_AMMINISTRATORE '3
+		For j = 0 To UserCE64T.COperatore.CE64TLivelli.CE64TModificabile '3
 			Select Case j
-				Case UserCE64T.COperatore.CE64TLivelli.CE64T_VISUALIZZATORE
+				Case UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore
                     StrCaption = modMain.GetLocaleString(IDLingua, "str" & "1305")
-                Case UserCE64T.COperatore.CE64TLivelli.CE64T_SUPERVISORE
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore
                     StrCaption = modMain.GetLocaleString(IDLingua, "str" & "1306")
-                Case UserCE64T.COperatore.CE64TLivelli.CE64T_INGEGNERE
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TMaster
                     StrCaption = modMain.GetLocaleString(IDLingua, "str" & "1307")
-                Case UserCE64T.COperatore.CE64TLivelli.CE64T_AMMINISTRATORE
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TModificabile
                     StrCaption = modMain.GetLocaleString(IDLingua, "str" & "1309") & " " & modMain.GetLocaleString(IDLingua, "str" & "1311")
             End Select
             If j >= OperatoreCorrente.Livello Then
@@ -87,7 +87,7 @@ Partial Friend Class frmOperatori
                         End While
                         .Password = ""
                         .Livello = LivParent
-                        .Opzioni = IIf(LivParent = UserCE64T.COperatore.CE64TLivelli.CE64T_VISUALIZZATORE, 0, IIf(LivParent = UserCE64T.COperatore.CE64TLivelli.CE64T_SUPERVISORE, 9, 1))
+                        .Opzioni = IIf(LivParent = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore, 0, IIf(LivParent = UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore, 9, 1))
                         .Salva()
                         NumOP = treeOperatore.Nodes.Count + 1
                         CurrNode = NodeParent.Nodes.Add("OP" & NumOP, .Nome)
@@ -172,7 +172,7 @@ Partial Friend Class frmOperatori
             CmdOp(1).Enabled = False
             CmdOp(2).Enabled = True
             CmdOp(3).Enabled = True
-            If LivParent < UserCE64T.COperatore.CE64TLivelli.CE64T_INGEGNERE Then
+            If LivParent < UserCE64T.COperatore.CE64TLivelli.CE64TMaster Then
                 CmdOp(4).Enabled = False
             Else
                 CmdOp(4).Enabled = True

@@ -46,7 +46,7 @@ Friend Class frmParOperatori
 
         ' For an unknown operator, no selection is made and the list stays disabled.
         If COp.Esiste Then
-            If COp.Livello >= COperatore.CE64TLivelli.ADMINISTRATOR Then
+            If COp.Livello >= COperatore.CE64TLivelli.CE64TAmministratore Then
                 cmbOpzioni.Enabled = True
                 cmbOpzioni.Items.RemoveAt(NMAX_AREE)
             End If

@@ -37,25 +37,25 @@ Friend Class frmVerifica
             Else
                 If ris = 1 Then 'Operatore non esiste
                     If UCase(.Nome) = "INST" Then
-                        .Livello = COperatore.CE64TLivelli.INSTALLATORE
+                        .Livello = COperatore.CE64TLivelli.CE64TInstallatore
                         .Password = txtOperatore(1).Text
                         .Opzioni = 0
                         .Salva()
                         VerOK = True
                     ElseIf UCase(.Nome) = "ADMIN" Then
-                        .Livello = COperatore.CE64TLivelli.ADMINISTRATOR
+                        .Livello = COperatore.CE64TLivelli.CE64TAmministratore
                         .Password = txtOperatore(1).Text
                         .Opzioni = 0
                         .Salva()
                         VerOK = True
                     ElseIf UCase(.Nome) = "MASTER" Then
-                        .Livello = COperatore.CE64TLivelli.MASTER
+                        .Livello = COperatore.CE64TLivelli.CE64TMaster
                         .Password = txtOperatore(1).Text
                         .Opzioni = 1
                         .Salva()
                         VerOK = True
                     ElseIf UCase(.Nome) = "USER" Then
-                        .Livello = COperatore.CE64TLivelli.USER
+                        .Livello = COperatore.CE64TLivelli.CE64TModificabile
                         .Password = txtOperatore(1).Text
                         .Opzioni = 1
                         .Salva()

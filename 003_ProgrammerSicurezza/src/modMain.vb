@@ -528,13 +528,13 @@ Module modMain
             ' In the error case the user label comes from the operator's level, not from
             ' UtenteCorrente.
             Select Case OperatoreCorrente.Livello
-                Case UserCE64T.COperatore.CE64TLivelli.NONE
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore
                     str1 = GetLocaleString(IDLingua, "str" & CType(1305, String))
-                Case UserCE64T.COperatore.CE64TLivelli.INSTALLER
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore
                     str1 = GetLocaleString(IDLingua, "str" & CType(1306, String))
-                Case UserCE64T.COperatore.CE64TLivelli.COSTRUTTORE
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TMaster
                     str1 = GetLocaleString(IDLingua, "str" & CType(1307, String))
-                Case UserCE64T.COperatore.CE64TLivelli.UTEADMIN, UserCE64T.COperatore.CE64TLivelli.UTESTD
+                Case UserCE64T.COperatore.CE64TLivelli.CE64TModificabile, UserCE64T.COperatore.CE64TLivelli.CE64TGenerico
                     str1 = GetLocaleString(IDLingua, "str" & CType(1289, String))
                 Case Else
                     str1 = ""

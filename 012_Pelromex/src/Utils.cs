@@ -24,6 +24,16 @@ namespace Pelromex
             FR_832_PRO,        // Specialist 8-32
             FR_864_PRO,        // Specialist 8-64
             Unknown,
+            // Models the program (003) names, appended after Unknown so no value above moves.
+            // GetFamigliaCentrale and the other helpers here know none of them.
+            B, BRAVO1_96, CE114, CE16, CE214, CE64, CE64_ETH, CE64_RS, CE64KD, CE64KDN, CE64plus,
+            CE64ST, CE64TW, CE64Z, CENTRALE64, CENTRALE_GSM, CP96, CS40W, CS80, CX40, CX70, D64,
+            D64_AL_A, D64_AL_C, D64L, D64R, Defender, DEFENDER64HT, DEFENDER_64E, Defender_Md8,
+            Defender_Old, eCE22T, ECHO_96, eDefender64T, eDefender64T_EC_OR, eDefender64T_EC_RF,
+            eDefender_HYBRID, ePR16, ePR32, ES_12, ES_32000, Evolution, EvolutionR, I, PCS250,
+            Plus, Rivelatore, SFERA_20, SFERA_LEGNO_20, SiRio100, SiRio192, SiRio30, SiRio4,
+            SiRio5, SiRio60, SiRio8, SiRio88, SiRioTPlus, Solo_Defender, WithGsmLine, Zeta_30,
+            Zeta_60, CE64APLUS,
         }
 
         /// <summary>
@@ -35,6 +45,19 @@ namespace Pelromex
             CE64,
             DEFENDER,
             CT,
+            // Families the program (003) names, appended between CT and the pinned Unknown, so
+            // they take 3 onwards and no value above moves. GetFamigliaCentrale returns none of them.
+            ACCO, Advanced, Alien, CDF, CE, CE128, CE60, CE64_CE128, CE64BASE, CE64NP, CE64PLUS,
+            CE64T, CE64TN, CE64TPZ, CE80, CE_64, CENTRAL_86, CentraleCx, CentraleCxGold,
+            CentraleLC, CENTRALI_AM, CENTRALI_PA, CertaProfi, CIAS, ClassicaSMALL, Compact, CP96,
+            CR40, CrossWire, CSA, CTBUS, CTE64, Defender_Old, EasyWay, eBentel, Eclypse, EclypseNP,
+            eFamiglia_MN, eFamiglia_MO, eFamiglia_MODD, eFamiglia_MR, eFamiglia_S, ELITE26,
+            eTecnoAlarm, Ethos, F200, F208, FamigliaNotte, Flexy, FP100plus, Free, FX, InteliWeb,
+            IRIDE, Iris, MEGA, MODELLO_ITALIANO, MODELLO_PELROMEX, MPX, MPxx, NEXT, NP, P500, Pr16,
+            Pr8, Prima, ProSec, Rea, RT7, RWM, SCAE, Secursat, Serie6000, SerieNewAge, SHADOW,
+            SiRio, SP008, SP016, SP50plus, Spectra, ST, ST08, Standard, TSEC, VistaPro, VP,
+            Vulcano, VulcanoSmall, Xlink, XLinkExpander, Yes_2, Yes_Scatolotto, Zeta,
+            CE168, SPECIALIST, FAMIGLIA_9501, FAMIGLIA_OASI,
             Unknown = 255
         }
 
