@@ -36,10 +36,10 @@ Friend Class CFeste
             mParent.ToBeSent_Festivita = True
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
                 Case PanelFamily.CDF
-                    mParent.AzzeraCRC(CRC_FESTE_CE64)
+                    mParent.AzzeraCRC(CRC_FEST_STRUCT)
 
                 Case PanelFamily.CE
-                    mParent.AzzeraCRC(CRC_FESTE)
+                    mParent.AzzeraCRC(CRC_FEST_STRUCT_B)
             End Select
         End If
     End Sub

@@ -282,12 +282,12 @@ Friend Class CInseritore
             If StrComp(Trim(mActivator.Nome), Trim(Val)) <> 0 Then
                 If Not mParent Is Nothing Then
                     If mParent.EditEnabled Then
-                        mParent.ToBeSent_Nomi(NOME_INSERITORI) = True
-                        Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case E_FAMIGLIA_CENTRALI.FAMIGLIA_9501
-                                mParent.AzzeraCRC(SEZIONE_NOMI)
-                            Case E_FAMIGLIA_CENTRALI.FAMIGLIA_OASI
-                                mParent.AzzeraCRC(MOD_NOMI_INSERITORI)
+                        mParent.ToBeSent_Nomi(Tipi_nomi.Inseritori) = True
+                        Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
+                            Case Pelromex.Utils.PanelFamily.FAMIGLIA_9501
+                                mParent.AzzeraCRC(CRC_NOMI_ALTRO)
+                            Case Pelromex.Utils.PanelFamily.FAMIGLIA_OASI
+                                mParent.AzzeraCRC(CRC_NOMI_SHORT)
                         End Select
 
                     End If
@@ -304,13 +304,13 @@ Friend Class CInseritore
     Private Sub SetToBeSent()
         If Not mParent Is Nothing Then
             If mParent.EditEnabled Then
-                mParent.ToBeSent_Nomi(NOME_INSERITORI) = True
-                mParent.ToBeSent_Modules(idMODEngineering) = True
-                Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case E_FAMIGLIA_CENTRALI.FAMIGLIA_9501
-                        mParent.AzzeraCRC(SEZIONE_INSERITORI)
-                    Case E_FAMIGLIA_CENTRALI.FAMIGLIA_OASI
-                        mParent.AzzeraCRC(MOD_CONTROLLO_INSERITORI)
+                mParent.ToBeSent_Nomi(Tipi_nomi.Inseritori) = True
+                mParent.ToBeSent_Modules(ModuleFamilies.Inseritori) = True
+                Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
+                    Case Pelromex.Utils.PanelFamily.FAMIGLIA_9501
+                        mParent.AzzeraCRC(CRC_MODULI_STRUCT)
+                    Case Pelromex.Utils.PanelFamily.FAMIGLIA_OASI
+                        mParent.AzzeraCRC(CRC_MODULI_STRUCT_CHBUS)
                 End Select
             End If
         End If

@@ -282,7 +282,7 @@ Friend Class CModuloEsterno
     End Property
     Public Function IsCombinatore() As Boolean
         Select Case (mModPro.Tipo)
-            Case TipoMPE.ME_COMBINATORE_TERMICO, TipoMPE.ME_COMBINATORE_TELEALLARME, TipoMPE.ME_COMBINATORE_CEC
+            Case MPEType.CT_BUS, MPEType.CT_BUS_GSM, MPEType.CT_BUS_GSM_ONLY
                 IsCombinatore = True
             Case Else
                 IsCombinatore = False
@@ -522,17 +522,17 @@ Friend Class CModuloEsterno
             ' Types not listed here leave Tipo unchanged on an existing row and empty on a new
             ' one; IDTipo always holds the raw number.
             Select Case mModPro.Tipo
-                Case TipoMPE.ME_COMBINATORE_TERMICO
+                Case MPEType.CT_BUS
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 1769))
-                Case TipoMPE.ME_COMBINATORE_TELEALLARME
+                Case MPEType.CT_BUS_GSM
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 1770))
-                Case TipoMPE.ME_COMBINATORE_CEC
+                Case MPEType.CT_BUS_GSM_ONLY
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 1981))
-                Case TipoMPE.ME_USCITE_NC_NA
+                Case MPEType.MOD_LAN
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 9020))
-                Case TipoMPE.ME_INGRESSI_BIL
+                Case MPEType.MOD_WL
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 9122))
-                Case TipoMPE.CASELLA_VUOTA
+                Case MPEType.Unknown
                     Row("Tipo") = GetLocaleString(IDLingua, ("str" & 9021))
             End Select
             Row("IDTipo") = CStr(mModPro.Tipo)

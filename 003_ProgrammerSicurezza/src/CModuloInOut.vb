@@ -356,9 +356,9 @@ Friend Class CModuloInOut
                 If mParent IsNot Nothing Then
                     If mParent.EditEnabled Then
                         If mMod.Type = &H2S Then
-                            mParent.ToBeSent_Nomi(Costanti.ROWIDX_NOMI_INPUT) = True
+                            mParent.ToBeSent_Nomi(Tipi_nomi.Mod_Ingresso) = True
                         Else
-                            mParent.ToBeSent_Nomi(Costanti.ROWIDX_NOMI_OUTPUT) = True
+                            mParent.ToBeSent_Nomi(Tipi_nomi.Mod_Uscita) = True
                         End If
                         fc = Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
                         Select Case fc

@@ -307,7 +307,7 @@ Friend Class CModuloWL
 
         mModProWL.Initialize()
 
-        mModProWL.IDChar = EN_MODULE_PERIPHERAL_KEY ' "w"
+        mModProWL.IDChar = ID_MOD_WL ' "w"
         ModulesInNum = 0
         ModulesOutNum = 0
         ' 3 is the value of the "60 min" entry in SetSupervisioneItems.
@@ -372,7 +372,7 @@ Friend Class CModuloWL
             ' The name is the locale text for "str9123" followed by the number, e.g. " 5" for the
             ' fifth sensor.
             dev.Nome = GetLocaleString(IDLingua, "str" + CStr(9123)) + " " + CStr(n + 1)
-            dev.Famiglia = Costanti.WLFamily.SENSOR
+            dev.Famiglia = ModWLDevFamilies.Sensor
             dev.SetDefault()
             dev.ToBeSent = True
             ' The key is the device LKey, which AddLoadedDevice and GetDevice(lkey) rely on.
@@ -392,7 +392,7 @@ Friend Class CModuloWL
             dev.Modello = mModProWL.Modello
             dev.Tipo = 2
             dev.Nome = GetLocaleString(IDLingua, "str" + CStr(9124)) + " " + CStr(n + 1)
-            dev.Famiglia = Costanti.WLFamily.DEVICE_OUT
+            dev.Famiglia = ModWLDevFamilies.Siren
             dev.SetDefault()
             dev.ToBeSent = True
             mUscite.Add(dev, dev.LKey)
@@ -410,7 +410,7 @@ Friend Class CModuloWL
             dev.IndiceMorsetto = &HFF
             dev.Modello = mModProWL.Modello
             dev.Nome = GetLocaleString(IDLingua, "str" + CStr(9125)) + " " + CStr(n + 1)
-            dev.Famiglia = Costanti.WLFamily.RC
+            dev.Famiglia = ModWLDevFamilies.RemoteControl
             dev.SetDefault()
             dev.ToBeSent = True
             mTelecomandi.Add(dev, dev.LKey)
@@ -428,7 +428,7 @@ Friend Class CModuloWL
             dev.IndiceMorsetto = &HFF
             dev.Modello = mModProWL.Modello
             dev.Nome = GetLocaleString(IDLingua, "str" + CStr(9126)) + " " + CStr(n + 1)
-            dev.Famiglia = Costanti.WLFamily.KEY
+            dev.Famiglia = ModWLDevFamilies.Keypad
             dev.SetDefault()
             dev.ToBeSent = True
             mTastiere.Add(dev, dev.LKey)
@@ -617,9 +617,9 @@ Friend Class CModuloWL
     Public ReadOnly Property GetVirtModules(ByVal family As Integer) As Collection
         Get
             Select Case family
-                Case Costanti.WirelessModule.IN_MOD_INDEX ' in
+                Case ModWLDevFamilies.Sensor ' in
                     Return ModuliVirtualiIN
-                Case Costanti.WirelessModule.OUT_MOD_INDEX 'out
+                Case ModWLDevFamilies.Siren 'out
                     Return ModuliVirtualiOUT
                 Case Else
                     Return Nothing
@@ -635,13 +635,13 @@ Friend Class CModuloWL
             Dim Dev As CWLDevice
             Dim whichCol As Collection
             Select Case family
-                Case WLFamily.SENSOR
+                Case ModWLDevFamilies.Sensor
                     whichCol = mSensori
-                Case WLFamily.DEVICE_OUT
+                Case ModWLDevFamilies.Siren
                     whichCol = mUscite
-                Case WLFamily.RC
+                Case ModWLDevFamilies.RemoteControl
                     whichCol = mTelecomandi
-                Case WLFamily.KEY
+                Case ModWLDevFamilies.Keypad
                     whichCol = mTastiere
                 Case Else
                     Return Nothing
@@ -1017,15 +1017,15 @@ Friend Class CModuloWL
         Dim rcactItems As New ArrayList
         ' Values 9 to 12 are plain numbers next to the named constants; they are stored as they
         ' stand.
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1249)), Costanti.WLRCActions.RT_WR_RC_NO_ACTION))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1254)), Costanti.WLRCActions.PERIMETRALE))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1255)), Costanti.WLRCActions.GENERALE))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9225)), Costanti.WLRCActions.DIS_PER))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9226)), Costanti.WLRCActions.DIS_PER_1))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9227)), Costanti.WLRCActions.DIS_PER_2))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9228)), Costanti.WLRCActions.DIS_PER_3))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9229)), Costanti.WLRCActions.DIS_PER_4))
-        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9230)), Costanti.WLRCActions.DIS_PER_TOTALE))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1249)), CWLDevice.TipoAzioni.None))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1254)), CWLDevice.TipoAzioni.Arm))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1255)), CWLDevice.TipoAzioni.Unarm))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9225)), CWLDevice.TipoAzioni.Burlglary))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9226)), CWLDevice.TipoAzioni.Technologic))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9227)), CWLDevice.TipoAzioni.Emergency))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9228)), CWLDevice.TipoAzioni.RemoteRescue))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9229)), CWLDevice.TipoAzioni.Theft))
+        rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(9230)), CWLDevice.TipoAzioni.Duress))
         rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1250)), 9))
         rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1251)), 10))
         rcactItems.Add(New ComboItem(GetLocaleString(IDLingua, "str" + CStr(1252)), 11))
@@ -1199,15 +1199,15 @@ Friend Class CModuloWL
             ' Replaces the number written above with its text. A value outside these constants
             ' stays numeric.
             Select Case mModProWL.Supervisione
-                Case Costanti.WLSupervisor.SUPERV_OFF
+                Case SupervisioneEnum.sOFF
                     myRow("Supervisione") = "OFF"
-                Case Costanti.WLSupervisor.SUPERV_5MINS
+                Case SupervisioneEnum.s5min
                     myRow("Supervisione") = "5 min"
-                Case Costanti.WLSupervisor.SUPERV_10MINS
+                Case SupervisioneEnum.s10min
                     myRow("Supervisione") = "10 min"
-                Case Costanti.WLSupervisor.SUPERV_20MINS
+                Case SupervisioneEnum.s20min
                     myRow("Supervisione") = "20 min"
-                Case Costanti.WLSupervisor.SUPERV_60MINS
+                Case SupervisioneEnum.s60min
                     myRow("Supervisione") = "60 min"
             End Select
             myRow("InternalModule") = mModProWL.InternalModule
@@ -1371,13 +1371,13 @@ Friend Class CModuloWL
         Dim coll As Collection = Nothing
 
         Select Case dev.Famiglia
-            Case WLFamily.SENSOR
+            Case ModWLDevFamilies.Sensor
                 coll = mSensori
-            Case WLFamily.DEVICE_OUT
+            Case ModWLDevFamilies.Siren
                 coll = mUscite
-            Case WLFamily.RC
+            Case ModWLDevFamilies.RemoteControl
                 coll = mTelecomandi
-            Case WLFamily.KEY
+            Case ModWLDevFamilies.Keypad
                 coll = mTastiere
             Case Else
                 Return
@@ -1702,13 +1702,13 @@ Friend Class CModuloWL
         FileGet(fn, famiglia, 4)
         FileGet(fn, indicest, 5)
         Select Case famiglia ' mi ricavo il  device che mi interessa
-            Case WLFamily.SENSOR
+            Case ModWLDevFamilies.Sensor
                 Devs = mSensori
-            Case WLFamily.DEVICE_OUT
+            Case ModWLDevFamilies.Siren
                 Devs = mUscite
-            Case WLFamily.RC
+            Case ModWLDevFamilies.RemoteControl
                 Devs = mTelecomandi
-            Case WLFamily.KEY
+            Case ModWLDevFamilies.Keypad
                 Devs = mTastiere
         End Select
         For Each Dev In Devs
@@ -1728,7 +1728,7 @@ Friend Class CModuloWL
                 FileGet(fn, bCRC(index), 7 + index)
             Next index
             Dev.HouseAddress = bCRC
-            If (Dev.Famiglia = WLFamily.SENSOR) Or (Dev.Famiglia = WLFamily.DEVICE_OUT) Then 'legge il sensore solo se lo è 
+            If (Dev.Famiglia = ModWLDevFamilies.Sensor) Or (Dev.Famiglia = ModWLDevFamilies.Siren) Then 'legge il sensore solo se lo è 
                 FileGet(fn, Dev.IndiceMorsetto, 11)
                 FileGet(fn, Dev.IndiceModuloVirtuale, 12)
             End If
@@ -1751,13 +1751,13 @@ Friend Class CModuloWL
             End If
 
 
-            If Dev.Famiglia = WLFamily.SENSOR Then
+            If Dev.Famiglia = ModWLDevFamilies.Sensor Then
                 ' Sensors pack the filter in bits 2-3 and pulses in bits 4-7. For example &H5B
                 ' gives defined, filter 2, pulses 5.
                 Dev.Filtro = CByte((b And &HC) >> 2)
                 Dev.Impulsi = CByte((b And &HF0) >> 4)
             End If
-            If Dev.Famiglia = WLFamily.DEVICE_OUT Then
+            If Dev.Famiglia = ModWLDevFamilies.Siren Then
                 For index = 0 To 3
                     ' Byte order is reversed: position 15 goes to element 3, matching
                     ' ScriviDevice.
@@ -1765,7 +1765,7 @@ Friend Class CModuloWL
                 Next index
                 Dev.EventiSirena = bCRC
             End If
-            If Dev.Famiglia = WLFamily.RC Then
+            If Dev.Famiglia = ModWLDevFamilies.RemoteControl Then
                 ' Queues one key read per key of the remote: type 7 gets one, 4 gets four, 5 gets
                 ' five, 6 gets seven, and 8 and 9 get none.
                 Select Case Dev.Tipo
@@ -1919,9 +1919,9 @@ Friend Class CModuloWL
                     ' Each active module read adds one to the count that createModule uses as the
                     ' next slot.
                     Select Case famiglia
-                        Case Costanti.WirelessModule.IN_MOD_INDEX
+                        Case ModWLDevFamilies.Sensor
                             ModulesInNum += 1
-                        Case Costanti.WirelessModule.OUT_MOD_INDEX
+                        Case ModWLDevFamilies.Siren
                             ModulesOutNum += 1
                     End Select
                 End If
@@ -2054,7 +2054,7 @@ Friend Class CModuloWL
         Dim default_byte As Byte
         Dim Dev As CWLDevice = Nothing
 
-        byt = RK_VERB_WR_CE64_WL_DEVICE_NUM
+        byt = CE64TDriver.CE64TDrv.OpCodeConst.O_IFR_DEV_NUM
         fn = FreeFile() ' get free file number
         If FileIO.FileSystem.FileExists(NomeFile) Then
             FileIO.FileSystem.DeleteFile(NomeFile)
@@ -2080,7 +2080,7 @@ Friend Class CModuloWL
             ' eighth device and after the last. For example, sensors 3 and 10 defined give &H04 at
             ' 4 and &H02 at 5.
             For i = 0 To NumeroSensori - 1
-                Dev = GetDevice(Costanti.WLFamily.SENSOR, i)
+                Dev = GetDevice(ModWLDevFamilies.Sensor, i)
                 'scrittura sensori 
                 If Not Dev Is Nothing Then
                     If Dev.Definito Then
@@ -2099,7 +2099,7 @@ Friend Class CModuloWL
         If NumeroUscite Then
             ' Outputs use the same packing from byte 12.
             For i = 0 To NumeroUscite - 1
-                Dev = GetDevice(Costanti.WLFamily.DEVICE_OUT, i)
+                Dev = GetDevice(ModWLDevFamilies.Siren, i)
                 If Not Dev Is Nothing Then
                     If Dev.Definito Then
                         default_byte = CByte(default_byte Or CByte((1 << ((Dev.Numero - 1) Mod 8))))
@@ -2117,7 +2117,7 @@ Friend Class CModuloWL
         If NumeroTelecomandi Then
             ' Remote controls use the same packing from byte 20.
             For i = 0 To NumeroTelecomandi - 1
-                Dev = GetDevice(Costanti.WLFamily.RC, i)
+                Dev = GetDevice(ModWLDevFamilies.RemoteControl, i)
                 If Not Dev Is Nothing Then
                     If Dev.Definito Then
                         default_byte = CByte(default_byte Or CByte((1 << ((Dev.Numero - 1) Mod 8))))
@@ -2136,28 +2136,28 @@ Friend Class CModuloWL
         default_byte=0
         ' Defined remotes are counted by type into &H1C to &H1F: quadruple, double, triple, shift.
         For Each Dev In mTelecomandi
-            If Dev.Definito And Dev.Tipo = EN_WL_RC_QUADRUPLE Then
+            If Dev.Definito And Dev.Tipo = CWLDevice.TipoDispositivoEn.Tel1 Then
                 default_byte += 1 ' secondo manuale scarico numeri deve esserci per tutte le serie di telecomandi infatti comprende standard qua lodri e gemellari
             End If
         Next Dev
         FilePut(fn, default_byte, &H1C)  ' write RK_PARAM_WL_RC_QUAD
          default_byte=0
         For Each Dev In mTelecomandi
-            If Dev.Definito And Dev.Tipo = EN_WL_RC_DOUBLE Then
+            If Dev.Definito And Dev.Tipo = CWLDevice.TipoDispositivoEn.Tel4 Then
                 default_byte += 1 ' secondo manuale scarico numeri deve esserci per tutte le serie di telecomandi infatti comprende standard qua lodri e gemellari
             End If
         Next Dev
         FilePut(fn, default_byte, &H1D)  ' write RK_PARAM_WL_RC_DOUBLE
         default_byte=0
         For Each Dev In mTelecomandi
-            If Dev.Definito And Dev.Tipo = EN_WL_RC_TRIPLE Then
+            If Dev.Definito And Dev.Tipo = CWLDevice.TipoDispositivoEn.Tel5 Then
                 default_byte += 1 ' secondo manuale scarico numeri deve esserci per tutte le serie di telecomandi infatti comprende standard qua lodri e gemellari
             End If
         Next Dev
         FilePut(fn, default_byte, &H1E) '  write RK_PARAM_WL_RC_TRIPLE
           default_byte=0
         For Each Dev In mTelecomandi
-            If Dev.Definito And Dev.Tipo = EN_WL_RC_SHIFT Then
+            If Dev.Definito And Dev.Tipo = CWLDevice.TipoDispositivoEn.Tel7 Then
                 default_byte += 1 ' secondo manuale scarico numeri deve esserci per tutte le serie di telecomandi infatti comprende standard qua lodri e gemellari
             End If
         Next Dev
@@ -2268,13 +2268,13 @@ Friend Class CModuloWL
                     End If
                 End If
 
-                If .Famiglia = WLFamily.SENSOR Then
+                If .Famiglia = ModWLDevFamilies.Sensor Then
                     ' Filtro must fit 2 bits and Impulsi 4 bits; wider values spill into the next
                     ' field. For example, filter 2, pulses 5 and bits 3 give &H5B.
                     b = b + (.Filtro << 2) + (.Impulsi << 4)
                 End If
                 FilePut(fn, b, 12) 'Seleziono parametro definito, escluso , ed eventualmente filtro ed impulsi per i sensori
-                If .Famiglia = WLFamily.DEVICE_OUT Then
+                If .Famiglia = ModWLDevFamilies.Siren Then
                     For i = 0 To 3
                         ' Reversed order with element 3 first, matching leggiDevice.
                         FilePut(fn, .EventiSirena(3 - i), 13 + i)
@@ -2424,7 +2424,7 @@ Friend Class CModuloWL
 
         mark = False
         akei = Nothing
-        byt = RK_VERB_WR_CE64_KEY_STRUCT
+        byt = CE64TDriver.CE64TDrv.OpCodeConst.O_IFR_KEY_STRUCT
         fn = FreeFile() ' get free file number
         If FileIO.FileSystem.FileExists(NomeFile) Then
             FileIO.FileSystem.DeleteFile(NomeFile)
@@ -2456,15 +2456,15 @@ Friend Class CModuloWL
                 ' Keys per remote type: quadruple 1, double 4, triple 5, shift 7. Output types and
                 ' any other type give 0, so every key index is refused.
                 Select Case .Tipo
-                    Case EN_WL_RC_QUADRUPLE
+                    Case CWLDevice.TipoDispositivoEn.Tel1
                         totalKeys = 1
-                    Case EN_WL_RC_DOUBLE
+                    Case CWLDevice.TipoDispositivoEn.Tel4
                         totalKeys = 4
-                    Case EN_WL_RC_TRIPLE
+                    Case CWLDevice.TipoDispositivoEn.Tel5
                         totalKeys = 5
-                    Case EN_WL_RC_SHIFT
+                    Case CWLDevice.TipoDispositivoEn.Tel7
                         totalKeys = 7
-                    Case EN_WL_DEVICE_OUTPUT_SIREN, EN_WL_DEVICE_OUTPUT_GENERIC
+                    Case CWLDevice.TipoDispositivoEn.Sirena, CWLDevice.TipoDispositivoEn.Out
                         totalKeys = 0
                 End Select
 
@@ -2527,7 +2527,7 @@ Friend Class CModuloWL
         Dim firstFree As Integer
         Select Case tipo
             Case 0 'add another input module
-                f = rf_getVmFreeAddr(Costanti.WirelessModule.IN_MOD_INDEX)
+                f = rf_getVmFreeAddr(ModWLDevFamilies.Sensor)
 
                 If Not IsNothing(f) Then
                     firstFree = ModulesInNum
@@ -2562,7 +2562,7 @@ Friend Class CModuloWL
                     Return Nothing
                 End If
             Case 1 'add another output module
-                f = rf_getVmFreeAddr(Costanti.WirelessModule.OUT_MOD_INDEX)
+                f = rf_getVmFreeAddr(ModWLDevFamilies.Siren)
 
                 If Not IsNothing(f) Then
                     firstFree = ModulesOutNum
@@ -2613,7 +2613,7 @@ Friend Class CModuloWL
         Dim index As Integer
         Dim answer As CModuloInOut
         Select Case (modType)
-            Case Costanti.WirelessModule.IN_MOD_INDEX
+            Case ModWLDevFamilies.Sensor
                 maxAddr = NMAX_MODULI_INPUT
                 destAddr = 10
                 For tmp_i = 0 To NMAX_MODULI_INPUT
@@ -2628,7 +2628,7 @@ Friend Class CModuloWL
                         destAddr = 0
                     End If
                 Next tmp_i
-            Case Costanti.WirelessModule.OUT_MOD_INDEX
+            Case ModWLDevFamilies.Siren
                 maxAddr = NMAX_MODULI_OUTPUT
                 ' The number of bytes that covers every address, rounded up. For example, 12
                 ' addresses give 2 bytes, so indexes 15 down to 0 are scanned and those at 12 or
@@ -2726,7 +2726,7 @@ Friend Class CModuloWL
         ' &HFF means no terminal was found.
         mt = &HFF
         Select Case Device.Famiglia
-            Case WLFamily.SENSOR  ' sensore ' siamo in prima lettura solo caso in cui il sensore e' gia presente
+            Case ModWLDevFamilies.Sensor  ' sensore ' siamo in prima lettura solo caso in cui il sensore e' gia presente
 
                 firstAvailable = ModulesInNum
                 If firstAvailable > 0 Then
@@ -2763,14 +2763,14 @@ Friend Class CModuloWL
                         mt = mb.addToModule
                         ' non trovato modulo con ingressi liberi
                     Else
-                        mb = createModule(Costanti.WirelessModule.IN_MOD_INDEX)
+                        mb = createModule(ModWLDevFamilies.Sensor)
                         If Not (IsNothing(mb)) Then
                             mt = mb.addToModule
                         End If
                     End If
                 Else
                     ' caso in cui non esista ancora nessun modulo in ili mb vale nullo occorre quidni trovare il primo modulo da allocare
-                    mb = createModule(Costanti.WirelessModule.IN_MOD_INDEX)
+                    mb = createModule(ModWLDevFamilies.Sensor)
                     If Not (IsNothing(mb)) Then
                         mt = mb.addToModule
                     End If
@@ -2815,7 +2815,7 @@ Friend Class CModuloWL
                         mb.ExpandModule()
                         mt = mb.addToModule
                     Else
-                        mb = createModule(Costanti.WirelessModule.OUT_MOD_INDEX)
+                        mb = createModule(ModWLDevFamilies.Siren)
 
                         If Not (IsNothing(mb)) Then
                             mt = mb.addToModule
@@ -2823,7 +2823,7 @@ Friend Class CModuloWL
 
                     End If
                 Else
-                    mb = createModule(Costanti.WirelessModule.OUT_MOD_INDEX)
+                    mb = createModule(ModWLDevFamilies.Siren)
                     If Not (IsNothing(mb)) Then
                         mt = mb.addToModule
                     End If
@@ -2838,10 +2838,10 @@ Friend Class CModuloWL
 
 
         If mt <> &HFF Then
-            If Device.Famiglia = WLFamily.SENSOR Or Device.Famiglia = WLFamily.DEVICE_OUT Then
+            If Device.Famiglia = ModWLDevFamilies.Sensor Or Device.Famiglia = ModWLDevFamilies.Siren Then
                 Device.IndiceModuloVirtuale = mb.Index
                 Device.IndiceMorsetto = mt
-                If Device.Famiglia = WLFamily.SENSOR Then
+                If Device.Famiglia = ModWLDevFamilies.Sensor Then
                     Device.LineaAssociata.TipoRFL = 4
                 End If
                 Device.UpdateName()
@@ -2888,7 +2888,7 @@ Friend Class CModuloWL
 
 
         Select Case device.Famiglia
-            Case WLFamily.SENSOR ' sensore
+            Case ModWLDevFamilies.Sensor ' sensore
                 For Each tmpModule In ModuliVirtualiIN
                     If tmpModule.Index = device.IndiceModuloVirtuale Then
                         mark = True
@@ -2914,7 +2914,7 @@ Friend Class CModuloWL
                 End If
 
 
-            Case WLFamily.DEVICE_OUT ' uscita su morsetto virtuale
+            Case ModWLDevFamilies.Siren ' uscita su morsetto virtuale
                 For Each tmpModule In ModuliVirtualiOUT
                     If tmpModule.Index = device.IndiceModuloVirtuale Then
                         mark = True
@@ -2943,7 +2943,7 @@ Friend Class CModuloWL
 
                 End If
 
-            Case WLFamily.RC To WLFamily.KEY
+            Case ModWLDevFamilies.RemoteControl To ModWLDevFamilies.Keypad
                 device.Clear()
 
         End Select
@@ -3064,7 +3064,7 @@ Friend Class CModuloWL
 
         stringa = ""
         Select Case Evento.Tipo(0)
-            Case Costanti.EN_WR_EVENT_RC_KEY 'telecomando premuto
+            Case EvModWL.RT_WR_EVENT_RC_KEY 'telecomando premuto
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_RC))
                 Try
                     ' An Integer index into a Collection is the 1-based position, not the device
@@ -3079,7 +3079,7 @@ Friend Class CModuloWL
 
                 End If
 
-            Case Costanti.EN_WR_EVENT_SIR_LOW_BAT 'batteria bassa sirena
+            Case EvModWL.RT_WR_EVENT_SIR_LOW_BAT 'batteria bassa sirena
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_BATTERIA_BASSA)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3090,7 +3090,7 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_SIR_LOW_BAT_R 'batteria bassa sirena ripristino
+            Case EvModWL.RT_WR_EVENT_SIR_LOW_BAT_R 'batteria bassa sirena ripristino
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_BATTERIA_BASSA)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3101,7 +3101,7 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_SIR_LOST 'disp personalizzato persoa sirena
+            Case EvModWL.RT_WR_EVENT_SIR_LOST 'disp personalizzato persoa sirena
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_DISP_PERSO)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3112,7 +3112,7 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_SIR_LOST_R 'disp personalizzato ripristino sirena
+            Case EvModWL.RT_WR_EVENT_SIR_LOST_R 'disp personalizzato ripristino sirena
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_DISP_PERSO)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3123,7 +3123,7 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_SIR_TAMPER 'allarme tamper
+            Case EvModWL.RT_WR_EVENT_SIR_TAMPER 'allarme tamper
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_ALLARME_TAMPER)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3134,7 +3134,7 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_SIR_TAMPER_R 'ripristino allarme tamper
+            Case EvModWL.RT_WR_EVENT_SIR_TAMPER_R 'ripristino allarme tamper
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_ALLARME_TAMPER)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
@@ -3145,10 +3145,10 @@ Friend Class CModuloWL
                 If myOutput IsNot Nothing Then
                     stringa = stringa & " " & myOutput.HouseAddressString(True)
                 End If
-            Case Costanti.EN_WR_EVENT_MODULE_RESET
+            Case EvModWL.RT_WR_EVENT_MODULE_RESET
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_RESET_MODULO))
             Case Else
-                stringa = stringa & GetLocaleString(IDLingua, "str" + CStr(Costanti.EN_MENU_STRING_EVENTO_DI_SISTEMA))
+                stringa = stringa & GetLocaleString(IDLingua, "str" + CStr(StringRes.EVENTO_SCONOSCIUTO))
         End Select
 
         Return stringa
@@ -3167,25 +3167,25 @@ Friend Class CModuloWL
         End If
 
         If Modulo.IsDifferentOrModified(CRC, MOD_WL_CRC_IN + 1) Then
-            SM_Scarico.AddScaricoStep(146, WLFamily.SENSOR, &H8000, 0, Modulo.Numero)
-            SM_Scarico.AddScaricoStep(148, WLFamily.SENSOR, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(146, ModWLDevFamilies.Sensor, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(148, ModWLDevFamilies.Sensor, &H8000, 0, Modulo.Numero)
 
         End If
 
         If Modulo.IsDifferentOrModified(CRC, MOD_WL_CRC_OUT + 1) Then
-            SM_Scarico.AddScaricoStep(146, WLFamily.DEVICE_OUT, &H8000, 0, Modulo.Numero)
-            SM_Scarico.AddScaricoStep(148, WLFamily.DEVICE_OUT, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(146, ModWLDevFamilies.Siren, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(148, ModWLDevFamilies.Siren, &H8000, 0, Modulo.Numero)
 
         End If
 
         If Modulo.IsDifferentOrModified(CRC, MOD_WL_CRC_TLC + 1) Then
-            SM_Scarico.AddScaricoStep(146, WLFamily.RC, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(146, ModWLDevFamilies.RemoteControl, &H8000, 0, Modulo.Numero)
             SM_Scarico.AddScaricoStep(147, 0, &H8000, &H8000, Modulo.Numero)
 
         End If
 
         If Modulo.IsDifferentOrModified(CRC, MOD_WL_CRC_KEY + 1) Then
-            SM_Scarico.AddScaricoStep(146, WLFamily.KEY, &H8000, 0, Modulo.Numero)
+            SM_Scarico.AddScaricoStep(146, ModWLDevFamilies.Keypad, &H8000, 0, Modulo.Numero)
 
         End If
 

@@ -172,14 +172,14 @@ Friend Class CSerials
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
             Case Pelromex.Utils.PanelFamily.SCAE
                 'SCAE
-                mParent.AzzeraCRC(losUser_ScaeTags)
+                mParent.AzzeraCRC(CRC_CHIAVI_EL_B)
             Case Pelromex.Utils.PanelFamily.Ethos
                 'I crc si azzerano per indirizzi
-                mParent.AzzeraCRC(losUser_EthosSerials1)
-                mParent.AzzeraCRC(losUser_EthosSerials2)
-                mParent.AzzeraCRC(losUser_EthosSerials3)
-                mParent.AzzeraCRC(losUser_EthosSerials4)
-                mParent.AzzeraCRC(losUser_EthosSerials5)
+                mParent.AzzeraCRC(CRC_SERIALMOD_KEYB)
+                mParent.AzzeraCRC(CRC_SERIALMOD_CHBUS)
+                mParent.AzzeraCRC(CRC_SERIALMOD_INPUT)
+                mParent.AzzeraCRC(CRC_SERIALMOD_OUTPUT)
+                mParent.AzzeraCRC(CRC_SERIALMOD_MPE)
             Case Pelromex.Utils.PanelFamily.Rea
                 'I crc si azzerano per indirizzamento modulo sat rea
         End Select

@@ -170,7 +170,7 @@ Friend Class CTags
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
             Case Pelromex.Utils.PanelFamily.SCAE
                 'SCAE
-                mParent.AzzeraCRC(losUser_SCAETags)
+                mParent.AzzeraCRC(CRC_CHIAVI_EL_B)
             Case Pelromex.Utils.PanelFamily.Ethos
                 'Per Ethos i crc si azzerano per Tag
         End Select

@@ -74,19 +74,19 @@ Partial Friend Class CUscita
                     ' "str" & CStr(1223) gives "str1223". A value with no matching Case leaves the
                     ' column as it was, which for a new row means empty.
                     Select Case mUscita.Tipo
-                        Case USCITA_TIPO.AUSILIARIA
+                        Case TipoUscita.Relè
                             .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1223)))
-                        Case USCITA_TIPO.ALLARME
+                        Case TipoUscita.Tensione
                             .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1224)))
-                        Case USCITA_TIPO.ASSENTE_RETE
+                        Case TipoUscita.OpenCollector
                             .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1225)))
                     End Select
 
                     ' Only two states are mapped for MEGA. Any other state leaves Stato as it was.
                     Select Case mUscita.Stato
-                        Case USCITA_STATO.DISATTIVATA
+                        Case StatoUscita.Impulsiva
                             .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(1168)))
-                        Case USCITA_STATO.ATTIVATA
+                        Case StatoUscita.Stabile
                             .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(1167)))
                     End Select
 
@@ -134,23 +134,23 @@ Partial Friend Class CUscita
                         .Item("Esclusa") = mUscita.Esclusa
 
                         Select Case mUscita.Tipo
-                            Case USCITA_TIPO.AUSILIARIA
+                            Case TipoUscita.Relè
                                 .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1223)))
-                            Case USCITA_TIPO.ALLARME
+                            Case TipoUscita.Tensione
                                 .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1224)))
-                            Case USCITA_TIPO.ASSENTE_RETE
+                            Case TipoUscita.OpenCollector
                                 .Item("Tipo") = Trim(GetLocaleString(IDLingua, "str" & CStr(1225)))
                         End Select
 
                         ' RWM maps four states; a value outside them leaves Stato as it was.
                         Select Case mUscita.Stato
-                            Case USCITA_STATO.DISATTIVATA
+                            Case StatoUscita.Impulsiva
                                 .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(1168)))
-                            Case USCITA_STATO.ATTIVATA
+                            Case StatoUscita.Stabile
                                 .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(1167)))
-                            Case USCITA_STATO.NORMALMENTE_ATTIVATA
+                            Case StatoUscita.Elettroserratura
                                 .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(8012)))
-                            Case USCITA_STATO.NORMALMENTE_DISATTIVATA
+                            Case StatoUscita.Memoria
                                 .Item("Stato") = Trim(GetLocaleString(IDLingua, "str" & CStr(8013)))
                         End Select
 

@@ -502,10 +502,10 @@ Partial Friend Class CUscita
                     Case 5 To 8
                         ' Format "00" pads to two digits, so output 7 ends in "OUT 07". Numbers 5
                         ' to 8 and all others above 4 get the same name.
-                        Return UCase(GetLocaleString(IDLingua, "str" & rkAmount)) & " OUT " & mUscita.Numero.ToString("00")
+                        Return UCase(GetLocaleString(IDLingua, "str" & StringRes.PREFISSO_USCITA)) & " OUT " & mUscita.Numero.ToString("00")
                         'ALL 09 TECN 10 ECON 11 PULS 12 A24
                     Case Else
-                        Return UCase(GetLocaleString(IDLingua, "str" & rkAmount)) & " OUT " & mUscita.Numero.ToString("00")
+                        Return UCase(GetLocaleString(IDLingua, "str" & StringRes.PREFISSO_USCITA)) & " OUT " & mUscita.Numero.ToString("00")
                 End Select
             Case PanelFamily.Defender
                 ' The hybrid and plain Defender branches differ only in the localized prefix used
@@ -543,7 +543,7 @@ Partial Friend Class CUscita
                         Case 6
                             Return "A24h"
                         Case Else
-                            Return GetLocaleString(IDLingua, "str" & rkOutput) & " " & mUscita.Numero.ToString("0")
+                            Return GetLocaleString(IDLingua, "str" & StringRes.USCITA) & " " & mUscita.Numero.ToString("0")
                     End Select
                 End If
 

@@ -684,4 +684,27 @@ Module Costanti
     'Nome dialler interno
     Public Dialler_Nome As String
 
+    ' Monitor pages (frmMonitor): PaginaAttiva 0 is the general page, 1 to 7 the pages below,
+    ' in the order of frmMonitor.8's ObjFrame_Click (areas, lines, outputs, keypads, key readers,
+    ' input modules, output modules).
+    Public Const PAGINA_AREE As Short = 1
+    Public Const PAGINA_LINEE As Short = 2
+    Public Const PAGINA_USCITE As Short = 3
+    Public Const PAGINA_TASTIERE As Short = 4
+    Public Const PAGINA_INSERITORI As Short = 5
+    Public Const PAGINA_MODULI_LINEE As Short = 6
+    Public Const PAGINA_MODULI_USCITE As Short = 7
+    ''' <summary>
+    ''' Lamps in one monitor sub-page: each shpStato array holds 64 shapes (indices 0 to 63), and
+    ''' frmMonitor.8 counts 64 lines per sub-page.
+    ''' </summary>
+    Public Const NUM_LINEE_PAGINA As Short = 64
+
+    ' VB6 colour constants (OLE colours, &HBBGGRR), as frmMonitor compares them through
+    ' ColorTranslator.ToOle.
+    Public Const vbRed As Integer = &HFF
+    Public Const vbGreen As Integer = &HFF00
+    Public Const vbYellow As Integer = &HFFFF
+    Public Const vbBlue As Integer = &HFF0000
+
 End Module

@@ -898,6 +898,22 @@ Public Enum TipoCanaleEn
     Telecomando = 3
 End Enum
 
+''' <summary>
+''' Time unit of an output's delay and duration: the index of cmbHms, whose items are "s", "m".
+''' </summary>
+Public Enum USCITA_UNITA_TEMPO
+    SECONDI = 0
+    MINUTI = 1
+End Enum
+
+''' <summary>
+''' Page of frmDocument that RiempiCampi fills: EVENTI is the channel page (17), the page a
+''' channel node ("N") opens in frmDocument.17, whose event tree frmDocument.16 refills.
+''' </summary>
+Public Enum FunzioneProgrammazione
+    EVENTI = 17
+End Enum
+
 Public Enum StatoUscita
     ''' <summary>
     ''' Value 3 has no member.

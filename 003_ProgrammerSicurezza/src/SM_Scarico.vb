@@ -202,14 +202,14 @@ Module SM_Scarico
         End If
 
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 AddScaricoStep(113)
                 AddScaricoStep(141)
                 AddScaricoStep(122)
                 AddScaricoStep(6)
                 AddScaricoStep(140)
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica, frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.ScaricoEventi, Azioni.Monitoraggio
                 AddScaricoStep(140)
         End Select
         SCSM.Operation = SM_Scarico.Op.Start
@@ -308,7 +308,7 @@ Module SM_Scarico
                 SCSM.Operation = Op.Idle
 
                 Select Case AzioneSelezionata
-                    Case frmMain.AzioneDaEseguire.Scarico
+                    Case Azioni.Upload
 
                         CentraleXScarico.VerificaLineeUscite()
                         CentraleXScarico.VerificaDatiCaricati()
@@ -323,14 +323,14 @@ Module SM_Scarico
                         CentraleCorrente.ClearCRCModificato()
                         modCE64.SetToBeSend(False)
 
-                    Case frmMain.AzioneDaEseguire.CftModuliOnLine
+                    Case Azioni.Monitoraggio
                         frmMonitor.Show()
                         fmainform.LclCE64DRv.forceScarico = False
 
                         fmainform.SetAllMenu(False)
                         fmainform.cmdChSessione.Enabled = True
 
-                    Case frmMain.AzioneDaEseguire.AggMentreScarica
+                    Case Azioni.ScaricoEventi
                         If frmEventi.Disponibile() = False Then
                             frmEventi.Show()
                         End If
@@ -564,13 +564,13 @@ Module SM_Scarico
 
                     modulo_mpe = Nothing
                     Select Case AzioneSelezionata
-                        Case frmMain.AzioneDaEseguire.Scarico
+                        Case Azioni.Upload
                             modulo_mpe = CentraleXScarico.GetMPE(SCSM.CurrentStep.ModuleAddress)
 
-                        Case frmMain.AzioneDaEseguire.CftModuliOnLine
+                        Case Azioni.Monitoraggio
                             modulo_mpe = CentraleXMonitor.GetMPE(SCSM.CurrentStep.ModuleAddress)
 
-                        Case frmMain.AzioneDaEseguire.AggMentreScarica
+                        Case Azioni.ScaricoEventi
                             modulo_mpe = CentraleXEventi.GetMPE(SCSM.CurrentStep.ModuleAddress)
                     End Select
                     If modulo_mpe IsNot Nothing Then
@@ -592,13 +592,13 @@ Module SM_Scarico
 
     Public Function LeggiVersioneFirmwareNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 Return CentraleXScarico.LeggiVersioneFirmwareNP(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 Return CentraleXMonitor.LeggiVersioneFirmwareNP(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 Return CentraleXEventi.LeggiVersioneFirmwareNP(filename, index, Family, Group)
         End Select
 
@@ -644,7 +644,7 @@ Module SM_Scarico
         Dim crc(105) As Byte
 
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 Dim MPE As CModuloEsterno
 
                 If SCSM.CurrentStep.ModuleAddress = INDIRIZZO_CENTRALE Then
@@ -680,7 +680,7 @@ Module SM_Scarico
                     End If
                 End If
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 Dim c As CCentrale
 
                 Array.Copy(CentraleXMonitor.LeggiCRC_B(filename, index, Family, Group), crc, crc.Length)
@@ -700,7 +700,7 @@ Module SM_Scarico
                     AddScaricoStep(117, 0, SCSM_ALL)
                 End If
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 Dim c As CCentrale
 
                 Array.Copy(CentraleXEventi.LeggiCRC_B(filename, index, Family, Group), crc, crc.Length)
@@ -855,7 +855,7 @@ Module SM_Scarico
         Dim addr As Integer
 
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 CentraleXScarico.LeggiInfoModuliNP(filename, index, Family, Group)
 
                 ' Only family 10 queues opcode 126 for each present, non-excluded module, and
@@ -879,11 +879,11 @@ Module SM_Scarico
 
                 Return True
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 CentraleXMonitor.LeggiInfoModuliNP(filename, index, Family, Group)
                 Return True
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 CentraleXEventi.LeggiInfoModuliNP(filename, index, Family, Group)
                 If Family = 10 Then
                     Dim Modulo As CModuloEsterno
@@ -908,13 +908,13 @@ Module SM_Scarico
 
     Public Function LeggiNomiShort(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 Return CentraleXScarico.LeggiNomiShort(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 Return CentraleXMonitor.LeggiNomiShort(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 Return CentraleXEventi.LeggiNomiShort(filename, index, Family, Group)
         End Select
 
@@ -923,13 +923,13 @@ Module SM_Scarico
 
     Public Function AggiornaAreaDaCentraleNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 Return CentraleXScarico.AggiornaAreaDaCentraleNP(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 Return CentraleXMonitor.AggiornaAreaDaCentraleNP(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 Return CentraleXEventi.AggiornaAreaDaCentraleNP(filename, index, Family, Group)
         End Select
 
@@ -945,14 +945,14 @@ Module SM_Scarico
 
         linea = Nothing
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 ' Key is "L" plus the 1-based index in two digits: index 0 gives "L01".
                 linea = CentraleXScarico.Linee("L" & VB6.Format((index + 1), "00"))
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 linea = CentraleXMonitor.Linee("L" & VB6.Format((index + 1), "00"))
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 linea = CentraleXEventi.Linee("L" & VB6.Format((index + 1), "00"))
         End Select
 
@@ -968,7 +968,7 @@ Module SM_Scarico
 
     Public Function AggiornaLineaDaCentraleNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 Dim res As Boolean
                 Dim linea As CLinea
                 Dim mdIN As CModuloInOut
@@ -986,10 +986,10 @@ Module SM_Scarico
 
                 Return res
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 Return CentraleXMonitor.AggiornaLineaDaCentraleNP(filename, index, Family, Group)
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 Return CentraleXEventi.AggiornaLineaDaCentraleNP(filename, index, Family, Group)
         End Select
 
@@ -1001,13 +1001,13 @@ Module SM_Scarico
 
         tastiera = Nothing
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 tastiera = CentraleXScarico.Tastiere("T" & VB6.Format(Numero, "00"))
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 tastiera = CentraleXMonitor.Tastiere("T" & VB6.Format(Numero, "00"))
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 tastiera = CentraleXEventi.Tastiere("T" & VB6.Format(Numero, "00"))
         End Select
 
@@ -1027,7 +1027,7 @@ Module SM_Scarico
     Public Function AggiornaTastieraDaCentraleNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Dim i As Integer
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 ' One opcode 125 step per value returned, with the value as Group and the current
                 ' index.
                 For Each i In CentraleXScarico.AggiornaTastieraDaCentraleNP()
@@ -1035,11 +1035,11 @@ Module SM_Scarico
                 Next
                 Return True
 
-            Case frmMain.AzioneDaEseguire.CftModuliOnLine
+            Case Azioni.Monitoraggio
                 CentraleXMonitor.AggiornaTastieraDaCentraleNP()
                 Return True
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 CentraleXEventi.AggiornaTastieraDaCentraleNP()
                 Return True
         End Select
@@ -1250,7 +1250,7 @@ Module SM_Scarico
         Dim ModTipo As Byte
 
         Select Case AzioneSelezionata
-            Case frmMain.AzioneDaEseguire.Scarico
+            Case Azioni.Upload
                 ModTipo = CentraleXScarico.AggiornaModProDaCentrale(filename, SCSM.CurrentStep.ModuleAddress)
                 ' The type read from the panel replaces the module type before GetMPE, so the
                 ' lookup sees the updated object.
@@ -1272,7 +1272,7 @@ Module SM_Scarico
                 End If
                 Return True
 
-            Case frmMain.AzioneDaEseguire.AggMentreScarica
+            Case Azioni.ScaricoEventi
                 ModTipo = CentraleXEventi.AggiornaModProDaCentrale(filename, SCSM.CurrentStep.ModuleAddress)
                 ModPro = CentraleXEventi.ModuliEsterni("W" & VB6.Format(SCSM.CurrentStep.ModuleAddress, "00"))
                 CentraleXEventi.ChangeMPEType(SCSM.CurrentStep.ModuleAddress, ModTipo, 255)

@@ -275,7 +275,7 @@ Partial Friend Class frmDocument
                         ' out whether the parent or grandparent of this node still has a ticked
                         ' descendant. Nodes are compared by Text, so two groups with the same
                         ' caption count as the same group.
-                        For LclJ = 0 To LclUscita.QTEventiUscita - 1
+                        For LclJ = 0 To LclUscita.EvAnomalie(0) - 1
 
 
                             LclNodo = FindNode(Me.trvwEvUscita(LclIndex).Nodes, LclUscita.GetEventiUscita(LclJ), True)

@@ -81,7 +81,7 @@ Partial Friend Class frmDocument
 		' The accepted range depends on the panel family: CE64 takes 2 to 8 and falls back to 2,
 		' while CE168 takes 3 to 15.
 		Select Case fmainform.FamigliaCentrale
-			Case modCE64.FAMILY_CE64
+			Case Pelromex.Utils.PanelFamily.CE64
                 If IsNumeric(txtOptDialler.Text) Then
                     Tmp = CByte(txtOptDialler.Text)
                     If Tmp >= 2 And Tmp <= 8 Then
@@ -97,7 +97,7 @@ Partial Friend Class frmDocument
                     txtOptDialler.Text = 2
                     txtOptDialler.Focus()
                 End If
-			Case modCE64.FAMILY_CE168
+			Case Pelromex.Utils.PanelFamily.CE168
                 'UPGRADE_WARNING: Couldn't resolve default property of object txtOptDialler.Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If IsNumeric(txtOptDialler.Text) Then
                     'UPGRADE_WARNING: Couldn't resolve default property of object txtOptDialler.Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -128,9 +128,9 @@ Partial Friend Class frmDocument
 	Private Sub txtOptDialler_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOptDialler.Leave
 		Dim Tmp As Byte
 		Select Case fmainform.FamigliaCentrale
-			Case modCE64.FAMILY_CE64
+			Case Pelromex.Utils.PanelFamily.CE64
 				
-			Case modCE64.FAMILY_CE168
+			Case Pelromex.Utils.PanelFamily.CE168
                 If IsNumeric(txtOptDialler.Text) Then
                     Tmp = CByte(txtOptDialler.Text)
                     If Tmp >= 3 And Tmp <= 15 Then

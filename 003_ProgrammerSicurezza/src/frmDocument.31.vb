@@ -77,7 +77,7 @@ Partial Friend Class frmDocument
                         vVoci(0).Visible = True
                         ' Only the DELLER operator level may add areas, and only while a free area
                         ' exists.
-                        If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.DELLER Then
+                        If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore Then
                             If CentraleCorrente.PrimaAreaLibera Is Nothing Then
                                 vVoci(0).Enabled = False
                             Else
@@ -781,7 +781,7 @@ Partial Friend Class frmDocument
                         If IsNothing(modMultiPELoggato) Then Exit Sub
                         ' Only a WL-type card can enable the add item. Any other type leaves it
                         ' disabled.
-                        If modMultiPELoggato.Tipo = CModuloEsterno.TIPO_MPE.WL Then
+                        If modMultiPELoggato.Tipo = MPEType.MOD_WL Then
                             If CType(modMultiPELoggato, CModuloWL).PrimoDeviceLibero(Microsoft.VisualBasic.Left$(Node.Name, 1), CentraleCorrente) Is Nothing Then
                                 vVoci(0).Enabled = False
                                 vVoci(1).Enabled = False
@@ -803,7 +803,7 @@ Partial Friend Class frmDocument
                             ' Paste is offered only when the copied device belongs to the shutter
                             ' family. The same test is applied for "k".
                             If Not CopiaDiWLDevice Is Nothing Then
-                                If CopiaDiWLDevice.Famiglia = CModuloWL.NUM_CLASSE_DEVICE.eWL_SHUTTER Then
+                                If CopiaDiWLDevice.Famiglia = ModWLDevFamilies.RemoteControl Then
                                     sVoce(4) = GetLocaleString(IDLingua, "str" & 9125) & " " & CopiaDiWLDevice.Numero.ToString("00")
                                     vIncollaElement.Enabled = True
                                 End If
@@ -816,7 +816,7 @@ Partial Friend Class frmDocument
                             'il menu incolla
                             vIncollaElement.Enabled = False
                             If Not CopiaDiWLDevice Is Nothing Then
-                                If CopiaDiWLDevice.Famiglia = CModuloWL.NUM_CLASSE_DEVICE.eWL_SHUTTER Then
+                                If CopiaDiWLDevice.Famiglia = ModWLDevFamilies.RemoteControl Then
                                     sVoce(4) = GetLocaleString(IDLingua, "str" & 9126) & " " & CopiaDiWLDevice.Numero.ToString("00")
                                     vIncollaElement.Enabled = True
                                 End If

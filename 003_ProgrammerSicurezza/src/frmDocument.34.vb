@@ -229,15 +229,15 @@ Partial Friend Class frmDocument
                 '_____EVENTO AZIONE UTENTE O TASTIERA
 
                 For Index = 0 To Costanti.NMAX_EV_SELEZIONATI - 1
-                    If LclUscita.Evento(Index) Then
+                    If LclUscita.EvAnomalie(Index) Then
                         ' Find(...)(0) throws when no node has this key, so an event with no node
                         ' in the tree is cleared to 0 in the output itself, not just skipped.
                         Try
                             ' The key adds 3000 to the stored event code, e.g. event 13 looks for
                             ' node "Ev3013".
-                            NodoCurr = Me.trvwEvUscita(0).Nodes.Find("Ev" & LclUscita.Evento(Index) + 3000, True)(0)
+                            NodoCurr = Me.trvwEvUscita(0).Nodes.Find("Ev" & LclUscita.EvAnomalie(Index) + 3000, True)(0)
                         Catch exTrvw1 As Exception
-                            LclUscita.Evento(Index) = 0
+                            LclUscita.EvAnomalie(Index) = 0
                             Continue For
                         End Try
                         If NodoCurr IsNot Nothing Then
@@ -304,8 +304,8 @@ Partial Friend Class frmDocument
 
                 ' Evento(0) holds the number of events. Each key from GetEventiUscita is marked
                 ' together with its parent, and its grandparent when one exists.
-                If LclUscita.Evento(0) > 0 Then
-                    For Idx As Short = 0 To LclUscita.Evento(0) - 1
+                If LclUscita.EvAnomalie(0) > 0 Then
+                    For Idx As Short = 0 To LclUscita.EvAnomalie(0) - 1
                         'numero nodi da analizzare
                         NodoCurr = FindNode(Me.trvwEvUscita(0).Nodes, LclUscita.GetEventiUscita(Idx), True)
                         If NodoCurr IsNot Nothing Then

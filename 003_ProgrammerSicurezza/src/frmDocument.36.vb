@@ -137,7 +137,7 @@ Partial Friend Class frmDocument
         ' Wireless line events are offered only when some WL module has a sensor. The first match
         ' is enough.
         For Each lcl_CModuloDef In CentraleCorrente.ModuliEsterni
-            If lcl_CModuloDef.Tipo = TipoModulo.eTipoWL AndAlso
+            If lcl_CModuloDef.Tipo = MPEType.MOD_WL AndAlso
                 CType(lcl_CModuloDef, CModuloWL).HasSensor Then
                 trovatoWL = True
                 Exit For
@@ -158,7 +158,7 @@ Partial Friend Class frmDocument
             Pelromex.Utils.Is_SPECIALIST(CentraleCorrente.ModelloCentrale)) Then
             lcl_UsciteWLpresente = False
             For Each lcl_CModuloDet In CentraleCorrente.ModuliEsterni
-                If lcl_CModuloDet.Tipo = TipoModulo.eTipoWL AndAlso
+                If lcl_CModuloDet.Tipo = MPEType.MOD_WL AndAlso
                     CType(lcl_CModuloDet, CModuloWL).HasOutput Then
 
                     lcl_UsciteWLpresente = True

@@ -62,7 +62,7 @@ Partial Friend Class frmDocument
                             'Calcola la posizione del BIT occupato dall'abilitazione del canale selezionato
                             PosizioneBit = (LclCanale.Numero - 1) Mod 8
                             'Verifica se il canale corrente è associato a questa connessione, controllando il bit del byte della maschera
-                            If (lclConnessione.Mascheranumerica(MascheraNumerica) And (2 ^ PosizioneBit)) = (2 ^ PosizioneBit) Then
+                            If (lclConnessione.CH_Attivanti(MascheraNumerica) And (2 ^ PosizioneBit)) = (2 ^ PosizioneBit) Then
                                 LclTable.Rows(PosizioneNumero - 1).Cells(0).Value = Trim(lclConnessione.NumeroTelefonico)
                                 LclTable.Rows(PosizioneNumero - 1).Cells(1).Value = Trim(lclConnessione.Nome)
                                 PosizioneNumero += 1
@@ -80,7 +80,7 @@ Partial Friend Class frmDocument
                             'Calcola la posizione del BIT occupato dall'abilitazione del canale selezionato
                             PosizioneBit = (LclCanale.Numero - 1) Mod 8
                             'Verifica se il canale corrente è associato a questa connessione, controllando il bit del byte della maschera
-                            If (lclConnessione.Mascheranumerica(MascheraNumerica) And (2 ^ PosizioneBit)) = (2 ^ PosizioneBit) Then
+                            If (lclConnessione.CH_Attivanti(MascheraNumerica) And (2 ^ PosizioneBit)) = (2 ^ PosizioneBit) Then
                                 LclTable.Rows(PosizioneNumero - 1).Cells(0).Value = Trim(lclConnessione.NumeroTelefonico)
                                 LclTable.Rows(PosizioneNumero - 1).Cells(1).Value = Trim(lclConnessione.Nome)
                                 PosizioneNumero += 1

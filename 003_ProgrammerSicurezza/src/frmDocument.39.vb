@@ -17,7 +17,7 @@ Partial Friend Class frmDocument
         ' layout, which Tipo values count, and how OptChiave is read.
         Select Case modCE64.fmainform.FamigliaCentrale
             Case fAntincendio
-                If modCE64.CentraleCorrente.ModelloCentrale = TipoCentrali.CE64APLUS Then
+                If modCE64.CentraleCorrente.ModelloCentrale = Pelromex.Utils.PanelModel.CE64APLUS Then
                     '08/06/2107
                     'non ci sono le aree nelle linee A+
                     cmbLineaArea.Visible = False

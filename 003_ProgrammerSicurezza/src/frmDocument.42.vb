@@ -163,7 +163,7 @@ Partial Friend Class frmDocument
             If CentraleCorrente Is Nothing Then Exit Sub
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 Dim mCM As CModuloWL = modulo
                 mCM.Supervisione = IFR_Supervisione.SelectedValue.ToString()
             End If
@@ -233,7 +233,7 @@ Partial Friend Class frmDocument
         tempCE64 = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(Name, 1)))
         If IsNothing(tempCE64) Then Return Nothing
         ' Only Condominiale modules are handled as CModuloWL. Any other type yields no device.
-        If tempCE64.Tipo = ModuloTipo.Condominiale Then
+        If tempCE64.Tipo = MPEType.MOD_WL Then
             Dim mCM As CModuloWL = tempCE64
             Return mCM.GetDevice(Microsoft.VisualBasic.Left(Name, 3))
         End If
@@ -289,7 +289,7 @@ Partial Friend Class frmDocument
         If Not IsNothing(IFR_Sen_Tipo.SelectedValue) Then
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 mCM = modulo
                 lclWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
                 If Not IsNothing(lclWLDevice) Then
@@ -413,9 +413,9 @@ Partial Friend Class frmDocument
         If Not lclDevice Is Nothing Then
             ' The key is read, changed and stored back through Item. That keeps the change whether
             ' Item returns the stored key or a copy.
-            lclTast = lclDevice.Item(lclDevice.TastoCorrente)
+            lclTast = lclDevice.Tasto(lclDevice.TastoCorrente)
             lclTast.Action = IFR_TC_Azione.SelectedValue.ToString()
-            lclDevice.Item(lclDevice.TastoCorrente) = lclTast
+            lclDevice.Tasto(lclDevice.TastoCorrente) = lclTast
             ' The key view is redrawn so that it shows the options for the new action.
             ShowIFR_TC_Actions(lclDevice, lclDevice.TastoCorrente)
         End If
@@ -426,9 +426,9 @@ Partial Friend Class frmDocument
 
         lclDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
         If Not lclDevice Is Nothing Then
-            lclTast = lclDevice.Item(lclDevice.TastoCorrente)
+            lclTast = lclDevice.Tasto(lclDevice.TastoCorrente)
             lclTast.Param = IFR_TC_Option.SelectedValue.ToString()
-            lclDevice.Item(lclDevice.TastoCorrente) = lclTast
+            lclDevice.Tasto(lclDevice.TastoCorrente) = lclTast
 
         End If
     End Sub
@@ -586,7 +586,7 @@ Partial Friend Class frmDocument
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
 
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 mCM = modulo
                 lclWLDevice = mCM.GetDevice(Microsoft.VisualBasic.Left(NodoCorrente.Name, 3))
                 If Not IsNothing(lclWLDevice) Then
@@ -612,7 +612,7 @@ Partial Friend Class frmDocument
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
 
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 mCM = modulo
                 lclWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
                 If Not IsNothing(lclWLDevice) Then
@@ -639,7 +639,7 @@ Partial Friend Class frmDocument
         If Not IsNothing(IFR_Sen_LineaAssociata.SelectedValue) Then
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 mCM = modulo
                 lclWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
                 If Not IsNothing(lclWLDevice) Then
@@ -682,7 +682,7 @@ Partial Friend Class frmDocument
         If Not IsNothing(IFR_Usc_UscitaAssociata.SelectedValue) Then
             modulo = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1)))
             If IsNothing(modulo) Then Exit Sub
-            If modulo.Tipo = ModuloTipo.Condominiale Then
+            If modulo.Tipo = MPEType.MOD_WL Then
                 mCM = modulo
                 lclWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
                 If Not IsNothing(lclWLDevice) Then

@@ -170,7 +170,7 @@ Partial Friend Class frmMain
         '
         If BkgrndActivity Then Exit Sub
         Select Case LclCE64DRv.CE64TDrvTipoInterfacciaSessione
-            Case Sessioni.S_Programmazione
+            Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232
 
                 If Not CentraleCorrente Is Nothing Then
                     'Chiudo l'eventuale finestra aperta
@@ -183,11 +183,11 @@ Partial Friend Class frmMain
                     If d.Visualizzata Then Exit Sub
                 End If
 
-            Case Sessioni.S_Tastiera
+            Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Tast
                 'Close tastiera
                 Call My.Forms.frmTastiera.CloseSession()
 
-            Case Sessioni.S_Monitor
+            Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Mon
                 'Close monitor
                 Call My.Forms.frmMonitor.CloseSession()
 

@@ -581,7 +581,7 @@ Partial Friend Class frmMain
                             NewElem.Connessa = False
                         Next NewElem
                         If Not CentraleCorrente Is Nothing Then CentraleCorrente.Connessa = False
-                        AzioneSelezionata = CE64TAzioni.CE64TAzNone
+                        AzioneSelezionata = Azioni.Nessuna
                         cmdChSessione.Enabled = False
                         BloccaChildForm(True)
                         fmainform.AbilitaMenu()
@@ -591,7 +591,7 @@ Partial Friend Class frmMain
                 Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Tast
                     If OnOff Then
                         cmdChSessione.Enabled = True
-                        AzioneSelezionata = CE64TAzioni.CE64TAzNone
+                        AzioneSelezionata = Azioni.Nessuna
                         fmainform.AbilitaMenu()
                         ' Menus stay disabled for as long as the virtual keypad session is on.
                         fmainform.SetAllMenu(False)
@@ -602,7 +602,7 @@ Partial Friend Class frmMain
                         fmainform.SetAllMenu(True)
                         cmdChSessione.Enabled = False
                         TastieraVirtuale = False
-                        AzioneSelezionata = CE64TAzioni.CE64TAzNone
+                        AzioneSelezionata = Azioni.Nessuna
                     End If
                 Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Mon
                     If OnOff Then

@@ -22,6 +22,8 @@ Partial Class frmMonitor
         End If
         MyBase.Dispose(Disposing)
     End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
     Public WithEvents _shpLegendA_4 As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Public WithEvents _lblLegendA_3 As System.Windows.Forms.Label
     Public WithEvents _shpLegendA_3 As Microsoft.VisualBasic.PowerPacks.RectangleShape

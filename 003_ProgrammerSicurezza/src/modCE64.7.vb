@@ -282,13 +282,13 @@ Partial Module modCE64
     Public Sub SetupCultureInfo(ByVal langId As Integer)
         ' Any language not listed falls back to Italian.
         Dim CultureString As String = "it-IT"
-        Select Case CType(langId, LiveeLanguageId)
-            Case LiveeLanguageId.english : CultureString = "en-US"
-            Case LiveeLanguageId.french : CultureString = "fr-FR"
-            Case LiveeLanguageId.german : CultureString = "de-DE"
-            Case LiveeLanguageId.spanish : CultureString = "es-ES"
-            Case LiveeLanguageId.portuguese : CultureString = "pt-PT"
-            Case LiveeLanguageId.greek : CultureString = "el-GR"
+        Select Case CType(langId, Languages)
+            Case Languages.Inglese : CultureString = "en-US"
+            Case Languages.Francese : CultureString = "fr-FR"
+            Case Languages.Tedesco : CultureString = "de-DE"
+            Case Languages.Spagnolo : CultureString = "es-ES"
+            Case Languages.Portoghese : CultureString = "pt-PT"
+            Case Languages.Greco : CultureString = "el-GR"
         End Select
         Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(CultureString)
         ' Number and date formatting follow the same culture as the interface text.

@@ -327,14 +327,14 @@ Partial Module modCE64
                     t = True
                 End If
             Case Pelromex.Utils.PanelFamily.CENTRAL_86
-                t = isInvioSMRunning()
+                t = SM_invio.isInvioSMRunning()
             Case Else
                 t = False
         End Select
         Return t
     End Function
     Public Sub IniziaInvioCompleto()
-        Dim modest As modules.CModuloEsterno
+        Dim modest As CModuloEsterno
         N_Attempt = 0
         Select Case fmainform.FamigliaCentrale
             Case Pelromex.Utils.PanelFamily.CE_64 'Se 64 invio CE!
