@@ -1,0 +1,193 @@
+Imports Microsoft.VisualBasic.Compatibility
+
+''' <summary>
+''' Send-side state machine, the sibling of SM_Scarico. IniziaInvioCompletoSM queues one step for
+''' every block of CentraleCorrente still marked ToBeSend; InvioCompletoSM, called on every tick of
+''' the request cycle through modCE64.InvioCompleto, writes the block's file, hands it to the
+''' driver and waits for the driver's result before it takes the next block.
+''' </summary>
+Module SM_invio
+    ''' <summary>
+    ''' One block to send. Scrivi writes the CCentrale record into Filename, Invia queues the
+    ''' download of that file with the block's Index; Elemento is the item whose ToBeSend is
+    ''' cleared once the panel took the block.
+    ''' </summary>
+    Structure InvioStep
+        Dim Scrivi As ScriviFn
+        Dim Invia As InviaFn
+        Dim Filename As String
+        Dim Index As Integer
+        Dim Elemento As Object
+        Dim ResStr As Integer
+    End Structure
+
+    Structure SISM_Struct
+        Dim Operation As Integer
+        Dim CurrentStep As InvioStep
+        Dim Totale As Integer
+        Dim Inviati As Integer
+    End Structure
+
+    Public Delegate Sub ScriviFn(ByVal Indice As Integer)
+    Public Delegate Sub InviaFn(ByRef NomeFile As String, ByVal Numero As Integer, ByVal par As Integer)
+
+    Public SISM As SISM_Struct
+    Dim ListStep As Queue(Of InvioStep)
+
+    ''' <summary>
+    ''' Every state except Idle counts as running, as in SM_Scarico.
+    ''' </summary>
+    Public Function isInvioSMRunning() As Boolean
+        Return SISM.Operation <> SM_Scarico.Op.Idle
+    End Function
+
+    ''' <summary>
+    ''' Queues the changed areas, partitions, lines, outputs and users, in that order. With nothing
+    ''' marked, Start goes straight to Fine.
+    ''' </summary>
+    Public Sub IniziaInvioCompletoSM()
+        If ListStep Is Nothing Then
+            ListStep = New Queue(Of InvioStep)
+        Else
+            ListStep.Clear()
+        End If
+
+        If CentraleCorrente IsNot Nothing Then
+            Dim c As CCentrale = CentraleCorrente
+            AddBlocchi(c.Aree, "A", Costanti.NMAX_AREE, AddressOf c.ScriviArea, AddressOf fmainform.InviaAreaNP, Costanti.DRV_AREA_FILE, 1685)
+            AddBlocchi(c.Partizioni, "P", Costanti.NMAX_PARTIZIONI, AddressOf c.ScriviPartizione, AddressOf fmainform.InviaPartizioneNP, Costanti.DRV_PART_FILE, 1686)
+            AddBlocchi(c.Linee, "L", Costanti.NMAX_LINEE, AddressOf c.ScriviLinea, AddressOf fmainform.InviaLineaNP, Costanti.DRV_LINEA_FILE, 1690)
+            AddBlocchi(c.Uscite, "U", Costanti.NMAX_USCITE, AddressOf c.ScriviUscita, AddressOf fmainform.InviaUscitaNP, Costanti.DRV_USCITA_FILE, 1691)
+            AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
+        End If
+
+        SISM.Totale = ListStep.Count
+        SISM.Inviati = 0
+        SISM.Operation = SM_Scarico.Op.Start
+    End Sub
+
+    ''' <summary>
+    ''' Items are keyed by prefix and number in two digits (as "A01"); index 0 on the panel is the
+    ''' item numbered 1.
+    ''' </summary>
+    Private Sub AddBlocchi(ByVal elenco As Collection, ByVal prefisso As String, ByVal quanti As Integer, ByVal scrivi As ScriviFn, ByVal invia As InviaFn, ByVal file As String, ByVal resStr As Integer)
+        Dim st As InvioStep
+        Dim chiave As String
+
+        If elenco Is Nothing Then Exit Sub
+        For i As Integer = 0 To quanti - 1
+            chiave = prefisso & VB6.Format(i + 1, "00")
+            If elenco.Contains(chiave) Then
+                If elenco(chiave).ToBeSend Then
+                    st.Scrivi = scrivi
+                    st.Invia = invia
+                    st.Filename = NEW_DRV_PATH & file
+                    st.Index = i
+                    st.Elemento = elenco(chiave)
+                    st.ResStr = resStr
+                    ListStep.Enqueue(st)
+                End If
+            End If
+        Next
+    End Sub
+
+    Public Sub StopInvioSM()
+        SISM.Operation = SM_Scarico.Op.Idle
+    End Sub
+
+    ''' <summary>
+    ''' One step per call: Start takes the first block, Send writes and queues it, Receive waits
+    ''' for the driver's result (3 taken; 0 or 1 not yet; anything else sends the block again), and
+    ''' Err or Fine close the send. Five failed sends of one block end it with "Send Error".
+    ''' </summary>
+    Public Sub InvioCompletoSM()
+        Select Case SISM.Operation
+            Case SM_Scarico.Op.Start
+                N_Attempt = 0
+                If ProssimoInvio() Then
+                    SISM.Operation = SM_Scarico.Op.Send
+                Else
+                    SISM.Operation = SM_Scarico.Op.Fine
+                End If
+
+            Case SM_Scarico.Op.Send
+                N_Attempt += 1
+                If N_Attempt <= 5 Then
+                    InviaBlocco()
+                    SISM.Operation = SM_Scarico.Op.Receive
+                Else
+                    MsgBox("Send Error", MsgBoxStyle.Critical)
+                    SISM.Operation = SM_Scarico.Op.Err
+                End If
+
+            Case SM_Scarico.Op.Receive
+                Select Case fmainform.LclCE64DRv.CE64TDrvRisultatoRichiesta
+                    Case 0, 1
+                    Case 3
+                        N_Attempt = 0
+                        SISM.CurrentStep.Elemento.ToBeSend = False
+                        SISM.Inviati += 1
+                        If ProssimoInvio() Then
+                            SISM.Operation = SM_Scarico.Op.Send
+                        Else
+                            SISM.Operation = SM_Scarico.Op.Fine
+                        End If
+                    Case Else
+                        SISM.Operation = SM_Scarico.Op.Send
+                End Select
+
+            Case SM_Scarico.Op.Err
+                SISM.Operation = SM_Scarico.Op.Idle
+                fmainform.SendingConfigurationResult(False)
+                FineInvio()
+
+            Case SM_Scarico.Op.Fine
+                SISM.Operation = SM_Scarico.Op.Idle
+                If CentraleCorrente IsNot Nothing Then CentraleCorrente.ClearCRCModificato()
+                fmainform.SendingConfigurationResult(True)
+                FineInvio()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Menus, child forms and the session button come back; an enabled session button tells
+    ''' CicloLocale_Tick that the send is over.
+    ''' </summary>
+    Private Sub FineInvio()
+        AzioneSelezionata = 0
+        fmainform.ReqDaEvadereDn = 0
+        fmainform.VisualizzaGaugeBar(False)
+        BloccaChildForm(True)
+        fmainform.SetAllMenu(True)
+        fmainform.cmdChSessione.Enabled = True
+    End Sub
+
+    Private Function ProssimoInvio() As Boolean
+        If ListStep Is Nothing OrElse ListStep.Count = 0 Then Return False
+        SISM.CurrentStep = ListStep.Dequeue()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The driver sends the file's opcode byte and the record, so the length handed over is the
+    ''' file's length less that byte. The last result is cleared first, so Receive sees only the
+    ''' result of this block.
+    ''' </summary>
+    Private Sub InviaBlocco()
+        Dim progress As String
+
+        With SISM.CurrentStep
+            If .Scrivi IsNot Nothing Then .Scrivi(.Index)
+            If System.IO.File.Exists(.Filename) Then LenFileAttesa = CShort(FileLen(.Filename) - 1)
+            fmainform.LenDatiInvio = LenFileAttesa
+
+            progress = modMain.GetLocaleString(IDLingua, "str" & CStr(.ResStr)) & VB6.Format(.Index + 1, "00") & " ..."
+            fmainform.AggiornaGaugeBar(0, SISM.Totale, SISM.Inviati + 1, progress)
+            fmainform.ScriviCaption(progress)
+
+            fmainform.ResetRisultatoRichiesta()
+            .Invia(.Filename, .Index, 0)
+        End With
+    End Sub
+
+End Module
