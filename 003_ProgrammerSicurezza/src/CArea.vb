@@ -1737,6 +1737,7 @@ Friend Class CArea
                     RigaAreeNew.Item("Opzione11") = IIf((mArea.Opzioni And 2048) = 2048, "x", "")
                     RigaAreeNew.Item("Opzione12") = IIf((mArea.Opzioni And 4096) = 4096, "x", "")
                     RigaAreeNew.Item("Opzione13") = IIf((mArea.Opzioni And 8192) = 8192, "x", "")
+                    If NuovoRecord Then .Rows.Add(RigaAreeNew)
 
                 Case Pelromex.Utils.PanelFamily.Defender
                     RigaAreeNew.Item("MaxAllarmiLinea") = mArea.MaxAllarmiLinea
@@ -1807,6 +1808,7 @@ Friend Class CArea
                     ' The area number uses one-digit format here, for example "A2 - name", unlike
                     ' the two-digit tree keys.
                     RigaLinePartNew.Item("Descrizione") = "A" & VB6.Format(mArea.Numero, "0") & " - " & Trim(mArea.Nome)
+                    If RigaLinePartNew.RowState = DataRowState.Detached Then .Rows.Add(RigaLinePartNew)
                     modADOReport.rkLineePartizioni.UpdateData()
                 End If
 

@@ -1,4 +1,3 @@
-Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 
 Partial Class ReportHelper
@@ -48,14 +47,11 @@ Partial Class ReportHelper
     End Sub
 
     ''' <summary>
-    ''' The page follows the print dialog of the main window (File, Print setup): the report is
-    ''' printed on the printer chosen there, in its orientation.
+    ''' The report is printed on the printer chosen in the main window's print dialog (File, Print
+    ''' setup, or the dialog that File, Print shows first).
     ''' </summary>
     Private Shared Sub UpdateLayout(ByVal reportDocument As ReportDocument, ByVal currentReportType As ReportType)
-        With CallerForm.dlgCommonDialogPrint.PrinterSettings
-            reportDocument.PrintOptions.PrinterName = .PrinterName
-            reportDocument.PrintOptions.PaperOrientation = If(.DefaultPageSettings.Landscape, PaperOrientation.Landscape, PaperOrientation.Portrait)
-        End With
+        reportDocument.PrintOptions.PrinterName = CallerForm.dlgCommonDialogPrint.PrinterSettings.PrinterName
     End Sub
 
 End Class

@@ -47,7 +47,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 If Not String.IsNullOrEmpty(PrintOptions.PrinterName) Then doc.PrinterSettings.PrinterName = PrintOptions.PrinterName
                 doc.PrinterSettings.Copies = CShort(nCopies)
                 doc.PrinterSettings.Collate = collated
-                doc.DefaultPageSettings.Landscape = (PrintOptions.PaperOrientation = PaperOrientation.Landscape)
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         Dim y As Single = e.MarginBounds.Top
@@ -95,7 +94,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class PrintOptions
         Public Property PrinterName As String
-        Public Property PaperOrientation As PaperOrientation
     End Class
 
 End Namespace

@@ -1,5 +1,5 @@
-' Stand-in for CrystalDecisions.Shared (Crystal Reports runtime): the logon and print settings
-' that 003 hands to a report.
+' Stand-in for CrystalDecisions.Shared (Crystal Reports runtime): the logon settings that 003
+' hands to a report.
 Namespace CrystalDecisions.Shared
 
     Public Class ConnectionInfo
@@ -16,11 +16,6 @@ Namespace CrystalDecisions.Shared
     Public Class TableLogOnInfos
         Inherits List(Of TableLogOnInfo)
     End Class
-
-    Public Enum PaperOrientation
-        Portrait
-        Landscape
-    End Enum
 
     ''' <summary>
     ''' Named by the typed reports' toolbox attribute only.
