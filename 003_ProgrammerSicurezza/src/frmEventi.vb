@@ -414,7 +414,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
             Case Pelromex.Utils.PanelFamily.CE64T
                 ' Invia richiesta "Leggi Eventi"
 
-                modCE64.fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.API_READ_MEM_FILE_EVT_GRP
+                modCE64.fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MEM_EV
             Case Pelromex.Utils.PanelFamily.CE64NP
         End Select
 

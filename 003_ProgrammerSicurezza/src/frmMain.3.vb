@@ -206,7 +206,7 @@ Partial Friend Class frmMain
                         fmainform.SetAllMenu(False)
                         ' Item 1 only queues the opcode in ReqDaEvadereDn and returns. The request
                         ' is carried out later, and no file name is built here.
-                        fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.CE64TOpCode32KeyboardScaricoBackUp
+                        fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.O_EEPROM
                         Exit Sub
                 End Select
             Case PanelFamily.EclypseNP
@@ -226,7 +226,7 @@ Partial Friend Class frmMain
                         ' EEPR000.dat through EEPR511.dat, 512 files, all exist.
                         NumeroDaScaricare_int = 511
                         fmainform.SetAllMenu(False)
-                        fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.CE64TOpCode135KeyboardScaricoBackUpNP_enhanced
+                        fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.O_EEPROM_B
                         Exit Sub
                 End Select
 

@@ -37,7 +37,7 @@ Partial Module modCE64
             Case 0
                 ' NOP
                 '-----------------------------------------------------------------
-            Case CE64TDriver.CE64TDrv.OpCodeConst.StatoLinee
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_COM_LIN_ALL
                 '=================================
                 '     SCARICO STATO LINEE
                 '=================================
@@ -62,7 +62,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.StatoLinee 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_COM_LIN_ALL 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -81,7 +81,7 @@ Partial Module modCE64
 
                     If N_Attempt <= 5 Then
 
-                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.StatoLinee 'E tenta....
+                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_COM_LIN_ALL 'E tenta....
 
                     Else
                         'Sono esaurite le N_Attempt....
@@ -168,7 +168,7 @@ Partial Module modCE64
                 End If
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.ProgOrario
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_PO_STRUCT
                 '=================================
                 '     SCARICO PROGRAMMATORE ORARIO
                 '=================================
@@ -194,7 +194,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
                             fmainform.lblGauge1.Text = strMsg
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.ProgOrario  'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_PO_STRUCT  'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -212,7 +212,7 @@ Partial Module modCE64
 
                     If N_Attempt <= 5 Then
 
-                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.ProgOrario  'E tenta....
+                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_PO_STRUCT  'E tenta....
 
                     Else
                         'Sono esaurite le N_Attempt....
@@ -226,7 +226,7 @@ Partial Module modCE64
                 End If
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.Dialler
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_COMB_OPT_STRUCT
                 '=================================
                 '    SCARICO DIALLER DA CENTRALE
                 '=================================
@@ -248,7 +248,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
                             fmainform.lblGauge1.Text = strMsg
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.Dialler  'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_COMB_OPT_STRUCT  'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -267,7 +267,7 @@ Partial Module modCE64
 
                     If N_Attempt <= 5 Then
                         fmainform.lblGauge1.Text = strMsg
-                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.Dialler  'E tenta....
+                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_COMB_OPT_STRUCT  'E tenta....
 
                     Else
                         'Sono esaurite le N_Attempt....
@@ -280,7 +280,7 @@ Partial Module modCE64
 
                 End If
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.VERS
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_SW_VERSION
                 '=================================
                 '     SCARICO VERSIONE
                 '=================================
@@ -300,7 +300,7 @@ Partial Module modCE64
                         strMsg = GetLocaleString(IDLingua, "str" & 1740)
                         Call fmainform.ScriviCaption(strMsg)
 
-                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.VERS_FW
+                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_CRC_REQ
                         fmainform.lblGauge1.Text = GetLocaleString(IDLingua, "str" & 1740)
                         fmainform.prgBarGauge1.Maximum = 5
                         fmainform.prgBarGauge1.Value = 0
@@ -334,7 +334,7 @@ Partial Module modCE64
 
                     If N_Attempt <= 5 Then
 
-                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.VERS
+                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_SW_VERSION
                     Else
                         'Sono esaurite le N_Attempt....
 
@@ -348,12 +348,12 @@ Partial Module modCE64
                 End If
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.VERS_FW
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_CRC_REQ
                 '=================================
                 '     SCARICO VERSIONE
                 '=================================
                 Select Case fmainform.InfoDaCentrale
-                    Case CE64TDriver.CE64TDrv.OpCodeConst.VERS_FW
+                    Case CE64TDriver.CE64TDrv.OpCodeConst.O_CRC_REQ
                         ' 'Ok. Siamo riusciti.
 
                         If PrimoAccesso = True Then
@@ -393,7 +393,7 @@ Partial Module modCE64
 
                                     If N_Attempt <= 5 Then
 
-                                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.VERS_FW 'E tenta....
+                                        fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_CRC_REQ 'E tenta....
 
                                     Else
                                         'Sono esaurite le N_Attempt....
@@ -412,7 +412,7 @@ Partial Module modCE64
 
                                 If N_Attempt <= 5 Then
 
-                                    fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.VERS_FW 'E tenta....
+                                    fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_CRC_REQ 'E tenta....
 
                                 Else
                                     'Sono esaurite le N_Attempt....
@@ -439,7 +439,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.SERIALS
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_SERIALS_MOD
                 '=================================
                 '     SCARICO SERIALS MOD
                 '=================================
@@ -470,7 +470,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.SERIALS 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_SERIALS_MOD 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -489,7 +489,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.SERIALS 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_SERIALS_MOD 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -507,7 +507,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.MODULI_ESP
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                 '=================================
                 '     SCARICO INFOMODULI
                 '=================================
@@ -586,7 +586,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.MODULI_ESP 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -605,7 +605,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.MODULI_ESP 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -623,7 +623,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI
 
                 If (ListStep(1, Contatore) = 0) And PrimoAccesso = True Then
 
@@ -631,7 +631,7 @@ Partial Module modCE64
                     Call fmainform.ScriviCaption(strMsg)
                     fmainform.ScaricaNomi(0, NEW_DRV_PATH & "NomiLinee.dat", strMsg)
 
-                    If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT Then
+                    If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI Then
                         Contatore += 1
                         fmainform.ReqDaEvadereUp = ListStep(0, Contatore)
                     Else
@@ -641,7 +641,7 @@ Partial Module modCE64
                     '=================================
                 ElseIf ((ListStep(1, Contatore) > 0) And PrimoAccesso = True) Then
 
-                    If ListStep(0, Contatore) = CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT Then
+                    If ListStep(0, Contatore) = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI Then
 
                         NNomeFile = fmainform.NomeFile()
 
@@ -675,7 +675,7 @@ Partial Module modCE64
 
                                 If N_Attempt <= 5 Then
 
-                                    fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT 'E tenta....
+                                    fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI 'E tenta....
 
                                 Else
                                     'Sono esaurite le N_Attempt....
@@ -694,7 +694,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -734,7 +734,7 @@ Partial Module modCE64
                     End If
 
 
-                    If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.NOMI_UT Then
+                    If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI Then
                         Contatore += 1
                         fmainform.ReqDaEvadereUp = ListStep(0, Contatore)
                         PrimoAccesso = True
@@ -758,7 +758,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.CHIAVI
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_CHIAVI_EL
                 '=================================
                 '     SCARICO DATI CHIAVI
                 '=================================
@@ -792,7 +792,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.CHIAVI 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_CHIAVI_EL 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -811,7 +811,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.CHIAVI  'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_CHIAVI_EL  'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -828,7 +828,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.AREA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_AREA_STRUCT
                 '=================================
                 '     SCARICO DATI AREE
                 '=================================
@@ -853,7 +853,7 @@ Partial Module modCE64
 
                             Call CentraleXScarico.AggiornaAreaDaCentrale()
 
-                            If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.AREA Then
+                            If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.O_AREA_STRUCT Then
                                 Contatore += 1
                                 strMsg = GetLocaleString(IDLingua, "str" & 1650) & Format(ListStep(1, Contatore) + 1, "00") & " ..."
                                 Call fmainform.ScriviCaption(strMsg)
@@ -874,7 +874,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.AREA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_AREA_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -893,7 +893,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.AREA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_AREA_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -910,7 +910,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.PARTIZIONE
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_PART_STRUCT
                 '=================================
                 '     SCARICO DATI PARTIZIONI
                 '=================================
@@ -994,7 +994,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.PARTIZIONE 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_PART_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1013,7 +1013,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.PARTIZIONE 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_PART_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1030,7 +1030,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.TASTIERA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_KEYB_STRUCT
                 '=================================
                 '     SCARICO DATI TASTIERE
                 '=================================
@@ -1105,7 +1105,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.TASTIERA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_KEYB_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1124,7 +1124,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.TASTIERA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_KEYB_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1141,7 +1141,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.MODULI_IO
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_MOD_IN_OUT_STRUCT
                 '=================================
                 '     SCARICO DATI MODULI IO
                 '=================================
@@ -1342,7 +1342,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.MODULI_IO 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MOD_IN_OUT_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1361,7 +1361,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.MODULI_IO 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MOD_IN_OUT_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1378,7 +1378,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.LINEA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_LINEA_STRUCT
                 '=================================
                 '     SCARICO DATI LINEE
                 '=================================
@@ -1500,7 +1500,7 @@ Partial Module modCE64
                             If N_Attempt <= 5 Then
 
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.LINEA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_LINEA_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1520,7 +1520,7 @@ Partial Module modCE64
                         If N_Attempt <= 5 Then
 
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.LINEA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_LINEA_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1537,7 +1537,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.USCITA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_USCITA_STRUCT
                 '=================================
                 '     SCARICO DATI USCITE
                 '=================================
@@ -1639,7 +1639,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.USCITA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_USCITA_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1658,7 +1658,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.USCITA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_USCITA_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1675,7 +1675,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.UTENTE
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_USER_STRUCT
                 '=================================
                 '     SCARICO DATI UTENTI
                 '=================================
@@ -1806,7 +1806,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
 
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.UTENTE 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_USER_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1825,7 +1825,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
 
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.UTENTE 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_USER_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1843,7 +1843,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.FESTA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_FEST_STRUCT
                 '=================================
                 '     SCARICO DATI FESTE
                 '=================================
@@ -1882,7 +1882,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
                                 fmainform.lblGauge1.Text = strMsg
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.FESTA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_FEST_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1901,7 +1901,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
                             fmainform.lblGauge1.Text = strMsg
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.FESTA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_FEST_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -1918,7 +1918,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.AZIONI
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_ACTION_STRUCT_AREA
                 '=================================
                 '     SCARICO DATI AZIONI
                 '=================================
@@ -1944,7 +1944,7 @@ Partial Module modCE64
 
 
 
-                            If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.AZIONI Then
+                            If ListStep(0, Contatore + 1) = CE64TDriver.CE64TDrv.OpCodeConst.O_ACTION_STRUCT_AREA Then
                                 Contatore += 1
                                 NumeroDaScaricare += 1
                                 strMsg = GetLocaleString(IDLingua, "str" & 1660) & Format(NumeroDaScaricare + 1, "00") & " ..."
@@ -1966,7 +1966,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
                                 fmainform.lblGauge1.Text = strMsg
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.AZIONI 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_ACTION_STRUCT_AREA 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -1986,7 +1986,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
                             fmainform.lblGauge1.Text = strMsg
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.AZIONI 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_ACTION_STRUCT_AREA 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -2175,7 +2175,7 @@ Partial Module modCE64
                 '============================
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.RUBRICA
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_RUBRICA_STRUCT
                 Dim obj8 As CConnessione 'oggetto generico di tipo connessione
                 '=================================
                 '     SCARICO DATI CONNESSIONI
@@ -2229,7 +2229,7 @@ Partial Module modCE64
 
                             If N_Attempt <= 5 Then
                                 fmainform.lblGauge1.Text = strMsg
-                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.RUBRICA 'E tenta....
+                                fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_RUBRICA_STRUCT 'E tenta....
 
                             Else
                                 'Sono esaurite le N_Attempt....
@@ -2248,7 +2248,7 @@ Partial Module modCE64
 
                         If N_Attempt <= 5 Then
                             fmainform.lblGauge1.Text = strMsg
-                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.RUBRICA 'E tenta....
+                            fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_RUBRICA_STRUCT 'E tenta....
 
                         Else
                             'Sono esaurite le N_Attempt....
@@ -2266,7 +2266,7 @@ Partial Module modCE64
 
 
                 '=================================
-            Case CE64TDriver.CE64TDrv.OpCodeConst.ALLINEAMENTO
+            Case CE64TDriver.CE64TDrv.OpCodeConst.O_END_SCARICO
                 '=================================
                 '     Fine Lettura Centrale
                 '=================================

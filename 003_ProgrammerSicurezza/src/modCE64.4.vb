@@ -132,11 +132,11 @@ Partial Module modCE64
                     CentraleCorrente.ToBeSent_Modules(0) = False
                 Else
                     ' Parametro1 = 0 on the next line makes the module-info step start at Count 1.
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_MODULI_STRUCT
                     fmainform.Parametro1 = 0
                 End If
 
-            Case OpCodeConst.cnsInvioInfoModInputServer
+            Case OpCodeConst.O_MODULI_STRUCT
                 ' Count is a Byte, so Parametro1 + 1 must fit in 0 to 255. The chain below moves
                 ' forward from this value in a single call: each stage either sends, when its flag
                 ' is set, or raises Count to the next stage. For example, Parametro1 = 0 with
@@ -275,7 +275,7 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_MODULI_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -287,7 +287,7 @@ Partial Module modCE64
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             Count = 0
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_MODULI_STRUCT
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -320,7 +320,7 @@ Partial Module modCE64
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
                                     Count = 0
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_MODULI_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -332,7 +332,7 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModInputServer
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_MODULI_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -341,11 +341,11 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_COM_LIN_ALL
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioNomi
+            Case OpCodeConst.O_COM_LIN_ALL
                 'Invia Nomi
                 '//////////
                 Count = 0
@@ -366,7 +366,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_COM_LIN_ALL
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -377,7 +377,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNomi
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_COM_LIN_ALL
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -386,12 +386,12 @@ Partial Module modCE64
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_NOMI
                     ' Parametro1 = 0 on the next line makes the name step start at Count 1.
                     fmainform.Parametro1 = 0
                 End If
 
-            Case OpCodeConst.cnsInvioInfoModOutput
+            Case OpCodeConst.O_NOMI
                 ' Count is a Byte, as in the input-module step. Stages 1 and 2 test and clear the
                 ' same flags, 2 and 4, so a send at Count 1 leaves nothing for stage 2.
                 ' NomiParca.dat goes out only when the step is entered at Count 2 with one of
@@ -501,7 +501,7 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_NOMI
 
                             Else
                                 N_Attempt = 0
@@ -514,7 +514,7 @@ Partial Module modCE64
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             Count = 0
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_NOMI
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -541,7 +541,7 @@ Partial Module modCE64
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
                                     Count = 0
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_NOMI
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -553,7 +553,7 @@ Partial Module modCE64
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
                                 Count = 0
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioInfoModOutput
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_NOMI
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -562,12 +562,12 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_CHIAVI_EL
                     End If
                 End If
 
 
-            Case OpCodeConst.cnsInviaChiaviElettroniche
+            Case OpCodeConst.O_CHIAVI_EL
                 'Invio Key 
                 '////////
                 NumeroDaScaricare = 0
@@ -589,7 +589,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_CHIAVI_EL
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -600,7 +600,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInviaChiaviElettroniche
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_CHIAVI_EL
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -610,11 +610,11 @@ Partial Module modCE64
                     End If
                 Else
 
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_AREA_STRUCT
                 End If
 
 
-            Case OpCodeConst.cnsInvioArea
+            Case OpCodeConst.O_AREA_STRUCT
                 'Invio Area
                 '/////////
                 VerificaCorretta = False
@@ -645,7 +645,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_AREA_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -656,7 +656,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_AREA_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -695,7 +695,7 @@ Partial Module modCE64
                                 If N_Attempt <= 5 Then
                                     MessaggioOperativo = GetLocaleString(IDLingua, "str" & CStr(1685)) & VB6.Format(NumeroDaScaricare + 1, "00") & " ..."
                                     fmainform.ScriviCaption(MessaggioOperativo)
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_AREA_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_AREE
                                 Else
                                     N_Attempt = 0
@@ -709,7 +709,7 @@ Partial Module modCE64
                             If N_Attempt <= 5 Then
                                 MessaggioOperativo = GetLocaleString(IDLingua, "str" & CStr(1685)) & VB6.Format(NumeroDaScaricare + 1, "00") & " ..."
                                 fmainform.ScriviCaption(MessaggioOperativo)
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioArea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_AREA_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_AREE
                             Else
                                 N_Attempt = 0
@@ -719,12 +719,12 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_PART_STRUCT
                     End If
 
                 End If
 
-            Case OpCodeConst.cnsInvioPartizione
+            Case OpCodeConst.O_PART_STRUCT
                 'Invio Partizione
                 '////////////////
                 VerificaCorretta = False
@@ -745,7 +745,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_PART_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -756,7 +756,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_PART_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -788,7 +788,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_PART_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_PARTIZIONI
                                 Else
                                     N_Attempt = 0
@@ -800,7 +800,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioPartizione
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_PART_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_PARTIZIONI
                             Else
                                 N_Attempt = 0
@@ -810,11 +810,11 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_KEYB_STRUCT
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioTastiera
+            Case OpCodeConst.O_KEYB_STRUCT
                 'Invio Tastiera
                 '//////////////
                 VerificaCorretta = False
@@ -835,7 +835,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_KEYB_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -846,7 +846,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_KEYB_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -887,7 +887,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_KEYB_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_TASTIERE
                                 Else
                                     N_Attempt = 0
@@ -899,7 +899,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioTastiera
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_KEYB_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_TASTIERE
                             Else
                                 N_Attempt = 0
@@ -909,11 +909,11 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioModuliIO
+            Case OpCodeConst.O_MOD_IN_OUT_STRUCT
                 'Invio Moduli I/O
                 '////////////////
                 If TipoDaScaricare = 0 Then
@@ -942,7 +942,7 @@ Partial Module modCE64
                                 Else
                                     N_Attempt = N_Attempt + 1
                                     If N_Attempt <= 5 Then
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
@@ -953,7 +953,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -991,7 +991,7 @@ Partial Module modCE64
                                     If N_Attempt <= 5 Then
                                         TipoDaScaricare = 0
                                         NumeroDaScaricare = Costanti.NMAX_MODULI_INPUT
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
@@ -1006,7 +1006,7 @@ Partial Module modCE64
                                     TipoDaScaricare = 0
                                     NumeroDaScaricare = Costanti.NMAX_MODULI_INPUT
                                     AzioneSelezionata = 0
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1076,7 +1076,7 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                         Else
                                             N_Attempt = 0
                                             fmainform.VisualizzaGaugeBar(False)
@@ -1087,7 +1087,7 @@ Partial Module modCE64
                                 Else
                                     N_Attempt = N_Attempt + 1
                                     If N_Attempt <= 5 Then
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
@@ -1126,7 +1126,7 @@ Partial Module modCE64
                                     If N_Attempt <= 5 Then
                                         TipoDaScaricare = 1
                                         NumeroDaScaricare = Costanti.NMAX_MODULI_OUTPUT
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
                                     Else
                                         N_Attempt = 0
                                         fmainform.VisualizzaGaugeBar(False)
@@ -1139,7 +1139,7 @@ Partial Module modCE64
                                 If N_Attempt <= 5 Then
                                     TipoDaScaricare = 1
                                     NumeroDaScaricare = Costanti.NMAX_MODULI_OUTPUT
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioModuliIO
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_MOD_IN_OUT_STRUCT
 
                                 Else
                                     N_Attempt = 0
@@ -1150,12 +1150,12 @@ Partial Module modCE64
                                 End If
                             End If
                         Else
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_LINEA_STRUCT
                         End If
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioLinea
+            Case OpCodeConst.O_LINEA_STRUCT
                 'Invio Linea
                 '////////////
                 VerificaCorretta = False
@@ -1183,7 +1183,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_LINEA_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1194,7 +1194,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_LINEA_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1229,7 +1229,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_LINEA_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_LINEE
                                 Else
                                     N_Attempt = 0
@@ -1241,7 +1241,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioLinea
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_LINEA_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_LINEE
                             Else
                                 N_Attempt = 0
@@ -1251,12 +1251,12 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_USCITA_STRUCT
                     End If
 
                 End If
 
-            Case OpCodeConst.cnsInvioUscita
+            Case OpCodeConst.O_USCITA_STRUCT
                 'Invio Uscita
                 '////////////
                 VerificaCorretta = False
@@ -1281,7 +1281,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_USCITA_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1292,7 +1292,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_USCITA_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1328,7 +1328,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_USCITA_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_USCITE
                                 Else
                                     N_Attempt = 0
@@ -1340,7 +1340,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUscita
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_USCITA_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_USCITE
                             Else
                                 N_Attempt = 0
@@ -1350,12 +1350,12 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_USER_STRUCT
                     End If
 
                 End If
 
-            Case OpCodeConst.cnsInvioUtente
+            Case OpCodeConst.O_USER_STRUCT
                 'Invio Utente
                 '///////////
                 While NumeroDaScaricare < Costanti.NMAX_UTENTI + 9
@@ -1423,7 +1423,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_USER_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1434,7 +1434,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_USER_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1466,7 +1466,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_USER_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_UTENTI + 10
                                 Else
                                     N_Attempt = 0
@@ -1478,7 +1478,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioUtente
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_USER_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_UTENTI + 10
                             Else
                                 N_Attempt = 0
@@ -1488,11 +1488,11 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_ENABLE_ADMIN
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioProgOrario
+            Case OpCodeConst.O_ENABLE_ADMIN
                 'Invio Programmatore Orario
                 '/////////////////////////
                 NumeroDaScaricare = 0
@@ -1517,7 +1517,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_ENABLE_ADMIN
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1528,7 +1528,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioProgOrario
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_ENABLE_ADMIN
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -1537,10 +1537,10 @@ Partial Module modCE64
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_PO_STRUCT
                 End If
 
-            Case OpCodeConst.cnsInvioFeste
+            Case OpCodeConst.O_PO_STRUCT
                 'Invio Festivita'
                 '///////////////
                 NumeroDaScaricare = 0
@@ -1561,7 +1561,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_PO_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1572,7 +1572,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioFeste
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_PO_STRUCT
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -1580,10 +1580,10 @@ Partial Module modCE64
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_FEST_STRUCT
                 End If
 
-            Case OpCodeConst.cnsInvioAzioni
+            Case OpCodeConst.O_FEST_STRUCT
                 'Invio Azioni
                 '////////////
                 NumeroDaScaricare = 0
@@ -1629,7 +1629,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_FEST_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1640,7 +1640,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioAzioni
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_FEST_STRUCT
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -1649,12 +1649,12 @@ Partial Module modCE64
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                 End If
 
             ' This step first carries on with the actions for areas 1 to NMAX_AREE - 1, one area
             ' per call. Only after that does it start the channels.
-            Case OpCodeConst.cnsInvioDialler
+            Case OpCodeConst.O_ACTION_STRUCT_AREA
 
 
                 VerificaCorretta = False
@@ -1696,7 +1696,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1707,7 +1707,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1743,7 +1743,7 @@ Partial Module modCE64
                                         fmainform.ScriviCaption(MessaggioOperativo)
                                         fmainform.InviaCanaleAD(NumeroDaScaricare, NomeFile, MessaggioOperativo)
                                     Else
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                                         NumeroDaScaricare = Costanti.NMAX_AREE
                                     End If
                                 Else
@@ -1754,7 +1754,7 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                                             NumeroDaScaricare = Costanti.NMAX_AREE
                                         Else
                                             N_Attempt = 0
@@ -1773,7 +1773,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioDialler
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_ACTION_STRUCT_AREA
                                 NumeroDaScaricare = Costanti.NMAX_AREE
                             Else
                                 N_Attempt = 0
@@ -1783,13 +1783,13 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_STRUCT
                     End If
                 End If
 
             ' Both request codes run the same channel scan over indices 1 to NMAX_CANALI - 1. The
             ' dialler follows once the scan finds nothing left.
-            Case OpCodeConst.cnsInvioCanale, OpCodeConst.cnsInvioCanaleEstensione    '---
+            Case OpCodeConst.O_CANALE_STRUCT, OpCodeConst.O_CANALE_AD_STRUCT    '---
 
                 'Invio Canale estensione (Kedrii)
                 VerificaCorretta = False
@@ -1810,7 +1810,7 @@ Partial Module modCE64
                                         fmainform.ScriviCaption(MessaggioOperativo)
                                         fmainform.InviaCanaleAD(NumeroDaScaricare, NomeFile, MessaggioOperativo)
                                     Else
-                                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanaleEstensione
+                                        fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_AD_STRUCT
                                     End If
                                 Else
                                     If FileLen(NomeFile) = 38 Then
@@ -1820,7 +1820,7 @@ Partial Module modCE64
                                     Else
                                         N_Attempt = N_Attempt + 1
                                         If N_Attempt <= 5 Then
-                                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
+                                            fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_STRUCT
                                         Else
                                             N_Attempt = 0
                                             fmainform.VisualizzaGaugeBar(False)
@@ -1838,7 +1838,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1873,7 +1873,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_STRUCT
                                     NumeroDaScaricare = Costanti.NMAX_CANALI
                                 Else
                                     N_Attempt = 0
@@ -1885,7 +1885,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioCanale
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_CANALE_STRUCT
                                 NumeroDaScaricare = Costanti.NMAX_CANALI
                             Else
                                 N_Attempt = 0
@@ -1895,11 +1895,11 @@ Partial Module modCE64
                             End If
                         End If
                     Else
-                        fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
+                        fmainform.ReqDaEvadereDn = OpCodeConst.O_COMB_OPT_STRUCT
                     End If
                 End If
 
-            Case OpCodeConst.cnsInvioRubrica
+            Case OpCodeConst.O_COMB_OPT_STRUCT
                 NumeroDaScaricare = 0
                 ' This sends phonebook entry 0, key "R01". The remaining entries follow in
                 ' cnsInvioNoStop, one per call.
@@ -1920,7 +1920,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_COMB_OPT_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -1931,7 +1931,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioRubrica
+                            fmainform.ReqDaEvadereDn = OpCodeConst.O_COMB_OPT_STRUCT
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -1940,10 +1940,10 @@ Partial Module modCE64
                         End If
                     End If
                 Else
-                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                    fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                 End If
 
-            Case OpCodeConst.cnsInvioNoStop
+            Case OpCodeConst.O_RUBRICA_STRUCT
                 ' While the connection loop runs, it sets RitardoTimer back to 0 on each pass.
                 ' Once every connection is done, NumeroDaScaricare stays at NMAX_CONN - 1 and the
                 ' loop no longer runs. That is what lets the wait counter set in the final phase
@@ -1974,7 +1974,7 @@ Partial Module modCE64
                             Else
                                 N_Attempt = N_Attempt + 1
                                 If N_Attempt <= 5 Then
-                                    fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                    fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 Else
                                     N_Attempt = 0
                                     fmainform.VisualizzaGaugeBar(False)
@@ -1985,7 +1985,7 @@ Partial Module modCE64
                         Else
                             N_Attempt = N_Attempt + 1
                             If N_Attempt <= 5 Then
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                             Else
                                 N_Attempt = 0
                                 fmainform.VisualizzaGaugeBar(False)
@@ -2036,7 +2036,7 @@ Partial Module modCE64
                                 ' come back here while the timer runs. NumeroDaScaricare stays at
                                 ' NMAX_CONN - 1, so the connection loop is skipped and
                                 ' RitardoTimer keeps its value.
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                                 fmainform.tlbConnessione.Enabled = False
@@ -2130,7 +2130,7 @@ Partial Module modCE64
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
                                 RitardoTimer = 1
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                             Else
@@ -2171,7 +2171,7 @@ Partial Module modCE64
                                 RitardoTimer = 5
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
-                                fmainform.ReqDaEvadereDn = OpCodeConst.cnsInvioNoStop
+                                fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
                             End If

@@ -63,8 +63,8 @@ Partial Module modCE64
         ' Called repeatedly; ReqDaEvadereUp holds the step, and each branch either moves it on or
         ' leaves it so the same step runs again.
         Select Case fmainform.ReqDaEvadereUp
-            Case CE64TDrv.OpCodeConst.Nessuno
-            Case CE64TDrv.OpCodeConst.LeggiNomi
+            Case CE64TDrv.OpCodeConst.O_EMPTY
+            Case CE64TDrv.OpCodeConst.O_NOMI
                 'Gli invio il nome del file.
                 NomeFile = fmainform.NomeFile()
 
@@ -105,19 +105,19 @@ Partial Module modCE64
                             CentraleXEventi.LeggiNomi(CRC)
                             Testo = GetLocaleString(IDLingua, "str" + CStr(1642 + 22)) 'Lettura Eventi.
                             fmainform.ScriviCaption(Testo)
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.LeggiEventi
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MEM_EV_100
                         End If
                     Else
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.LeggiNomi
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_NOMI
                     End If
                 Else
                     ' A missing file abandons the whole action and gives the menus back.
                     AzioneSelezionata = 0
-                    fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nessuno
+                    fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                     fmainform.AbilitaMenu()
                     fmainform.SetAllMenu(True)
                 End If
-            Case CE64TDrv.OpCodeConst.LeggiEventi
+            Case CE64TDrv.OpCodeConst.O_MEM_EV_100
                 'A questo punto è arrivato anche il file degli eventi.
                 fmainform.VisualizzaGaugeBar(True)
                 fmainform.prgBarGauge1.Maximum = 1
@@ -138,13 +138,13 @@ Partial Module modCE64
                         frmEventi.RiempiGrigliaEventi()
                         fmainform.VisualizzaGaugeBar(False)
                         AzioneSelezionata = 0
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nessuno
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.AbilitaMenu()
                         fmainform.SetAllMenu(True)
                     End If
                 Else
                     AzioneSelezionata = 0
-                    fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nessuno
+                    fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                     fmainform.AbilitaMenu()
                     fmainform.SetAllMenu(True)
                 End If
@@ -159,8 +159,8 @@ Partial Module modCE64
 
         nd = 0
         Select Case fmainform.ReqDaEvadereUp
-            Case CE64TDrv.OpCodeConst.Nessuno
-            Case CE64TDrv.OpCodeConst.BackUpEEPROM
+            Case CE64TDrv.OpCodeConst.O_EMPTY
+            Case CE64TDrv.OpCodeConst.O_EEPROM
                 NomeFile = fmainform.NomeFile()
 
                 If File.Exists(NomeFile) Then
@@ -177,7 +177,7 @@ Partial Module modCE64
                             AzioneSelezionata = 4
                         Else
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nessuno
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                             fmainform.SetAllMenu(True)
                             fmainform.VisualizzaGaugeBar(False)
                             fmainform.RipristinaDaIcona()
@@ -190,7 +190,7 @@ Partial Module modCE64
                             AzioneSelezionata = 4
                             ' Testo is still empty here, so the gauge label is cleared.
                             fmainform.lblGauge1.Text = Testo
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.BackUpEEPROM
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EEPROM
                         Else
                             fmainform.VisualizzaGaugeBar(False)
                             fmainform.ApriScaricato(False)
@@ -201,7 +201,7 @@ Partial Module modCE64
                     If N_Attempt <= 5 Then
                         AzioneSelezionata = 4
                         fmainform.lblGauge1.Text = Testo
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.BackUpEEPROM
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EEPROM
                     Else
                         fmainform.VisualizzaGaugeBar(False)
                         fmainform.ApriScaricato(False)
@@ -218,8 +218,8 @@ Partial Module modCE64
 
         nd = 0
         Select Case fmainform.ReqDaEvadereUp
-            Case CE64TDrv.OpCodeConst.Nessuno
-            Case CE64TDrv.OpCodeConst.BackUpEEPROM_NP
+            Case CE64TDrv.OpCodeConst.O_EMPTY
+            Case CE64TDrv.OpCodeConst.O_EEPROM_B
                 NomeFile = fmainform.NomeFile()
 
                 If File.Exists(NomeFile) Then
@@ -236,7 +236,7 @@ Partial Module modCE64
                             AzioneSelezionata = 4
                         Else
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nessuno
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                             fmainform.SetAllMenu(True)
                             fmainform.VisualizzaGaugeBar(False)
                             fmainform.RipristinaDaIcona()
@@ -246,7 +246,7 @@ Partial Module modCE64
                         If N_Attempt <= 5 Then
                             AzioneSelezionata = 4
                             fmainform.lblGauge1.Text = Testo
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.BackUpEEPROM_NP
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EEPROM_B
                         Else
                             fmainform.VisualizzaGaugeBar(False)
                             fmainform.ApriScaricato(False)
@@ -257,7 +257,7 @@ Partial Module modCE64
                     If N_Attempt <= 5 Then
                         AzioneSelezionata = 4
                         fmainform.lblGauge1.Text = Testo
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.BackUpEEPROM_NP
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EEPROM_B
                     Else
                         fmainform.VisualizzaGaugeBar(False)
                         fmainform.ApriScaricato(False)
@@ -409,8 +409,8 @@ EndF:
         nd = 0
         ' Restore is driven by ReqDaEvadereDn but reuses the BackUpEEPROM opcode.
         Select Case fmainform.ReqDaEvadereDn
-            Case CE64TDrv.OpCodeConst.Nessuno
-            Case CE64TDrv.OpCodeConst.BackUpEEPROM
+            Case CE64TDrv.OpCodeConst.O_EMPTY
+            Case CE64TDrv.OpCodeConst.O_EEPROM
                 ' ScriviFileEEPROM reads the page for the counter before it is raised; the
                 ' sequence ends once the counter reaches 32.
                 If NumeroDaScaricare < 32 Then
@@ -428,13 +428,13 @@ EndF:
                         ' RipristinaDaIcona.
                         AzioneSelezionata = 0
                         fmainform.SetAllMenu(True)
-                        fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.Nessuno
+                        fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.VisualizzaGaugeBar(False)
                     End If
                 Else
                     AzioneSelezionata = 0
                     fmainform.SetAllMenu(True)
-                    fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.Nessuno
+                    fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.O_EMPTY
                     fmainform.VisualizzaGaugeBar(False)
                     fmainform.RipristinaDaIcona()
                 End If
@@ -452,8 +452,8 @@ EndF:
 
         nd = 0
         Select Case fmainform.ReqDaEvadereDn
-            Case CE64TDrv.OpCodeConst.Nessuno
-            Case CE64TDrv.OpCodeConst.BackUpEEPROM_NP
+            Case CE64TDrv.OpCodeConst.O_EMPTY
+            Case CE64TDrv.OpCodeConst.O_EEPROM_B
                 ' Turns the descending page index into an ascending step number:
                 ' NumeroDaScaricare_int = 511 gives 0, 0 gives 511, and -1 gives 512, which ends
                 ' the sequence below.
@@ -473,13 +473,13 @@ EndF:
                     Else
                         AzioneSelezionata = 0
                         fmainform.SetAllMenu(True)
-                        fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.Nessuno
+                        fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.VisualizzaGaugeBar(False)
                     End If
                 Else
                     AzioneSelezionata = 0
                     fmainform.SetAllMenu(True)
-                    fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.Nessuno
+                    fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.O_EMPTY
                     fmainform.VisualizzaGaugeBar(False)
                     fmainform.RipristinaDaIcona()
                 End If

@@ -20,7 +20,7 @@ Partial Module modCE64
         ' The step that runs is the request being answered. Setting ReqDaEvadereUp again issues
         ' the next request, or repeats the current one.
         Select Case fmainform.ReqDaEvadereUp
-            Case CE64TDrv.OpCodeConst.ReShBr16tol
+            Case CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                 tmpNomeFileDrv = fmainform.NomeFile
                 If File.Exists(tmpNomeFileDrv) Then
                     ' A file that is missing, or whose length differs from LenFileAttesa, is
@@ -79,13 +79,13 @@ Partial Module modCE64
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             AzioneSelezionata = 6
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr16tol
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                         Else
                             ' When retries run out, the request goes back to Nop, the gauge is
                             ' hidden, the monitor opens with whatever was read, and the menus are
                             ' re-enabled.
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nop
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                             fmainform.VisualizzaGaugeBar(False)
                             frmMonitor.Show()
                             fmainform.SetAllMenu(True)
@@ -97,17 +97,17 @@ Partial Module modCE64
                     N_Attempt = N_Attempt + 1
                     If N_Attempt <= 5 Then
                         AzioneSelezionata = 6
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr16tol
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                     Else
                         AzioneSelezionata = 0
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nop
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.VisualizzaGaugeBar(False)
                         frmMonitor.Show()
                         fmainform.SetAllMenu(True)
                         fmainform.cmdChSessione.Enabled = True
                     End If
                 End If
-            Case CE64TDrv.OpCodeConst.ReShBr10tol
+            Case CE64TDrv.OpCodeConst.O_NOMI
                 tmpNomeFileDrv = fmainform.NomeFile
                 If File.Exists(tmpNomeFileDrv) Then
                     If FileLen(tmpNomeFileDrv) = LenFileAttesa Then
@@ -149,10 +149,10 @@ Partial Module modCE64
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             AzioneSelezionata = 6
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr16tol
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                         Else
                             AzioneSelezionata = 0
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nop
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                             fmainform.VisualizzaGaugeBar(False)
                             frmMonitor.Show()
                             fmainform.SetAllMenu(True)
@@ -164,7 +164,7 @@ Partial Module modCE64
                     N_Attempt = N_Attempt + 1
                     If N_Attempt <= 5 Then
                         AzioneSelezionata = 6
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr16tol
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                     Else
                         AzioneSelezionata = 0
                         fmainform.VisualizzaGaugeBar(False)
@@ -173,7 +173,7 @@ Partial Module modCE64
                         fmainform.cmdChSessione.Enabled = True
                     End If
                 End If
-            Case CE64TDrv.OpCodeConst.ReShVerGlobal
+            Case CE64TDrv.OpCodeConst.O_SW_VERSION
                 tmpNomeFileDrv = NEW_DRV_PATH & "Versione.dat"
                 If File.Exists(tmpNomeFileDrv) Then
                     ' A version file with the wrong length is not retried. The keypads are skipped
@@ -201,7 +201,7 @@ Partial Module modCE64
                 Else
                     N_Attempt = N_Attempt + 1
                     If N_Attempt <= 5 Then
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShVerGlobal
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_SW_VERSION
                     Else
                         ' The counter is reset so a later session starts with a full five retries.
                         N_Attempt = 0
@@ -209,7 +209,7 @@ Partial Module modCE64
                         fmainform.ApriScaricato(False)
                     End If
                 End If
-            Case CE64TDrv.OpCodeConst.ReShBr9tol
+            Case CE64TDrv.OpCodeConst.O_KEYB_STRUCT
                 tmpNomeFileDrv = NEW_DRV_PATH & "Tastiera.dat"
                 If File.Exists(tmpNomeFileDrv) Then
                     If FileLen(tmpNomeFileDrv) = LenFileAttesa Then
@@ -246,7 +246,7 @@ Partial Module modCE64
                     Else
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr9tol
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_KEYB_STRUCT
                         Else
                             N_Attempt = 0
                             fmainform.VisualizzaGaugeBar(False)
@@ -256,14 +256,14 @@ Partial Module modCE64
                 Else
                     N_Attempt = N_Attempt + 1
                     If N_Attempt <= 5 Then
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.ReShBr9tol
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_KEYB_STRUCT
                     Else
                         N_Attempt = 0
                         fmainform.VisualizzaGaugeBar(False)
                         fmainform.ApriScaricato(False)
                     End If
                 End If
-            Case CE64TDrv.OpCodeConst.ReShAr1tol
+            Case CE64TDrv.OpCodeConst.O_AREA_STRUCT
                 tmpNomeFileDrv = NEW_DRV_PATH & "Area.dat"
                 If File.Exists(tmpNomeFileDrv) Then
                     If FileLen(tmpNomeFileDrv) = LenFileAttesa Then
@@ -273,13 +273,13 @@ Partial Module modCE64
                 ' This is the last step. It ends the sequence whether or not the area file arrived
                 ' complete.
                 AzioneSelezionata = 0
-                fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nop
+                fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                 N_Attempt = 0
                 fmainform.VisualizzaGaugeBar(False)
                 frmMonitor.Show()
                 fmainform.SetAllMenu(False)
                 fmainform.cmdChSessione.Enabled = True
-            Case CE64TDrv.OpCodeConst.Aree ' Leggo le Aree
+            Case CE64TDrv.OpCodeConst.O_AREE_STRUCT_ALL ' Leggo le Aree
                 tmpNomeFileDrv = NEW_DRV_PATH & "Aree.dat"
                 If File.Exists(tmpNomeFileDrv) Then
                     If FileLen(tmpNomeFileDrv) = LenFileAttesa Then
@@ -287,7 +287,7 @@ Partial Module modCE64
                     End If
                 End If
                 AzioneSelezionata = 0
-                fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.Nop
+                fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                 N_Attempt = 0
                 fmainform.VisualizzaGaugeBar(False)
                 frmMonitor.Show()
