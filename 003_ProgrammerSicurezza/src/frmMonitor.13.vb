@@ -42,7 +42,7 @@ Partial Friend Class frmMonitor
             ' Only button 1 is hidden for this family. The other page buttons keep their designed
             ' positions and widths. A family matching neither case leaves button 1 and all
             ' positions as they were before this call.
-            Case MDIForm1.SICEJNr
+            Case frmMain.SICEJNr
                 'UPGRADE_NOTE: Oggetto SSCmdPagine(1).Visible non è stato aggiornato. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
                 SSCmdPagine(1).Visible = False
@@ -50,7 +50,7 @@ Partial Friend Class frmMonitor
             ' twips, leaving 100 twips between neighbours. The edges run 150, 1250, 2350 and so on
             ' up to 6750, so button 7 ends at 7750. Button 1 is shown and enabled in this branch
             ' but keeps the position set in the form design.
-            Case MDIForm1.SICEKSNrX
+            Case frmMain.SICEKSNrX
 
 
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
@@ -98,7 +98,7 @@ Partial Friend Class frmMonitor
                 ' This runs after buttons 0 to 7 were enabled above, so for EXL20 and EXL100
                 ' button 7 ends up disabled. If it were moved before those lines, the button would
                 ' be enabled again.
-                If (fmainform.Modello = MDIForm1.ModelliCentrale.EXL20 Or fmainform.Modello = MDIForm1.ModelliCentrale.EXL100) Then
+                If (fmainform.Modello = frmMain.ModelliCentrale.EXL20 Or fmainform.Modello = frmMain.ModelliCentrale.EXL100) Then
                     'UPGRADE_WARNING: Oggetto SSCmdPagine(7).Enabled non è stato aggiornato. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="7C2F8D80-1F40-48EB-8EFD-BFF4A337BEE1"'
                     SSCmdPagine(7).Enabled = False
                 End If
@@ -131,7 +131,7 @@ Partial Friend Class frmMonitor
 		' Families other than these two leave button 1, the alarm state shape and its label as
 		' they were before this call.
 		Select Case fmainform.FamigliaCentrale
-			Case MDIForm1.SICEJNr
+			Case frmMain.SICEJNr
 				'Visualizza il comando per passare da A --> B
 				'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
 				CmdPerPagina(1).Visible = True
@@ -140,7 +140,7 @@ Partial Friend Class frmMonitor
                 lblshpStatoAllarme.Visible = False
             ' Button 1 is hidden here, so button 0 moves to 1900 twips and button 2 to 5400 twips.
             ' The alarm state shape and its label are shown only for this family.
-            Case MDIForm1.SICEKSNrX
+            Case frmMain.SICEKSNrX
 
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
@@ -285,13 +285,13 @@ Partial Friend Class frmMonitor
         Select Case fmainform.FamigliaCentrale
             ' Only button 1 is hidden for this family. A family matching neither case leaves
             ' button 1 and the positions unchanged.
-            Case MDIForm1.SICEJNr
+            Case frmMain.SICEJNr
                 'UPGRADE_NOTE: Oggetto SSCmdPagine(1).Visible non è stato aggiornato. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
                 SSCmdPagine(1).Visible = False
             ' Same button row as in PaginaE: width 1000 twips and a left edge every 1100 twips
             ' from 150 to 6750. Button 1 keeps its designed position.
-            Case MDIForm1.SICEKSNrX
+            Case frmMain.SICEKSNrX
 
 
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
@@ -339,7 +339,7 @@ Partial Friend Class frmMonitor
                 ' This runs after buttons 0 to 7 were enabled above, so for EXL20 and EXL100
                 ' button 7 ends up disabled. If it were moved before those lines, the button would
                 ' be enabled again.
-                If (fmainform.Modello = MDIForm1.ModelliCentrale.EXL20 Or fmainform.Modello = MDIForm1.ModelliCentrale.EXL100) Then
+                If (fmainform.Modello = frmMain.ModelliCentrale.EXL20 Or fmainform.Modello = frmMain.ModelliCentrale.EXL100) Then
                     'UPGRADE_WARNING: Oggetto SSCmdPagine(7).Enabled non è stato aggiornato. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="7C2F8D80-1F40-48EB-8EFD-BFF4A337BEE1"'
                     SSCmdPagine(7).Enabled = False
                 End If
@@ -371,7 +371,7 @@ Partial Friend Class frmMonitor
 
         'UPGRADE_WARNING: Select sottostante da rivedere in : 
         Select Case fmainform.FamigliaCentrale
-            Case MDIForm1.SICEJNr
+            Case frmMain.SICEJNr
                 'Visualizza il comando per passare da A --> B
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
                 CmdPerPagina(1).Visible = True
@@ -381,7 +381,7 @@ Partial Friend Class frmMonitor
 
             ' Button 1 is hidden here, so button 0 moves to 1900 twips and button 2 to 5400 twips.
             ' The alarm state shape and its label are shown only for this family.
-            Case MDIForm1.SICEKSNrX
+            Case frmMain.SICEKSNrX
 
                 'UPGRADE_WARNING: Coupling could not be determined. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
