@@ -97,8 +97,9 @@ Module SM_invio
 
     ''' <summary>
     ''' One step per call: Start takes the first block, Send writes and queues it, Receive waits
-    ''' for the driver's result (3 taken; 0 or 1 not yet; anything else sends the block again), and
-    ''' Err or Fine close the send. Five failed sends of one block end it with "Send Error".
+    ''' for the driver's result (0 or 1: not yet; 4 to 6, a file, panel or link failure: the block
+    ''' goes again; any other value: the panel took it), and Err or Fine close the send. Five
+    ''' failed sends of one block end it with "Send Error".
     ''' </summary>
     Public Sub InvioCompletoSM()
         Select Case SISM.Operation
@@ -123,7 +124,9 @@ Module SM_invio
             Case SM_Scarico.Op.Receive
                 Select Case fmainform.LclCE64DRv.CE64TDrvRisultatoRichiesta
                     Case 0, 1
-                    Case 3
+                    Case 4, 5, 6
+                        SISM.Operation = SM_Scarico.Op.Send
+                    Case Else
                         N_Attempt = 0
                         SISM.CurrentStep.Elemento.ToBeSend = False
                         SISM.Inviati += 1
@@ -132,8 +135,6 @@ Module SM_invio
                         Else
                             SISM.Operation = SM_Scarico.Op.Fine
                         End If
-                    Case Else
-                        SISM.Operation = SM_Scarico.Op.Send
                 End Select
 
             Case SM_Scarico.Op.Err
