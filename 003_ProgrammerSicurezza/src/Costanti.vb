@@ -229,7 +229,7 @@ Module Costanti
     Public Const NMAX_EEPROM As Short = 32
     Public Const NMAX_EEPROM_DEFENDER As Short = 512
 
-    Public NMAX_REPORT As Short
+    Public NMAX_REPORT As Short = 16
     Public N_LINEE_ONBOARD As Short
     Public N_USCITE_ONBOARD As Short
     Public N_TIPI_PARTIZIONI As Short

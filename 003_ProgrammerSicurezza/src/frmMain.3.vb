@@ -170,9 +170,9 @@ Partial Friend Class frmMain
 	Public Sub mnuAnteprima_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAnteprima.Click
 		If BkgrnDActivity Then Exit Sub
 		StampaImpianto(True)
-		' Image 6 marks the print button after a preview; mnuStampa sets image 5 after a real
-		' print.
-		tlbStandard.Items(5).ImageIndex = 6
+		' The print split button (item 4) shows the last mode chosen, and its click repeats it;
+		' mnuStampa sets "Stampa" after a real print.
+		tlbStandard.Items(4).ImageKey = "Anteprima"
 	End Sub
 
     Public Sub mnuBackUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBackUp.Click
@@ -445,7 +445,7 @@ Partial Friend Class frmMain
 
 
             StampaImpianto(False)
-            tlbStandard.Items(5).ImageIndex = 5
+            tlbStandard.Items(4).ImageKey = "Stampa"
         End With
 		
 		
