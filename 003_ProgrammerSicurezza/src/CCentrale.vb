@@ -1767,12 +1767,17 @@ Friend Class CCentrale
     ''' </summary>
     Public Sub ScriviModuliIO(ByVal Indirizzo As Integer, ByVal Tipo As Integer)
         Dim b(9) As Byte
-        Dim m As CModuloInOut
-        If Tipo = 0 Then m = mModuliInput(Chiave("I", Indirizzo - 2)) Else m = mModuliOutput(Chiave("O", Indirizzo - 2))
+        Dim col As Collection = IIf(Tipo = 0, mModuliInput, mModuliOutput)
+        Dim k As String = Chiave(IIf(Tipo = 0, "I", "O"), Indirizzo - 2)
         b(0) = Indirizzo
-        b(1) = IIf(m.Presente, 1, 0)
-        b(2) = IIf(m.Escluso, 1, 0)
-        b(3) = m.NMorsetti
+        ' An address past the modules held here (the output pass runs to the protocol's limit)
+        ' goes out as a module not present.
+        If col.Contains(k) Then
+            Dim m As CModuloInOut = col(k)
+            b(1) = IIf(m.Presente, 1, 0)
+            b(2) = IIf(m.Escluso, 1, 0)
+            b(3) = m.NMorsetti
+        End If
         ScriviRichiesta(DRV_MOD_IO_FILE, 13, b)
     End Sub
 
@@ -2488,11 +2493,10 @@ Friend Class CCentrale
     End Function
 
     ''' <summary>
-    ''' The event memory is read by the events window from the driver's event files; the panel
-    ''' copy only needs its names, read here.
+    ''' The download calls it after each event reply; nothing in the program fixes that reply's
+    ''' layout, so it reads nothing into the panel.
     ''' </summary>
     Public Sub LeggiEventiNP()
-        LeggiNomi(mCodiceCRC)
     End Sub
 
 #End Region
