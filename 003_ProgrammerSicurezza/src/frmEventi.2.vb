@@ -261,17 +261,16 @@ Partial Friend Class frmEventi
         End With
     End Sub
     ''' <summary>
-    ''' Appends the given cells as a new last row, then pads with "!" rows until row pos exists, and
-    ''' labels row pos's header with pos. After the call RowCount is always greater than pos. For
-    ''' example, with 3 rows and pos 5 the data goes to row 3, two "!" rows follow, and row 5 is
+    ''' Pads with "!" rows up to row pos, then appends the given cells and labels that row with pos.
+    ''' For example, with 3 rows and pos 5 two "!" rows fill rows 3 and 4 and the data goes to row 5,
     ''' labelled "5".
     ''' </summary>
     Private Sub add_events(ByRef dgv As DataGridView, ByVal pos As Integer, ByVal ParamArray cols() As String)
-        dgv.Rows.Add(cols)
-        While pos >= dgv.RowCount
+        While pos > dgv.RowCount
             dgv.Rows.Add("!", "!", "!", "!", "!", "!")
         End While
-        dgv.Rows(pos).HeaderCell.Value = CStr(pos)
+        dgv.Rows.Add(cols)
+        dgv.Rows(dgv.RowCount - 1).HeaderCell.Value = CStr(pos)
     End Sub
     Sub RiempiGrigliaEventi()
         Dim k As String  'Informazione Evento
@@ -317,10 +316,9 @@ Partial Friend Class frmEventi
             'Se si prova a visualizzare l'altrui area si provocano delle anomalie
             If mEvento.Area = 15 Or mEvento.Area = mEvArea Then
                 k = ""
-                ' CDate parses this day-first text using the current culture.
-                dE = CDate(Data & "/" & Mese & "/" & Anno & " " & Ora & ":" & Minuto)
+                dE = New Date(CInt(Anno), CInt(Mese), CInt(Data), CInt(Ora), CInt(Minuto), 0)
                 add_events(fgrdEventi, pos, _
-                               Format(dE, "dd/mm/yyyy hh:mm"), IIf(mEvento.Area = 15, "S", mEvento.Area + 1), _
+                               Format(dE, "dd/MM/yyyy HH:mm"), IIf(mEvento.Area = 15, "S", mEvento.Area + 1), _
                                StringaEvento(),
                                mEvento.Evento, mEvento.Codice, mEvento.Partizione, mEvento.Varie)
                 pos += 1
@@ -441,17 +439,16 @@ Partial Friend Class frmEventi
                     Mese = "01"
                 End If
                 Try
-                    ' IDLingua 1000 uses month-first order, both to parse and to display; every
-                    ' other language is day-first.
+                    ' IDLingua 1000 shows month-first order; every other language is day-first.
                     If IDLingua = 1000 Then
                         StrDate = Mese & "/" & Data & "/" & Anno & " " & Ora & ":" & Minuto
-                        dE = CDate(StrDate)
+                        dE = New Date(CInt(Anno), CInt(Mese), CInt(Data), CInt(Ora), CInt(Minuto), 0)
                     Else
                         StrDate = Data & "/" & Mese & "/" & Anno & " " & Ora & ":" & Minuto
-                        dE = CDate(StrDate)
+                        dE = New Date(CInt(Anno), CInt(Mese), CInt(Data), CInt(Ora), CInt(Minuto), 0)
                     End If
                 Catch ex As Exception
-                    ' Any date CDate cannot parse falls back to 01/01/2000 00:00 rather than
+                    ' Any date that cannot be built falls back to 01/01/2000 00:00 rather than
                     ' dropping the event.
                     dE = CDate("01/01/2000 00:00")
                 End Try
