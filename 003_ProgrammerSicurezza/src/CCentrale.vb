@@ -1158,6 +1158,7 @@ Friend Class CCentrale
         FileGet(fn, Testata, pos)
         LeggiTestata(Testata)
         pos += LEN_TESTATA
+        AggiornaModello(mModello, mFirmWare)
         CreaStruttura()
         If Monitor IsNot Nothing Then
             Monitor.Maximum = Lunghezza
@@ -1381,6 +1382,7 @@ Friend Class CCentrale
         mOpzioni = CByte(GetPrivateProfileInt(SEZ_CENTRALE, "Opzioni", 0, f))
         mSuoni = CShort(GetPrivateProfileInt(SEZ_CENTRALE, "Suoni", 0, f))
         GetPrivateProfileString(SEZ_CENTRALE, "Elementi", "", s, 100, f)
+        AggiornaModello(mModello, mFirmWare)
         Dim n() As String = s.Split(","c)
         If n.Length = 17 Then
             CreaElementi(n(0), n(1), n(2), n(3), n(4), n(5), n(6), n(7), n(8), n(9), n(10), n(11), n(12), n(13), n(14), n(15), n(16))
@@ -1432,6 +1434,7 @@ Friend Class CCentrale
                 Case "Opzioni" : mOpzioni = CByte(x.InnerText)
             End Select
         Next
+        AggiornaModello(mModello, mFirmWare)
         CreaStruttura()
         For Each x As System.Xml.XmlNode In xc.ChildNodes
             For Each y As System.Xml.XmlNode In x.ChildNodes

@@ -739,9 +739,68 @@ End Class
 
 Partial Module modCE64
     ''' <summary>
-    ''' Makes Modello the model that the windows follow (fmainform.Modello gives the family).
+    ''' Makes Modello the model that the windows follow (fmainform.Modello gives the family) and
+    ''' sets the panel limits (Costanti NMAX_*, N_*) that CreaStruttura and the windows read.
+    ''' Firmware does not change them.
     ''' </summary>
     Public Sub AggiornaModello(ByVal Modello As Integer, ByVal Firmware As String)
         If Not fmainform Is Nothing Then fmainform.Modello = Modello
+
+        ' Limiti del protocollo: the largest of the family
+        NMAX_AREE_PROTOCOLLO = 8            ' area masks are a Byte; 8 area shapes in the monitor
+        NMAX_PARTIZIONI_PROTOCOLLO = 32     ' the partition mask is 32 bits; 288 bytes = 32 * 9
+        NMAX_LINEE_PROTOCOLLO = 64          ' 455 bytes = 65 lines * 7: 64 and the one after them
+        NMAX_UTENTI_PROTOCOLLO = 64         ' 1024 bytes of names = 64 * 16
+        NMAX_MODULI_OUTPUT_PROTOCOLLO = 8   ' output modules are named by one digit
+        NMAX_CANALI_PROTOCOLLO = 32         ' 2 CRC pairs of 4 channels and 2 of 12
+        NMAX_REPORT_PROTOCOLLO = NMAX_REPORT
+
+        ' Limiti della centrale
+        NMAX_AREE = 8                       ' 584 bytes = 8 areas * 73; CRC pairs 1 to 15
+        NMAX_PARTIZIONI = 32
+        NMAX_UTENTI = 64                    ' 5 CRC pairs of 16: 64 users, 8 masters and 2
+        NMAX_USCITE = 40                    ' 2 CRC pairs of 20 outputs; 40 bytes of output state
+        NMAX_USCITE_MANUALI = 16            ' the 16 output slots of a user
+        NMAX_TASTIERE = 16                  ' 160 bytes = 16 keypads * 10
+        NMAX_LED_TASTIERE = 4               ' 4 outputs per keypad after NMAX_USCITE
+        NMAX_SUPERTASTI = 4                 ' AbilitazioneSuperTasti holds 4
+        NMAX_MODULI_INPUT = 30              ' 270 bytes = 30 modules * 9
+        NMAX_MODULI_OUTPUT = 8
+        NMAX_INSERITORI = 16                ' 16 inserters on the monitor page
+        NMAX_MPE = 16                       ' 16 auxiliary modules on the monitor page
+        NMAX_AUDIO = 1
+        NMAX_FESTE = 32                     ' 96 bytes = 32 holidays * 3
+        NMAX_AZIONI = 40                    ' 400 bytes = 40 actions * 10 per area
+        NMAX_CANALI = 32
+        NMAX_CANALI_AD = 31                 ' strings 3001 to 3031
+        NMAX_VOICE_MSG = 16                 ' strings 3542 to 3557
+        NMAX_CONN = 64                      ' 4 CRC pairs of 16
+        NMAX_CHIAVI_EL = 64                 ' 640 bytes = 64 tags * 10
+        NMAX_SERIALS = 198                  ' 792 bytes = 198 serials * 4
+        NMAX_EV_SELEZIONATI = 15            ' EvAnomalie(0) holds the count of the 15 after it
+        NMAX_EV_CANALE_SEL = 84             ' the 84 events of a channel
+        N_LINEE_ONBOARD = 8
+        N_USCITE_ONBOARD = 4
+        N_TIPI_PARTIZIONI = 7               ' strings 1136 to 1143
+        N_TIPI_LINEA = 8                    ' strings 1180 to 1188
+        N_OPT_LINEA = 6                     ' chkOpzioniLinea 0 to 5
+        N_OPT_CHIAVE = 8                    ' optOpzioniLinea 0 to 7
+
+        ' The lines are the number in the model's name
+        Select Case CType(Modello, Pelromex.Utils.PanelModel)
+            Case Pelromex.Utils.PanelModel.DEFENDER8
+                NMAX_LINEE = 8
+            Case Pelromex.Utils.PanelModel.DEFENDER12
+                NMAX_LINEE = 12
+            Case Pelromex.Utils.PanelModel.CE16T, Pelromex.Utils.PanelModel.SOLUTION16, _
+                 Pelromex.Utils.PanelModel.CE2N
+                NMAX_LINEE = 16
+            Case Pelromex.Utils.PanelModel.DEFENDER24
+                NMAX_LINEE = 24
+            Case Pelromex.Utils.PanelModel.FR_832_PRO
+                NMAX_LINEE = 32
+            Case Else
+                NMAX_LINEE = 64
+        End Select
     End Sub
 End Module

@@ -184,11 +184,11 @@ Partial Friend Class frmMain
         Dim Title As String
 
 
-        ' Both families share the file name EEPR<n>.dat. Eclypse uses two digits, so block 0 is
-        ' EEPR00.dat, and EclypseNP uses three, so block 0 is EEPR000.dat. AbilitaMenu checks
+        ' Both families share the file name EEPR<n>.dat. CE64 uses two digits, so block 0 is
+        ' EEPR00.dat, and DEFENDER uses three, so block 0 is EEPR000.dat. AbilitaMenu checks
         ' these same names.
         Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-            Case PanelFamily.Eclypse
+            Case PanelFamily.CE64
                 Select Case Index
                     Case 0
                         ' A nonzero AzioneSelezionata makes AbilitaMenu disable the transfer
@@ -209,7 +209,7 @@ Partial Friend Class frmMain
                         fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.O_EEPROM
                         Exit Sub
                 End Select
-            Case PanelFamily.EclypseNP
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 0
                         AzioneSelezionata = 4
@@ -355,18 +355,19 @@ Partial Friend Class frmMain
 
         'carico i nomi linee, fase 1
         Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-            Case PanelFamily.Eclypse
+            Case PanelFamily.CE64
                 CentraleXEventi = New CCentrale
+                AggiornaModello(fmainform.ModelloDaCentrale, "2.5")
                 CentraleXEventi.CreaStruttura()
                 CentraleXEventi.ImpostaUsciteOnBoard()
 
                 AzioneSelezionata = 3
-                ' On Eclypse, the line names are downloaded first into NomiLinee.dat; this is
+                ' On CE64, the line names are downloaded first into NomiLinee.dat; this is
                 ' phase 1.
                 sfileLNG = NEW_DRV_PATH & "NomiLinee.dat"
                 sLbl = GetLocaleString(IDLingua, "str" & 1642)
                 fmainform.ScaricaNomi((0), sfileLNG, sLbl)
-            Case PanelFamily.EclypseNP
+            Case PanelFamily.DEFENDER
                 CentraleXEventi = New CCentrale
                 ' The model is updated and assigned before CreaStruttura, so the structure is
                 ' built for that model.
@@ -659,10 +660,10 @@ Partial Friend Class frmMain
                     Dim sFileName As String
                     Dim ScaricabiliMemoria As Boolean
                     ScaricabiliMemoria = True
-                    ' Restoring from memory needs every block file: 32 files for Eclypse, EEPR00
-                    ' to EEPR31, and 512 for EclypseNP. The first missing file ends the search.
+                    ' Restoring from memory needs every block file: 32 files for CE64, EEPR00
+                    ' to EEPR31, and 512 for DEFENDER. The first missing file ends the search.
                     Select Case fmainform.FamigliaCentrale
-                        Case PanelFamily.Eclypse
+                        Case PanelFamily.CE64
 
                             For iIndex = 0 To 31
                                 sFileName = NEW_BCK_PATH & "EEPR" & VB6.Format(iIndex, "00") & ".dat"
@@ -673,7 +674,7 @@ Partial Friend Class frmMain
 
                                 End If
                             Next iIndex
-                        Case PanelFamily.EclypseNP
+                        Case PanelFamily.DEFENDER
                             For iIndex = 0 To 511
                                 sFileName = NEW_BCK_PATH & "EEPR" & VB6.Format(iIndex, "000") & ".dat"
                                 If Not File.Exists(sFileName) Then

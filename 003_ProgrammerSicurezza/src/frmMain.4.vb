@@ -161,6 +161,7 @@ Partial Friend Class frmMain
             CentraleCorrente = ElencoCentrali.Aggiungi(New_Central)
             VisualizzaGaugeBar(True)
             If Not CentraleCorrente Is Nothing Then
+                AggiornaModello(Model, "")
                 CentraleCorrente.CreaStruttura()
                 CentraleCorrente.ImpostaUsciteOnBoard()
             End If
@@ -207,9 +208,9 @@ Partial Friend Class frmMain
             If Not CentraleCorrente Is Nothing Then
                 CentraleCorrente.Carica(m_ProgressMonitor)
                 CentraleCorrente.VerificaDatiCaricati()
-                ' Only IRIDE family panels are accepted. Any other loaded file is removed from the
+                ' Only DEFENDER family panels are accepted. Any other loaded file is removed from the
                 ' panel list again after the message.
-                If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.IRIDE Then
+                If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.DEFENDER Then
                     MsgBox(GetLocaleString(IDLingua, "str" & 1611), MsgBoxStyle.OkOnly, My.Application.Info.Title)
                     ElencoCentrali.Elimina(CentraleCorrente.Numero)
                     VisualizzaGaugeBar(False)
@@ -426,7 +427,7 @@ Partial Friend Class frmMain
         BkgrndActivity = True
         If Not CentraleCorrente Is Nothing Then
             CentraleCorrente.Importa(m_ProgressMonitor)
-            If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.IRIDE Then
+            If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.DEFENDER Then
                 MsgBox(GetLocaleString(IDLingua, "str" & 1611), MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 ElencoCentrali.Elimina(CentraleCorrente.Numero)
                 fmainform.VisualizzaGaugeBar(False)

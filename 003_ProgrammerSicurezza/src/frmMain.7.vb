@@ -445,6 +445,7 @@ Partial Friend Class frmMain
         CentraleXMonitor = New CCentrale
         ' Lancia la creazione della struttura base della centrale
 
+        AggiornaModello(fmainform.ModelloDaCentrale, "2.5")
         CentraleXMonitor.CreaStruttura()
         ' The monitor object is built from scratch and its on-board lines are removed, so it does
         ' not share state with the current panel.
