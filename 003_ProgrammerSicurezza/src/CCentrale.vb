@@ -428,10 +428,11 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' Builds every element of the panel from the limits of its model (Costanti NMAX_*, which
-    ''' AggiornaModello sets), all empty and numbered as the keys say.
+    ''' AggiornaModello sets), all empty and numbered as the keys say; the lines end with the
+    ''' extra line NMAX_LINEE + 1 that the areas and pages look for.
     ''' </summary>
     Public Sub CreaStruttura()
-        CreaElementi(NMAX_AREE, NMAX_PARTIZIONI, NMAX_LINEE, NMAX_USCITE + NMAX_TASTIERE * 4, NMAX_UTENTI + 10, NMAX_TASTIERE, _
+        CreaElementi(NMAX_AREE, NMAX_PARTIZIONI, NMAX_LINEE + 1, NMAX_USCITE + NMAX_TASTIERE * 4, NMAX_UTENTI + 10, NMAX_TASTIERE, _
                      NMAX_MODULI_INPUT, NMAX_MODULI_OUTPUT, NMAX_INSERITORI, NMAX_AUDIO, NMAX_MPE, NMAX_FESTE, _
                      NMAX_AZIONI, NMAX_CANALI, NMAX_CONN, NMAX_CHIAVI_EL, NMAX_SERIALS)
     End Sub
