@@ -437,7 +437,7 @@ Friend Class CArea
                     If mParent.EditEnabled Then
                         mParent.ToBeSent_Nomi(6) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Defender_Old
+                            Case Pelromex.Utils.PanelFamily.CE64
                                 mParent.AzzeraCRC(59)
                             Case Pelromex.Utils.PanelFamily.Defender
                                 mParent.AzzeraCRC(47)
@@ -480,9 +480,9 @@ Friend Class CArea
 
 
             ' The parent's model is read here, so this setter needs a parent. The admin-consent
-            ' handling below applies only to Defender_Old, an editable parent, and a parent that
+            ' handling below applies only to CE64, an editable parent, and a parent that
             ' holds the user keyed cUtCenter.
-            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Defender_Old Then
+            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.CE64 Then
 
                 'gestione abilitazione area con area non definita
                 'se abilitata e viene disabilitata allora disabilito il CE64Phone
@@ -551,7 +551,7 @@ Friend Class CArea
 
     ''' <summary>
     ''' Marks the area for sending. With an editable parent it also resets one CRC slot: for
-    ''' Defender_Old the slot is Numero*2-1 (area 3 gives 5), and for Defender it is always 3.
+    ''' CE64 the slot is Numero*2-1 (area 3 gives 5), and for Defender it is always 3.
     ''' ToBeSend is set even without a parent or outside edit mode.
     ''' </summary>
     Private Sub SetToBeSent()
@@ -561,7 +561,7 @@ Friend Class CArea
 
             If mParent.EditEnabled Then
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.Defender_Old
+                    Case Pelromex.Utils.PanelFamily.CE64
                         mParent.AzzeraCRC(mArea.Numero * 2 - 1)
                     Case Pelromex.Utils.PanelFamily.Defender
                         mParent.AzzeraCRC(3)
@@ -686,7 +686,7 @@ Friend Class CArea
 
     ''' <summary>
     ''' A changed confirmation code marks the parent's dialler, not the area, and only for
-    ''' Defender_Old. The comparison is trimmed and case-sensitive. The parent's model is read
+    ''' CE64. The comparison is trimmed and case-sensitive. The parent's model is read
     ''' before the Nothing check, so a parent is needed.
     ''' </summary>
     Public Property CodiceConferma() As String
@@ -696,7 +696,7 @@ Friend Class CArea
         Set(ByVal Value As String)
             Dim DiallerC As CDialler = Nothing
 
-            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Defender_Old Then
+            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.CE64 Then
                 'sicurezza
                 If mParent IsNot Nothing Then DiallerC = mParent.Dialler
                 If DiallerC IsNot Nothing Then
@@ -735,7 +735,7 @@ Friend Class CArea
     End Property
 
     ''' <summary>
-    ''' Only Defender_Old marks the area on a change. Other families store the new mask without
+    ''' Only CE64 marks the area on a change. Other families store the new mask without
     ''' flagging anything. The parent's model is read first, so this setter needs a parent.
     ''' </summary>
     Public Property PartAreaCom() As Long
@@ -743,7 +743,7 @@ Friend Class CArea
             PartAreaCom = mArea.PartAreaComune
         End Get
         Set(ByVal Value As Long)
-            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Defender_Old Then
+            If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.CE64 Then
                 If mArea.PartAreaComune <> Value Then
                     Call SetToBeSent()
                 End If
@@ -754,7 +754,7 @@ Friend Class CArea
 
     ''' <summary>
     ''' Unlike the other setters, this one marks the area even when the value does not change, but
-    ''' only for Defender_Old and a nonzero Numero. The constructor assigns False while Numero is
+    ''' only for CE64 and a nonzero Numero. The constructor assigns False while Numero is
     ''' still 0, so that call does not mark a new area.
     ''' </summary>
     Public Property HaAreeComuni() As Boolean
@@ -765,7 +765,7 @@ Friend Class CArea
 
             mArea.HaAreeComuni = Value
 
-            If (Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Defender_Old) Then
+            If (Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.CE64) Then
                 If (mParent IsNot Nothing) And mArea.Numero > 0 Then
                     Call SetToBeSent()
                 End If
@@ -869,7 +869,7 @@ Friend Class CArea
 
     ''' <summary>
     ''' Sets defaults before any load. The parent is required, because its panel model picks the
-    ''' family defaults. Families other than Defender_Old and Defender get only the common defaults,
+    ''' family defaults. Families other than CE64 and Defender get only the common defaults,
     ''' and every other field stays zero.
     ''' </summary>
     Private Sub Class_Initialize_Renamed(ByVal parent As CCentrale)
@@ -899,7 +899,7 @@ Friend Class CArea
         mArea.PartAreaComune = 0
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
 
-            Case Pelromex.Utils.PanelFamily.Defender_Old
+            Case Pelromex.Utils.PanelFamily.CE64
 
                 mArea.MaxAllarmiLinea = 0
                 mArea.TempoAttivazione = 0
@@ -1201,7 +1201,7 @@ Friend Class CArea
                     Next OutC
 
                     Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case Pelromex.Utils.PanelFamily.Defender_Old
+                        Case Pelromex.Utils.PanelFamily.CE64
                             For Each CanC In mParent.Canali
                                 If CanC.Area <> 0 Then
                                     Dim NodoCanCom As System.Windows.Forms.TreeNode = FindNode(tvwCorr.Nodes, "NA" & VB6.Format(mArea.Numero, "00"), True)
@@ -1321,7 +1321,7 @@ Friend Class CArea
 
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
 
-                    Case Pelromex.Utils.PanelFamily.Defender_Old
+                    Case Pelromex.Utils.PanelFamily.CE64
                         For Each ConnC In mParent.Connessioni
                             If ConnC.Area <> 0 Then
                                 NodoModule = FindNode(tvwCorr.Nodes, "RA" & VB6.Format(mArea.Numero, "00"), True)
@@ -1343,7 +1343,7 @@ Friend Class CArea
                                         NodoModule = FindNode(tvwCorr.Nodes, "RA" & VB6.Format(mArea.Numero, "00") & VB6.Format(EspC.Numero, "0"), True)
                                         If NodoModule IsNot Nothing Then
                                             ' Combinator connections must also be Definita. The
-                                            ' Defender_Old loop above takes any connection whose
+                                            ' CE64 loop above takes any connection whose
                                             ' Area matches.
                                             If ConnC.Area = mArea.Numero AndAlso ConnC.Definita Then
                                                 Call ConnC.AggiungiNodo(tvwCorr, NodoModule)
@@ -1367,7 +1367,7 @@ Friend Class CArea
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
                     ' At admin or user level only a reduced branch is built, and only for
                     ' Dipendenza = 0 with a parent. Any other level gets the bare area node.
-                    Case Pelromex.Utils.PanelFamily.Defender_Old
+                    Case Pelromex.Utils.PanelFamily.CE64
                         'NE LINEE DI AREA DI PROTOCOLLO
                         NodoModule = NodoArea.Nodes.Add("R" & NodoArea.Name, GetLocaleString(IDLingua, "str" & CStr(1345)), 23 + 1) 'Linee N.C. Area
 
@@ -1395,7 +1395,7 @@ Friend Class CArea
 
                 'AZIONI
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.Defender_Old
+                    Case Pelromex.Utils.PanelFamily.CE64
                         For Each AzioneC In mParent.Azioni
                             NodoModule = Nothing
                             If AzioneC.Definita And AzioneC.Area = mArea.Numero Then
@@ -1707,7 +1707,7 @@ Friend Class CArea
             RigaAreeNew.Item("Definita") = mArea.Definita
 
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Defender_Old
+                Case Pelromex.Utils.PanelFamily.CE64
 
                     RigaAreeNew.Item("MaxAllarmiLinea") = mArea.MaxAllarmiLinea
                     RigaAreeNew.Item("RitardoMancanzaRete") = mArea.RitMancRete

@@ -308,9 +308,9 @@ Friend Class CAzione
             Nome = Trim(mAzione.Nome)
         End Get
         Set(ByVal Value As String)
-            ' Only Pr16 panels track name changes: a name that differs after trimming marks name
+            ' Only DEFENDER panels track name changes: a name that differs after trimming marks name
             ' block 18 to be sent and clears CRC 47. Other families just store the new name.
-            If PanelFamily.Pr16 = GetFamigliaCentrale(mParent.ModelloCentrale) Then
+            If PanelFamily.DEFENDER = GetFamigliaCentrale(mParent.ModelloCentrale) Then
                 If StrComp(Trim$(mAzione.Nome), Trim$(Value)) Then
                     If Not (mParent Is Nothing) Then
                         If mParent.EditEnabled Then
@@ -325,17 +325,17 @@ Friend Class CAzione
     End Property
 
     ''' <summary>
-    ''' The Pr8 CRC index depends on the area: area 1 clears 35, area 2 clears 37, area 3 clears 39.
-    ''' Pr16 always clears 41. Nothing is cleared while editing is disabled or without a parent.
+    ''' The CE64 CRC index depends on the area: area 1 clears 35, area 2 clears 37, area 3 clears 39.
+    ''' DEFENDER always clears 41. Nothing is cleared while editing is disabled or without a parent.
     ''' </summary>
     Private Sub AzzeraCRCAzione(ByVal Area As Integer)
         If Not (mParent Is Nothing) Then
             If mParent.EditEnabled Then
                 Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case PanelFamily.Pr8
+                    Case PanelFamily.CE64
                         mParent.AzzeraCRC(35 + ((Area - 1) * 2))
 
-                    Case PanelFamily.Pr16
+                    Case PanelFamily.DEFENDER
                         mParent.AzzeraCRC(41)
                 End Select
             End If
@@ -770,9 +770,9 @@ Friend Class CAzione
                     End If
             End Select
 
-            ' Families other than Pr8 and Pr16 leave the day, date and time columns unset.
+            ' Families other than CE64 and DEFENDER leave the day, date and time columns unset.
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case PanelFamily.Pr8
+                Case PanelFamily.CE64
                     If mAzione.TipoProg = 0 Then
                         DbRow.Item("Settimanale") = "x"
                         DbRow.Item("Giornaliero") = ""
@@ -801,7 +801,7 @@ Friend Class CAzione
                             End Select
                         Next
 
-                        ' On Pr8 weekly actions the dates are forced to 1/1/2004 in mAzione
+                        ' On CE64 weekly actions the dates are forced to 1/1/2004 in mAzione
                         ' itself, not only in the report. These writes skip the property setters,
                         ' so ToBeSend and the CRC are not touched.
                         mAzione.GiornoInizio = 1
@@ -831,7 +831,7 @@ Friend Class CAzione
                     DbRow.Item("DataFine") = DataFine()
                     DbRow.Item("OraAzione") = ActionTime()
 
-                Case PanelFamily.Pr16
+                Case PanelFamily.DEFENDER
                     DbRow.Item("Settimanale") = ""
                     DbRow.Item("Giornaliero") = ""
                     Dim j As Short

@@ -252,14 +252,14 @@ Friend Class CConnessione
 			If StrComp(Trim(mConnessione.Nome), Trim(Value)) <> 0 AndAlso mParentPanel IsNot Nothing Then
 				If mParentPanel.EditEnabled Then
 					Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-						Case Pelromex.Utils.PanelFamily.Serie6000
+						Case Pelromex.Utils.PanelFamily.CE64
 							mParentPanel.ToBeSent_Nomi(5) = True
 							mParentPanel.AzzeraCRC(73)
-						Case Pelromex.Utils.PanelFamily.SerieNewAge
+						Case Pelromex.Utils.PanelFamily.DEFENDER
 							Dim m As CModuloEsterno
 							m = mParentPanel.GetMPE(mConnessione.ModuloAssociato)
                             If Not m Is Nothing Then
-                                ' On NewAge panels the names are held by the associated module,
+                                ' On DEFENDER panels the names are held by the associated module,
                                 ' which must be a CCTBUS for this cast.
                                 CType(m, CCTBUS).TobeSent_Nomi(5) = True
                                 m.AzzeraCRC(0)
@@ -276,9 +276,9 @@ Friend Class CConnessione
 		Get
 			Numero = mConnessione.Numero
 			Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-				Case Pelromex.Utils.PanelFamily.Serie6000
+				Case Pelromex.Utils.PanelFamily.CE64
 					strSezione = GetLocaleString(IDLingua, "str" & 1345) & " " & mConnessione.Numero
-				Case Pelromex.Utils.PanelFamily.SerieNewAge
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					strSezione = GetLocaleString(IDLingua, "str" & 1345) & " " & VB6.Format(mConnessione.Numero, "00") & "-" & VB6.Format(mConnessione.ModuloAssociato, "0")
 			End Select
 		End Get
@@ -293,13 +293,13 @@ Friend Class CConnessione
 			End If
 			mConnessione.Numero = Value
 			' strSezione is set only here and in the getter. Esporta and Importa use it as the INI
-			' section, so Numero must have been read or written first. On NewAge panels,
-			' connection 7 of module 2 gives the localized label followed by "07-2"; on Serie6000
+			' section, so Numero must have been read or written first. On DEFENDER panels,
+			' connection 7 of module 2 gives the localized label followed by "07-2"; on CE64
 			' it gives the label followed by "7".
 			Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-				Case Pelromex.Utils.PanelFamily.Serie6000
+				Case Pelromex.Utils.PanelFamily.CE64
 					strSezione = GetLocaleString(IDLingua, "str" & 1345) & " " & mConnessione.Numero
-				Case Pelromex.Utils.PanelFamily.SerieNewAge
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					strSezione = GetLocaleString(IDLingua, "str" & 1345) & " " & VB6.Format(mConnessione.Numero, "00") & "-" & VB6.Format(mConnessione.ModuloAssociato, "0")
 			End Select
 		End Set
@@ -309,11 +309,11 @@ Friend Class CConnessione
         If mParentPanel IsNot Nothing Then
             If mParentPanel.EditEnabled Then
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.Serie6000
+                    Case Pelromex.Utils.PanelFamily.CE64
                         ' Connections are grouped sixteen to a CRC block, with block numbers two
                         ' apart. Numbers 1-16 clear 87 and numbers 17-32 clear 89.
                         mParentPanel.AzzeraCRC(87 + ((Numero - 1) \ 16) * 2)
-                    Case Pelromex.Utils.PanelFamily.SerieNewAge
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         Dim m As CModuloEsterno
                         m = mParentPanel.GetMPE(mConnessione.ModuloAssociato)
                         If Not m Is Nothing Then
@@ -353,7 +353,7 @@ Friend Class CConnessione
 	End Property
 	
 	''' <summary>
-	''' Indice is 1-based: 1 to 4 address CH_Attivanti(0) to (3). On NewAge panels 5 addresses
+	''' Indice is 1-based: 1 to 4 address CH_Attivanti(0) to (3). On DEFENDER panels 5 addresses
 	''' CH_Attivanti5, and higher values read as 0 and are not stored. Indice 0 fails when the
 	''' subtraction is narrowed back to Byte.
 	''' </summary>
@@ -361,9 +361,9 @@ Friend Class CConnessione
 		Get
 			Indice = Indice - 1
 			Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-				Case Pelromex.Utils.PanelFamily.Serie6000
+				Case Pelromex.Utils.PanelFamily.CE64
 					CH_Attivanti = mConnessione.CH_Attivanti(Indice)
-				Case Pelromex.Utils.PanelFamily.SerieNewAge
+				Case Pelromex.Utils.PanelFamily.DEFENDER
                     Select Case Indice
                         Case 0 To 3
                             CH_Attivanti = mConnessione.CH_Attivanti(Indice)
@@ -375,13 +375,13 @@ Friend Class CConnessione
 		Set(ByVal Value As Byte)
 			Indice = Indice - 1
 			Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-				Case Pelromex.Utils.PanelFamily.Serie6000
+				Case Pelromex.Utils.PanelFamily.CE64
 					If mConnessione.CH_Attivanti(Indice) <> Value Then
 						mConnessione.ToBeSend = True
 						If mParentPanel IsNot Nothing Then mParentPanel.AzzeraCRC(87 + ((mConnessione.Numero - 1) \ 16) * 2)
 					End If
 					mConnessione.CH_Attivanti(Indice) = Value
-				Case Pelromex.Utils.PanelFamily.SerieNewAge
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					Dim m As CModuloEsterno
                     Select Case Indice
                         Case 0 To 3
@@ -476,15 +476,15 @@ Friend Class CConnessione
 		WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1385), Trim(mConnessione.Nome), NomeProFile)
 		WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1057), mConnessione.Definita, NomeProFile)
 		WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1051), mConnessione.Area, NomeProFile)
-		' Channel keys run from ...1: to ...4:. NewAge panels add ...5: for CH_Attivanti5 and the
-		' module number, which Serie6000 exports leave out.
+		' Channel keys run from ...1: to ...4:. DEFENDER panels add ...5: for CH_Attivanti5 and the
+		' module number, which CE64 exports leave out.
 		For n = 0 To UBound(mConnessione.CH_Attivanti)
 			WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1386) & (n + 1) & ":", mConnessione.CH_Attivanti(n), NomeProFile)
 		Next 
 		Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-			Case Pelromex.Utils.PanelFamily.Serie6000
+			Case Pelromex.Utils.PanelFamily.CE64
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), Trim(mConnessione.NumeroTel), NomeProFile)
-			Case Pelromex.Utils.PanelFamily.SerieNewAge
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1386) & (5) & ":", mConnessione.CH_Attivanti5, NomeProFile)
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), Trim(mConnessione.NumeroTel), NomeProFile)
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1768) & ":", Trim(mConnessione.ModuloAssociato), NomeProFile)
@@ -509,9 +509,9 @@ Friend Class CConnessione
 			mConnessione.CH_Attivanti(n) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1386) & (n + 1) & ":", 0, NomeProFile)
 		Next 
 		Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-			Case Pelromex.Utils.PanelFamily.Serie6000
+			Case Pelromex.Utils.PanelFamily.CE64
 				GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), "", mConnessione.NumeroTel, Len(mConnessione.NumeroTel) + 1, NomeProFile)
-			Case Pelromex.Utils.PanelFamily.SerieNewAge
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 				mConnessione.CH_Attivanti5 = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1386) & (5) & ":", 0, NomeProFile)
 				GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), "", mConnessione.NumeroTel, Len(mConnessione.NumeroTel) + 1, NomeProFile)
 				mConnessione.ModuloAssociato = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1768) & ":", 0, NomeProFile)
@@ -522,7 +522,7 @@ Friend Class CConnessione
     Public Sub CreaDBReport()
         Dim NewRecord As Boolean = False
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-            Case Pelromex.Utils.PanelFamily.Serie6000
+            Case Pelromex.Utils.PanelFamily.CE64
                 Dim dtrkConn As DataTable
                 dtrkConn = rkConnessioni.Table
                 With dtrkConn
@@ -589,7 +589,7 @@ Friend Class CConnessione
                     rkConnessioni.UpdateData()
 
                 End With
-            Case Pelromex.Utils.PanelFamily.SerieNewAge
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 Dim dtrkConn As DataTable
                 dtrkConn = rkConnessioni.Table
                 With dtrkConn
@@ -669,7 +669,7 @@ Friend Class CConnessione
 		Dim bit As Short
 		Dim VisAssociaNodo As Boolean
 		Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-			Case Pelromex.Utils.PanelFamily.Serie6000
+			Case Pelromex.Utils.PanelFamily.CE64
 				If tvwCorr.Name = "trvwCentrale" Then
 					VisAssociaNodo = mConnessione.Area <> 0
 					' Nodes appear only in the trvwCentrale tree, only when Area is not 0, and
@@ -687,7 +687,7 @@ Friend Class CConnessione
 					bit = (mConnessione.Numero - 1) Mod 8
 					If mParentPanel IsNot Nothing Then mParentPanel.Dialler.Connessioni(word) = mParentPanel.Dialler.Connessioni(word) Or 2 ^ bit
 				End If
-			Case Pelromex.Utils.PanelFamily.SerieNewAge
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 				Dim modulo As CModuloEsterno
 				Dim m_DiallerMod As CDialler
 				If tvwCorr.Name = "trvwCentrale" Then
@@ -725,8 +725,8 @@ Friend Class CConnessione
 		bit = (mConnessione.Numero - 1) Mod 8
 		If mParentPanel IsNot Nothing Then
 			Select Case Pelromex.Utils.GetFamigliaCentrale(mParentPanel.ModelloCentrale)
-				Case Pelromex.Utils.PanelFamily.Serie6000
-                    ' Only Serie6000 panels keep this bitmask. The same word and bit set when the
+				Case Pelromex.Utils.PanelFamily.CE64
+                    ' Only CE64 panels keep this bitmask. The same word and bit set when the
                     ' node was added are cleared here.
                     mParentPanel.Dialler.Connessioni(word) = mParentPanel.Dialler.Connessioni(word) And Not 2 ^ bit
 			End Select

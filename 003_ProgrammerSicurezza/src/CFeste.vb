@@ -35,10 +35,10 @@ Friend Class CFeste
         If mParent IsNot Nothing AndAlso mParent.EditEnabled Then
             mParent.ToBeSent_Festivita = True
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case PanelFamily.CDF
+                Case PanelFamily.CE64
                     mParent.AzzeraCRC(CRC_FEST_STRUCT)
 
-                Case PanelFamily.CE
+                Case PanelFamily.DEFENDER
                     mParent.AzzeraCRC(CRC_FEST_STRUCT_B)
             End Select
         End If

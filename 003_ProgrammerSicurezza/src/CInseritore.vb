@@ -250,7 +250,7 @@ Friend Class CInseritore
 
     ''' <summary>
     ''' Nome dell'inseritore utilizzato per la tastiera digitale 
-    ''' Non utilizzato per 9501, utilizzato invece per oasi
+    ''' Non utilizzato per CE64, utilizzato invece per DEFENDER
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
@@ -284,9 +284,9 @@ Friend Class CInseritore
                     If mParent.EditEnabled Then
                         mParent.ToBeSent_Nomi(Tipi_nomi.Inseritori) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.FAMIGLIA_9501
+                            Case Pelromex.Utils.PanelFamily.CE64
                                 mParent.AzzeraCRC(CRC_NOMI_ALTRO)
-                            Case Pelromex.Utils.PanelFamily.FAMIGLIA_OASI
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(CRC_NOMI_SHORT)
                         End Select
 
@@ -298,7 +298,7 @@ Friend Class CInseritore
     End Property
 
     ''' <summary>
-    ''' Nothing is marked without a parent or while editing is disabled. Only the 9501 and OASI
+    ''' Nothing is marked without a parent or while editing is disabled. Only the CE64 and DEFENDER
     ''' families get a CRC reset. Other families only get the to-be-sent flags.
     ''' </summary>
     Private Sub SetToBeSent()
@@ -307,9 +307,9 @@ Friend Class CInseritore
                 mParent.ToBeSent_Nomi(Tipi_nomi.Inseritori) = True
                 mParent.ToBeSent_Modules(ModuleFamilies.Inseritori) = True
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.FAMIGLIA_9501
+                    Case Pelromex.Utils.PanelFamily.CE64
                         mParent.AzzeraCRC(CRC_MODULI_STRUCT)
-                    Case Pelromex.Utils.PanelFamily.FAMIGLIA_OASI
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         mParent.AzzeraCRC(CRC_MODULI_STRUCT_CHBUS)
                 End Select
             End If

@@ -518,11 +518,11 @@ Friend Class CLinea
                         mParent.ToBeSent_Nomi(0) = True
 
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Iris
+                            Case Pelromex.Utils.PanelFamily.CE64
                                 ' These are the names-group CRC slots: 5 * 11 = 55 on
-                                ' PanelFamily.Iris and 5 * 9 + 2 = 47 on PanelFamily.Secursat.
+                                ' PanelFamily.CE64 and 5 * 9 + 2 = 47 on PanelFamily.DEFENDER.
                                 mParent.AzzeraCRC(5 * 11)
-                            Case Pelromex.Utils.PanelFamily.Secursat
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(5 * 9 + 2)
                         End Select
 
@@ -555,9 +555,9 @@ Friend Class CLinea
                 ' "Configurazione Linee"
 
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.Iris
+                    Case Pelromex.Utils.PanelFamily.CE64
                         mParent.AzzeraCRC(17)  'Linee
-                    Case Pelromex.Utils.PanelFamily.Secursat
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         mParent.AzzeraCRC(7) 'Lee
                 End Select
             End If
@@ -615,15 +615,15 @@ Friend Class CLinea
                         ' Azzero i valori CRC relativi alle linee, partizioni, aree collegate
 
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Iris
+                            Case Pelromex.Utils.PanelFamily.CE64
                                 mParent.AzzeraCRC(17)  'Linee
                                 mParent.AzzeraCRC(23)  'Partizioni
                                 If mLinea.Area > 0 Then
-                                    ' On PanelFamily.Iris an area's CRC slot is Area * 2 - 1, so
+                                    ' On PanelFamily.CE64 an area's CRC slot is Area * 2 - 1, so
                                     ' area 3 clears slot 5.
                                     mParent.AzzeraCRC(mLinea.Area * 2 - 1)
                                 End If
-                            Case Pelromex.Utils.PanelFamily.Secursat
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(7) 'Lee
                                 mParent.AzzeraCRC(5) 'Lpa
                                 mParent.AzzeraCRC(3)  'Area
@@ -667,8 +667,8 @@ Friend Class CLinea
                         ' Azzero il valore CRC relativo all'area collegata
 
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Iris
-                                ' On PanelFamily.Iris both the old and the new area's CRC slot
+                            Case Pelromex.Utils.PanelFamily.CE64
+                                ' On PanelFamily.CE64 both the old and the new area's CRC slot
                                 ' (Area * 2 - 1) are cleared. Area 0 means no area and has no
                                 ' slot.
                                 If Value > 0 Then
@@ -677,7 +677,7 @@ Friend Class CLinea
                                 If mLinea.Area > 0 Then
                                     mParent.AzzeraCRC(mLinea.Area * 2 - 1)
                                 End If
-                            Case Pelromex.Utils.PanelFamily.Secursat
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(3)  'Area
                         End Select
                     End If
@@ -919,9 +919,9 @@ Friend Class CLinea
                         ' This uses mParent without a check, so OptSens 2 needs a parent. For
                         ' families other than these two, Impulsi is left unchanged.
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Iris
+                            Case Pelromex.Utils.PanelFamily.CE64
                                 mLinea.Impulsi = 8
-                            Case Pelromex.Utils.PanelFamily.Secursat
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 mLinea.Impulsi = 5
                         End Select
                     ' An unknown value is stored as 1, but Impulsi keeps its previous value.
@@ -1220,13 +1220,13 @@ Friend Class CLinea
         ' Only these two families get timing defaults. Any other family keeps zeros in these
         ' fields.
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case Pelromex.Utils.PanelFamily.Iris
+            Case Pelromex.Utils.PanelFamily.CE64
                 mLinea.TUscita = 30
                 mLinea.TIngresso = 30
                 mLinea.Sensibilità = 40
                 mLinea.TempoIntegrazione = 30
                 mLinea.TRitardo = 30
-            Case Pelromex.Utils.PanelFamily.Secursat
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 ' apro con chiave da 2 sec
                 mLinea.TUscita = 20
                 ' chiudo con chiave da 2 sec
@@ -1515,9 +1515,9 @@ Friend Class CLinea
             mLinea.InTest, _
             NomeProFile)
 
-        ' The five extra fields are written only for PanelFamily.Secursat, and Importa reads them
+        ' The five extra fields are written only for PanelFamily.DEFENDER, and Importa reads them
         ' back under the same test.
-        If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Secursat Then
+        If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.DEFENDER Then
 
             ' Export and import both append " :" to this key. Both sides must change together.
             WritePrivateProfileString( _
@@ -1628,7 +1628,7 @@ Friend Class CLinea
         GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 3541), "", tmpFixStr.Value, Len(tmpFixStr.Value) + 1, NomeProFile)
         mLinea.InTest = IIf(tmpFixStr.Value = Falso.Value, False, True)
 
-        If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.Secursat Then
+        If Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.DEFENDER Then
             mLinea.TAllarme = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5096) & " :", 0, NomeProFile)
             mLinea.MaxAllLinea = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1075), 0, NomeProFile)
             mLinea.UscitaChiave = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5606), 0, NomeProFile)
@@ -1687,7 +1687,7 @@ Friend Class CLinea
             RigaT("TipoRFL") = GetLocaleString(IDLingua, "str" & (1131 + mLinea.TipoRFL))
 
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Iris
+                Case Pelromex.Utils.PanelFamily.CE64
                     RigaT("Tipo") = GetLocaleString(IDLingua, "str" & (1180 + mLinea.Tipo))
                     RigaT("Sensibilità") = mLinea.Sensibilità
                     RigaT("MaxDurataViolazione") = mLinea.MaxDurataViolazione
@@ -1702,7 +1702,7 @@ Friend Class CLinea
                     ' these two columns are not written.
                     If mLinea.Tipo = 8 Then
                         Select Case mLinea.OptChiave
-                            ' On PanelFamily.Iris OptChiave is a single value, not a mask. Each
+                            ' On PanelFamily.CE64 OptChiave is a single value, not a mask. Each
                             ' range maps to its own block of string ids: 0–2 go to 1213–1215, 3–4
                             ' to 1211–1212, and 5–7 to 1250–1252.
                             Case 0 To 2
@@ -1763,7 +1763,7 @@ Friend Class CLinea
                         RigaT("UtenteCMD") = GetLocaleString(IDLingua, "str" & 1341)
                     End If
 
-                Case Pelromex.Utils.PanelFamily.Secursat
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     Select Case mLinea.Tipo
                         ' Select Case takes the first match, so Tipo 9 and 10 get their own labels
                         ' only while N_TIPI_LINEA is below 9.
@@ -1776,7 +1776,7 @@ Friend Class CLinea
                             RigaT("Tipo") = GetLocaleString(IDLingua, "str" & 5095)
                     End Select
 
-                    ' PanelFamily.Secursat reuses the violation and supervision columns for
+                    ' PanelFamily.DEFENDER reuses the violation and supervision columns for
                     ' TAllarme and ImpulsiConferma. Report layouts read those columns differently
                     ' for each family.
                     RigaT("MaxDurataViolazione") = mLinea.TAllarme
@@ -1784,13 +1784,13 @@ Friend Class CLinea
                     RigaT("TempoConferma") = mLinea.TempoConferma
 
 
-                    ' The entry-path flag is bit &H20 here and &H1 on PanelFamily.Iris.
+                    ' The entry-path flag is bit &H20 here and &H1 on PanelFamily.CE64.
                     RigaT("PercorsoIngresso") = IIf((mLinea.Opzioni And &H20) = &H20, "x", "")
                     RigaT("TerminazioneUscita") = IIf((mLinea.Opzioni And &H2) = &H2, "x", "")
                     RigaT("AutoEsclusione") = IIf((mLinea.Opzioni And &H4) = &H4, "x", "")
                     RigaT("Campanello") = IIf((mLinea.Opzioni And &H8) = &H8, "x", "")
 
-                    ' On PanelFamily.Secursat this column shows the MaxAllLinea count instead of
+                    ' On PanelFamily.DEFENDER this column shows the MaxAllLinea count instead of
                     ' the Opzioni bit &H10.
                     RigaT("LineaComune") = mLinea.MaxAllLinea
 
@@ -1929,7 +1929,7 @@ Friend Class CLinea
     End Function
 
     ''' <summary>
-    ''' Takes the model as an argument instead of reading it from the parent. PanelFamily.Secursat
+    ''' Takes the model as an argument instead of reading it from the parent. PanelFamily.DEFENDER
     ''' numbers are unpadded ("7") and other families use two digits ("07").
     ''' </summary>
     Public Function GetDefaultName(ByVal ModelloCentrale As Byte) As String
@@ -1938,7 +1938,7 @@ Friend Class CLinea
 
         fc = Pelromex.Utils.GetFamigliaCentrale(ModelloCentrale)
         ' Models for which Is_DEFENDER_HYBRID holds use string 9150 as the label instead of 1053.
-        If fc = Pelromex.Utils.PanelFamily.Secursat Then
+        If fc = Pelromex.Utils.PanelFamily.DEFENDER Then
             ' Defender Hybrid has a specific label for Zone
             If Pelromex.Utils.Is_DEFENDER_HYBRID(ModelloCentrale) Then
                 retVal = modMain.GetLocaleString(modMain.IDLingua, "str" & 9150) & " " & mLinea.Numero.ToString("0")

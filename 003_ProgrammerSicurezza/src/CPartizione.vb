@@ -209,9 +209,9 @@ Friend Class CPartizione
                 If Not (mParent Is Nothing) AndAlso (mParent.EditEnabled) Then
                     mParent.ToBeSent_Nomi(2) = True
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.CE64_CE128
+                        Case PanelFamily.CE64
                             mParent.AzzeraCRC(63)
-                        Case PanelFamily.CE64T
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(47)
                     End Select
                 End If
@@ -227,9 +227,9 @@ Friend Class CPartizione
     Private Sub AzzeraCRCPart()
         If ((Not mParent Is Nothing) AndAlso (mParent.EditEnabled)) Then
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case PanelFamily.CE64_CE128
+                Case PanelFamily.CE64
                     mParent.AzzeraCRC(23)
-                Case PanelFamily.CE64T
+                Case PanelFamily.DEFENDER
                     mParent.AzzeraCRC(5)
             End Select
         End If
@@ -266,7 +266,7 @@ Friend Class CPartizione
             If mPartizione.Ordine <> value Then
                 If Not (mParent Is Nothing) AndAlso (mParent.EditEnabled) Then
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.CE64_CE128
+                        Case PanelFamily.CE64
                             mParent.AzzeraCRC(23)
                             ' Any nonzero Area counts as True here. Area 0 means no area, so no
                             ' area is flagged. Area 3 gives the key "A03". A change of order marks
@@ -276,7 +276,7 @@ Friend Class CPartizione
                                     .ToBeSend = True
                                 End With
                             End If
-                        Case PanelFamily.CE64T
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(5)
                             If mPartizione.Area Then
                                 With mParent.Aree("A" & Format(mPartizione.Area, "00"))
@@ -312,12 +312,12 @@ Friend Class CPartizione
                 mPartizione.ToBeSend = True
                 If Not (mParent Is Nothing) AndAlso (mParent.EditEnabled) Then
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.CE64_CE128
+                        Case PanelFamily.CE64
                             mParent.AzzeraCRC(23)
                             ' Each area has its own CRC block at 2 * Area - 1. For example, Area 3
                             ' clears block 5.
                             If mPartizione.Area > 0 Then mParent.AzzeraCRC(2 * mPartizione.Area - 1)
-                        Case PanelFamily.CE64T
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(5)
                             mParent.AzzeraCRC(3)
                     End Select
@@ -338,14 +338,14 @@ Friend Class CPartizione
             If mPartizione.Area <> Value Then
                 If Not (mParent Is Nothing) AndAlso (mParent.EditEnabled) Then
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.CE64_CE128
+                        Case PanelFamily.CE64
                             If Value > 0 Then
                                 mParent.AzzeraCRC(2 * Value - 1)
                             End If
                             If mPartizione.Area > 0 Then
                                 mParent.AzzeraCRC(2 * mPartizione.Area - 1)
                             End If
-                        Case PanelFamily.CE64T
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(3)
                     End Select
                     If mPartizione.Area Then
@@ -525,7 +525,7 @@ Friend Class CPartizione
     ''' <summary>
     ''' Key names come from the current UI language, so a file exported in one language is not read
     ''' by Importa running in another. mParent must not be Nothing. OptPart is exported only for
-    ''' CE64T panels.
+    ''' DEFENDER panels.
     ''' </summary>
     Public Sub Esporta(ByRef NomeProFile As String)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (1067)), CStr(mPartizione.Numero), NomeProFile)
@@ -535,7 +535,7 @@ Friend Class CPartizione
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (1146)), Trim(CStr(mPartizione.Area)), NomeProFile)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (1147)), Format(mPartizione.Tipo, "00"), NomeProFile)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (1834)), Format(mPartizione.Ordine, "00"), NomeProFile)
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.CE64T Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (5270)), CStr(mPartizione.OptPart), NomeProFile)
         End If
     End Sub
@@ -557,7 +557,7 @@ Friend Class CPartizione
         mPartizione.Area = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & (1146)), 1, NomeProFile))
         mPartizione.Tipo = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & (1147)), 1, NomeProFile))
         mPartizione.Ordine = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & (1834)), 1, NomeProFile))
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.CE64T Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             mPartizione.OptPart = CByte(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & (5270)), 0, NomeProFile))
         End If
     End Sub

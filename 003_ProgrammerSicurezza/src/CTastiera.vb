@@ -444,7 +444,7 @@ Friend Class CTastiera
     ''' <summary>
     ''' Every tracked change comes here. ToBeSend is set in every case, even with no parent or with
     ''' editing disabled. When the parent allows editing, it is also asked to reset a CRC whose
-    ''' number depends on the panel family. Families other than Standard and RT7 get only the
+    ''' number depends on the panel family. Families other than CE64 and DEFENDER get only the
     ''' ToBeSend flag.
     ''' </summary>
     Private Sub AzzeraCRC()
@@ -452,9 +452,9 @@ Friend Class CTastiera
         If Not mParent Is Nothing Then
             If Not mParent.EditEnabled Then Exit Sub
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Standard ' move tastiera with NT/T tastiere
+                Case Pelromex.Utils.PanelFamily.CE64 ' move tastiera with NT/T tastiere
                     Call mParent.AzzeraCRC(53)
-                Case Pelromex.Utils.PanelFamily.RT7
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     Call mParent.AzzeraCRC(21)
             End Select
         End If
@@ -480,7 +480,7 @@ Friend Class CTastiera
     End Property
     ''' <summary>
     ''' A change in presence flags the first entry of the parent's module list for sending and
-    ''' resets a CRC that depends on the family; RT7 resets two. Unlike AzzeraCRC, this keypad's
+    ''' resets a CRC that depends on the family; DEFENDER resets two. Unlike AzzeraCRC, this keypad's
     ''' ToBeSend is not set. With no parent, or with editing disabled, nothing is flagged, but the
     ''' value is still stored.
     ''' </summary>
@@ -494,9 +494,9 @@ Friend Class CTastiera
                     If mParent.EditEnabled Then
                         mParent.ToBeSent_Modules.Item(0) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Standard ' move tastiera with NT/T tastiere
+                            Case Pelromex.Utils.PanelFamily.CE64 ' move tastiera with NT/T tastiere
                                 Call mParent.AzzeraCRC(79)
-                            Case Pelromex.Utils.PanelFamily.RT7
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 Call mParent.AzzeraCRC(21)
                                 Call mParent.AzzeraCRC(19)
                         End Select
@@ -530,9 +530,9 @@ Friend Class CTastiera
                     If mParent.EditEnabled Then
                         mParent.ToBeSent_Nomi.Item(7) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Pelromex.Utils.PanelFamily.Standard ' move tastiera with NT/T tastiere
+                            Case Pelromex.Utils.PanelFamily.CE64 ' move tastiera with NT/T tastiere
                                 Call mParent.AzzeraCRC(61)
-                            Case Pelromex.Utils.PanelFamily.RT7
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
                                 Call mParent.AzzeraCRC(47)
                         End Select
                     End If
@@ -657,14 +657,14 @@ Friend Class CTastiera
             End Select
         End Get
         Set(ByVal Value As Byte)
-            ' The setter reads mParent, so the keypad needs a parent. On Standard panels only keys
-            ' 0 to 2 are valid indexes. For families other than Standard and RT7 the value is not
+            ' The setter reads mParent, so the keypad needs a parent. On CE64 panels only keys
+            ' 0 to 2 are valid indexes. For families other than CE64 and DEFENDER the value is not
             ' stored.
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Standard
+                Case Pelromex.Utils.PanelFamily.CE64
                     If mKeyPad.AzioneTasto(Tasto) <> Value Then Call AzzeraCRC()
                     mKeyPad.AzioneTasto(Tasto) = Value
-                Case Pelromex.Utils.PanelFamily.RT7
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     Select Case Tasto
                         Case 0 To 2
                             If mKeyPad.AzioneTasto(Tasto) <> Value Then Call AzzeraCRC()
@@ -678,7 +678,7 @@ Friend Class CTastiera
     End Property
     ''' <summary>
     ''' Same split as AzioneTasto. What the value means depends on the key's action: an output or
-    ''' user index, or on RT7 a partition bit mask, as CreaDBReport decodes it.
+    ''' user index, or on DEFENDER a partition bit mask, as CreaDBReport decodes it.
     ''' </summary>
     Public Property UscitaTasto(ByVal Tasto As Byte) As Short
         Get
@@ -691,10 +691,10 @@ Friend Class CTastiera
         End Get
         Set(ByVal Value As Short)
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Standard
+                Case Pelromex.Utils.PanelFamily.CE64
                     If mKeyPad.UscitaTasto(Tasto) <> Value Then Call AzzeraCRC()
                     mKeyPad.UscitaTasto(Tasto) = Value
-                Case Pelromex.Utils.PanelFamily.RT7
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     Select Case Tasto
                         Case 0 To 2
                             If mKeyPad.UscitaTasto(Tasto) <> Value Then Call AzzeraCRC()
@@ -883,8 +883,8 @@ Friend Class CTastiera
     End Sub
     ''' <summary>
     ''' Writes one INI section named by strSezione. Key names come from GetLocaleString with the
-    ''' current IDLingua, so Importa must run with the same language to find them. Standard panels
-    ''' export keys 1 to 3 only. RT7 adds key 4, the second actions, the super key permissions, the
+    ''' current IDLingua, so Importa must run with the same language to find them. CE64 panels
+    ''' export keys 1 to 3 only. DEFENDER adds key 4, the second actions, the super key permissions, the
     ''' model and PartTotSuper.
     ''' </summary>
     Public Sub Esporta(ByRef NomeProFile As String)
@@ -909,12 +909,12 @@ Friend Class CTastiera
             Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1332), Trim(CStr(.AzioneTasto(1))), NomeProFile)
             Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1333), Trim(CStr(.AzioneTasto(2))), NomeProFile)
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Standard
+                Case Pelromex.Utils.PanelFamily.CE64
                     Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1334), Trim(CStr(.UscitaTasto(0))), NomeProFile)
                     Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1335), Trim(CStr(.UscitaTasto(1))), NomeProFile)
                     Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1336), Trim(CStr(.UscitaTasto(2))), NomeProFile)
                     'fine case 0 - old tastiere
-                Case Pelromex.Utils.PanelFamily.RT7
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     ' The fourth key is written under a localized label plus " 4 :". Importa
                     ' builds the same text, and the two must stay identical.
                     Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1343) & " 4 :", Trim(CStr(.AzioneTasto_3)), NomeProFile)
@@ -977,11 +977,11 @@ Friend Class CTastiera
             .AzioneTasto(1) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1332), 0, NomeProFile)
             .AzioneTasto(2) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1333), 0, NomeProFile)
             Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case Pelromex.Utils.PanelFamily.Standard
+                Case Pelromex.Utils.PanelFamily.CE64
                     .UscitaTasto(0) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1334), 0, NomeProFile)
                     .UscitaTasto(1) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1335), 0, NomeProFile)
                     .UscitaTasto(2) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1336), 0, NomeProFile)
-                Case Pelromex.Utils.PanelFamily.RT7
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     .AzioneTasto_3 = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1343) & " 4 :", 0, NomeProFile)
                     .UscitaTasto(0) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1334), 0, NomeProFile)
                     .UscitaTasto(1) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1335), 0, NomeProFile)
@@ -1008,15 +1008,15 @@ Friend Class CTastiera
         End With
     End Sub
     ''' <summary>
-    ''' Adds or updates the row of rkTastiere.Table for this Numero, then calls UpdateData. Standard
-    ''' panels fill areas and three keys; RT7 panels fill four keys with second actions and user
+    ''' Adds or updates the row of rkTastiere.Table for this Numero, then calls UpdateData. CE64
+    ''' panels fill areas and three keys; DEFENDER panels fill four keys with second actions and user
     ''' permissions. Other families add nothing.
     ''' </summary>
     Public Sub CreaDBReport()
         Dim i As Byte
         Dim bNew As Boolean = False
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case Pelromex.Utils.PanelFamily.Standard
+            Case Pelromex.Utils.PanelFamily.CE64
                 With rkTastiere.Table
                     ' Rows.Find needs a primary key, so it is set on every call before searching.
                     .PrimaryKey = New DataColumn() {.Columns("Numero")}
@@ -1168,7 +1168,7 @@ Friend Class CTastiera
                     If bNew Then .Rows.Add(drt)
                     rkTastiere.UpdateData()
                 End With
-            Case Pelromex.Utils.PanelFamily.RT7
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 bNew = False
                 With rkTastiere.Table
                     .PrimaryKey = New DataColumn() {.Columns("Numero")}
@@ -1200,7 +1200,7 @@ Friend Class CTastiera
                     drt.Item("TempoIlluminazione") = (mKeyPad.TempoIlluminazione + 1) * 15
                     drt.Item("Contrasto") = mKeyPad.Contrasto
 
-                    ' RT7 action labels start at string id 1444, so action 7 reads str1451.
+                    ' DEFENDER action labels start at string id 1444, so action 7 reads str1451.
                     drt.Item("AzioneTasto1") = GetLocaleString(IDLingua, "str" & 1444 + mKeyPad.AzioneTasto(0))
                     drt.Item("SecondaAzioneTasto1") = GetLocaleString(IDLingua, "str" & 1444 + mKeyPad.SecondaAzioneTasto(0))
 

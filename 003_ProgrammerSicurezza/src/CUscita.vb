@@ -38,7 +38,7 @@ Partial Friend Class CUscita
 #Region "Funzioni per la gestione del file"
 
     ''' <summary>
-    ''' Writes the fixed 215-byte record at pos. For Vulcano panels it then writes one 8-byte event
+    ''' Writes the fixed 215-byte record at pos. For DEFENDER panels it then writes one 8-byte event
     ''' entry per fault event. It returns the number of bytes written so the caller can advance.
     ''' Example: pos 1 with 3 events writes entries at 216, 224 and 232 and returns 239. The
     ''' xmlParentNode parameter hides the field of the same name, so the XML goes under the node
@@ -53,7 +53,7 @@ Partial Friend Class CUscita
         FilePut(FileNr, Buffer, ris) : ris = ris + Len(Buffer)
         ' Element 0 of EvAnomalie is used as the count of event entries. When it is zero, nothing
         ' is written after the record.
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.Vulcano AndAlso (mUscita.EvAnomalie(0) > 0) Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER AndAlso (mUscita.EvAnomalie(0) > 0) Then
             Dim i As Short, j As Short
             For i = 0 To mUscita.EvAnomalie(0) - 1
                 ' Each entry is laid out as marker "e" at +0, index Short at +1, marker "U" at +3,
@@ -86,7 +86,7 @@ Partial Friend Class CUscita
 
         FileGet(FileNr, Buffer, RkNr)
         mUscita.init(Buffer)
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.Vulcano AndAlso (mUscita.EvAnomalie(0) > 0) Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER AndAlso (mUscita.EvAnomalie(0) > 0) Then
             ' Sizes the event array to the count in the record before CaricaEvento fills it.
             ' Preserve keeps entries already present.
             ReDim Preserve EvUscita(0 To mUscita.EvAnomalie(0) - 1)
@@ -138,9 +138,9 @@ Partial Friend Class CUscita
                 If mParent.EditEnabled Then
                     mParent.ToBeSent_Nomi(1) = True
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.VulcanoSmall
+                        Case PanelFamily.CE64
                             mParent.AzzeraCRC(57)
-                        Case PanelFamily.Vulcano
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(47)
                         Case Else
                     End Select
@@ -160,7 +160,7 @@ Partial Friend Class CUscita
         Set(ByVal Value As Short)
             If mUscita.Numero <> Value Then
                 mUscita.ToBeSend = True
-                ' This runs before the new number is stored, so on VulcanoSmall the CRC reset is
+                ' This runs before the new number is stored, so on CE64 the CRC reset is
                 ' the one chosen by the old number.
                 AzzeraCRCUscita()
             End If
@@ -204,17 +204,17 @@ Partial Friend Class CUscita
                 If mParent.EditEnabled Then
                     Dim tmpArea As CArea
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                        Case PanelFamily.VulcanoSmall
+                        Case PanelFamily.CE64
                             If Value = 255 Or mUscita.Area = 255 Then
                                 MsgBox("??")
                                 mParent.AzzeraCRC(1)
                             Else
-                                ' On VulcanoSmall the CRC index for an area is area*2-1, so area 3
+                                ' On CE64 the CRC index for an area is area*2-1, so area 3
                                 ' resets index 5. Area 0 resets nothing here.
                                 If Value > 0 Then mParent.AzzeraCRC(Value * 2 - 1)
                                 If mUscita.Area > 0 Then mParent.AzzeraCRC(mUscita.Area * 2 - 1)
                             End If
-                        Case PanelFamily.Vulcano
+                        Case PanelFamily.DEFENDER
                             mParent.AzzeraCRC(3)
                     End Select
                     If (mUscita.Area <> 0) And (mUscita.Area <> 255) Then
@@ -343,20 +343,20 @@ Partial Friend Class CUscita
     End Property
 
     ''' <summary>
-    ''' On VulcanoSmall, outputs 1–20 and 21–40 map to different CRC indexes, and numbers outside
-    ''' these ranges reset none. Vulcano uses a single index for output configuration.
+    ''' On CE64, outputs 1–20 and 21–40 map to different CRC indexes, and numbers outside
+    ''' these ranges reset none. DEFENDER uses a single index for output configuration.
     ''' </summary>
     Private Sub AzzeraCRCUscita()
         If mParent IsNot Nothing AndAlso mParent.EditEnabled Then
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case PanelFamily.VulcanoSmall
+                Case PanelFamily.CE64
                     Dim n As Short = mUscita.Numero
                     If (n >= 1 AndAlso n <= 20) Then
                         mParent.AzzeraCRC(19) 'stato uscita
                     ElseIf (n >= 21 AndAlso n <= 40) Then
                         mParent.AzzeraCRC(21) 'stato uscita
                     End If
-                Case PanelFamily.Vulcano
+                Case PanelFamily.DEFENDER
                     mParent.AzzeraCRC(11) 'configurazione uscite
             End Select
         End If
@@ -486,8 +486,8 @@ Partial Friend Class CUscita
 #Region "Gestione della parte grafica"
 
     ''' <summary>
-    ''' Adds a node only when the output is visible in this tree. Families other than VulcanoSmall
-    ''' and Vulcano add nothing. mParent must be set.
+    ''' Adds a node only when the output is visible in this tree. Families other than CE64
+    ''' and DEFENDER add nothing. mParent must be set.
     ''' </summary>
     Sub AggiungiNodo(ByRef tvwCorr As TreeView, ByRef Radice As TreeNode)
         If Radice Is Nothing Then Exit Sub
@@ -498,7 +498,7 @@ Partial Friend Class CUscita
         Dim Visibile As Boolean
         Dim curNode As TreeNode
         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case PanelFamily.VulcanoSmall
+            Case PanelFamily.CE64
                 If tvwCorr.Name = "trvwCentrale" Then
                     Visibile = mUscita.Assegnata
                     ' In trvwCentrale the key is IDChar plus the two-digit number, e.g. "U05". In
@@ -520,9 +520,9 @@ Partial Friend Class CUscita
                 If Visibile Then
                     curNode = Radice.Nodes.Add(NomeNodo, TxtNodo, CInt(IndImage))
                 End If
-            Case PanelFamily.Vulcano
+            Case PanelFamily.DEFENDER
                 If tvwCorr.Name = "trvwCentrale" Then
-                    ' On Vulcano the panel tree also requires Definita.
+                    ' On DEFENDER the panel tree also requires Definita.
                     Visibile = (mUscita.Assegnata And mUscita.Definita)
                     NomeNodo = mUscita.IDChar & VB6.Format(mUscita.Numero, "00")
                     TxtNodo = mUscita.IDChar & VB6.Format(mUscita.Numero, "00") & ": " & Trim(mUscita.Nome) & " - " & mUscita.IDChar & VB6.Format(mUscita.Numero, "00")
@@ -537,7 +537,7 @@ Partial Friend Class CUscita
                 If mUscita.ModuloUscite <> NMAX_MODULI_OUTPUT Then 'uscita Vulcano su modulo uscite
                     Dim modOut As CModuloInOut = DirectCast(mParent.ModuliOutput("O" & mUscita.ModuloUscite.ToString("00")), CModuloInOut)
                     If modOut.Wireless Then 'uscita Vulcano wireless su modulo uscite
-                        'uscita Vulcano wireless (++)
+                        'uscita DEFENDER wireless (++)
                         IndImage = 8
                     Else 'uscita Vulcano non wireless su modulo uscite
                         If mUscita.Tipo = 2 Then

@@ -348,7 +348,7 @@ Partial Friend Class frmDocument
                 InitUtentePartizioni()
 
 
-            Case Utils.PanelFamily.CE64T
+            Case Utils.PanelFamily.DEFENDER
                 If Not (lstUtentePartizioni(0).SelectedIndex < 0) Then
                     LclPartizione = CentraleCorrente.Partizioni.Item(Strings.Left(lstUtentePartizioni(0).Text, 3))
                     If LclPartizione Is Nothing Then

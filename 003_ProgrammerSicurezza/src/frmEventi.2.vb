@@ -81,7 +81,7 @@ Partial Friend Class frmEventi
             CentraleXEventi.CreaStruttura()
         End If
         Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-            Case 0 'PanelFamily.FamigliaNotte
+            Case 0 'PanelFamily.CE64
                 MaxIx = VB.Left(fmainform.CodiceUtenteSessione, 1)
                 For i = 0 To 7
                     ' Model 0 shows all eight areas, model 1 only the first two, and model 2 hides
@@ -113,7 +113,7 @@ Partial Friend Class frmEventi
                 Next
 
 
-            Case 1 'PanelFamily.FamigliaDTMF
+            Case 1 'PanelFamily.DEFENDER
                 fraAree.Visible = False
                 optAreaEv(i).Enabled = False
 
@@ -122,7 +122,7 @@ Partial Friend Class frmEventi
         cmdEventi.Enabled = False
         cmdEsportaEventi.Enabled = False
         cmdEsportaEventi.Enabled = True
-        If fmainform.FamigliaCentrale = PanelFamily.FamigliaNotte Then
+        If fmainform.FamigliaCentrale = PanelFamily.CE64 Then
             RiempiGrigliaEventi()
         End If
         With Me

@@ -370,11 +370,11 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
         With modCE64.fmainform.dlgCommonDialogSave
             FileSalvato = modCE64.fmainform.dlgCommonDialogSave
             Select Case modCE64.fmainform.FamigliaCentrale
-                Case Pelromex.Utils.PanelFamily.CE64T
+                Case Pelromex.Utils.PanelFamily.CE64
                     ' The file name shows the area as 1-based, matching the radio button labels.
                     ' For example, mEvArea = 2 gives "Eventi_Area_3.csv".
                     .FileName = EVNT_CSV & VB6.Format(mEvArea + 1, "0") & ".csv"
-                Case Pelromex.Utils.PanelFamily.CE64NP
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     .FileName = EVNT_CSV_NP & ".csv"
             End Select
             .InitialDirectory = NEW_DRV_PATH
@@ -392,11 +392,11 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
             ' This must branch on the same family as the file name choice above, so the exported
             ' content matches the suggested name.
             Select Case modCE64.fmainform.FamigliaCentrale
-                Case Pelromex.Utils.PanelFamily.CE64T
+                Case Pelromex.Utils.PanelFamily.CE64
                     ' The same 1-based area number as in the file name is passed, so the file name
                     ' and the exported area agree.
                     EsportaEventi(.FileName, mEvArea + 1)
-                Case Pelromex.Utils.PanelFamily.CE64NP
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     EsportaEventiNP(.FileName)
             End Select
         End With
@@ -411,11 +411,11 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
         AzioneSelezionata = 3
 
         Select Case modCE64.fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CE64T
+            Case Pelromex.Utils.PanelFamily.CE64
                 ' Invia richiesta "Leggi Eventi"
 
                 modCE64.fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MEM_EV
-            Case Pelromex.Utils.PanelFamily.CE64NP
+            Case Pelromex.Utils.PanelFamily.DEFENDER
         End Select
 
     End Sub

@@ -255,10 +255,10 @@ Partial Friend Class frmMain
                         End If
                         i = i + 1
                     Loop While i <= 31
-                Case Pelromex.Utils.PanelFamily.CE128
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     i = 0
                     Do
-                        ' CE128 backups use three-digit names from EEPR000 to EEPR511.
+                        ' DEFENDER backups use three-digit names from EEPR000 to EEPR511.
                         StrAppo = NEW_BCK_PATH & "EEPR" & VB6.Format(i, "000") & ".dat"
                         If Not File.Exists(StrAppo) Then
                             Exit Do

@@ -15,13 +15,13 @@ Partial Module modCE64
 #Region "Invio dati"
 
     ''' <summary>
-    ''' Families other than VistaPro and ST08 fall through the Select, so nothing is sent for them.
+    ''' Families other than CE64 and DEFENDER fall through the Select, so nothing is sent for them.
     ''' </summary>
     Private Sub InvioCompleto()
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.VistaPro
+            Case Pelromex.Utils.PanelFamily.CE64
                 InvioCompletoVP()
-            Case Pelromex.Utils.PanelFamily.ST08
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 SM_invio.InvioCompletoSM()
         End Select
     End Sub

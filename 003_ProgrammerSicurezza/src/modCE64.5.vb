@@ -391,11 +391,11 @@ EndF:
     End Function
 
     Private Sub RestoreEEPROM()
-        ' Families other than VP and NP do nothing.
+        ' Families other than CE64 and DEFENDER do nothing.
         Select Case Pelromex.Utils.GetFamigliaCentrale(CType(fmainform.ModelloDaCentrale, Pelromex.Utils.PanelModel))
-            Case Pelromex.Utils.PanelFamily.VP
+            Case Pelromex.Utils.PanelFamily.CE64
                 RestoreEEPROM_VP()
-            Case Pelromex.Utils.PanelFamily.NP
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 RestoreEEPROM_NP()
         End Select
     End Sub
@@ -446,7 +446,7 @@ EndF:
         Dim NomeFile As String = ""
         Dim Testo As String = ""
         Dim nd As Byte
-        ' This local hides the module-level NumeroDaScaricare, so the VP counter is left
+        ' This local hides the module-level NumeroDaScaricare, so the CE64 counter is left
         ' untouched; here it only numbers the caption.
         Dim NumeroDaScaricare As Short
 

@@ -23,7 +23,7 @@ Partial Module modCE64
                 ElseIf fmainform.ReqDaEvadereUp = 0 Then
                     ' The first request of a read: the SM families start their queue, the others
                     ' ask for the version, whose step (VERS) leads the rest of ScaricoCompleto.
-                    If fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CENTRAL_86 Then
+                    If fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER Then
                         SM_Scarico.IniziaScaricoCompletoSM()
                     Else
                         N_Attempt = 0
@@ -60,9 +60,9 @@ Partial Module modCE64
 
             Case Azioni.Backup
                 Select Case Pelromex.Utils.GetFamigliaCentrale(CType(fmainform.ModelloDaCentrale, Pelromex.Utils.PanelModel))
-                    Case Pelromex.Utils.PanelFamily.Eclypse
+                    Case Pelromex.Utils.PanelFamily.CE64
                         BackUpEEPROM()
-                    Case Pelromex.Utils.PanelFamily.EclypseNP
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         BackUpEEPROM_NP()
                 End Select
 

@@ -320,13 +320,13 @@ Partial Module modCE64
     Public Function isDownloadRunning() As Boolean
         Dim t As Boolean
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CE_64
+            Case Pelromex.Utils.PanelFamily.CE64
                 If fmainform.ReqDaEvadereDn = 0 Then
                     t = False
                 Else
                     t = True
                 End If
-            Case Pelromex.Utils.PanelFamily.CENTRAL_86
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 t = SM_invio.isInvioSMRunning()
             Case Else
                 t = False
@@ -337,7 +337,7 @@ Partial Module modCE64
         Dim modest As CModuloEsterno
         N_Attempt = 0
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CE_64 'Se 64 invio CE!
+            Case Pelromex.Utils.PanelFamily.CE64 'Se 64 invio CE!
                 If fmainform.InfoDaCentrale = 3 Or fmainform.InfoDaCentrale = 114 Then
                     If CentraleCorrente.ToBeSent_Serials = True Then
                         fmainform.InviaSerialsMod(GetLocaleString(IDLingua, "str" & CStr(1665)))
@@ -346,7 +346,7 @@ Partial Module modCE64
                         fmainform.ReqDaEvadereDn = CE64TDrv.OpCodeConst.TEL_X_COMPLETA
                     End If
                 End If
-            Case Pelromex.Utils.PanelFamily.CENTRAL_86
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 Dim tmpform As frmDocument
                 For Each modest In CentraleCorrente.ModuliEsterni
                     Select Case modest.CheckSetup()

@@ -47,17 +47,14 @@ namespace Pelromex
             CT,
             // Families the program (003) names, appended between CT and the pinned Unknown, so
             // they take 3 onwards and no value above moves. GetFamigliaCentrale returns none of them.
-            ACCO, Advanced, Alien, CDF, CE, CE128, CE60, CE64_CE128, CE64BASE, CE64NP, CE64PLUS,
-            CE64T, CE64TN, CE64TPZ, CE80, CE_64, CENTRAL_86, CentraleCx, CentraleCxGold,
-            CentraleLC, CENTRALI_AM, CENTRALI_PA, CertaProfi, CIAS, ClassicaSMALL, Compact, CP96,
-            CR40, CrossWire, CSA, CTBUS, CTE64, Defender_Old, EasyWay, eBentel, Eclypse, EclypseNP,
+            ACCO, Advanced, Alien, CE, CE60, CE64BASE, CE64PLUS, CE64T, CE64TN, CE64TPZ, CE80,
+            CentraleCx, CentraleCxGold, CentraleLC, CENTRALI_AM, CENTRALI_PA, CertaProfi, CIAS,
+            ClassicaSMALL, Compact, CP96, CR40, CrossWire, CSA, CTBUS, CTE64, EasyWay, eBentel,
             eFamiglia_MN, eFamiglia_MO, eFamiglia_MODD, eFamiglia_MR, eFamiglia_S, ELITE26,
-            eTecnoAlarm, Ethos, F200, F208, FamigliaNotte, Flexy, FP100plus, Free, FX, InteliWeb,
-            IRIDE, Iris, MEGA, MODELLO_ITALIANO, MODELLO_PELROMEX, MPX, MPxx, NEXT, NP, P500, Pr16,
-            Pr8, Prima, ProSec, Rea, RT7, RWM, SCAE, Secursat, Serie6000, SerieNewAge, SHADOW,
-            SiRio, SP008, SP016, SP50plus, Spectra, ST, ST08, Standard, TSEC, VistaPro, VP,
-            Vulcano, VulcanoSmall, Xlink, XLinkExpander, Yes_2, Yes_Scatolotto, Zeta,
-            CE168, SPECIALIST, FAMIGLIA_9501, FAMIGLIA_OASI,
+            eTecnoAlarm, Ethos, F200, F208, Flexy, FP100plus, Free, FX, InteliWeb, MEGA,
+            MODELLO_ITALIANO, MODELLO_PELROMEX, MPX, MPxx, NEXT, P500, Prima, ProSec, Rea, RWM,
+            SCAE, SHADOW, SiRio, SP008, SP016, SP50plus, Spectra, ST, TSEC, Xlink, XLinkExpander,
+            Yes_2, Yes_Scatolotto, Zeta, CE168, SPECIALIST,
             Unknown = 255
         }
 
