@@ -144,8 +144,10 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 			For i As Short = LBound(LclSettings) To UBound(LclSettings)
 
 				If mOperatore.Nome = LclSettings(i, 1) Then Exit Sub ' utente già registrato
+				' the list may come back in any order (Mono's registry): the next number follows the highest
+				mUser = Math.Max(mUser, CType(Microsoft.VisualBasic.Right(LclSettings(i, 0), 2), Short))
 			Next
-			mUser = CType(Microsoft.VisualBasic.Right(LclSettings(UBound(LclSettings), 0), 2), Short) + 1
+			mUser = mUser + 1
 		Else ' nessun utente in elenco
 			mUser = 1
 		End If

@@ -1,0 +1,57 @@
+Imports System
+Imports Microsoft.VisualBasic.Compatibility.VB6
+
+''' <summary>
+''' Designer extender that gives each LineShape an Index, grouping the about window's lines into
+''' an indexed array.
+''' </summary>
+<System.ComponentModel.ProvideProperty("Index", GetType(Microsoft.VisualBasic.PowerPacks.LineShape))> _
+Friend Class LineShapeArray
+    Inherits BaseControlArray
+    Implements System.ComponentModel.IExtenderProvider
+#Region "Default Constructors"
+    Public Sub New()
+        MyBase.New()
+    End Sub
+    Public Sub New(ByVal Container As System.ComponentModel.IContainer)
+        MyBase.New(Container)
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' Any other type gets False, the function's default result.
+    ''' </summary>
+    Public Overloads Function CanExtend(ByVal Target As Object) As Boolean Implements System.ComponentModel.IExtenderProvider.CanExtend
+        If TypeOf Target Is Microsoft.VisualBasic.PowerPacks.LineShape Then
+            CanExtend = MyBase.BaseCanExtend(Target)
+        End If
+    End Function
+    Public Function GetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape) As Short
+        GetIndex = MyBase.BaseGetIndex(o)
+    End Function
+    Public Sub SetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape, ByVal Index As Short)
+        MyBase.BaseSetIndex(o, Index, False)
+    End Sub
+    Public Function ShouldSerializeIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape) As Boolean
+        ShouldSerializeIndex = MyBase.BaseShouldSerializeIndex(o)
+    End Function
+    Public Sub ResetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape)
+        MyBase.BaseResetIndex(o)
+    End Sub
+    Default Public ReadOnly Property Item(ByVal Index As Short) As Microsoft.VisualBasic.PowerPacks.LineShape
+        Get
+            Item = CType(MyBase.BaseGetItem(Index), Microsoft.VisualBasic.PowerPacks.LineShape)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The code handles no shape events, so the array passes none on. The cast only throws
+    ''' InvalidCastException when the object is some other type.
+    ''' </summary>
+    Protected Overrides Sub HookUpControlEvents(ByVal o As Object)
+        Dim ctl As Microsoft.VisualBasic.PowerPacks.LineShape = CType(o, Microsoft.VisualBasic.PowerPacks.LineShape)
+    End Sub
+    Protected Overrides Function GetControlInstanceType() As System.Type
+        Return GetType(Microsoft.VisualBasic.PowerPacks.LineShape)
+    End Function
+End Class
