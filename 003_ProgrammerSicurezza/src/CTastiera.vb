@@ -492,7 +492,7 @@ Friend Class CTastiera
             If mKeyPad.Presente <> Value Then
                 If Not mParent Is Nothing Then
                     If mParent.EditEnabled Then
-                        mParent.ToBeSent_Modules.Item(0) = True
+                        mParent.ToBeSent_Modules(0) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
                             Case Pelromex.Utils.PanelFamily.CE64 ' move tastiera with NT/T tastiere
                                 Call mParent.AzzeraCRC(79)
@@ -528,7 +528,7 @@ Friend Class CTastiera
             If StrComp(Trim(mKeyPad.Nome), Trim(Value)) <> 0 Then
                 If Not mParent Is Nothing Then
                     If mParent.EditEnabled Then
-                        mParent.ToBeSent_Nomi.Item(7) = True
+                        mParent.ToBeSent_Nomi(7) = True
                         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
                             Case Pelromex.Utils.PanelFamily.CE64 ' move tastiera with NT/T tastiere
                                 Call mParent.AzzeraCRC(61)
@@ -563,7 +563,7 @@ Friend Class CTastiera
             If mKeyPad.Escluso <> Value Then
                 If Not mParent Is Nothing Then
                     If mParent.EditEnabled Then
-                        mParent.ToBeSent_Modules.Item(0) = True
+                        mParent.ToBeSent_Modules(0) = True
                         Call mParent.AzzeraCRC(79)
                     End If
                 End If

@@ -19,9 +19,9 @@ Partial Class frmDocument
     Dim Myquestion As New Question(Me)
 
     ''' <summary>
-    ''' This stays Nothing until an event source is assigned, so check it before use.
+    ''' The AD channel event node highlighted last; Nothing until one is clicked.
     ''' </summary>
-    Dim last As DPSIFTPLib._Events = Nothing
+    Dim last As TreeNode = Nothing
 
     ''' <summary>
     ''' Microsoft.VisualBasic.Collection indexes from 1, not 0.
