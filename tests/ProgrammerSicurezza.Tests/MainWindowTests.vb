@@ -10,7 +10,7 @@ Imports Xunit
 Public Class MainWindowFixture
     Implements IDisposable
 
-    Public ReadOnly Main As frmMain
+    Friend ReadOnly Main As frmMain
 
     Public Sub New()
         ' The driver seeds its Parametri folder from CE64DRV beside the program.
