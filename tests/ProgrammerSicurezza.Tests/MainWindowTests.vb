@@ -5,7 +5,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Starts the main window the way modCE64.Main does (language from the settings, the default
-''' frmMain instance as fmainform) and works it from its menus.
+''' frmMain instance as fmainform) and works it from its menus. One for every test class of the
+''' "Program" collection, since the program keeps its state in modules.
 ''' </summary>
 Public Class MainWindowFixture
     Implements IDisposable
@@ -29,8 +30,13 @@ Public Class MainWindowFixture
     End Sub
 End Class
 
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of MainWindowFixture)
+End Class
+
+<Collection("Program")>
 Public Class MainWindowTests
-    Implements IClassFixture(Of MainWindowFixture)
 
     Private ReadOnly Main As frmMain
 
