@@ -75,6 +75,15 @@ Partial Friend Class frmDocument
                         ImpostaOpzioniArea()
                     End If
                 Case "P"
+                    If Pagina = 11 Then
+                        ' The area's partitions in tree order; the UpDown handlers read the key
+                        ' from the first 3 characters of each item.
+                        lstPartArea.Items.Clear()
+                        For Each Figlio As TreeNode In NodoCorrente.Nodes
+                            lstPartArea.Items.Add(Figlio.Text)
+                        Next
+                        Exit Select
+                    End If
                     LclPartizione = CentraleCorrente.Partizioni(Chiave)
                     If Not LclPartizione Is Nothing Then
                         txtPartizione(1).Text = Trim(LclPartizione.Nome)
