@@ -1,0 +1,85 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' The plant document (frmDocument) as File, New opens it: the model is picked in frmType, whose
+''' OK a timer clicks. Each test opens its own plant.
+''' </summary>
+<Collection("Program")>
+Public Class DocumentWindowTests
+
+    Private ReadOnly Main As frmMain
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+        ' What GetCommandLineArguments leaves with no arguments: no object to select.
+        modCE64.LclSelectObj.ObjectKey = String.Empty
+        modCE64.LclSelectObj.ObjectId = String.Empty
+        modCE64.LclSelectObj.TypeOfObject = String.Empty
+    End Sub
+
+    Private Function NuovoImpianto() As frmDocument
+        Dim Tipo As frmType = ProgrammerSicurezza.My.MyProject.Forms.frmType
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If Tipo.Visible Then t.Stop() : Tipo._ComOk_0.PerformClick()
+                           End Sub
+        t.Start()
+        Main.mnuNuovo.PerformClick()
+        Application.DoEvents()
+        Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+    End Function
+
+    Private Shared Function Nodo(ByVal Doc As frmDocument, ByVal Chiave As String) As TreeNode
+        Return modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)
+    End Function
+
+    Private Shared Sub Tasto(ByVal Doc As frmDocument, ByVal Key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New KeyEventArgs(Key)})
+    End Sub
+
+    <Fact>
+    Public Sub SelectingANodeShowsItsPageFilledFromThePlant()
+        Dim Doc As frmDocument = NuovoImpianto()
+        modCE64.CentraleCorrente.Aree("A01").Nome = "Ingresso"
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Assert.True(Doc.picDocument(1).Visible)
+        Assert.Equal("Ingresso", Doc.txtArea(1).Text)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
+        Assert.True(Doc.picDocument(10).Visible)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
+        Assert.True(Doc.picDocument(11).Visible)
+        Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditingTheAreaNameRenamesItsNode()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.txtArea(1).Text = "Garage"
+        Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A01").Nome)
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AreaAddedFromTheMenuAndDeletedWithTheDeleteKey()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim Libera As CArea
+        Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
+        ' Area 1 can never be deleted: the second one added can, being the last.
+        Main.mnuAddElement(0).PerformClick()
+        Libera = modCE64.CentraleCorrente.PrimaAreaLibera
+        Main.mnuAddElement(0).PerformClick()
+        Assert.True(Libera.Definita)
+        Assert.True(modCE64.CentraleCorrente.Modificato)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A" & Libera.Numero.ToString("00"))
+        Tasto(Doc, Keys.Delete)
+        Assert.False(Libera.Definita)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+End Class
