@@ -82,4 +82,54 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    <Fact>
+    Public Sub FileUploadedToTheLanModuleArrivesInTheFtpServerFolder()
+        Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim Porta As Integer = PortaLibera()
+        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & Porta & " -w -d " & Cartella) With {.UseShellExecute = False})
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim Sorgente As String = Path.Combine(Path.GetTempPath(), "lan" & Porta & ".bin")
+        Try
+            File.WriteAllText(Sorgente, "firmware")
+            ' The LAN module's address: the driver's host, here the stand-in server.
+            Main.strServer = "127.0.0.1:" & Porta
+            Doc.RiempiCampiModuloLAN()
+            Doc.txtUpFile.Text = Sorgente   ' what cmdUp's file dialog sets
+            For i As Integer = 1 To 50      ' until the server listens
+                Try
+                    Using c As New Net.Sockets.TcpClient("127.0.0.1", Porta)
+                    End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.cmdConnect, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            Dim Arrivato As String = Path.Combine(Cartella, Path.GetFileName(Sorgente))
+            For i As Integer = 1 To 100
+                If File.Exists(Arrivato) AndAlso File.ReadAllText(Arrivato) = "firmware" Then Exit For
+                Application.DoEvents()     ' the upload thread's state changes wait for the window
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal("firmware", File.ReadAllText(Arrivato))
+        Finally
+            ' The upload thread ends on its "written" message box.
+            For i As Integer = 1 To 50
+                Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                If Box IsNot Nothing Then Box.Invoke(Sub() Box.Close()) : Exit For
+                Application.DoEvents()
+                Threading.Thread.Sleep(100)
+            Next
+            Server.Kill()
+            Doc.Close()
+        End Try
+    End Sub
+
+    Private Shared Function PortaLibera() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        PortaLibera = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
 End Class
