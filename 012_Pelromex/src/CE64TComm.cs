@@ -67,8 +67,10 @@ namespace Pelromex
         public const short RESULT_IDLE = 0;
         /// <summary>ResultDataReady: the request is on its way.</summary>
         public const short RESULT_BUSY = 1;
-        /// <summary>ResultDataReady: the reply is in the file (read) or the panel took the block (write).</summary>
-        public const short RESULT_READY = 3;
+        /// <summary>ResultDataReady: the reply is in the file (003's RESULT_DATA_READY, the same value as idle).</summary>
+        public const short RESULT_READY = 0;
+        /// <summary>ResultDataReady: the panel took the block written (003's RESULT_DATA_ACK; its 3 is FAIL).</summary>
+        public const short RESULT_ACK = 7;
         /// <summary>ResultDataReady: the file to send could not be read, or the reply file not written.</summary>
         public const short RESULT_FILE_ERROR = 4;
         /// <summary>ResultDataReady: the panel refused the request or did not answer.</summary>
@@ -801,7 +803,7 @@ namespace Pelromex
         /// Reads a block: sends the driver's request (opcode, Par1..Par5, 0, 0) and writes the
         /// reply into file as 003 reads it: a 2-byte length (the reply length + 1), the opcode,
         /// then the reply; so the file is the reply length + 3 bytes long, the data from byte 3.
-        /// 0 when the request is on its way (ResultDataReady becomes 3 once the file is written),
+        /// 0 when the request is on its way (ResultDataReady goes from 1 to 0 once the file is written),
         /// 1 when the link is busy or not open, so the driver asks again on its next tick.
         /// </summary>
         public short ScaricoDati(int len, int replyLen, string file, byte[] request, int requestLen)
@@ -872,7 +874,7 @@ namespace Pelromex
 
         /// <summary>
         /// Writes a block: sends the first len bytes of file (the opcode 003 wrote first, then the
-        /// record). 0 when on its way (ResultDataReady becomes 3 when the panel took it), 1 when
+        /// record). 0 when on its way (ResultDataReady becomes 7 when the panel took it), 1 when
         /// the link is busy or not open. A file that cannot be read is still taken (0) and ends in
         /// ResultDataReady 4, so the driver does not send it again on every tick.
         /// </summary>
@@ -916,7 +918,7 @@ namespace Pelromex
                 byte[] r = Exchange(CE64TFrame.DOWNLOAD, data, 2);
                 m_Ciclo = FASE_ATTESA_INVIO_DATI;
                 if (r.Length > 1 && r[1] != 0) m_Info = r[1];
-                m_Result = r.Length > 0 && r[0] == CE64TFrame.ST_OK ? RESULT_READY : RESULT_NOT_RECEIVED;
+                m_Result = r.Length > 0 && r[0] == CE64TFrame.ST_OK ? RESULT_ACK : RESULT_NOT_RECEIVED;
             }
             catch (Exception)
             {

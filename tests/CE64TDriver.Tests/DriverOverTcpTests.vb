@@ -77,7 +77,7 @@ Public Class DriverOverTcpTests
             drv.CE64TDrvNomeFile = sent
             drv.CE64TDrvInviaArea(areaNumber)
             Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteDn = CE64TDrv.OpCodeConst.O_AREA_STRUCT AndAlso
-                                              drv.CE64TDrvRisultatoRichiesta = 3), "the area was not sent")
+                                              drv.CE64TDrvRisultatoRichiesta = 7), "the area was not sent")
             Assert.Equal(75, CInt(drv.CE64TDrvLenRisultato))
             Assert.Equal(areaNumber, drv.B1)
             ' The closing send: a file holding O_END_INVIO alone, as 003's Inviachiusura is given.
@@ -85,13 +85,13 @@ Public Class DriverOverTcpTests
             drv.CE64TDrvNomeFile = closing
             drv.CE64TDrvInviachiusura()
             Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteDn = CE64TDrv.OpCodeConst.O_END_INVIO AndAlso
-                                              drv.CE64TDrvRisultatoRichiesta = 3), "the end of the send was not taken")
+                                              drv.CE64TDrvRisultatoRichiesta = 7), "the end of the send was not taken")
             drv.CE64TDrvResetRisultatoRichiesta.ToString()
 
             drv.CE64TDrvNomeFile = answered
             drv.CE64TDrvScaricaArea(areaNumber)
             Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_AREA_STRUCT AndAlso
-                                              drv.CE64TDrvRisultatoRichiesta = 3), "the area was not read")
+                                              drv.CE64TDrvRisultatoRichiesta = 0), "the area was not read")
             ' 003 takes the file when it is the reply length + 3 bytes long, the data from byte 3.
             Dim got As Byte() = File.ReadAllBytes(answered)
             Assert.Equal(CInt(drv.CE64TDrvLenRisultato) + 3, got.Length)
@@ -111,7 +111,7 @@ Public Class DriverOverTcpTests
             drv.CE64TDrvNomeFile = events
             drv.CE64TDrvScaricaEventi(0)
             Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_MEM_EV_100 AndAlso
-                                              drv.CE64TDrvRisultatoRichiesta = 3), "the events were not read")
+                                              drv.CE64TDrvRisultatoRichiesta = 0), "the events were not read")
             Dim got As Byte() = File.ReadAllBytes(events)
             Assert.Equal(CInt(CE64TDrv.LStructConst.L_MEM_EV_100) + 3, got.Length)
             Assert.Equal(CByte(CE64TDrv.OpCodeConst.O_MEM_EV_100), got(2))
@@ -184,7 +184,7 @@ Public Class DriverOverTcpTests
                         drv.CE64TDrvNomeFile = keypadFile
                         drv.CE64TDrvStatoTastiera(CByte(drv.CE64TDrvIndirizzoTastiera))
                         Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_STATO_KEYB AndAlso
-                                                          drv.CE64TDrvRisultatoRichiesta = 3), "the keypad was not read")
+                                                          drv.CE64TDrvRisultatoRichiesta = 0), "the keypad was not read")
                         drv.CE64TDrvResetRisultatoRichiesta.ToString()
                         drv.CE64TDrvRichiestaPendenteUp = CE64TDrv.OpCodeConst.O_EMPTY
                         Return Lcd(drv.CE64TDrvKeybLCD1()) & "|" & Lcd(drv.CE64TDrvKeybLCD2())
@@ -196,11 +196,11 @@ Public Class DriverOverTcpTests
                 drv.CE64TDrvNomeFile = keysFile
                 drv.CE64TDrvKeyPressed(CByte(drv.CE64TDrvIndirizzoTastiera), AscW("2"c), AscW("4"c), AscW("6"c), AscW("8"c))
                 Assert.True(PumpUntil(Function() drv.CE64TDrvRichiestaPendenteDn = CE64TDrv.OpCodeConst.O_KEY_PRESSED AndAlso
-                                                  drv.CE64TDrvRisultatoRichiesta = 3), "the keys were not sent")
+                                                  drv.CE64TDrvRisultatoRichiesta = 7), "the keys were not sent")
                 drv.CE64TDrvResetRisultatoRichiesta.ToString()
                 Assert.Equal("A1 UNARMED|CODE ****", readKeypad())
                 drv.CE64TDrvKeyPressed(CByte(drv.CE64TDrvIndirizzoTastiera), AscW("1"c), AscW("0"c), 13, 0)
-                Assert.True(PumpUntil(Function() drv.CE64TDrvRisultatoRichiesta = 3), "the keys were not sent")
+                Assert.True(PumpUntil(Function() drv.CE64TDrvRisultatoRichiesta = 7), "the keys were not sent")
                 drv.CE64TDrvResetRisultatoRichiesta.ToString()
                 Assert.Equal("A1 TOTAL ARMED|ENTER CODE", readKeypad())
                 Assert.Equal(1, drv.CE64TDrvKeybLed() And 1)

@@ -1,0 +1,103 @@
+Imports System.Windows.Forms
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' The exchange with the panel as a user makes it from the main window: port "IP" with the
+''' stand-in's ports in the settings, Connetti with the code typed in frmLogin, a new DEFENDER
+''' plant sent (Send to panel), read back into a new plant (connecting with no plant open), a
+''' line sent alone, the memory backed up and restored. The stand-in plays a DEFENDER64 (model 3),
+''' the model that New offers first.
+''' </summary>
+<Collection("Program")>
+Public Class PanelExchangeTests
+
+    Private Const PanelCode As String = "123456"
+    Private ReadOnly Main As frmMain
+    ''' <summary>The texts of the message boxes closed while a step ran.</summary>
+    Private ReadOnly Messages As New List(Of String)
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+    End Sub
+
+    ''' <summary>
+    ''' Runs the step while a timer answers the dialogs it opens: frmLogin gets the code and OK,
+    ''' frmType OK (DEFENDER64/64M), a message box is noted and closed.
+    ''' </summary>
+    Private Sub WithDialogs(ByVal code As String, ByVal stepToRun As Action)
+        Dim t As New Timer()
+        t.Interval = 50
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not f.Visible Then Continue For
+                    If TypeOf f Is frmLogin Then
+                        Dim l As frmLogin = CType(f, frmLogin)
+                        l.txtLogin.Text = code
+                        l.ssCmdNumeri(12).PerformClick()
+                    ElseIf TypeOf f Is frmType Then
+                        CType(f, frmType)._ComOk_0.PerformClick()
+                    ElseIf f.GetType().Name.Contains("MessageBox") Then
+                        Messages.Add(MessageText(f))
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            stepToRun()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Mono's message box draws its text itself: it is in a field of the form.</summary>
+    Private Shared Function MessageText(ByVal box As Form) As String
+        Dim fld = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(fld Is Nothing, box.Text, CStr(fld.GetValue(box)))
+    End Function
+
+    Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 30000) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < timeoutMs
+            Application.DoEvents()
+            If condition() Then Return True
+            Threading.Thread.Sleep(5)
+        End While
+        Return condition()
+    End Function
+
+    ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports.</summary>
+    Private Sub PointAt(ByVal panel As StandInPanel)
+        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
+        ep.HostAddress = "127.0.0.1"
+        ep.Port = panel.ConfigPort
+        ep.AuthenticationPort = panel.AuthPort
+        Main.IpEndPoint = ep
+        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
+        Main.standAloneMode = True
+        Main.CodiceUtenteSessione = ""
+    End Sub
+
+    Private Sub Connect(ByVal code As String)
+        WithDialogs(code, Sub()
+                              Main.cmdMainConnect.PerformClick()
+                              PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 30000)
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPanelCodeShowsTheRefusalAndStaysDisconnected()
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            PointAt(panel)
+            Connect("999999")
+            PumpUntil(Function() Messages.Count > 0, 10000)
+            Assert.Contains(Messages, Function(m) m.Contains("Wrong panel code"))
+            Assert.False(Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
+            Assert.Equal("Connetti", Main.cmdMainConnect.Text)
+        End Using
+    End Sub
+
+End Class
