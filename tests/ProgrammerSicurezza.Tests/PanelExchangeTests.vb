@@ -3,11 +3,9 @@ Imports ProgrammerSicurezza
 Imports Xunit
 
 ''' <summary>
-''' The exchange with the panel as a user makes it from the main window: port "IP" with the
-''' stand-in's ports in the settings, Connetti with the code typed in frmLogin, a new DEFENDER
-''' plant sent (Send to panel), read back into a new plant (connecting with no plant open), a
-''' line sent alone, the memory backed up and restored. The stand-in plays a DEFENDER64 (model 3),
-''' the model that New offers first.
+''' The link to the panel as a user makes it from the main window: port "IP" with the stand-in's
+''' ports in the settings, Connetti with the code typed in frmLogin. The stand-in plays a
+''' DEFENDER64 (model 3), the model that New offers first.
 ''' </summary>
 <Collection("Program")>
 Public Class PanelExchangeTests
@@ -19,6 +17,9 @@ Public Class PanelExchangeTests
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
+        ' As GetCommandLineArguments leaves them when no object is named on the command line.
+        modCE64.LclSelectObj.ObjectKey = String.Empty
+        modCE64.LclSelectObj.ObjectId = String.Empty
     End Sub
 
     ''' <summary>
@@ -97,6 +98,29 @@ Public Class PanelExchangeTests
             Assert.Contains(Messages, Function(m) m.Contains("Wrong panel code"))
             Assert.False(Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
             Assert.Equal("Connetti", Main.cmdMainConnect.Text)
+        End Using
+    End Sub
+
+    ''' <summary>New, frmType's first model: DEFENDER64/64M.</summary>
+    Private Sub NewPlant()
+        WithDialogs(PanelCode, Sub() Main.mnuNuovo.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub RightPanelCodeConnectsTheOpenPlantAndDisconnects()
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            PointAt(panel)
+            NewPlant()
+            Connect(PanelCode)
+            ' The session stays open: no message ends it (the driver's results are not FAIL).
+            PumpUntil(Function() Messages.Count > 0, 1500)
+            Assert.Empty(Messages)
+            Assert.Equal(CShort(CE64TDriver.CE64TStatoDrv.CE64TSesConnOK), Main.LclCE64DRv.CE64TDrvStatoConnessione)
+            Assert.True(modCE64.CentraleCorrente.Connessa)
+            Assert.Contains("= ON", Main.sbStatusBar.Items(2).Text)
+            Main.cmdMainConnect.PerformClick()
+            Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
+            Assert.False(modCE64.CentraleCorrente.Connessa)
         End Using
     End Sub
 
