@@ -1,0 +1,53 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' Works a modal window (ShowDialog, MsgBox, InputBox) that a job opens: a timer of the test's
+''' thread waits for the first open form that fits and hands it to the action, which closes it.
+''' </summary>
+Friend Module Dialogs
+
+    Friend Sub WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
+        Dim tmr As New Timer With {.Interval = 50}
+        Dim started As Date = Now
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If f.Visible AndAlso fits(f) Then
+                                         tmr.Dispose()
+                                         ' Queued, so the dialog's own loop is running when it closes.
+                                         Dim shown As Form = f
+                                         shown.BeginInvoke(Sub() action(shown))
+                                         Return
+                                     End If
+                                 Next
+                                 If (Now - started).TotalSeconds > 20 Then tmr.Dispose()
+                             End Sub
+        tmr.Start()
+    End Sub
+
+    Friend Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+        WhenShown(Function(f) TypeOf f Is T, Sub(f) action(DirectCast(f, T)))
+    End Sub
+
+    ''' <summary>Types the answer into an input box (a form of the VB run-time) and presses OK.</summary>
+    Friend Sub AnswerInputBox(ByVal answer As String)
+        WhenShown(Function(f) f.GetType().Namespace Is Nothing OrElse Not f.GetType().Namespace.StartsWith("Programmer"),
+                  Sub(f)
+                      For Each c As Control In AllControls(f)
+                          If TypeOf c Is TextBox Then c.Text = answer
+                      Next
+                      For Each c As Control In AllControls(f)
+                          If TypeOf c Is Button AndAlso c.Text = "OK" Then DirectCast(c, Button).PerformClick()
+                      Next
+                  End Sub)
+    End Sub
+
+    Friend Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d As Control In AllControls(c)
+                Yield d
+            Next
+        Next
+    End Function
+
+End Module

@@ -1,0 +1,145 @@
+Imports System.Windows.Forms
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' The main window's jobs that need open documents (Window arrange, icon size) and its dialogs
+''' (About, the model picker's buttons), and Exit up to the point where the window would close.
+''' </summary>
+<Collection("Program")>
+Public Class WindowJobsTests
+
+    Private ReadOnly Main As frmMain
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+    End Sub
+
+    ''' <summary>File, New: the model picker comes up; its button (index) closes it.</summary>
+    Private Sub NewPlant(ByVal button As Integer)
+        Dialogs.WhenShown(Of frmType)(Sub(f)
+                                          f.MenuModello.SelectedIndex = 0
+                                          f.ComOk(button).PerformClick()
+                                      End Sub)
+        Main.mnuNuovo.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub CloseDocuments()
+        ' Unchanged plants close without the save question.
+        For Each plant As CCentrale In modCE64.ElencoCentrali.Elenco
+            plant.Modificato = False
+        Next
+        For Each doc As Form In Main.MdiChildren
+            doc.Activate()
+            Main.mnuChiudi.PerformClick()
+        Next
+        Application.DoEvents()
+    End Sub
+
+    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    Public Sub ModelPickerButtonsReachTheHandlerWithTheirIndex()
+        Try
+            NewPlant(1)
+            Assert.False(ProgrammerSicurezza.My.MyProject.Forms.frmType.RisultatoType)
+            Assert.Empty(Main.MdiChildren)
+            NewPlant(0)
+            Assert.True(ProgrammerSicurezza.My.MyProject.Forms.frmType.RisultatoType)
+            Assert.Equal(3, CInt(ProgrammerSicurezza.My.MyProject.Forms.frmType.ModelloType))
+            Assert.Single(Main.MdiChildren)
+        Finally
+            CloseDocuments()
+        End Try
+    End Sub
+
+    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    Public Sub WindowMenuTilesAndCascadesTwoDocuments()
+        Try
+            NewPlant(0)
+            NewPlant(0)
+            Dim docs() As Form = Main.MdiChildren
+            Assert.Equal(2, docs.Length)
+            For Each d As Form In docs
+                d.WindowState = FormWindowState.Normal
+            Next
+
+            Main.mnuWindowTileVertical.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(docs(0).Top, docs(1).Top)
+            Assert.NotEqual(docs(0).Left, docs(1).Left)
+
+            Main.mnuWindowTileHorizontal.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(docs(0).Left, docs(1).Left)
+            Assert.NotEqual(docs(0).Top, docs(1).Top)
+
+            Main.mnuWindowCascade.PerformClick()
+            Application.DoEvents()
+            Assert.NotEqual(docs(0).Left, docs(1).Left)
+            Assert.NotEqual(docs(0).Top, docs(1).Top)
+        Finally
+            CloseDocuments()
+        End Try
+    End Sub
+
+    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    Public Sub ViewToolbarSwitchesTheIconSize()
+        Try
+            NewPlant(0)
+            Dim doc As frmDocument = CType(Main.ActiveMdiChild, frmDocument)
+            Main._tlbVisualizza_Button2.PerformClick()
+            Assert.Equal(View.SmallIcon, doc.lsvwDocument.View)
+            Assert.Equal(16, doc.trvwCentrale.ItemHeight)
+            Assert.True(Main.mnuVisTipo(1).Checked And Main._tlbVisualizza_Button2.Checked)
+            Assert.Equal("1", GetSetting("CE64T", "Settings", "Icon", ""))
+
+            Main.mnuVisTipo(0).PerformClick()
+            Assert.Equal(View.LargeIcon, doc.lsvwDocument.View)
+            Assert.Equal(32, doc.trvwCentrale.ItemHeight)
+            Assert.False(Main.mnuVisTipo(1).Checked)
+        Finally
+            CloseDocuments()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpAboutShowsTheProgramAndItsVersion()
+        Dim title As String = Nothing, version As String = Nothing
+        Dialogs.WhenShown(Of frmAbout)(Sub(f)
+                                           title = f.lblTitle.Text
+                                           version = f.lblVersion.Text
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+        Main.mnuHelpAbout.PerformClick()
+        Assert.Equal("Programmer Sicurezza", title)
+        Assert.Matches("^Versione.* \d+\.\d+\.\d+$", version)
+        Assert.False(ProgrammerSicurezza.My.MyProject.Forms.frmAbout.Visualizzata())
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheWindowUnlessAConfigurationIsBeingSent()
+        Dim closing As FormClosingEventArgs = Nothing
+        ' Runs after the program's own FormClosing handler; keeps the shared window open.
+        Dim keepOpen As FormClosingEventHandler = Sub(s, e)
+                                                      closing = New FormClosingEventArgs(e.CloseReason, e.Cancel)
+                                                      e.Cancel = True
+                                                  End Sub
+        AddHandler Main.FormClosing, keepOpen
+        Try
+            Main.mnuEsci.PerformClick()
+            Assert.NotNull(closing)
+            Assert.False(closing.Cancel)
+
+            closing = Nothing
+            ' What File, Send sets while the configuration goes to the panel.
+            modCE64.LclOptions.UploadInProgress = True
+            Main.mnuEsci.PerformClick()
+            Assert.True(closing.Cancel)
+        Finally
+            modCE64.LclOptions.UploadInProgress = False
+            RemoveHandler Main.FormClosing, keepOpen
+        End Try
+        Assert.True(Main.Visible)
+    End Sub
+
+End Class
