@@ -64,14 +64,23 @@ namespace PanelStandIn
             };
         }
 
-        /// <summary>The 8 bytes of an O_MEM_EV event: year from 2000, month, day, hour, minute, area (255 none), code, subcode.</summary>
+        /// <summary>The O_MEM_EV code of an arm (a disarm is the next), which carries two type bytes.</summary>
+        public const byte EV_NP_ARMED = 52;
+
+        /// <summary>
+        /// An O_MEM_EV event: year from 2000, month, day, hour, minute, area (255 none), code,
+        /// subcode (8 bytes); an arm or disarm is EV_NP_ARMED or the next, with two type bytes
+        /// after: the partition and 1 for a total arm (Extra).
+        /// </summary>
         public byte[] ToRecordNP()
         {
-            return new byte[]
+            bool arm = Code == EV_ARMED || Code == EV_DISARMED;
+            byte[] head = new byte[]
             {
                 (byte)Math.Max(0, Time.Year - 2000), (byte)Time.Month, (byte)Time.Day, (byte)Time.Hour, (byte)Time.Minute,
-                Area == SYSTEM_AREA ? (byte)255 : Area, Code, Item,
+                Area == SYSTEM_AREA ? (byte)255 : Area, arm ? (byte)(EV_NP_ARMED + Code - EV_ARMED) : Code, Item,
             };
+            return arm ? head.Concat(new byte[] { Partition, Extra }).ToArray() : head;
         }
 
         public override string ToString()
@@ -615,8 +624,8 @@ namespace PanelStandIn
         }
 
         /// <summary>
-        /// O_MEM_EV for a group of ten events (group 0 the newest): the count, then 8 bytes an event
-        /// (see PanelEvent.ToRecordNP), zeros after.
+        /// O_MEM_EV for a group of ten events (group 0 the newest): the count, then each event's
+        /// record (see PanelEvent.ToRecordNP) as many as the page holds, zeros after.
         /// </summary>
         public byte[] EventGroup(byte group)
         {
@@ -625,9 +634,13 @@ namespace PanelStandIn
                 byte[] page = new byte[L_MEM_EV];
                 int first = m_Events.Count - 1 - group * 10;
                 int count = 0;
+                int p = 1;
                 for (int i = first; i >= 0 && i > first - 10; i--)
                 {
-                    Array.Copy(m_Events[i].ToRecordNP(), 0, page, 1 + 8 * count, 8);
+                    byte[] record = m_Events[i].ToRecordNP();
+                    if (p + record.Length > page.Length) break;
+                    Array.Copy(record, 0, page, p, record.Length);
+                    p += record.Length;
                     count++;
                 }
                 page[0] = (byte)count;
@@ -645,6 +658,7 @@ namespace PanelStandIn
                     byte partition;
                     Byte.TryParse(id, out partition);
                     AddEvent((byte)(op.AreaNumber - 1), op.On ? PanelEvent.EV_ARMED : PanelEvent.EV_DISARMED, 0, partition);
+                    m_Events[m_Events.Count - 1].Extra = (byte)(op.Total ? 1 : 0);
                 }
             }
             foreach (Line line in Lines)

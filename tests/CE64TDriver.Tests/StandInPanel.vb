@@ -65,6 +65,13 @@ Public NotInheritable Class StandInPanel
         ConfigPort = Integer.Parse(m.Groups(2).Value)
     End Sub
 
+    ''' <summary>Types a console command (status, open LINE, arm AREA ...) and returns the stand-in's answer line.</summary>
+    Public Function Command(ByVal text As String) As String
+        m_Process.StandardInput.WriteLine(text)
+        m_Process.StandardInput.Flush()
+        Return m_Process.StandardOutput.ReadLine()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If Not m_Process.HasExited Then
