@@ -41,7 +41,10 @@ Friend Class frmSetReport
 					OpzioniReport = 42016
 				End If
 		End Select
+		' As in Load: unticking the boxes before they are set again must not clear their bits.
+		First = True
 		InitRptOptions()
+		First = False
 	End Sub
 	
 	Private Sub Form_Initialize_Renamed()
