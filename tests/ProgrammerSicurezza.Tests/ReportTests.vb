@@ -1,0 +1,178 @@
+Imports System.Data
+Imports System.Linq
+Imports System.Windows.Forms
+Imports CrystalDecisions.CrystalReports.Engine
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' Reports: the report options window (Tools, report settings), Preview from a plant, and the
+''' report window that ShowReport opens. CreaDBReport filling the report tables is not tested:
+''' on Mono no DbRecordset (an OleDb adapter) can be built without ending the process.
+''' </summary>
+<Collection("Program")>
+Public Class ReportTests
+
+    Private ReadOnly Main As frmMain
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+    End Sub
+
+    ''' <summary>
+    ''' Opens Tools, report settings as the operator level given, works its boxes once it is shown
+    ''' and leaves it with its exit button.
+    ''' </summary>
+    Private Sub InReportOptions(ByVal level As UserCE64T.COperatore.CE64TLivelli, ByVal action As Action(Of frmSetReport))
+        modCE64.OperatoreCorrente.Livello = level
+        Dim failure As Exception = Nothing
+        ' A fresh window each time, so that it loads and is shown anew.
+        ProgrammerSicurezza.My.MyProject.Forms.frmSetReport = Nothing
+        Dim f As frmSetReport = ProgrammerSicurezza.My.MyProject.Forms.frmSetReport
+        Dim onShown As EventHandler = Sub()
+                                          Try
+                                              action(f)
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                          f.cmdRptOpt(0).PerformClick()
+                                      End Sub
+        AddHandler f.Shown, onShown
+        Try
+            Main.mnuSetReport_Click(Main.mnuSetReport, EventArgs.Empty)
+        Finally
+            RemoveHandler f.Shown, onShown
+        End Try
+        If failure IsNot Nothing Then Throw failure
+    End Sub
+
+    <Fact>
+    Public Sub ReportOptionsWindowGivesTheSectionMask()
+        modCE64.OpzioniReport = 0
+        ' Level 0: every box; box 15 (the last) is bit 15 and box 3 is bit 3.
+        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli),
+                        Sub(f)
+                            f.chkRptOpt(3).CheckState = CheckState.Checked
+                            f.chkRptOpt(15).CheckState = CheckState.Checked
+                        End Sub)
+        Assert.Equal(CUShort(8 + 32768), modCE64.OpzioniReport)
+        Dim boxes As Boolean() = Nothing
+        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli),
+                        Sub(f)
+                            Assert.True(f.chkRptOpt(3).Checked)
+                            f.cmdRptOpt(2).PerformClick()
+                            boxes = Enumerable.Range(0, 16).Select(Function(i) CBool(f.chkRptOpt(CShort(i)).Checked)).ToArray()
+                        End Sub)
+        Assert.Equal(CUShort(65535), modCE64.OpzioniReport)
+        Assert.All(boxes, Sub(b) Assert.True(b))
+        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli), Sub(f) f.cmdRptOpt(1).PerformClick())
+        Assert.Equal(CUShort(0), modCE64.OpzioniReport)
+    End Sub
+
+    <Fact>
+    Public Sub ReportOptionsSelectAllGivesOtherLevelsOnlyTheirFourSections()
+        modCE64.OpzioniReport = 0
+        Dim enabled As Integer() = Nothing
+        InReportOptions(UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore,
+                        Sub(f)
+                            f.chkRptOpt(5).CheckState = CheckState.Checked
+                            f.cmdRptOpt(2).PerformClick()
+                            enabled = Enumerable.Range(0, 16).Where(Function(i) CBool(f.chkRptOpt(CShort(i)).Enabled)).ToArray()
+                        End Sub)
+        Assert.Equal({5, 10, 13, 15}, enabled)
+        Assert.Equal(CUShort(32 + 1024 + 8192 + 32768), modCE64.OpzioniReport)
+    End Sub
+
+    ''' <summary>A new plant, as File, New makes it before its document window.</summary>
+    Private Shared Sub NewPlant(ByVal model As Byte)
+        Dim plant As New CCentrale
+        plant.Numero = 90
+        plant.Nuovo = True
+        plant.ModelloCentrale = model
+        modCE64.CentraleCorrente = modCE64.ElencoCentrali.Aggiungi(plant)
+        modCE64.AggiornaModello(model, "")
+        modCE64.CentraleCorrente.CreaStruttura()
+        modCE64.CentraleCorrente.ImpostaUsciteOnBoard()
+    End Sub
+
+    Private shownMessage, gaugeWhileShown As String
+    Private busyWhileShown As Boolean
+
+    Private Sub CloseMessageBox(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                CType(sender, Timer).Stop()
+                busyWhileShown = modMain.BkgrndActivity
+                gaugeWhileShown = Main.lblGauge.Text
+                ' Mono's message box draws its text itself and keeps it in this field.
+                shownMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                Exit For
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PreviewOfAPlantStopsAtTheMissingReportDatabaseAndUnlocksTheWindow()
+        NewPlant(3)
+        modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+        modCE64.OpzioniReport = 32
+        ' The worker shows its message from its own thread; it is read and closed from here.
+        shownMessage = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, AddressOf CloseMessageBox
+        t.Start()
+        Main.mnuAnteprima.PerformClick()
+        Dim deadline As Date = Now.AddSeconds(20)
+        While (modMain.BkgrndActivity OrElse Main.BackgroundWorker1.IsBusy) AndAlso Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        t.Dispose()
+        Assert.True(busyWhileShown)
+        Assert.Equal("Preparazione stampa", gaugeWhileShown)
+        Assert.Equal("Impossibile preparare la stampa", shownMessage)
+        Assert.False(modMain.BkgrndActivity)
+        Assert.False(Main.BackgroundWorker1.IsBusy)
+        Assert.Equal("", Main.lblGauge.Text)
+        Assert.False(modMain.UpDownActivity)
+        Assert.True(Main.mnuNuovo.Enabled And Main.mnuApri.Enabled And Main.tspRepository.Enabled)
+        Assert.Empty(Main.RptChildren)
+        Assert.Equal("Anteprima", Main._tlbStandard_Button5.ImageKey)
+    End Sub
+
+    <Fact>
+    Public Sub ReportWindowShowsTheRowsItIsGivenUntilClosed()
+        ' What ShowReport does with the table the database gives it, when previewing.
+        Dim rows As New DataTable
+        rows.Columns.Add("Area")
+        rows.Columns.Add("Descrizione")
+        rows.Rows.Add("1", "Ingresso")
+        rows.Rows.Add("2", "Garage")
+        Dim document As New ReportDocument
+        document.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "REPORTS", "crptCentraleAree.rpt"))
+        document.SetDataSource(rows)
+        Dim window As New ReportForm("Aree", document, Main, "C90A")
+        window.ShowReport(False)
+        window.Show()
+        Application.DoEvents()
+        Assert.Same(window, Main.RptChildren("C90A"))
+        Assert.Same(Main, window.MdiParent)
+        Dim grid As DataGridView = FindGrid(window)
+        Assert.Equal(2, grid.Rows.Count)
+        Assert.Equal("Garage", grid.Rows(1).Cells(1).Value)
+        window.Close()
+        Application.DoEvents()
+        Assert.False(Main.RptChildren.ContainsKey("C90A"))
+    End Sub
+
+    Private Shared Function FindGrid(ByVal parent As Control) As DataGridView
+        For Each c As Control In parent.Controls
+            If TypeOf c Is DataGridView Then Return CType(c, DataGridView)
+            Dim found As DataGridView = FindGrid(c)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+End Class
