@@ -122,13 +122,18 @@ Public Class ReportTests
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, AddressOf CloseMessageBox
         t.Start()
-        Main.mnuAnteprima.PerformClick()
-        Dim deadline As Date = Now.AddSeconds(20)
-        While (modMain.BkgrndActivity OrElse Main.BackgroundWorker1.IsBusy) AndAlso Now < deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        t.Dispose()
+        Try
+            Main.mnuAnteprima.PerformClick()
+            Dim deadline As Date = Now.AddSeconds(20)
+            While (modMain.BkgrndActivity OrElse Main.BackgroundWorker1.IsBusy) AndAlso Now < deadline
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+        Finally
+            t.Dispose()
+            modCE64.ElencoCentrali.Elimina(90)
+            modCE64.CentraleCorrente = Nothing
+        End Try
         Assert.True(busyWhileShown)
         Assert.Equal("Preparazione stampa", gaugeWhileShown)
         Assert.Equal("Impossibile preparare la stampa", shownMessage)
@@ -143,7 +148,8 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ReportWindowShowsTheRowsItIsGivenUntilClosed()
-        ' What ShowReport does with the table the database gives it, when previewing.
+        ' What ShowReport does, when previewing, with the table the database gives it. ShowReport
+        ' itself can't run here: it builds an OleDbCommand, whose finalizer ends the process on Mono.
         Dim rows As New DataTable
         rows.Columns.Add("Area")
         rows.Columns.Add("Descrizione")
