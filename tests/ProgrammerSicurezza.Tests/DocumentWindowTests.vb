@@ -14,10 +14,6 @@ Public Class DocumentWindowTests
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
-        ' What GetCommandLineArguments leaves with no arguments: no object to select.
-        modCE64.LclSelectObj.ObjectKey = String.Empty
-        modCE64.LclSelectObj.ObjectId = String.Empty
-        modCE64.LclSelectObj.TypeOfObject = String.Empty
     End Sub
 
     Private Function NuovoImpianto() As frmDocument

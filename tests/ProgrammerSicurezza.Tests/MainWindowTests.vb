@@ -17,6 +17,11 @@ Public Class MainWindowFixture
         ' The driver seeds its Parametri folder from CE64DRV beside the program.
         Directory.CreateDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CE64DRV"))
         modCE64.LclOptions.CreatePlant = -1
+        ' What GetCommandLineArguments leaves with no arguments: no object to select (frmDocument's
+        ' Load reads the key).
+        modCE64.LclSelectObj.ObjectKey = String.Empty
+        modCE64.LclSelectObj.ObjectId = String.Empty
+        modCE64.LclSelectObj.TypeOfObject = String.Empty
         modMain.IDLingua = 0
         modCE64.SetupCultureInfo(modMain.IDLingua)
         modCE64.fmainform = ProgrammerSicurezza.My.MyProject.Forms.frmMain

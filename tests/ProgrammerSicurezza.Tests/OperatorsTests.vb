@@ -60,9 +60,11 @@ Public Class OperatorsTests
         Assert.True(SignIn("admin"))
     End Sub
 
-    <Fact(Skip:="After the operator is added, the main window's tool strip items vanish (cause not yet found), and the steps after it fail")>
+    <Fact>
     Public Sub OperatorsDialogAddsSetsAndRemovesAnOperator()
         Assert.True(SignIn("INST"))
+        ' The areas the list offers are those of the plant's model (8 for a DEFENDER64).
+        modCE64.AggiornaModello(3, "")
         Dim added As String = Nothing, options As String = Nothing, password As String = Nothing
         Dim removed As Boolean
         Dialogs.WhenShown(Of frmOperatori)(
@@ -73,10 +75,10 @@ Public Class OperatorsTests
                 Dialogs.AnswerInputBox("tecnico1")
                 f.CmdOp(1).PerformClick()
                 added = GetSetting(App, "TECNICO1", "Livello", "")
-                ' Its areas: the last entry of the list, all areas.
+                ' Its area: the third of the list (below the installer's level "all areas" is not offered).
                 ClickNode(tree, tree.Nodes("LVL3").Nodes(0))
                 Dialogs.WhenShown(Of frmParOperatori)(Sub(p)
-                                                          p.cmbOpzioni.SelectedIndex = p.cmbOpzioni.Items.Count - 1
+                                                          p.cmbOpzioni.SelectedIndex = 2
                                                           p.cmdOperatore(0).PerformClick()
                                                           p.cmdOperatore(1).PerformClick()
                                                       End Sub)
@@ -100,7 +102,7 @@ Public Class OperatorsTests
         Main.mnuOperatori.PerformClick()
 
         Assert.Equal("3", added)
-        Assert.Equal("0", options)
+        Assert.Equal("3", options)
         Assert.Equal("segreta", password)
         Assert.True(removed)
         Dim check As New COperatore With {.Nome = "TECNICO1"}

@@ -30,34 +30,34 @@ Public Class WindowJobsTests
         For Each plant As CCentrale In modCE64.ElencoCentrali.Elenco
             plant.Modificato = False
         Next
-        For Each doc As Form In Main.MdiChildren
+        For Each doc As Form In Main.MdiChildren.OfType(Of frmDocument)()
             doc.Activate()
             Main.mnuChiudi.PerformClick()
         Next
         Application.DoEvents()
     End Sub
 
-    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    <Fact>
     Public Sub ModelPickerButtonsReachTheHandlerWithTheirIndex()
         Try
             NewPlant(1)
             Assert.False(ProgrammerSicurezza.My.MyProject.Forms.frmType.RisultatoType)
-            Assert.Empty(Main.MdiChildren)
+            Assert.Empty(Main.MdiChildren.OfType(Of frmDocument)())
             NewPlant(0)
             Assert.True(ProgrammerSicurezza.My.MyProject.Forms.frmType.RisultatoType)
             Assert.Equal(3, CInt(ProgrammerSicurezza.My.MyProject.Forms.frmType.ModelloType))
-            Assert.Single(Main.MdiChildren)
+            Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
         Finally
             CloseDocuments()
         End Try
     End Sub
 
-    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    <Fact>
     Public Sub WindowMenuTilesAndCascadesTwoDocuments()
         Try
             NewPlant(0)
             NewPlant(0)
-            Dim docs() As Form = Main.MdiChildren
+            Dim docs() As frmDocument = Main.MdiChildren.OfType(Of frmDocument)().ToArray()
             Assert.Equal(2, docs.Length)
             For Each d As Form In docs
                 d.WindowState = FormWindowState.Normal
@@ -82,22 +82,24 @@ Public Class WindowJobsTests
         End Try
     End Sub
 
-    <Fact(Skip:="File, New does not yet give a working document here: frmDocument has no resources on main, and with them the main window's status and tool strip items vanish once the document shows")>
+    <Fact>
     Public Sub ViewToolbarSwitchesTheIconSize()
         Try
             NewPlant(0)
             Dim doc As frmDocument = CType(Main.ActiveMdiChild, frmDocument)
-            Main._tlbVisualizza_Button2.PerformClick()
+            ' The menu saves the choice for the next document; the toolbar only switches the view.
+            Main.mnuVisTipo(1).PerformClick()
             Assert.Equal(View.SmallIcon, doc.lsvwDocument.View)
             Assert.Equal(16, doc.trvwCentrale.ItemHeight)
             Assert.True(Main.mnuVisTipo(1).Checked And Main._tlbVisualizza_Button2.Checked)
             Assert.Equal("1", GetSetting("CE64T", "Settings", "Icon", ""))
 
-            Main.mnuVisTipo(0).PerformClick()
+            Main._tlbVisualizza_Button1.PerformClick()
             Assert.Equal(View.LargeIcon, doc.lsvwDocument.View)
             Assert.Equal(32, doc.trvwCentrale.ItemHeight)
-            Assert.False(Main.mnuVisTipo(1).Checked)
+            Assert.True(Main.mnuVisTipo(0).Checked And Not Main.mnuVisTipo(1).Checked)
         Finally
+            SaveSetting("CE64T", "Settings", "Icon", "0")
             CloseDocuments()
         End Try
     End Sub
