@@ -18,7 +18,7 @@ Public Class StringsFilesTests
 
     Private Shared Function UsedIds() As SortedSet(Of Integer)
         Dim ids As New SortedSet(Of Integer)
-        Dim inCode As New Regex("GetLocaleString\(\s*[\w.]+\s*,\s*\(?\s*(?:""str(\d+)""|""str""\s*[&+]\s*(?:CStr\(|CType\(|\()?\s*""?(\d+)""?\s*(?:,\s*String\s*)?\)*)\s*\)")
+        Dim inCode As New Regex("\[?GetLocaleString\]?\(\s*[\w.]+\s*,\s*\(?\s*(?:""str(\d+)""|""str""\s*[&+]\s*(?:CStr\(|CType\(|\()?\s*""?(\d+)""?\s*(?:,\s*String\s*)?\)*)\s*\)")
         Dim inDesigner As New Regex("\.Tag\s*=\s*""(?:\d+-)?(\d{4})""")
         Dim menuText As New Regex("Me\.\w+\.Text\s*=\s*""(\d{4})""")
         For Each f As String In Directory.GetFiles(SourceFolder(), "*.vb")
