@@ -26,6 +26,7 @@ Friend Class CTags
 			IDChar = modMain.StringToBytesArray(valueObject.IDChar)
 			Numero = valueObject.Numero
 			Codice = modMain.StringToBytesArray(valueObject.Codice)
+			ReDim Preserve Codice(3)
 			Utente = valueObject.Utente
 		End Sub
 

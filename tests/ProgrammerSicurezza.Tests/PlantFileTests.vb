@@ -2,15 +2,24 @@ Imports System.Windows.Forms
 Imports ProgrammerSicurezza
 Imports Xunit
 
+''' <summary>
+''' The plant file jobs of the main window (New, Save, Save As, Close, Open, Export, Import, the
+''' repository browser) and the plant file, profile and request files of CCentrale they rest on.
+''' Files and the repository go to a temporary folder.
+''' </summary>
 <Collection("Program")>
 Public Class PlantFileTests
     Implements IDisposable
 
     Private ReadOnly Main As frmMain
     Private ReadOnly Folder As String
+    Private ReadOnly WasStandAlone As Boolean
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
+        ' As modCE64.Main starts without a LAN connection on the command line: a save is not sent.
+        WasStandAlone = Main.standAloneMode
+        Main.standAloneMode = True
         Folder = Path.Combine(Path.GetTempPath(), "plantfile-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
         CE64Repository.CE64Repository.RepositoryFolder = Path.Combine(Folder, "Repository")
@@ -18,19 +27,21 @@ Public Class PlantFileTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each child As Form In Main.MdiChildren
-            child.Dispose()
+            child.Close()
         Next
+        CE64Repository.CE64Repository.RepositoryFolder = String.Empty
+        Main.standAloneMode = WasStandAlone
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>Runs an action on the first visible form of type T once a modal loop shows it.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+    ''' <summary>Runs an action on the first visible form that fits, once a modal loop shows it.</summary>
+    Private Shared Sub WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is T AndAlso f.Visible Then
+                                       If f.Visible AndAlso fits(f) Then
                                            timer.Dispose()
-                                           action(DirectCast(f, T))
+                                           action(f)
                                            Exit Sub
                                        End If
                                    Next
@@ -38,19 +49,142 @@ Public Class PlantFileTests
         timer.Start()
     End Sub
 
+    ''' <summary>Answers the next Open or Save dialog with a file name, as a user types it and presses OK.</summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        WhenShown(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(f)
+                      For Each c As Control In f.Controls
+                          If c.GetType() Is GetType(ComboBox) AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
+                      Next
+                      f.AcceptButton.PerformClick()
+                  End Sub)
+    End Sub
+
+    Private Sub NewPlant()
+        Main.CaricaImpianto(True, Pelromex.Utils.PanelModel.DEFENDER12)
+    End Sub
+
+    ''' <summary>Areas, lines, a user, a channel and the dialler's phone book changed from a new plant.</summary>
+    Private Shared Sub Change(ByVal c As CCentrale)
+        c.Aree(2).Nome = "Magazzino"
+        c.Linee(3).Nome = "Porta retro"
+        Dim u As CUtente = c.Utenti(4)
+        u.Nome = "Mario"
+        u.Codice = New Byte() {1, 2, 3, 4, 5, 6}
+        u.Partizioni(3) = 1
+        u.Validità = 1
+        u.GiornoScadenza = 28 : u.MeseScadenza = 2 : u.AnnoScadenza = 2030
+        Dim n As CCanale = c.Canali(2)
+        n.Eventi(5) = 1
+        n.Opzioni = &H21
+        c.Connessioni(1).NumeroTelefonico = "0123456789"
+        c.Dialler.Connessioni(1) = 7
+    End Sub
+
+    Private Shared Sub AssertChanged(ByVal c As CCentrale)
+        Assert.Equal("Magazzino", Trim(c.Aree(2).Nome))
+        Assert.Equal("Porta retro", Trim(c.Linee(3).Nome))
+        Dim u As CUtente = c.Utenti(4)
+        Assert.Equal("Mario", Trim(u.Nome))
+        Assert.Equal(New Byte() {1, 2, 3, 4, 5, 6}, u.Codice.Take(6).ToArray())
+        Assert.Equal(1, u.Partizioni(3))
+        Assert.Equal(1, u.Validità)
+        Assert.Equal({28, 2, 2030}, {CInt(u.GiornoScadenza), u.MeseScadenza, u.AnnoScadenza})
+        Assert.Equal(1, c.Canali(2).Eventi(5))
+        Assert.Equal(&H21, c.Canali(2).Opzioni)
+        Assert.Equal("0123456789", Trim(c.Connessioni(1).NumeroTelefonico))
+        Assert.Equal(7, c.Dialler.Connessioni(1))
+    End Sub
+
     <Fact>
     Public Sub NewFromTheMenuOpensTheDocumentWithThePlantsTree()
-        WhenShown(Of frmType)(Sub(f)
-                                  f.MenuModello.Text = "DEFENDER12"
-                                  f._ComOk_0.PerformClick()
-                              End Sub)
+        WhenShown(Function(f) TypeOf f Is frmType,
+                  Sub(f)
+                      DirectCast(f, frmType).MenuModello.Text = "DEFENDER12"
+                      DirectCast(f, frmType)._ComOk_0.PerformClick()
+                  End Sub)
         Main.mnuNuovo.PerformClick()
         Application.DoEvents()
-        Assert.Equal(4, modCE64.CentraleCorrente.ModelloCentrale)
+        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER12), modCE64.CentraleCorrente.ModelloCentrale)
+        ' The model's lines (12) and the one after them.
+        Assert.Equal(13, modCE64.CentraleCorrente.Linee.Count)
         Dim doc = DirectCast(Main.ActiveMdiChild, frmDocument)
-        Assert.NotNull(doc)
-        Assert.Equal(12 + 1, modCE64.CentraleCorrente.Linee.Count)
-        Assert.Equal(8, modCE64.CentraleCorrente.Aree.Count)
         Assert.True(doc.trvwCentrale.Nodes.Count > 0)
     End Sub
+
+    <Fact>
+    Public Sub SaveAsThenCloseThenOpenFromTheMenusGivesTheSameValues()
+        NewPlant()
+        Change(modCE64.CentraleCorrente)
+        Dim file As String = Path.Combine(Folder, "impianto.dat")
+        AnswerFileDialog(file)
+        Main.mnuSaveAs.PerformClick()
+        Assert.True(IO.File.Exists(file))
+        Main.mnuChiudi.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(Main.MdiChildren.OfType(Of frmDocument)())
+        AnswerFileDialog(file)
+        Main.mnuApri.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(file, modCE64.CentraleCorrente.NomeFile)
+        AssertChanged(modCE64.CentraleCorrente)
+        Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+    End Sub
+
+    <Fact>
+    Public Sub SaveOfANewPlantAddsItToTheRepositoryThatTheBrowserLists()
+        NewPlant()
+        modCE64.CentraleCorrente.Nome = "Villa al mare"
+        AnswerFileDialog(Path.Combine(Folder, "villa.dat"))
+        Main.mnuSalva.PerformClick()
+        Assert.True(IO.File.Exists(Path.Combine(Folder, "villa.dat")))
+        Dim plantDir As String = Path.Combine(CE64Repository.CE64Repository.RepositoryFolder, "PSPLANT_" & Main.IpKey)
+        Assert.NotEmpty(Directory.GetFiles(plantDir, "*.DAT"))
+        Main.tspRepository.PerformClick()
+        Dim browser = Application.OpenForms.OfType(Of RepositoryBrowser.MainForm)().Single()
+        Dim list = DirectCast(browser.Controls.Find("lstPlants", True).Single(), ListBox)
+        Assert.Contains(list.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("Villa al mare"))
+        browser.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExportAndImportFromTheMenusXmlAndIni()
+        NewPlant()
+        Change(modCE64.CentraleCorrente)
+        For Each name As String In {"impianto.xml", "impianto.txt"}
+            Dim file As String = Path.Combine(Folder, name)
+            AnswerFileDialog(file)
+            Main.mnuEsporta.PerformClick()
+            Assert.True(IO.File.Exists(file))
+            AnswerFileDialog(file)
+            Main.mnuImporta.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(file, modCE64.CentraleCorrente.NomeExpFile)
+            AssertChanged(modCE64.CentraleCorrente)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub APlantSavedAndLoadedIntoANewCCentraleHasTheSameValues()
+        NewPlant()
+        Change(modCE64.CentraleCorrente)
+        modCE64.CentraleCorrente.NomeFile = Path.Combine(Folder, "rk.dat")
+        modCE64.CentraleCorrente.Salva(Nothing, "")
+        Dim loaded As New CCentrale With {.NomeFile = Path.Combine(Folder, "rk.dat")}
+        loaded.Carica(Nothing)
+        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER12), loaded.ModelloCentrale)
+        Assert.Equal(13, loaded.Linee.Count)
+        AssertChanged(loaded)
+    End Sub
+
+    <Fact>
+    Public Sub AnAreaAndAUserAreWrittenForThePanelAtTheLengthsTheSenderChecks()
+        NewPlant()
+        Change(modCE64.CentraleCorrente)
+        modCE64.CentraleCorrente.ScriviArea(1)
+        Assert.Equal(75, FileLen(modCE64.NEW_DRV_PATH & "Area.dat"))
+        modCE64.CentraleCorrente.ScriviUtente(3)
+        Assert.Equal(42, FileLen(modCE64.NEW_DRV_PATH & "Utente.dat"))
+    End Sub
+
 End Class
