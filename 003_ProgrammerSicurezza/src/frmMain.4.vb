@@ -378,8 +378,10 @@ Partial Friend Class frmMain
                     If Not addToRepository Then PlantsRepository.Remove(Plant)
                     'Also Saves DAT file in repository
                     Dim DatFileRep As String = IO.Path.Combine(Plant.LastFolderName, Plant.LastXmlFileName)
-                    DatFileRep = DatFileRep.Replace(".XML", ".DAT")
-                    If File.Exists(datFileSav) Then File.Copy(datFileSav, DatFileRep, True)
+                    ' The export's name ends in a lower-case .xml, so the extension is changed whatever its
+                    ' case; the .dat already written there is not copied onto itself.
+                    DatFileRep = Path.ChangeExtension(DatFileRep, ".dat")
+                    If File.Exists(datFileSav) And Not DatFileRep.Equals(Path.ChangeExtension(dlgCommonDialogSave.FileName, ".dat"), StringComparison.InvariantCultureIgnoreCase) Then File.Copy(datFileSav, DatFileRep, True)
                 End If
                 fmainform.VisualizzaGaugeBar(False)
                 BkgrndActivity = False

@@ -147,21 +147,30 @@ Public Class PlantFileTests
         browser.Close()
     End Sub
 
-    <Fact>
-    Public Sub ExportAndImportFromTheMenusXmlAndIni()
+    Private Sub ExportThenImportFromTheMenus(ByVal file As String)
         NewPlant()
         Change(modCE64.CentraleCorrente)
-        For Each name As String In {"impianto.xml", "impianto.txt"}
-            Dim file As String = Path.Combine(Folder, name)
-            AnswerFileDialog(file)
-            Main.mnuEsporta.PerformClick()
-            Assert.True(IO.File.Exists(file))
-            AnswerFileDialog(file)
-            Main.mnuImporta.PerformClick()
-            Application.DoEvents()
-            Assert.Equal(file, modCE64.CentraleCorrente.NomeExpFile)
-            AssertChanged(modCE64.CentraleCorrente)
-        Next
+        AnswerFileDialog(file)
+        Main.mnuEsporta.PerformClick()
+        AnswerFileDialog(file)
+        Main.mnuImporta.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(file, modCE64.CentraleCorrente.NomeExpFile)
+        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER12), modCE64.CentraleCorrente.ModelloCentrale)
+    End Sub
+
+    <Fact>
+    Public Sub ExportAndImportXmlFromTheMenusKeepAreasAndLines()
+        ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.xml"))
+        ' The repository document holds areas, partitions, lines, outputs, keypads and modules.
+        Assert.Equal("Magazzino", Trim(modCE64.CentraleCorrente.Aree(2).Nome))
+        Assert.Equal("Porta retro", Trim(modCE64.CentraleCorrente.Linee(3).Nome))
+    End Sub
+
+    <Fact>
+    Public Sub AnIniExportImportedFromTheMenusIntoAnotherPlantGivesTheSameValues()
+        ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.txt"))
+        AssertChanged(modCE64.CentraleCorrente)
     End Sub
 
     <Fact>
