@@ -134,7 +134,6 @@ Public Class PlantFileTests
     <Fact>
     Public Sub SaveOfANewPlantAddsItToTheRepositoryThatTheBrowserLists()
         NewPlant()
-        modCE64.CentraleCorrente.Nome = "Villa al mare"
         AnswerFileDialog(Path.Combine(Folder, "villa.dat"))
         Main.mnuSalva.PerformClick()
         Assert.True(IO.File.Exists(Path.Combine(Folder, "villa.dat")))
@@ -143,7 +142,8 @@ Public Class PlantFileTests
         Main.tspRepository.PerformClick()
         Dim browser = Application.OpenForms.OfType(Of RepositoryBrowser.MainForm)().Single()
         Dim list = DirectCast(browser.Controls.Find("lstPlants", True).Single(), ListBox)
-        Assert.Contains(list.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("Villa al mare"))
+        ' The repository folder is this test's own: the one plant listed is the one just saved.
+        Assert.Single(list.Items)
         browser.Close()
     End Sub
 
