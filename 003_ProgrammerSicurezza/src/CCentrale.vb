@@ -1559,6 +1559,19 @@ Friend Class CCentrale
     ''' The record of a reply file of the driver, which starts after the two bytes of the reply's
     ''' mode and the opcode byte (at byte 4); Nothing when there is no such file.
     ''' </summary>
+    ''' <summary>
+    ''' A record of an element: the new protocol (the DEFENDER family the driver is set to) sends
+    ''' the element's _B record, OpCodeNP and LenNP bytes long (the driver's request length), the
+    ''' old one OpCode and the whole record.
+    ''' </summary>
+    Private Shared Sub ScriviRecord(ByVal NomeFileDrv As String, ByVal OpCode As Byte, ByVal OpCodeNP As Byte, ByVal LenNP As Integer, ByVal Dati() As Byte)
+        If fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER Then
+            OpCode = OpCodeNP
+            ReDim Preserve Dati(LenNP - 1)
+        End If
+        ScriviRichiesta(NomeFileDrv, OpCode, Dati)
+    End Sub
+
     Private Shared Function LeggiRisposta(ByVal NomeFileCompleto As String) As Byte()
         Dim fn As Short
         If Not System.IO.File.Exists(NomeFileCompleto) Then Return Nothing
@@ -1629,6 +1642,7 @@ Friend Class CCentrale
         a.RemNumTentativi = Short_(b, o + 30)
         a.RemLockTime = Short_(b, o + 32)
         a.Opzioni = Short_(b, o + 34)
+        If UBound(b) < o + 53 Then Exit Sub
         a.CodiceConferma = GetTesto(b, o + 36, 3)
         a.Dipendenza = b(o + 39)
         a.UMRitMancRete = b(o + 40)
@@ -1647,7 +1661,7 @@ Friend Class CCentrale
         Dim b(73) As Byte
         b(0) = Indice
         PutArea(b, 0, mAree(Chiave("A", Indice + 1)))
-        ScriviRichiesta(DRV_AREA_FILE, 1, b)
+        ScriviRecord(DRV_AREA_FILE, 1, 116, 36, b)
     End Sub
 
     Public Sub AggiornaAreaDaCentrale()
@@ -1659,7 +1673,7 @@ Friend Class CCentrale
     ''' </summary>
     Public Function AggiornaAreaDaCentraleNP(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Dim b() As Byte = LeggiRisposta(filename)
-        If b Is Nothing OrElse b.Length < 54 Then Return False
+        If b Is Nothing OrElse b.Length < 36 Then Return False
         If Indice < 0 Then Indice = b(0)
         If Not mAree.Contains(Chiave("A", Indice + 1)) Then Return False
         GetArea(b, 0, mAree(Chiave("A", Indice + 1)))
@@ -1688,7 +1702,7 @@ Friend Class CCentrale
         b(1) = p.Area
         b(2) = p.Tipo
         b(3) = IIf(p.Assegnata, 1, 0)
-        ScriviRichiesta(DRV_PART_FILE, 4, b)
+        ScriviRecord(DRV_PART_FILE, 4, 120, 11, b)
     End Sub
 
     Public Sub AggiornaPartizioneDaCentrale()
@@ -1810,7 +1824,7 @@ Friend Class CCentrale
         b(5) = l.Ingresso
         b(6) = l.Opzioni
         b(7) = IIf(l.Esclusa, 1, 0)
-        ScriviRichiesta(DRV_LINEA_FILE, 2, b)
+        ScriviRecord(DRV_LINEA_FILE, 2, 117, 13, b)
     End Sub
 
     Public Sub AggiornaLineaDaCentrale()
@@ -1898,7 +1912,7 @@ Friend Class CCentrale
         b(13) = u.UMDurata
         b(14) = IIf(u.Manuale, 1, 0)
         b(15) = IIf(u.Esclusa, 1, 0)
-        ScriviRichiesta(DRV_USCITA_FILE, 3, b)
+        ScriviRecord(DRV_USCITA_FILE, 3, 118, 7, b)
     End Sub
 
     Public Sub AggiornaUscitaDaCentrale()
@@ -1907,7 +1921,7 @@ Friend Class CCentrale
 
     Public Function AggiornaUscitaDaCentraleNP() As Boolean
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_USCITA_FILE)
-        If b Is Nothing OrElse b.Length < 16 Then Return False
+        If b Is Nothing OrElse b.Length < 7 Then Return False
         If Not mUscite.Contains(Chiave("U", b(0) + 1)) Then Return False
         Dim u As CUscita = mUscite(Chiave("U", b(0) + 1))
         u.Definita = b(1) <> 0
@@ -1916,6 +1930,7 @@ Friend Class CCentrale
         u.Morsetto = b(4)
         u.Tipo = b(5)
         u.Stato = b(6)
+        If b.Length < 16 Then Return True
         u.Sicurezza = b(7)
         u.RitardoAttivazione = Short_(b, 8)
         u.UMRitardoAttivazione = b(10)
@@ -1948,7 +1963,7 @@ Friend Class CCentrale
         b(38) = ut.Festivi
         b(39) = ut.Validità
         b(40) = ut.Scadenza
-        ScriviRichiesta(DRV_USER_FILE, 5, b)
+        ScriviRecord(DRV_USER_FILE, 5, 121, 28, b)
     End Sub
 
     Public Sub AggiornaUtenteDaCentrale()
@@ -1958,7 +1973,7 @@ Friend Class CCentrale
     Public Sub AggiornaUtenteDaCentraleNP()
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_USER_FILE)
         Dim i As Integer
-        If b Is Nothing OrElse b.Length < 41 Then Exit Sub
+        If b Is Nothing OrElse b.Length < 28 Then Exit Sub
         If Not mUtenti.Contains(ChiaveUtente(b(0) + 1)) Then Exit Sub
         Dim ut As CUtente = mUtenti(ChiaveUtente(b(0) + 1))
         Dim Codice(6) As Byte
@@ -1970,9 +1985,10 @@ Friend Class CCentrale
         ut.Abilitato = b(11)
         ut.MaskAttivazioni = b(12)
         ut.MaskDisattivazioni = b(13)
-        For i = 1 To 24
+        For i = 1 To Math.Min(24, UBound(b) - 13)
             ut.PartizioniDisinseribili(i) = b(13 + i)
         Next i
+        If b.Length < 41 Then Exit Sub
         ut.Festivi = b(38)
         ut.Validità = b(39)
         ut.Scadenza = b(40)
@@ -2256,21 +2272,21 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Modules present (one record of 2 bytes a module address: type, version); a type this
+    ''' Modules present (the family, then one record of 2 bytes a module address: type, version); a type this
     ''' program does not know is noted in Rilevato_ModuloSconosciuto.
     ''' </summary>
     Public Sub LeggiInfoModuliNP(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer)
         Dim b() As Byte = LeggiRisposta(filename)
         Dim i As Integer
         If b Is Nothing Then Exit Sub
-        For i = 0 To b.Length \ 2 - 1
+        For i = 0 To (b.Length - 1) \ 2 - 1
             Dim m As CModuloEsterno = GetMPE(i)
             If m IsNot Nothing Then
-                m.Presente = b(2 * i) <> 255
+                m.Presente = b(1 + 2 * i) <> 255
                 If m.Presente Then
-                    If b(2 * i) > 4 Then mRilevatoModuloSconosciuto = True
-                    m.Tipo = b(2 * i)
-                    m.Versione = b(2 * i + 1)
+                    If b(1 + 2 * i) > 4 Then mRilevatoModuloSconosciuto = True
+                    m.Tipo = b(1 + 2 * i)
+                    m.Versione = b(2 + 2 * i)
                 End If
             End If
         Next i

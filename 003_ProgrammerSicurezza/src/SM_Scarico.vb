@@ -153,6 +153,66 @@ Module SM_Scarico
 
     Dim ScaricoOps() As ScaricoStepStruct
 
+    ''' <summary>
+    ''' The read steps: for each opcode and family the request, the reply's handler, the reply file
+    ''' and the progress text. DestModule 1 are the steps of an external module.
+    ''' </summary>
+    Private Function TabellaOps() As ScaricoStepStruct()
+        Dim f As frmMain = fmainform
+        Return New ScaricoStepStruct() {
+            New ScaricoStepStruct(0, 113, 0, 0, NMAXs.None, AddressOf f.ScaricaStatoLinee, AddressOf LeggiStatoLinee, DRV_STATO_LINEE_FILE, 1658),
+            New ScaricoStepStruct(0, 141, 0, 0, NMAXs.None, AddressOf f.ScaricaVersione, AddressOf LeggiVersioneFirmwareNP, DRV_VERSION_FILE, 1764),
+            New ScaricoStepStruct(0, 122, 0, 0, NMAXs.None, AddressOf f.ScaricaCentrale, AddressOf AggiornaCentrale, DRV_CENTRALE_FILE, 1661),
+            New ScaricoStepStruct(0, 6, 0, 0, NMAXs.None, AddressOf f.ScaricaProgOrario, AddressOf AggiornaProgOrDaCentrale, DRV_PROG_OR_FILE, 1659),
+            New ScaricoStepStruct(0, 140, 0, 0, NMAXs.None, AddressOf f.ScaricaCRC_B, AddressOf LeggiCRC_B, DRV_CRC_FILE, 1740),
+            New ScaricoStepStruct(0, 138, 0, 0, NMAXs.None, AddressOf f.ScaricaSerialsModNP, AddressOf LeggiSerialsModNP, DRV_SERIALS_FILE, 1630),
+            New ScaricoStepStruct(0, 138, 1, 0, NMAXs.None, AddressOf f.ScaricaSerialsModNP, AddressOf LeggiSerialsModNP, DRV_SERIALS_FILE, 1630),
+            New ScaricoStepStruct(0, 138, 2, 0, NMAXs.None, AddressOf f.ScaricaSerialsModNP, AddressOf LeggiSerialsModNP, DRV_SERIALS_FILE, 1630),
+            New ScaricoStepStruct(0, 138, 3, 0, NMAXs.None, AddressOf f.ScaricaSerialsModNP, AddressOf LeggiSerialsModNP, DRV_SERIALS_FILE, 1630),
+            New ScaricoStepStruct(0, 138, 10, 0, NMAXs.None, AddressOf f.ScaricaSerialsModNP, AddressOf LeggiSerialsModNP, DRV_SERIALS_FILE, 1630),
+            New ScaricoStepStruct(0, 12, 0, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
+            New ScaricoStepStruct(0, 12, 1, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
+            New ScaricoStepStruct(0, 12, 2, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
+            New ScaricoStepStruct(0, 12, 3, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
+            New ScaricoStepStruct(0, 12, 10, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
+            New ScaricoStepStruct(0, 137, 0, NMAXs.TagsGroups, NMAXs.None, AddressOf f.ScaricaChiaviElNP, AddressOf LeggiTagsNP, DRV_TAGS_FILE, 1649),
+            New ScaricoStepStruct(0, 116, 0, 0, NMAXs.Areas, AddressOf f.ScaricaAreaNP, AddressOf AggiornaAreaDaCentraleNP, DRV_AREA_FILE, 1650),
+            New ScaricoStepStruct(0, 120, 0, 0, NMAXs.Partizioni, AddressOf f.ScaricaPartizioneNP, AddressOf AggiornaPartizioneDaCentraleNP, DRV_PART_FILE, 1651),
+            New ScaricoStepStruct(0, 124, 0, 0, NMAXs.Tastiere, AddressOf ScaricaTastieraNP, AddressOf AggiornaTastieraDaCentraleNP, DRV_KEYB_FILE_ALL, 1652),
+            New ScaricoStepStruct(0, 125, 0, 0, NMAXs.Supertasti, AddressOf f.ScaricaSupertasti, AddressOf AggiornaSupertasti, DRV_SUPERT_FILE, 1652),
+            New ScaricoStepStruct(0, 13, 2, 0, NMAXs.Moduli_Input, AddressOf ScaricaModuliIO, AddressOf AggiornaModIODaCentrale, DRV_MOD_IO_FILE, 1653),
+            New ScaricoStepStruct(0, 13, 3, 0, NMAXs.Moduli_Output, AddressOf ScaricaModuliIO, AddressOf AggiornaModIODaCentrale, DRV_MOD_IO_FILE, 1654),
+            New ScaricoStepStruct(0, 117, 0, 0, NMAXs.Linee, AddressOf ScaricaLineaNP, AddressOf AggiornaLineaDaCentraleNP, DRV_LINEA_FILE, 1655),
+            New ScaricoStepStruct(0, 118, 0, 0, NMAXs.Uscite, AddressOf ScaricaUscitaNP, AddressOf AggiornaUscitaDaCentraleNP, DRV_USCITA_FILE, 1656),
+            New ScaricoStepStruct(0, 118, 1, 0, NMAXs.Led, AddressOf ScaricaUscitaNP, AddressOf AggiornaUscitaDaCentraleNP, DRV_USCITA_FILE, 1656),
+            New ScaricoStepStruct(0, 121, 2, 0, NMAXs.Utenti, AddressOf ScaricaUtenteNP, AddressOf AggiornaUtenteDaCentraleNP, DRV_USER_FILE, 1657),
+            New ScaricoStepStruct(0, 121, 4, 0, NMAXs.None, AddressOf ScaricaUtenteNP, AddressOf AggiornaUtenteDaCentraleNP, DRV_USER_FILE, 1657),
+            New ScaricoStepStruct(0, 121, 0, 0, NMAXs.None, AddressOf ScaricaUtenteNP, AddressOf AggiornaUtenteDaCentraleNP, DRV_USER_FILE, 1657),
+            New ScaricoStepStruct(0, 8, 0, 0, NMAXs.None, AddressOf ScaricaFeste, AddressOf AggiornaFesteDaCentrale, DRV_FESTA_FILE, 1660),
+            New ScaricoStepStruct(0, 139, 0, NMAXs.GruppiAzioni, NMAXs.Areas, AddressOf f.ScaricaAzioniNP, AddressOf AggiornaAzioneDaCentraleNP, DRV_AZIONI_AREA_FILE, 1662),
+            New ScaricoStepStruct(0, 119, 0, NMAXs.GruppiEventiUscite, NMAXs.Uscite, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
+            New ScaricoStepStruct(0, 119, 1, NMAXs.GruppiEventiUscite, NMAXs.Led, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
+            New ScaricoStepStruct(1, 119, 2, NMAXs.GruppiEventiUscite, NMAXs.Canali, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
+            New ScaricoStepStruct(0, 136, 0, NMAXs.GruppiEventi, NMAXs.None, AddressOf ScaricaEventiMemoriaNP, Nothing, DEV_EVNT_GEN_FILE, 1600),
+            New ScaricoStepStruct(1, 126, 0, 0, NMAXs.None, AddressOf ScaricaModuliEsterni, AddressOf AggiornaModProDaCentrale, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 133, 0, 0, NMAXs.None, AddressOf ScaricaDiallerNP, AddressOf AggiornaDiallerDaCentraleNP, DRV_DIALLER_FILE, 1662),
+            New ScaricoStepStruct(1, 134, 0, 0, NMAXs.Areas, AddressOf ScaricaDiallerArea, AddressOf AggiornaDiallerAreaDaCentrale, DRV_DIALLER_FILE, 1662),
+            New ScaricoStepStruct(1, 128, 0, 0, NMAXs.Canali, AddressOf ScaricaCanali, AddressOf LeggiCanali, DRV_CANALE_FILE, 1662),
+            New ScaricoStepStruct(1, 129, 0, 0, NMAXs.Canali, AddressOf ScaricaCanaleAD1, Nothing, DRV_CANALE_FILE, 1662),
+            New ScaricoStepStruct(1, 130, 0, 0, NMAXs.Canali, AddressOf ScaricaCanaleAD2, AddressOf LeggiCanali, DRV_CANALE_FILE, 1662),
+            New ScaricoStepStruct(1, 127, 0, 0, NMAXs.Connessioni, AddressOf ScaricaRubricaNP, AddressOf AggiornaRubricaDaCentraleNP, DRV_CONN_FILE, 1662),
+            New ScaricoStepStruct(1, 143, 0, 0, NMAXs.None, AddressOf ScaricaConfLAN, AddressOf LeggiConfModLAN, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 144, 0, 0, NMAXs.None, AddressOf ScaricaCommonConfIFR, AddressOf LeggiCommonConfIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 145, 0, 0, NMAXs.None, AddressOf ScaricaDevNumIFR, AddressOf LeggiDevNumIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 146, ModWLDevFamilies.Sensor, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 146, ModWLDevFamilies.Siren, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 146, ModWLDevFamilies.RemoteControl, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 146, ModWLDevFamilies.Keypad, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 147, 0, NMAXs.ModWLRCKeys, NMAXs.ModWLDevices, AddressOf ScaricaKeyStructIFR, AddressOf LeggiKeyStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 148, 0, 0, NMAXs.ModWLModules, AddressOf ScaricamodVirtStructIFR, AddressOf LeggiModVirtStructIFR, DRV_MOD_EST_FILE, 1631)
+        }
+    End Function
+
     Private Function Params2String(ByVal ParamArray var() As VariantType) As String
         Dim s As String = ""
         For i As Integer = LBound(var) To UBound(var)
@@ -201,6 +261,7 @@ Module SM_Scarico
             ListStep.Clear()
         End If
 
+        ScaricoOps = TabellaOps()
         Select Case AzioneSelezionata
             Case Azioni.Upload
                 AddScaricoStep(113)
@@ -783,7 +844,7 @@ Module SM_Scarico
         End If
 
         If centrale.IsDifferentOrModified(CRC, 1) Then
-            AddScaricoStep(116)
+            AddScaricoStep(116, 0, SCSM_ALL)
         End If
 
         If centrale.IsDifferentOrModified(CRC, 5) Then

@@ -337,6 +337,8 @@ namespace PanelStandIn
                     return (byte[])stored.Clone();
                 }
                 byte[] blank = new byte[kind.Length];
+                // No module is installed: each module of a MODULI family reads as type 255.
+                if (kind.Opcode == 12) for (int i = kind.KeyBytes; i < blank.Length; i++) blank[i] = 0xFF;
                 for (int i = 0; i < kind.KeyBytes && i < blank.Length; i++)
                 {
                     blank[i] = parameters[i];
@@ -374,8 +376,21 @@ namespace PanelStandIn
         }
 
         /// <summary>
+        /// The sections of O_CRC_REQ_B (the new protocol's blocks), two bytes each, as 003 reads them
+        /// (SM_Scarico.VerificaCRCNP): 0 areas and users, 2 partitions, 3 lines, 5 outputs, 19 tags,
+        /// 20 actions, 21 holidays, 23 short names.
+        /// </summary>
+        private static readonly byte[][] CrcSectionsB =
+        {
+            new byte[] { 116, 121 }, null, new byte[] { 120 }, new byte[] { 117 }, null, new byte[] { 118 },
+            null, null, null, null, null, null, null, null, null, null, null, null, null,
+            new byte[] { 137 }, new byte[] { 139 }, new byte[] { 8 }, null, new byte[] { 11 },
+        };
+
+        /// <summary>
         /// O_CRC_REQ: two bytes for each written block kind, in the order of BlockKinds: the CRC-16
-        /// (CCITT) of all its records in key order, 0 for a kind never written.
+        /// (CCITT) of all its records in key order, 0 for a kind never written. O_CRC_REQ_B: the
+        /// same for each section of CrcSectionsB.
         /// </summary>
         public byte[] Crc(int length)
         {
@@ -384,10 +399,11 @@ namespace PanelStandIn
                 byte[] crc = new byte[length];
                 for (int k = 0; k < BlockKinds.Length && 2 * k + 1 < length; k++)
                 {
-                    string prefix = BlockKinds[k].Opcode.ToString(CultureInfo.InvariantCulture);
+                    byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : new[] { BlockKinds[k].Opcode };
+                    string[] prefixes = opcodes.Select(o => o.ToString(CultureInfo.InvariantCulture)).ToArray();
                     ushort c = 0xFFFF;
                     bool any = false;
-                    foreach (KeyValuePair<string, byte[]> kv in m_Blocks.Where(kv => kv.Key == prefix || kv.Key.StartsWith(prefix + " ")).OrderBy(kv => kv.Key, StringComparer.Ordinal))
+                    foreach (KeyValuePair<string, byte[]> kv in m_Blocks.Where(kv => prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " "))).OrderBy(kv => kv.Key, StringComparer.Ordinal))
                     {
                         any = true;
                         foreach (byte b in kv.Value)
