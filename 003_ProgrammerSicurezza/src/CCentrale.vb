@@ -2434,14 +2434,14 @@ Friend Class CCentrale
     End Function
 
     ''' <summary>
-    ''' Tags (640 bytes): ten bytes a tag, the code (9) and the user.
+    ''' Tags (640 bytes): ten bytes a tag, the code (4, as the tag's record holds it) and the user.
     ''' </summary>
     Public Sub ScriviTags()
         Dim b(639) As Byte
         For Each e As CTags In mTags
             Dim o As Integer = (e.Numero - 1) * 10
             If o >= 0 And o + 9 <= 639 Then
-                PutTesto(b, o, e.Codice, 9)
+                PutTesto(b, o, e.Codice, 4)
                 b(o + 9) = e.Utente
             End If
         Next
@@ -2454,7 +2454,7 @@ Friend Class CCentrale
         For Each e As CTags In mTags
             Dim o As Integer = (e.Numero - 1) * 10
             If o >= 0 And o + 9 <= UBound(b) Then
-                e.Codice = GetTesto(b, o, 9)
+                e.Codice = GetTesto(b, o, 4)
                 e.Utente = b(o + 9)
             End If
         Next
