@@ -5,6 +5,8 @@ Partial Class frmTastiera
         MyBase.New()
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
+        ' Figlia MDI della finestra principale prima che la finestra nasca (in Load Mono la ricrea)
+        Me.MdiParent = fmainform
     End Sub
     'Il form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)

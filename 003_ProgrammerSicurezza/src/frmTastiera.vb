@@ -4,7 +4,7 @@ Friend Class frmTastiera
     Inherits System.Windows.Forms.Form
 
     Dim mDisponibile As Boolean
-    Dim mTastoInviato As Boolean
+    Dim mTasti As String = "" ' tasti premuti che non sono ancora partiti
 
     Public ReadOnly Property Visualizzata() As Boolean
         Get
@@ -14,7 +14,6 @@ Friend Class frmTastiera
 
     Private Sub frmTastiera_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         mDisponibile = True
-        Me.MdiParent = fmainform
         AggiornaStringhe(Me)
     End Sub
 
@@ -41,19 +40,30 @@ Friend Class frmTastiera
     '********************************************************************************
     Public Sub GestioneTastiera()
         Dim i As Short
+        ' Il primo stato di una sessione tastiera arriva a finestra nascosta: la mostra
+        If Not Me.Visible Then Me.Show()
+        Dim LedRosso, LedInserimento, LedRete As Byte, Suono, PosCur1, PosCur2 As Short, Riga1 As String = "", Riga2 As String = ""
+        ' Il driver dà due caratteri per cella: LeggiStatoTastiera ne fa il testo del display
+        fmainform.LeggiStatoTastiera(LedRosso, LedInserimento, LedRete, Suono, Riga1, Riga2, PosCur1, PosCur2)
         With fmainform.LclCE64DRv
-            lblLCD1.Text = .CE64TDrvKeybLCD1()
-            lblLCD2.Text = .CE64TDrvKeybLCD2()
+            lblLCD1.Text = Riga1
+            lblLCD2.Text = Riga2
             For i = 0 To 3
                 lblLed(i).BackColor = IIf((.CE64TDrvKeybLed() And (2 ^ i)) <> 0, System.Drawing.Color.Red, System.Drawing.SystemColors.Control)
             Next i
             If .CE64TDrvKeybSound() <> 0 Then Beep()
-            ' Il driver ha un solo nome di file: lo stato non si chiede nel giro in cui parte un tasto
-            If Not mTastoInviato Then
-                .CE64TDrvNomeFile = NEW_DRV_PATH & DRV_KEYB_FILE
-                .CE64TDrvStatoTastiera(CByte(.CE64TDrvIndirizzoTastiera))
+            ' Il driver ha un solo nome di file e serve le letture prima degli invii: una richiesta
+            ' parte solo a collegamento libero, un tasto in attesa al posto della lettura di stato
+            If .CE64TDrvRisultatoRichiesta <> StatoRichiestaE.RESULT_DATA_BUSY Then
+                If mTasti <> "" Then
+                    .CE64TDrvNomeFile = ""
+                    .CE64TDrvKeyPressed(CByte(.CE64TDrvIndirizzoTastiera), Asc(mTasti), 0, 0, 0)
+                    mTasti = Mid(mTasti, 2)
+                Else
+                    .CE64TDrvNomeFile = NEW_DRV_PATH & DRV_KEYB_FILE
+                    .CE64TDrvStatoTastiera(CByte(.CE64TDrvIndirizzoTastiera))
+                End If
             End If
-            mTastoInviato = False
         End With
     End Sub
 
@@ -69,11 +79,7 @@ Friend Class frmTastiera
             Case 11
                 Tasto = 13 ' ENT
         End Select
-        With fmainform.LclCE64DRv
-            .CE64TDrvNomeFile = ""
-            .CE64TDrvKeyPressed(CByte(.CE64TDrvIndirizzoTastiera), Tasto, 0, 0, 0)
-        End With
-        mTastoInviato = True
+        mTasti = mTasti & Chr(Tasto)
     End Sub
 
     Private Sub TimerOrario_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TimerOrario.Tick

@@ -3,8 +3,8 @@ Imports ProgrammerSicurezza
 Imports Xunit
 
 ''' <summary>
-''' The modem options as a user reaches them from the main window's connection bar (cmdOption).
-''' The event log, monitor and remote keypad jobs have no test yet: see the report of the monitor branch.
+''' The modem options as a user reaches them from the main window's connection bar (cmdOption),
+''' and the sessions with the stand-in panel that frmLogin chooses (remote keypad, monitor) and the event log.
 ''' </summary>
 <Collection("Program")>
 Public Class MonitorAndEventsTests
@@ -15,6 +15,8 @@ Public Class MonitorAndEventsTests
     Private ReadOnly Messages As New List(Of String)
     ''' <summary>Answers a dialog of the step (besides frmLogin, frmType and message boxes); True when it did.</summary>
     Private OtherDialog As Func(Of Form, Boolean) = Function(f) False
+    ''' <summary>The session frmLogin's list offers as "N - ...": 0 configuration, 1 remote keypad, 2 monitor.</summary>
+    Private Session As String = "0"
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
@@ -31,7 +33,11 @@ Public Class MonitorAndEventsTests
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If Not f.Visible OrElse OtherDialog(f) Then Continue For
                     If TypeOf f Is frmLogin Then
-                        CType(f, frmLogin).txtLogin.Text = PanelCode
+                        Dim l As frmLogin = CType(f, frmLogin)
+                        For i As Integer = 0 To l.cmbTipoInterfaccia.Items.Count - 1
+                            If CStr(l.cmbTipoInterfaccia.Items(i)).StartsWith(Session) Then l.cmbTipoInterfaccia.SelectedIndex = i
+                        Next
+                        l.txtLogin.Text = PanelCode
                         CType(f, frmLogin).ssCmdNumeri(12).PerformClick()
                     ElseIf TypeOf f Is frmType Then
                         CType(f, frmType)._ComOk_0.PerformClick()
@@ -79,5 +85,70 @@ Public Class MonitorAndEventsTests
         Finally
             If before IsNot Nothing Then File.WriteAllBytes(param, before)
         End Try
+    End Sub
+    Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 30000) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < timeoutMs
+            Application.DoEvents()
+            If condition() Then Return True
+            Threading.Thread.Sleep(5)
+        End While
+        Return condition()
+    End Function
+
+    ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports; no code kept.</summary>
+    Private Sub PointAt(ByVal panel As StandInPanel)
+        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
+        ep.HostAddress = "127.0.0.1"
+        ep.Port = panel.ConfigPort
+        ep.AuthenticationPort = panel.AuthPort
+        Main.IpEndPoint = ep
+        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
+        Main.standAloneMode = True
+        Main.CodiceUtenteSessione = ""
+    End Sub
+
+    ''' <summary>Connetti, answering frmLogin with the code and the session chosen; waits for the session.</summary>
+    Private Sub Connect()
+        WithDialogs(Sub()
+                        Main.cmdMainConnect.PerformClick()
+                        PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 30000)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The remote keypad session chosen at login: the keypad window shows the stand-in keypad's
+    ''' display, the keys typed change it (a code and ENT arm the first area), and Disconnect
+    ''' closes the session through the driver and the window.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoteKeypadShowsThePanelsDisplayAndAKeyChangesIt()
+        Using panel As New StandInPanel(PanelCode, "--model", "0")
+            PointAt(panel)
+            Session = "1"
+            Try
+                Connect()
+                Dim keypad As frmTastiera = ProgrammerSicurezza.My.MyProject.Forms.frmTastiera
+                Assert.True(PumpUntil(Function() keypad.Visible AndAlso keypad.lblLCD2.Text.StartsWith("ENTER CODE"), 15000))
+                Assert.StartsWith("A1 UNARMED", keypad.lblLCD1.Text)
+                keypad.cmdTasto(1).PerformClick()
+                Assert.True(PumpUntil(Function() keypad.lblLCD2.Text.StartsWith("CODE *"), 10000), keypad.lblLCD2.Text)
+                For Each k As Integer In {2, 3, 4, 5, 6, 11}
+                    keypad.cmdTasto(k).PerformClick()
+                Next
+                Assert.True(PumpUntil(Function() keypad.lblLCD1.Text.StartsWith("A1 TOTAL ARMED"), 10000), keypad.lblLCD1.Text)
+                ' Disconnect closes the keypad session through the driver, the window and the link.
+                Main.cmdMainConnect.PerformClick()
+                Assert.False(keypad.Visualizzata)
+                Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
+                Assert.Equal(0S, Main.LclCE64DRv.CE64TDrvTipoInterfacciaCentraleCorrente)
+                Assert.False(keypad.Visible)
+            Finally
+                Session = "0"
+                Main.TipoInterfacciaSessione = 0
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
+                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            End Try
+        End Using
     End Sub
 End Class
