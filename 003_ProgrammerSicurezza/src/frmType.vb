@@ -57,9 +57,10 @@ Friend Class frmType
             Case 1
                 RisultatoType = False
         End Select
-        ' The form is only hidden, so the caller reads ModelloType and RisultatoType from the same
-        ' instance.
-        Me.Hide()
+        ' A dialog shown with ShowDialog is hidden, not disposed, when closed, so the caller reads
+        ' ModelloType and RisultatoType from the same instance (under Mono, Hide would end the
+        ' dialog and leave its owner, the main window, disabled).
+        Me.Close()
         ' *** End of form ***
     End Sub
     Private Sub frmType_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

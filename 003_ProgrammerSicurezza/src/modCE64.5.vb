@@ -72,9 +72,10 @@ Partial Module modCE64
                     ' A file whose length differs from LenFileAttesa counts as incomplete; the
                     ' request stays LeggiNomi and is retried with no attempt limit.
                     If FileLen(NomeFile) = LenFileAttesa Then
-                        ' Parametro1 0 to 5 picks a names file and nd 1 to 6; 6, or any other
-                        ' value, leaves nd at 0 and moves on to the event log.
-                        Select Case fmainform.Parametro1
+                        ' Parametro0 (the family just read, b(1) of the request) 0 to 5 picks the
+                        ' next names file and nd 1 to 6; 6, or any other value, leaves nd at 0 and
+                        ' moves on to the event log.
+                        Select Case fmainform.Parametro0
                             Case 0
                                 NomeFile = NEW_DRV_PATH + "NomiUAT.dat"
                                 nd = 1
