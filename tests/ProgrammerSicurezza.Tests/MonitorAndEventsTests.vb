@@ -126,6 +126,9 @@ Public Class MonitorAndEventsTests
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(panel)
             Session = "1"
+            ' A technician's login offers the keypad session even with a plant open.
+            Dim livello = modCE64.OperatoreCorrente.Livello
+            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
             Try
                 Connect()
                 Dim keypad As frmTastiera = ProgrammerSicurezza.My.MyProject.Forms.frmTastiera
@@ -145,6 +148,7 @@ Public Class MonitorAndEventsTests
                 Assert.False(keypad.Visible)
             Finally
                 Session = "0"
+                modCE64.OperatoreCorrente.Livello = livello
                 Main.TipoInterfacciaSessione = 0
                 If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
@@ -160,6 +164,8 @@ Public Class MonitorAndEventsTests
     <Fact>
     Public Sub EventsDownloadShowsTheStandInsEventsAndExportsThem()
         Dim csv As String = Path.Combine(Path.GetTempPath(), "eventi-" & Guid.NewGuid().ToString("N") & ".csv")
+        ' The download takes the panel's model (CE64T) for the program: given back at the end.
+        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(panel)
             Try
@@ -200,6 +206,7 @@ Public Class MonitorAndEventsTests
                 ev.Close()
             Finally
                 If File.Exists(csv) Then File.Delete(csv)
+                Main.Modello = modello
                 If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
             End Try
