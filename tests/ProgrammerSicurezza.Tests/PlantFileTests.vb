@@ -190,10 +190,22 @@ Public Class PlantFileTests
     Public Sub AnAreaAndAUserAreWrittenForThePanelAtTheLengthsTheSenderChecks()
         NewPlant()
         Change(modCE64.CentraleCorrente)
+        ' A DEFENDER panel takes the new protocol's records (opcode, then 36 and 28 bytes)...
         modCE64.CentraleCorrente.ScriviArea(1)
-        Assert.Equal(75, FileLen(modCE64.NEW_DRV_PATH & "Area.dat"))
+        Assert.Equal(37, FileLen(modCE64.NEW_DRV_PATH & "Area.dat"))
         modCE64.CentraleCorrente.ScriviUtente(3)
-        Assert.Equal(42, FileLen(modCE64.NEW_DRV_PATH & "Utente.dat"))
+        Assert.Equal(29, FileLen(modCE64.NEW_DRV_PATH & "Utente.dat"))
+        ' ...a CE64 panel the old ones, whose lengths modCE64.4 checks before sending.
+        Dim modello = Main.Modello
+        Try
+            Main.Modello = Pelromex.Utils.PanelModel.CE64T
+            modCE64.CentraleCorrente.ScriviArea(1)
+            Assert.Equal(75, FileLen(modCE64.NEW_DRV_PATH & "Area.dat"))
+            modCE64.CentraleCorrente.ScriviUtente(3)
+            Assert.Equal(42, FileLen(modCE64.NEW_DRV_PATH & "Utente.dat"))
+        Finally
+            Main.Modello = modello
+        End Try
     End Sub
 
 End Class
