@@ -1847,10 +1847,15 @@ Friend Class CCentrale
         Return True
     End Function
 
+    ''' <summary>
+    ''' Before the input modules are read: a module's lines are defined again by its record; the
+    ''' board's own lines (the first N_LINEE_ONBOARD, on no module that is read) stay defined, as
+    ''' ResetUscite keeps the board's outputs, so the lines' read (117) asks the panel for them.
+    ''' </summary>
     Public Sub ResetLinee()
         For Each l As CLinea In mLinee
-            l.Definita = False
-            l.Assegnata = False
+            l.Definita = l.Numero <= N_LINEE_ONBOARD
+            l.Assegnata = l.Definita
         Next
     End Sub
 

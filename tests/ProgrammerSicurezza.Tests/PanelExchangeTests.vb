@@ -154,11 +154,7 @@ Public Class PanelExchangeTests
         u.Area = 1
     End Sub
 
-    ''' <summary>
-    ''' Skipped: the areas and the user come back, the lines do not (SM_Scarico.ScaricaLineaNP asks
-    ''' only for lines the read plant holds as defined, and a new plant's lines are not).
-    ''' </summary>
-    <Fact(Skip:="the lines of a new plant are not read back: ScaricaLineaNP asks only for defined lines")>
+    <Fact>
     Public Sub SentPlantReadsBackIntoANewPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
             PointAt(panel)
