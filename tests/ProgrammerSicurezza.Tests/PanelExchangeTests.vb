@@ -141,7 +141,6 @@ Public Class PanelExchangeTests
             Dim area As CArea = c.Aree(a(0))
             area.Definita = True
             area.Nome = a(1)
-            area.ToBeSend = True
         Next
         For n As Integer = 1 To 3
             Dim l As CLinea = c.Linee("L0" & n)
@@ -180,6 +179,36 @@ Public Class PanelExchangeTests
             Assert.False(c.Linee("L04").Definita)
             Assert.Equal(CByte(2), c.Utenti("XU01").Tipo)
             Assert.Equal(CByte(1), c.Utenti("XU01").Area)
+        End Using
+    End Sub
+
+    Private Sub Disconnect()
+        Main.cmdMainConnect.PerformClick()
+        PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+    End Sub
+
+    <Fact>
+    Public Sub ChangedLineAloneIsSentAndReadBack()
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            PointAt(panel)
+            NewPlant()
+            Connect(PanelCode)
+            ' A new plant goes out whole; then the second line alone is changed and sent.
+            RunAction(Main.mnuDownLoad)
+            Dim before As String() = IO.File.ReadAllLines(panel.MemoryFile)
+            Dim l As CLinea = modCE64.CentraleCorrente.Linee("L02")
+            l.Definita = True
+            l.Tipo = 5
+            RunAction(Main.mnuDownLoad)
+            Assert.Equal(1, SM_invio.SISM.Totale)
+            Assert.Equal({"117 1"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
+
+            Disconnect()
+            NewPlant()
+            Connect(PanelCode)
+            RunAction(Main.mnuUpload)
+            Assert.True(modCE64.CentraleCorrente.Linee("L02").Definita)
+            Assert.Equal(CByte(5), modCE64.CentraleCorrente.Linee("L02").Tipo)
         End Using
     End Sub
 
