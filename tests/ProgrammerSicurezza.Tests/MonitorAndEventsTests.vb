@@ -8,6 +8,7 @@ Imports Xunit
 ''' </summary>
 <Collection("Program")>
 Public Class MonitorAndEventsTests
+    Implements IDisposable
 
     Private Const PanelCode As String = "123456"
     Private ReadOnly Main As frmMain
@@ -212,4 +213,12 @@ Public Class MonitorAndEventsTests
             End Try
         End Using
     End Sub
+    ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
+            Main.cmdMainConnect.PerformClick()
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+        End If
+    End Sub
+
 End Class

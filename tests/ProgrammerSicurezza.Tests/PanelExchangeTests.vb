@@ -9,6 +9,7 @@ Imports Xunit
 ''' </summary>
 <Collection("Program")>
 Public Class PanelExchangeTests
+    Implements IDisposable
 
     Private Const PanelCode As String = "123456"
     Private ReadOnly Main As frmMain
@@ -210,6 +211,14 @@ Public Class PanelExchangeTests
             Assert.True(modCE64.CentraleCorrente.Linee("L02").Definita)
             Assert.Equal(CByte(5), modCE64.CentraleCorrente.Linee("L02").Tipo)
         End Using
+    End Sub
+
+    ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
+            Main.cmdMainConnect.PerformClick()
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+        End If
     End Sub
 
 End Class
