@@ -868,10 +868,11 @@ Friend Class CCentrale
     End Property
 
     ''' <summary>
-    ''' Marks the section at this CRC offset as changed here, while editing is enabled.
+    ''' Marks the section at this CRC offset as changed here, and the plant as modified, while
+    ''' editing is enabled.
     ''' </summary>
     Public Sub AzzeraCRC(ByVal pos As Integer)
-        If mEditEnabled Then mCRCModificato.SetBit(pos \ 2)
+        If mEditEnabled Then mCRCModificato.SetBit(pos \ 2) : mModificato = True
     End Sub
 
     Public Function IsDifferentOrModified(ByRef crc() As Byte, ByVal offset As Integer) As Boolean

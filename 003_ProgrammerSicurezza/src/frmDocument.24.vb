@@ -234,9 +234,9 @@ Partial Friend Class frmDocument
                     '
                     ' Lo skript deve essere unificato e riportare il numero oltre che il nome dell'area
                     '
-                    For Each oNode As TreeNode In trvwCentrale.Nodes
-                        ' Matches any top-level node whose name starts with "A" and ends with the
-                        ' two-digit area number; only the last two characters are compared.
+                    For Each oNode As TreeNode In trvwCentrale.Nodes(0).Nodes
+                        ' Matches any node under the plant's root whose name starts with "A" and
+                        ' ends with the two-digit area number; only the last two characters are compared.
                         If Strings.Left(oNode.Name, 1) = "A" Then
                             If Strings.Right(oNode.Name, 2) = VB6.Format(LclArea.Numero, "00") Then
                                 oNode.Text = areaTitle

@@ -57,7 +57,51 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
         Doc.txtArea(1).Text = "Garage"
         Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A01").Nome)
+        Assert.Equal("A01: Garage", Nodo(Doc, "A01").Text)
+        Assert.True(modCE64.CentraleCorrente.Modificato)
+        modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditsSurviveSaveAndOpen()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim NomeFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
+        Try
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
+            Doc.txtArea(1).Text = "Cantina"
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
+            Main.mnuAddElement(0).PerformClick()
+            Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA02").Nodes(0).Text, 2)
+            File.Delete(NomeFile)
+            NelDialogoFile(NomeFile)
+            Main.mnuSalva.PerformClick()
+            Assert.False(modCE64.CentraleCorrente.Modificato)
+            Doc.Close()
+            NelDialogoFile(NomeFile)
+            Main.mnuApri.PerformClick()
+            Application.DoEvents()
+            Doc = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
+            Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
+            Assert.False(modCE64.CentraleCorrente.Modificato)
+        Finally
+            Doc.Close()
+            File.Delete(NomeFile)
+        End Try
+    End Sub
+
+    ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
+    Private Shared Sub NelDialogoFile(ByVal NomeFile As String)
+        Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+                          Sub(f)
+                              For Each c As Control In Dialogs.AllControls(f)
+                                  If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
+                              Next
+                              For Each c As Control In Dialogs.AllControls(f)
+                                  If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
+                              Next
+                          End Sub)
     End Sub
 
     <Fact>
