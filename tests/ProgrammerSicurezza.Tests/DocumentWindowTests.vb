@@ -48,6 +48,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Assert.True(Doc.picDocument(11).Visible)
         Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
+        modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
 
@@ -67,6 +68,9 @@ Public Class DocumentWindowTests
     Public Sub EditsSurviveSaveAndOpen()
         Dim Doc As frmDocument = NuovoImpianto()
         Dim NomeFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
+        Dim StandAlone As Boolean = Main.standAloneMode
+        ' As modCE64.Main starts without a LAN connection: a save is not sent to the panel.
+        Main.standAloneMode = True
         Try
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
             Doc.txtArea(1).Text = "Cantina"
@@ -86,9 +90,25 @@ Public Class DocumentWindowTests
             Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
             Assert.False(modCE64.CentraleCorrente.Modificato)
         Finally
+            Main.standAloneMode = StandAlone
+            modCE64.CentraleCorrente.Modificato = False
             Doc.Close()
             File.Delete(NomeFile)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AreaCopiedAndPastedFromTheMenu()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.txtArea(1).Text = "Uffici"
+        Main.mnuCopia.PerformClick()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A03")
+        Main.mnuIncolla.PerformClick()
+        Assert.Equal("Uffici", modCE64.CentraleCorrente.Aree("A03").Nome)
+        Assert.Equal(3, modCE64.CentraleCorrente.Aree("A03").Numero)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
     End Sub
 
     ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
