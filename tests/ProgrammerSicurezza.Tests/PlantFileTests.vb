@@ -27,6 +27,8 @@ Public Class PlantFileTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each child As Form In Main.MdiChildren
+            ' A changed plant asks whether to save it on Close: these are thrown away.
+            If TypeOf child Is frmDocument Then modCE64.ElencoCentrali.GetCentrale(CShort(DirectCast(child, frmDocument).frmKey)).Modificato = False
             child.Close()
         Next
         CE64Repository.CE64Repository.RepositoryFolder = String.Empty
