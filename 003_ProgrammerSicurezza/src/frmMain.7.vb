@@ -474,14 +474,14 @@ Partial Friend Class frmMain
         cmdChSessione.Enabled = False
         BloccaChildForm(False)
         CentraleXScarico = New CCentrale
-        ' With no current panel, the read object gets no number, no structure and no on-board
-        ' outputs.
+        ' With no current panel, the read object gets no number; it gets its structure and
+        ' on-board outputs either way (Salva writes its dialler and timetable).
         If Not CentraleCorrente Is Nothing Then
             CentraleXScarico.Numero = CentraleCorrente.Numero
             CentraleXScarico.Connessa = True
-            CentraleXScarico.CreaStruttura()
-            CentraleXScarico.ImpostaUsciteOnBoard()
         End If
+        CentraleXScarico.CreaStruttura()
+        CentraleXScarico.ImpostaUsciteOnBoard()
         StartReadingConfigurationFromDevice()
 
     End Sub

@@ -106,6 +106,7 @@ Partial Module modCE64
                             CentraleXEventi.LeggiNomi(CRC)
                             Testo = GetLocaleString(IDLingua, "str" + CStr(1642 + 22)) 'Lettura Eventi.
                             fmainform.ScriviCaption(Testo)
+                            fmainform.ScaricaEventi(DRV_EVNT_FILE(NEW_DRV_PATH, frmEventi.EvArea + 1))
                             fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MEM_EV_100
                         End If
                     Else
@@ -123,9 +124,8 @@ Partial Module modCE64
                 fmainform.VisualizzaGaugeBar(True)
                 fmainform.prgBarGauge1.Maximum = 1
                 NomeFile = DRV_EVNT_FILE(NEW_DRV_PATH, frmEventi.EvArea + 1)
-                ' ScaricaEventi runs before the file is checked; if the file exists with the wrong
-                ' length nothing changes, so this step repeats on the next call.
-                fmainform.ScaricaEventi(NomeFile)
+                ' The names step asked for the events; this step runs once the reply is in. A file
+                ' of the wrong length is asked for again, and this step repeats on the next call.
                 If File.Exists(NomeFile) Then
                     If FileLen(NomeFile) = LenFileAttesa Then
                         Testo = GetLocaleString(IDLingua, "str" + CStr(1642 + 22))
@@ -142,6 +142,8 @@ Partial Module modCE64
                         fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.AbilitaMenu()
                         fmainform.SetAllMenu(True)
+                    Else
+                        fmainform.ScaricaEventi(NomeFile)
                     End If
                 Else
                     AzioneSelezionata = 0

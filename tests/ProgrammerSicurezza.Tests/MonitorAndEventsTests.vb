@@ -170,6 +170,8 @@ Public Class MonitorAndEventsTests
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(panel)
             Try
+                ' File, New as a user finds it: enabled again once the last session's end is handled.
+                Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
                 WithDialogs(Sub() Main.mnuNuovo.PerformClick())
                 Connect()
                 panel.Command("arm 1")
