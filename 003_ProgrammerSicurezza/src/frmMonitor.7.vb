@@ -88,7 +88,9 @@ Partial Friend Class frmMonitor
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
-        If UnloadMode <> System.Windows.Forms.CloseReason.ApplicationExitCall Then
+        ' CloseSession (the session already ending: Disconnect, AttivaSessione) clears
+        ' mDisponibile first; only a close by the user ends the session from here.
+        If UnloadMode <> System.Windows.Forms.CloseReason.ApplicationExitCall And mDisponibile Then
             fmainform.AttivaSessione(False)
         End If
         eventArgs.Cancel = Cancel

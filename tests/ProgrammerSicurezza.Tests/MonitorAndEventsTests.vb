@@ -223,4 +223,34 @@ Public Class MonitorAndEventsTests
         End If
     End Sub
 
+    ''' <summary>
+    ''' The monitor session chosen at login on a CE64 panel: frmMonitor opens on the stand-in's
+    ''' areas; its arm key (the second command key) arms area 1 on the stand-in, the area's lamp
+    ''' turns green, and a line opened in the armed area turns it orange (alarm).
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorShowsThePanelsAreasAndItsArmKeyArmsAnArea()
+        Using panel As New StandInPanel(PanelCode, "--model", "0")
+            PointAt(panel)
+            Session = "2"
+            ' A technician's login offers the monitor session even with a plant open.
+            Dim livello = modCE64.OperatoreCorrente.Livello
+            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+            Try
+                Connect()
+                Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
+                Assert.True(PumpUntil(Function() mon.Visible AndAlso modCE64.AzioneSelezionata = 0, 30000))
+                Assert.True(mon.ObjFrameA(0).Visible And mon.ObjFrameA(1).Visible)
+                mon.CmdPerPagina(1).PerformClick()
+                Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 65280, 10000), mon.shpStatoA(0).FillColor.ToString())
+                Assert.StartsWith("Area 1 TOTAL ARMED", panel.Command("status"))
+                panel.Command("open Line 1")
+                Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 33023, 10000), mon.shpStatoA(0).FillColor.ToString())
+            Finally
+                Session = "0"
+                modCE64.OperatoreCorrente.Livello = livello
+                Main.TipoInterfacciaSessione = 0
+            End Try
+        End Using
+    End Sub
 End Class
