@@ -50,4 +50,21 @@ Friend Module Dialogs
         Next
     End Function
 
+    ''' <summary>Runs the window's messages until the condition holds or the time is out.</summary>
+    Friend Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 30000) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < timeoutMs
+            Application.DoEvents()
+            If condition() Then Return True
+            Threading.Thread.Sleep(5)
+        End While
+        Return condition()
+    End Function
+
+    ''' <summary>Mono's message box draws its text itself: it is in a field of the form.</summary>
+    Friend Function MessageText(ByVal box As Form) As String
+        Dim fld = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(fld Is Nothing, box.Text, CStr(fld.GetValue(box)))
+    End Function
+
 End Module

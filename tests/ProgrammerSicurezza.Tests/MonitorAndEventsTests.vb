@@ -43,8 +43,7 @@ Public Class MonitorAndEventsTests
                     ElseIf TypeOf f Is frmType Then
                         CType(f, frmType)._ComOk_0.PerformClick()
                     ElseIf f.GetType().Name.Contains("MessageBox") Then
-                        Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                        Messages.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                        Messages.Add(MessageText(f))
                         f.Close()
                     End If
                 Next
@@ -87,15 +86,6 @@ Public Class MonitorAndEventsTests
             If before IsNot Nothing Then File.WriteAllBytes(param, before)
         End Try
     End Sub
-    Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 30000) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < timeoutMs
-            Application.DoEvents()
-            If condition() Then Return True
-            Threading.Thread.Sleep(5)
-        End While
-        Return condition()
-    End Function
 
     ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports; no code kept.</summary>
     Private Sub PointAt(ByVal panel As StandInPanel)

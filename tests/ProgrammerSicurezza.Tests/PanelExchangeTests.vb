@@ -55,21 +55,7 @@ Public Class PanelExchangeTests
         End Try
     End Sub
 
-    ''' <summary>Mono's message box draws its text itself: it is in a field of the form.</summary>
-    Private Shared Function MessageText(ByVal box As Form) As String
-        Dim fld = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Return If(fld Is Nothing, box.Text, CStr(fld.GetValue(box)))
-    End Function
 
-    Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 30000) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < timeoutMs
-            Application.DoEvents()
-            If condition() Then Return True
-            Threading.Thread.Sleep(5)
-        End While
-        Return condition()
-    End Function
 
     ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports.</summary>
     Private Sub PointAt(ByVal panel As StandInPanel)
