@@ -788,6 +788,7 @@ Partial Module modCE64
         NMAX_SERIALS = 198                  ' 792 bytes = 198 serials * 4
         NMAX_EV_SELEZIONATI = 15            ' EvAnomalie(0) holds the count of the 15 after it
         NMAX_EV_CANALE_SEL = 84             ' the 84 events of a channel
+        NMAX_PAC_EV = 10                    ' O_MEM_EV groups of ten events: the newest 100, as O_MEM_EV_100
         N_LINEE_ONBOARD = 8
         N_USCITE_ONBOARD = 4
         N_TIPI_PARTIZIONI = 7               ' strings 1136 to 1143

@@ -246,14 +246,15 @@ Partial Friend Class frmEventi
             .RowHeadersDefaultCellStyle.Alignment = ColumnAlign(0)
             For i = 1 To .ColumnCount
                 .Columns(i - 1).DefaultCellStyle.Alignment = ColumnAlign(i)
-                .Columns(i - 1).Width = TwipsToPixelsX(ColumnWidth(i))
                 .Columns(i - 1).SortMode = DataGridViewColumnSortMode.NotSortable
-                ' Zero-width columns are hidden but still hold Codice, SubCodice and Tipo, which
-                ' the double-click reads.
+                ' Zero-width columns are hidden (a grid column takes no width below its minimum)
+                ' but still hold Codice, SubCodice and Tipo, which the double-click reads.
                 If ColumnWidth(i) = 0 Then
                     .Columns(i - 1).Visible = False
                     .Columns(i - 1).Resizable = DataGridViewTriState.NotSet
                     .Columns(i - 1).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                Else
+                    .Columns(i - 1).Width = TwipsToPixelsX(ColumnWidth(i))
                 End If
                 Test = Test + ColumnWidth(i)
             Next i

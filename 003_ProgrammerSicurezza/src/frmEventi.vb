@@ -416,6 +416,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
                 modCE64.fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MEM_EV
             Case Pelromex.Utils.PanelFamily.DEFENDER
+                SM_Scarico.IniziaScaricoCompletoSM()
         End Select
 
     End Sub

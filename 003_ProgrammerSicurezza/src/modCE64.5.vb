@@ -119,6 +119,10 @@ Partial Module modCE64
                     fmainform.AbilitaMenu()
                     fmainform.SetAllMenu(True)
                 End If
+            Case CE64TDrv.OpCodeConst.O_MEM_EV
+                ' frmEventi's cmdEventi reads again the events of the area shown (the names are in);
+                ' the driver moves the step to O_MEM_EV_100 once it has sent the request.
+                fmainform.ScaricaEventi(DRV_EVNT_FILE(NEW_DRV_PATH, frmEventi.EvArea + 1))
             Case CE64TDrv.OpCodeConst.O_MEM_EV_100
                 'A questo punto è arrivato anche il file degli eventi.
                 fmainform.VisualizzaGaugeBar(True)

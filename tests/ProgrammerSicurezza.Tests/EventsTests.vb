@@ -1,0 +1,170 @@
+Imports System.Windows.Forms
+Imports ProgrammerSicurezza
+Imports Xunit
+
+''' <summary>
+''' The panel's event log on a DEFENDER panel (the stand-in as model 3, the new protocol) as a user
+''' reaches it: Connetti, Download events, the grid of frmEventi, its details, read again and export.
+''' </summary>
+<Collection("Program")>
+Public Class EventsTests
+    Implements IDisposable
+
+    Private Const PanelCode As String = "123456"
+    Private ReadOnly Main As frmMain
+
+    Public Sub New(ByVal fixture As MainWindowFixture)
+        Main = fixture.Main
+        modCE64.LclSelectObj.ObjectKey = String.Empty
+        modCE64.LclSelectObj.ObjectId = String.Empty
+    End Sub
+
+    ''' <summary>Runs the step while a timer answers frmLogin (the code, OK), frmType (OK) and closes message boxes.</summary>
+    Private Shared Sub WithDialogs(ByVal stepToRun As Action)
+        Dim t As New Timer()
+        t.Interval = 50
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not f.Visible Then Continue For
+                    If TypeOf f Is frmLogin Then
+                        CType(f, frmLogin).txtLogin.Text = PanelCode
+                        CType(f, frmLogin).ssCmdNumeri(12).PerformClick()
+                    ElseIf TypeOf f Is frmType Then
+                        CType(f, frmType)._ComOk_0.PerformClick()
+                    ElseIf f.GetType().Name.Contains("MessageBox") Then
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            stepToRun()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' File, New, then Connetti to the stand-in (port "IP", 127.0.0.1, its ports); the stand-in arms
+    ''' area 1 and opens a line in it; Download events ends with frmEventi shown.
+    ''' </summary>
+    Private Function Download(ByVal panel As StandInPanel) As frmEventi
+        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
+        ep.HostAddress = "127.0.0.1"
+        ep.Port = panel.ConfigPort
+        ep.AuthenticationPort = panel.AuthPort
+        Main.IpEndPoint = ep
+        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
+        Main.standAloneMode = True
+        Main.CodiceUtenteSessione = ""
+        Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
+        WithDialogs(Sub() Main.mnuNuovo.PerformClick())
+        WithDialogs(Sub()
+                        Main.cmdMainConnect.PerformClick()
+                        PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 60000)
+                    End Sub)
+        panel.Command("arm 1")
+        panel.Command("open Line 1")
+        Dim ev As frmEventi = Nothing
+        WithDialogs(Sub()
+                        Main.mnuScaricoEventi.PerformClick()
+                        PumpUntil(Function()
+                                      ev = Application.OpenForms.OfType(Of frmEventi)().FirstOrDefault(Function(f) f.Visible)
+                                      Return ev IsNot Nothing AndAlso modCE64.AzioneSelezionata = 0
+                                  End Function, 120000)
+                    End Sub)
+        Assert.NotNull(ev)
+        Return ev
+    End Function
+
+    ''' <summary>The rows of the grid that hold an event (not the "!" fillers).</summary>
+    Private Shared Function Rows(ByVal ev As frmEventi) As List(Of DataGridViewRow)
+        Return ev.fgrdEventi.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) <> "!").ToList()
+    End Function
+
+    ''' <summary>
+    ''' Download events on a DEFENDER panel lists the arm (code 52, a multiple event "+") and the
+    ''' line's alarm with today's time and a description.
+    ''' </summary>
+    <Fact>
+    Public Sub DefenderDownloadShowsTheArmAndTheLinesAlarm()
+        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            Try
+                Dim ev As frmEventi = Download(panel)
+                Dim today As String = Now.ToString("dd/MM/yyyy")
+                Dim r = Rows(ev)
+                Assert.Contains(r, Function(x) CStr(x.Cells(0).Value).StartsWith(today) AndAlso CStr(x.Cells(3).Value) = "52" AndAlso CStr(x.Cells(2).Value) = "+" AndAlso CStr(x.Cells(1).Value) <> "")
+                Assert.Contains(r, Function(x) CStr(x.Cells(3).Value) = "3" AndAlso CStr(x.Cells(1).Value) <> "")
+                ev.Close()
+            Finally
+                Main.Modello = modello
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A double-click on a multiple event (the arm, "+") opens its details in frmAdvanceEventi:
+    ''' its code and the two type bytes the arm carries (the partition, 1 for a total arm).
+    ''' </summary>
+    <Fact>
+    Public Sub DoubleClickOnAMultipleEventShowsItsDetails()
+        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            Try
+                Dim ev As frmEventi = Download(panel)
+                ev.fgrdEventi.CurrentCell = Rows(ev).First(Function(x) CStr(x.Cells(2).Value) = "+").Cells(0)
+                Dim details As New List(Of String)
+                Dialogs.WhenShown(Of frmAdvanceEventi)(Sub(f)
+                                                           For Each r As DataGridViewRow In f.fgrdAdvanceEventi.Rows
+                                                               details.Add(r.Cells(0).Value & "=" & r.Cells(1).Value)
+                                                           Next
+                                                           f.Close()
+                                                       End Sub)
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ev.fgrdEventi, {EventArgs.Empty})
+                Assert.Contains("Cod.=52", details)
+                Assert.Contains("Tipo 1=001 - 00000001", details)
+                ev.Close()
+            Finally
+                Main.Modello = modello
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Once the download is over, cmdEventi is enabled while the session is open, and reads the
+    ''' events again: a disarm made on the panel since shows (CE64: event 2; DEFENDER: code 53).
+    ''' </summary>
+    <Theory>
+    <InlineData("0", "2")>
+    <InlineData("3", "53")>
+    Public Sub ReadAgainShowsTheEventsSinceTheDownload(ByVal model As String, ByVal disarm As String)
+        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
+        Using panel As New StandInPanel(PanelCode, "--model", model)
+            Try
+                Dim ev As frmEventi = Download(panel)
+                Assert.DoesNotContain(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
+                Assert.True(PumpUntil(Function() ev.cmdEventi.Enabled, 10000))
+                panel.Command("disarm 1")
+                WithDialogs(Sub()
+                                ev.cmdEventi.PerformClick()
+                                PumpUntil(Function() modCE64.AzioneSelezionata = 0, 60000)
+                            End Sub)
+                Assert.Contains(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
+                ev.Close()
+            Finally
+                Main.Modello = modello
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
+            Main.cmdMainConnect.PerformClick()
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+        End If
+    End Sub
+End Class
