@@ -47,10 +47,11 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
-    ''' File, New, then Connetti to the stand-in (port "IP", 127.0.0.1, its ports); the stand-in arms
-    ''' area 1 and opens a line in it; Download events ends with frmEventi shown.
+    ''' File, New, then Connetti to the stand-in (port "IP", 127.0.0.1, its ports); the stand-in takes
+    ''' the commands (by default it arms area 1 and opens a line in it); Download events ends with
+    ''' frmEventi shown.
     ''' </summary>
-    Private Function Download(ByVal panel As StandInPanel) As frmEventi
+    Private Function Download(ByVal panel As StandInPanel, ParamArray commands() As String) As frmEventi
         Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
         ep.HostAddress = "127.0.0.1"
         ep.Port = panel.ConfigPort
@@ -65,8 +66,9 @@ Public Class EventsTests
                         Main.cmdMainConnect.PerformClick()
                         PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 60000)
                     End Sub)
-        panel.Command("arm 1")
-        panel.Command("open Line 1")
+        For Each c As String In If(commands.Length = 0, {"arm 1", "open Line 1"}, commands)
+            panel.Command(c)
+        Next
         Dim ev As frmEventi = Nothing
         WithDialogs(Sub()
                         Main.mnuScaricoEventi.PerformClick()
@@ -155,6 +157,45 @@ Public Class EventsTests
                 Assert.Contains(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
                 ev.Close()
             Finally
+                Main.Modello = modello
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The newest hundred events all of area 2, which a DEFENDER's grid does not show (only area 1
+    ''' and the panel's own): Export is enabled all the same and writes the header alone, to the
+    ''' file name it suggests for the new protocol.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportWithNoEventShownWritesTheHeaderAlone()
+        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
+        Dim csv As String = Path.Combine(Path.GetTempPath(), "eventi-" & Guid.NewGuid().ToString("N") & ".csv")
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--partition", "1:1", "--partition", "2:1", "--partition", "3:2")
+            Try
+                Dim line9 = Enumerable.Range(1, 50).SelectMany(Function(i) {"open Line 9", "close Line 9"})
+                Dim ev As frmEventi = Download(panel, {"arm 2"}.Concat(line9).ToArray())
+                Assert.Empty(Rows(ev))
+                Assert.True(ev.cmdEsportaEventi.Enabled)
+                Dim suggested As String = Nothing
+                Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+                                  Sub(f)
+                                      suggested = Main.dlgCommonDialogSave.FileName
+                                      For Each c As Control In Dialogs.AllControls(f)
+                                          If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = csv
+                                      Next
+                                      For Each c As Control In Dialogs.AllControls(f)
+                                          If TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Salva")) Then CType(c, Button).PerformClick()
+                                      Next
+                                  End Sub)
+                ev.cmdEsportaEventi.PerformClick()
+                Assert.Equal("Memoria_Eventi.csv", suggested)
+                Dim lines As String() = File.ReadAllLines(csv)
+                Assert.Equal(1, lines.Length)
+                Assert.StartsWith("""N."",", lines(0))
+                ev.Close()
+            Finally
+                If File.Exists(csv) Then File.Delete(csv)
                 Main.Modello = modello
             End Try
         End Using
