@@ -12,9 +12,12 @@ Public Class EventsTests
 
     Private Const PanelCode As String = "123456"
     Private ReadOnly Main As frmMain
+    ''' <summary>The download takes the panel's model for the program: given back by Dispose.</summary>
+    Private ReadOnly Modello As Pelromex.Utils.PanelModel
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
+        Modello = Main.Modello
         modCE64.LclSelectObj.ObjectKey = String.Empty
         modCE64.LclSelectObj.ObjectId = String.Empty
     End Sub
@@ -92,18 +95,12 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub DefenderDownloadShowsTheArmAndTheLinesAlarm()
-        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            Try
-                Dim ev As frmEventi = Download(panel)
-                Dim today As String = Now.ToString("dd/MM/yyyy")
-                Dim r = Rows(ev)
-                Assert.Contains(r, Function(x) CStr(x.Cells(0).Value).StartsWith(today) AndAlso CStr(x.Cells(3).Value) = "52" AndAlso CStr(x.Cells(2).Value) = "+" AndAlso CStr(x.Cells(1).Value) <> "")
-                Assert.Contains(r, Function(x) CStr(x.Cells(3).Value) = "3" AndAlso CStr(x.Cells(1).Value) <> "")
-                ev.Close()
-            Finally
-                Main.Modello = modello
-            End Try
+            Dim ev As frmEventi = Download(panel)
+            Dim today As String = Now.ToString("dd/MM/yyyy")
+            Dim r = Rows(ev)
+            Assert.Contains(r, Function(x) CStr(x.Cells(0).Value).StartsWith(today) AndAlso CStr(x.Cells(3).Value) = "52" AndAlso CStr(x.Cells(2).Value) = "+" AndAlso CStr(x.Cells(1).Value) <> "")
+            Assert.Contains(r, Function(x) CStr(x.Cells(3).Value) = "3" AndAlso CStr(x.Cells(1).Value) <> "")
         End Using
     End Sub
 
@@ -113,25 +110,19 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub DoubleClickOnAMultipleEventShowsItsDetails()
-        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            Try
-                Dim ev As frmEventi = Download(panel)
-                ev.fgrdEventi.CurrentCell = Rows(ev).First(Function(x) CStr(x.Cells(2).Value) = "+").Cells(0)
-                Dim details As New List(Of String)
-                Dialogs.WhenShown(Of frmAdvanceEventi)(Sub(f)
-                                                           For Each r As DataGridViewRow In f.fgrdAdvanceEventi.Rows
-                                                               details.Add(r.Cells(0).Value & "=" & r.Cells(1).Value)
-                                                           Next
-                                                           f.Close()
-                                                       End Sub)
-                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ev.fgrdEventi, {EventArgs.Empty})
-                Assert.Contains("Cod.=52", details)
-                Assert.Contains("Tipo 1=001 - 00000001", details)
-                ev.Close()
-            Finally
-                Main.Modello = modello
-            End Try
+            Dim ev As frmEventi = Download(panel)
+            ev.fgrdEventi.CurrentCell = Rows(ev).First(Function(x) CStr(x.Cells(2).Value) = "+").Cells(0)
+            Dim details As New List(Of String)
+            Dialogs.WhenShown(Of frmAdvanceEventi)(Sub(f)
+                                                       For Each r As DataGridViewRow In f.fgrdAdvanceEventi.Rows
+                                                           details.Add(r.Cells(0).Value & "=" & r.Cells(1).Value)
+                                                       Next
+                                                       f.Close()
+                                                   End Sub)
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ev.fgrdEventi, {EventArgs.Empty})
+            Assert.Contains("Cod.=52", details)
+            Assert.Contains("Tipo 1=001 - 00000001", details)
         End Using
     End Sub
 
@@ -143,22 +134,16 @@ Public Class EventsTests
     <InlineData("0", "2")>
     <InlineData("3", "53")>
     Public Sub ReadAgainShowsTheEventsSinceTheDownload(ByVal model As String, ByVal disarm As String)
-        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Using panel As New StandInPanel(PanelCode, "--model", model)
-            Try
-                Dim ev As frmEventi = Download(panel)
-                Assert.DoesNotContain(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
-                Assert.True(PumpUntil(Function() ev.cmdEventi.Enabled, 10000))
-                panel.Command("disarm 1")
-                WithDialogs(Sub()
-                                ev.cmdEventi.PerformClick()
-                                PumpUntil(Function() modCE64.AzioneSelezionata = 0, 60000)
-                            End Sub)
-                Assert.Contains(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
-                ev.Close()
-            Finally
-                Main.Modello = modello
-            End Try
+            Dim ev As frmEventi = Download(panel)
+            Assert.DoesNotContain(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
+            Assert.True(PumpUntil(Function() ev.cmdEventi.Enabled, 10000))
+            panel.Command("disarm 1")
+            WithDialogs(Sub()
+                            ev.cmdEventi.PerformClick()
+                            PumpUntil(Function() modCE64.AzioneSelezionata = 0, 60000)
+                        End Sub)
+            Assert.Contains(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
         End Using
     End Sub
 
@@ -169,7 +154,6 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub ExportWithNoEventShownWritesTheHeaderAlone()
-        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Dim csv As String = Path.Combine(Path.GetTempPath(), "eventi-" & Guid.NewGuid().ToString("N") & ".csv")
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--partition", "1:1", "--partition", "2:1", "--partition", "3:2")
             Try
@@ -193,16 +177,18 @@ Public Class EventsTests
                 Dim lines As String() = File.ReadAllLines(csv)
                 Assert.Equal(1, lines.Length)
                 Assert.StartsWith("""N."",", lines(0))
-                ev.Close()
             Finally
                 If File.Exists(csv) Then File.Delete(csv)
-                Main.Modello = modello
             End Try
         End Using
     End Sub
 
-    ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
+    ''' <summary>Each test leaves the program as a user would: the events window and the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As frmEventi In Application.OpenForms.OfType(Of frmEventi)().ToList()
+            f.Close()
+        Next
+        Main.Modello = Modello
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
             Main.cmdMainConnect.PerformClick()
             PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
