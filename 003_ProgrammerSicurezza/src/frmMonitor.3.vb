@@ -394,7 +394,7 @@ Partial Class frmMonitor
         Me._shpStatoA_3.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_3.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_3.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_3.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_3.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_3, CType(3, Short))
         Me._shpStatoA_3.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_3.Name = "_shpStatoA_3"
@@ -415,7 +415,7 @@ Partial Class frmMonitor
         Me._shpStatoA_7.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_7.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_7.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_7.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_7.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_7, CType(7, Short))
         Me._shpStatoA_7.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_7.Name = "_shpStatoA_7"
@@ -436,7 +436,7 @@ Partial Class frmMonitor
         Me._shpStatoA_6.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_6.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_6.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_6.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_6.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_6, CType(6, Short))
         Me._shpStatoA_6.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_6.Name = "_shpStatoA_6"
@@ -457,7 +457,7 @@ Partial Class frmMonitor
         Me._shpStatoA_5.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_5.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_5.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_5.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_5.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_5, CType(5, Short))
         Me._shpStatoA_5.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_5.Name = "_shpStatoA_5"
@@ -478,7 +478,7 @@ Partial Class frmMonitor
         Me._shpStatoA_4.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_4.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_4.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_4, CType(4, Short))
         Me._shpStatoA_4.Location = New System.Drawing.Point(8, 2)
         Me._shpStatoA_4.Name = "_shpStatoA_4"
@@ -499,7 +499,7 @@ Partial Class frmMonitor
         Me._shpStatoA_2.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_2.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_2.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_2, CType(2, Short))
         Me._shpStatoA_2.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_2.Name = "_shpStatoA_2"
@@ -520,7 +520,7 @@ Partial Class frmMonitor
         Me._shpStatoA_1.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_1.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_1.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_1.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_1.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_1, CType(1, Short))
         Me._shpStatoA_1.Location = New System.Drawing.Point(10, 2)
         Me._shpStatoA_1.Name = "_shpStatoA_1"
@@ -541,7 +541,7 @@ Partial Class frmMonitor
         Me._shpStatoA_0.BackColor = System.Drawing.SystemColors.Window
         Me._shpStatoA_0.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStatoA_0.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStatoA_0.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStatoA_0.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStatoA.SetIndex(Me._shpStatoA_0, CType(0, Short))
         Me._shpStatoA_0.Location = New System.Drawing.Point(9, 1)
         Me._shpStatoA_0.Name = "_shpStatoA_0"

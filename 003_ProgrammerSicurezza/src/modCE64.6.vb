@@ -111,7 +111,8 @@ Partial Module modCE64
                 tmpNomeFileDrv = fmainform.NomeFile
                 If File.Exists(tmpNomeFileDrv) Then
                     If FileLen(tmpNomeFileDrv) = LenFileAttesa Then
-                        Select Case fmainform.Parametro1
+                        ' Parametro0 is the family just read (b(1) of the names request).
+                        Select Case fmainform.Parametro0
                             Case 0
                                 tmpNomeFileDrv = NEW_DRV_PATH & "NomiUAT.dat"
                                 z = 1

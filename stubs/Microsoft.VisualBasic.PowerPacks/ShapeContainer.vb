@@ -5,9 +5,10 @@
 Namespace Global.Microsoft.VisualBasic.PowerPacks
 
     ''' <summary>
-    ''' Paints its background in its BackColor (its parent's, unless set) and then its visible
-    ''' shapes. As with controls, Shapes(0) is in front: the shapes are painted from the last one
-    ''' to the first.
+    ''' Fills its parent (docked, as Power Packs' container is) whatever Location and Size the
+    ''' designer gives it, so a shape moved or widened inside the parent is not clipped. Paints its
+    ''' background in its BackColor (its parent's, unless set) and then its visible shapes. As with
+    ''' controls, Shapes(0) is in front: the shapes are painted from the last one to the first.
     ''' </summary>
     Public Class ShapeContainer
         Inherits Control
@@ -18,8 +19,11 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
             MyBase.New()
             m_Shapes = New ShapeCollection(Me)
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or
-                     ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
+                     ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or
+                     ControlStyles.SupportsTransparentBackColor, True)
+            BackColor = Color.Transparent
             TabStop = False
+            Dock = DockStyle.Fill
         End Sub
 
         Public ReadOnly Property Shapes() As ShapeCollection

@@ -525,7 +525,7 @@ namespace PanelStandIn
         #region Monitor
         /// <summary>
         /// What the monitor shows, by the names CE64TComm reads: the areas (one byte each: 0
-        /// unarmed, 33 armed, 36 partly armed, 35 in alarm), the lines and outputs as bitmaps, the
+        /// unarmed, 33 armed, 36 partly armed, 35 in alarm), the lines and outputs as bitmaps of 16-bit words, the
         /// modules (none installed) and the panel's faults (none).
         /// </summary>
         public List<KeyValuePair<string, byte[]>> MonitorEntries()
@@ -550,12 +550,12 @@ namespace PanelStandIn
                 foreach (Line line in Lines.Where(l => l.Number <= MAX_LINES))
                 {
                     int n = line.Number - 1;
-                    setBit(installed, 0, n);
-                    if (line.Open) setBit(open, 0, n);
-                    if (IsLineArmed(line)) setBit(armed, 0, n);
-                    if (IsLineExcluded(line)) setBit(excluded, 0, n);
-                    if (IsLineInTest(line)) setBit(test, 0, n);
-                    if (!IsLineExcluded(line) && (IsLineInAlarm(line) || line.AlarmMemory)) setBit(alarmBits, 0, n);
+                    setWordBit(installed, n);
+                    if (line.Open) setWordBit(open, n);
+                    if (IsLineArmed(line)) setWordBit(armed, n);
+                    if (IsLineExcluded(line)) setWordBit(excluded, n);
+                    if (IsLineInTest(line)) setWordBit(test, n);
+                    if (!IsLineExcluded(line) && (IsLineInAlarm(line) || line.AlarmMemory)) setWordBit(alarmBits, n);
                 }
                 e.Add(entry("LineeInstallate", installed));
                 e.Add(entry("LineeLineeAperte", open));
@@ -573,8 +573,8 @@ namespace PanelStandIn
                 byte[] outInstalled = new byte[MAX_OUTPUTS / 8], outActive = new byte[MAX_OUTPUTS / 8];
                 for (int i = 0; i < Outputs.Count && i < MAX_OUTPUTS; i++)
                 {
-                    setBit(outInstalled, 0, i);
-                    if (Outputs[i].Active) setBit(outActive, 0, i);
+                    setWordBit(outInstalled, i);
+                    if (Outputs[i].Active) setWordBit(outActive, i);
                 }
                 e.Add(entry("UsciteInstallate", outInstalled));
                 e.Add(entry("UsciteAttive", outActive));
@@ -591,6 +591,15 @@ namespace PanelStandIn
                 }
                 return e;
             }
+        }
+
+        /// <summary>
+        /// A line's or output's bit in a monitor bitmap, sent as 16-bit words high byte first, as
+        /// 003's monitor pages read them: items 8 to 15 in the first byte, 0 to 7 in the second.
+        /// </summary>
+        private static void setWordBit(byte[] b, int n)
+        {
+            b[(n / 8) ^ 1] |= (byte)(1 << (n % 8));
         }
 
         private static KeyValuePair<string, byte[]> entry(string name, byte[] data)

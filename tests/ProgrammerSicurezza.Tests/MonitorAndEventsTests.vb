@@ -216,7 +216,7 @@ Public Class MonitorAndEventsTests
     ''' <summary>
     ''' The monitor session chosen at login on a CE64 panel: frmMonitor opens on the stand-in's
     ''' areas; its arm key (the second command key) arms area 1 on the stand-in, the area's lamp
-    ''' turns green, and a line opened in the armed area turns it orange (alarm).
+    ''' turns green (and is drawn green), and a line opened in the armed area turns it orange (alarm).
     ''' </summary>
     <Fact>
     Public Sub MonitorShowsThePanelsAreasAndItsArmKeyArmsAnArea()
@@ -233,6 +233,12 @@ Public Class MonitorAndEventsTests
                 Assert.True(mon.ObjFrameA(0).Visible And mon.ObjFrameA(1).Visible)
                 mon.CmdPerPagina(1).PerformClick()
                 Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 65280, 10000), mon.shpStatoA(0).FillColor.ToString())
+                ' As drawn: the lamp's middle is green, not only its FillColor.
+                Dim lamp As PowerPacks.SimpleShape = mon.shpStatoA(0)
+                Using bmp As New Drawing.Bitmap(mon.ShapeContainer3.Width, mon.ShapeContainer3.Height)
+                    mon.ShapeContainer3.DrawToBitmap(bmp, New Drawing.Rectangle(Drawing.Point.Empty, bmp.Size))
+                    Assert.Equal(Drawing.Color.Lime.ToArgb(), bmp.GetPixel(lamp.Left + lamp.Width \ 2, lamp.Top + lamp.Height \ 2).ToArgb())
+                End Using
                 Assert.StartsWith("Area 1 TOTAL ARMED", panel.Command("status"))
                 panel.Command("open Line 1")
                 Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 33023, 10000), mon.shpStatoA(0).FillColor.ToString())
@@ -242,5 +248,30 @@ Public Class MonitorAndEventsTests
                 Main.TipoInterfacciaSessione = 0
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The monitor's names step (ScaricaDatiXMonitor, O_NOMI) asks next for the family after the
+    ''' one just read, which the driver gives back in b(1) (Parametro0): after the UAT names
+    ''' (family 1) come the partitions' (NomiParca.dat).
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorNamesStepAsksForTheFamilyAfterTheOneRead()
+        Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
+        Dim reply As String = Path.GetTempFileName()
+        Try
+            Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
+            File.WriteAllBytes(reply, New Byte(9) {})
+            modCE64.LenFileAttesa = 10
+            Main.LclCE64DRv.CE64TDrvNomeFile = reply
+            Main.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI
+            Main.Parametro0 = 1
+            Main.Parametro1 = 0
+            modCE64.ScaricaDatiXMonitor()
+            Assert.Equal(modCE64.NEW_DRV_PATH & "NomiParca.dat", Main.NomeFile())
+        Finally
+            Main.LclCE64DRv = drv
+            File.Delete(reply)
+        End Try
     End Sub
 End Class
