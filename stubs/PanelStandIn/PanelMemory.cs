@@ -339,6 +339,8 @@ namespace PanelStandIn
                 byte[] blank = new byte[kind.Length];
                 // No module is installed: each module of a MODULI family reads as type 255.
                 if (kind.Opcode == 12) for (int i = kind.KeyBytes; i < blank.Length; i++) blank[i] = 0xFF;
+                // The panel's record (CENTRALE) starts with its model, the one told when a session opens.
+                if (kind.Opcode == 122) blank[0] = Model;
                 for (int i = 0; i < kind.KeyBytes && i < blank.Length; i++)
                 {
                     blank[i] = parameters[i];

@@ -274,4 +274,52 @@ Public Class MonitorAndEventsTests
             File.Delete(reply)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The monitor of a DEFENDER panel (the stand-in as model 3), read through SM_Scarico. The plant
+    ''' (lines 1 to 3 in area 1) is sent and read back first, so it holds the panel's CRC and model
+    ''' and the monitor takes it for the panel's areas and lines. Its arm key (the third command key
+    ''' on this family) arms area 1 on the stand-in; the lines page shows line 1 in its area, with
+    ''' its open lamp lit (green) once the line is opened.
+    ''' </summary>
+    <Fact>
+    Public Sub DefenderMonitorShowsThePlantsLinesAndArmsAnArea()
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            PointAt(panel)
+            Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
+            WithDialogs(Sub() Main.mnuNuovo.PerformClick())
+            Connect()
+            For n As Integer = 1 To 3
+                Dim l As CLinea = modCE64.CentraleCorrente.Linee("L0" & n)
+                l.Definita = True
+                l.Area = 1
+            Next
+            For Each item As ToolStripItem In {Main.mnuDownLoad, Main.mnuUpload}
+                WithDialogs(Sub()
+                                item.PerformClick()
+                                PumpUntil(Function() modCE64.AzioneSelezionata = 0, 150000)
+                            End Sub)
+            Next
+            Main.cmdMainConnect.PerformClick()
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Session = "2"
+            Dim livello = modCE64.OperatoreCorrente.Livello
+            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+            Try
+                Connect()
+                Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
+                Assert.True(PumpUntil(Function() mon.Visible AndAlso modCE64.AzioneSelezionata = 0, 30000))
+                Assert.Same(modCE64.CentraleCorrente, modCE64.CentraleXMonitor)
+                mon.CmdPerPagina(2).PerformClick()
+                Assert.True(PumpUntil(Function() panel.Command("status").StartsWith("Area 1 TOTAL ARMED"), 10000))
+                panel.Command("open Line 1")
+                mon.SSCmdPagine(2).PerformClick()
+                Assert.True(PumpUntil(Function() mon.ObjFrame(0).Enabled AndAlso Drawing.ColorTranslator.ToOle(mon.shpStato4(0).FillColor) = 65280, 10000))
+            Finally
+                Session = "0"
+                modCE64.OperatoreCorrente.Livello = livello
+                Main.TipoInterfacciaSessione = 0
+            End Try
+        End Using
+    End Sub
 End Class
