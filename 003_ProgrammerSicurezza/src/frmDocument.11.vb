@@ -346,9 +346,9 @@ Partial Friend Class frmDocument
 
         If Not mInitialized Then Exit Sub
 
-        ' The index itself is the area. Changing it clears the line's InAndCon link.
-        If LclLinea.Area <> cmbLineaArea.SelectedIndex Then
-            LclLinea.Area = cmbLineaArea.SelectedIndex
+        ' The item data is the area (0 for the leading "none"). Changing it clears the line's InAndCon link.
+        If LclLinea.Area <> Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbLineaArea, cmbLineaArea.SelectedIndex) Then
+            LclLinea.Area = Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbLineaArea, cmbLineaArea.SelectedIndex)
             LclLinea.Assegnata = True
             LclLinea.InAndCon = 0
             AggiornaNodoLinea(LclLinea)

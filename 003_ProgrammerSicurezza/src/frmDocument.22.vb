@@ -56,7 +56,7 @@ Partial Friend Class frmDocument
                         k = k + 1
                     End If
                     cmbLineaArea.Items.Add("A" & .Numero.ToString("00") & ": " & .Nome)
-                    SetItemData(cmbLineaArea, StartIndex, .Numero)
+                    SetItemData(cmbLineaArea, StartIndex + 1, .Numero)
                     StartIndex = StartIndex + 1
                 End If
             End With
@@ -78,7 +78,7 @@ Partial Friend Class frmDocument
             Next k
         End With
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.ST
+            Case PanelFamily.CE64
                 With cmbTipoLinea
                     .Items.Clear()
                     ' The collection is emptied together with the list, because re-adding an
@@ -118,7 +118,7 @@ Partial Friend Class frmDocument
                     .SelectedIndex = -1
                 End With
 
-            Case PanelFamily.ACCO
+            Case PanelFamily.DEFENDER
                 With cmbTipoLinea
                     .Items.Clear()
                     typLineeColl.Clear()

@@ -22,10 +22,10 @@ Partial Friend Class frmDocument
         ' showed before.
         If CentraleCorrente Is Nothing = True Then Exit Sub
 
-        ' Only CertaProfi, TSEC and Alien are handled; for any other family the lists and buttons
+        ' Only the CE64 and DEFENDER families are handled; for any other family the lists and buttons
         ' are left untouched.
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CertaProfi, PanelFamily.TSEC
+            Case PanelFamily.CE64
 
                 ' Lista partizioni disponibili
                 lstUtentePartizioni(0).Items.Clear()
@@ -42,7 +42,7 @@ Partial Friend Class frmDocument
                 ' Lista partizioni associate
                 lstUtentePartizioni(1).Items.Clear()
                 ' For these families the associated list is used only when MaskAttivazioni is
-                ' exactly 2; Alien tests bit value 2 instead.
+                ' exactly 2; DEFENDER tests bit value 2 instead.
                 If LclUtente.MaskAttivazioni = 2 Then
                     For nPartizione = 1 To 8 ' Costanti.NMAX_PARTIZIONI
                         If LclUtente(nPartizione) <> 255 Then
@@ -91,9 +91,9 @@ Partial Friend Class frmDocument
                     _UpDownUtentePartizioni_1.Enabled = False
                 End If
 
-            ' For Alien the available list follows LclUtente.OrdinePartizioni, and this pass also
+            ' For DEFENDER the available list follows LclUtente.OrdinePartizioni, and this pass also
             ' writes into that array.
-            Case PanelFamily.Alien
+            Case PanelFamily.DEFENDER
                 ' Lista partizioni disponibili 
                 lstUtentePartizioni(0).Items.Clear()
                 ' nPartizione is a Byte and is advanced inside the loop below, so slots filled

@@ -119,9 +119,7 @@ Partial Friend Class frmDocument
                         txtTempoAllarme(1).Enabled = True 'txt01
 
                         'UpgradeWarning: Couldn't resolve default property of object cmbLineaArea.ListIndex. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                        cmbLineaArea.SelectedIndex = LclLinea.Area
-                        ' The Area value assigned just above as SelectedIndex must be -1 or a
-                        ' valid item index of cmbLineaArea; ComboBox throws for anything else.
+                        cmbLineaArea.SelectedIndex = IndiceAreaLinea(LclLinea.Area)
                         cmbLineaArea.Enabled = True
                         txtLinea(0).Enabled = True
                         cmbTipoLinea.Enabled = True
@@ -388,7 +386,7 @@ Partial Friend Class frmDocument
 
 
                             'UpgradeWarning: Couldn't resolve default property of object cmbLineaArea.ListIndex. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                            cmbLineaArea.SelectedIndex = .Area
+                            cmbLineaArea.SelectedIndex = IndiceAreaLinea(.Area)
                             cmbLineaArea.Enabled = True
                             txtLinea(0).Enabled = True
                             cmbTipoLinea.Enabled = True

@@ -223,6 +223,16 @@ Partial Friend Class frmDocument
         Next
     End Sub
 
+    ''' <summary>
+    ''' The row of cmbLineaArea whose item data is the area Area (0, the leading "none"), or -1.
+    ''' </summary>
+    Private Function IndiceAreaLinea(ByVal Area As Short) As Short
+        For IndiceAreaLinea = 0 To cmbLineaArea.Items.Count - 1
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbLineaArea, IndiceAreaLinea) = Area Then Exit Function
+        Next
+        Return -1
+    End Function
+
     Private Sub AggiornaCheckBoxUscite(ByVal LclModulo As CModuloInOut)
         If LclModulo.Numero = NMAX_MODULI_OUTPUT Then LclModulo.NUscite = N_USCITE_ONBOARD
     End Sub
@@ -463,7 +473,8 @@ Partial Friend Class frmDocument
     End Sub
 
     Private Sub trvwCentrale_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvwCentrale.AfterSelect
-        If mMainTreeInitInProgress Then Exit Sub
+        ' While the tree is rebuilt the page stays, but the current node is the new tree's.
+        If mMainTreeInitInProgress Then NodoCorrente = e.Node : Exit Sub
         SetCurrentTreeNode(e.Node)
     End Sub
 
@@ -560,6 +571,7 @@ Partial Friend Class frmDocument
                 If Area Is Nothing Or tvwCorr IsNot trvwCentrale Then Exit Sub
                 Area.Definita = True
                 Area.AggiungiNodo(tvwCorr, Nodo, OperatoreCorrente.Livello, OperatoreCorrente.Opzioni)
+                InitComboBoxes()    ' the area lists show the defined areas
             Case "PA"
                 Partizione = CentraleCorrente.PrimaPartizioneLibera
                 If Partizione Is Nothing Then Exit Sub
@@ -654,6 +666,7 @@ Partial Friend Class frmDocument
         CopiaDati(Origine, Destinazione, "LX".Contains(Strings.Left(Chiave, 1)))
         CentraleCorrente.Modificato = True
         InitTreeCentrale(Chiave)
+        InitPicDocument()
     End Sub
 
     ''' <summary>
@@ -707,6 +720,7 @@ Partial Friend Class frmDocument
                 Else
                     Area.SvuotaArea()
                     Area.Definita = False
+                    InitComboBoxes()
                 End If
                 Area.EliminaNodo(trvwCentrale, Nodo)
             Case "L"

@@ -77,6 +77,21 @@ Public Class DocumentWindowTests
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
             Main.mnuAddElement(0).PerformClick()
             Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA02").Nodes(0).Text, 2)
+            ' A line of an area no area list holds yet: its page shows and takes a type.
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02").Nodes(0)
+            Assert.True(Doc.picDocument(3).Visible)
+            Doc.cmbTipoLinea.SelectedIndex = 2
+            ' A user of area 2 arms its partition, chosen on the user's partitions tab.
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
+            Tasto(Doc, Keys.Insert)
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
+            Tasto(Doc, Keys.Insert)
+            Dim Utente As String = Nodo(Doc, "XA02").Nodes(0).Name
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Utente)
+            Doc.tabControlUtente.SelectedTab = Doc.TabPage33
+            Doc.optAttUser(2).Checked = True
+            Doc.lstUtentePartizioni(0).SelectedIndex = 0
+            Doc.cmdUtentePartizioni(0).PerformClick()
             File.Delete(NomeFile)
             NelDialogoFile(NomeFile)
             Main.mnuSalva.PerformClick()
@@ -88,6 +103,8 @@ Public Class DocumentWindowTests
             Doc = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
             Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
             Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
+            Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
+            Assert.Equal(CInt(Strings.Right(Nodo(Doc, "PA02").Nodes(0).Name, 2)) - 1, CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)))
             Assert.False(modCE64.CentraleCorrente.Modificato)
         Finally
             Main.standAloneMode = StandAlone
@@ -109,6 +126,42 @@ Public Class DocumentWindowTests
         Assert.Equal(3, modCE64.CentraleCorrente.Aree("A03").Numero)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LinesAndUsersAddedCopiedPastedAndDeletedFromThePopupAndKeys()
+        Dim Doc As frmDocument = NuovoImpianto()
+        For Each Cartella As String In {"LA02", "XA02"}
+            Popup(Doc, Nodo(Doc, Cartella))
+            Main.mnuAddElement(0).PerformClick()
+            Tasto(Doc, Keys.Insert)
+            Dim Primo As TreeNode = Nodo(Doc, Cartella).Nodes(0)
+            Doc.trvwCentrale.SelectedNode = Primo
+            ' (the user name box writes only for families this program does not make)
+            If Cartella = "LA02" Then Doc.txtLinea(0).Text = "Porta" Else modCE64.CentraleCorrente.Utenti(Primo.Name).Nome = "Porta"
+            Popup(Doc, Primo)
+            Main.mnuCopia.PerformClick()
+            Popup(Doc, Nodo(Doc, Cartella).Nodes(1))
+            Main.mnuIncolla.PerformClick()
+            Assert.Contains("Porta", Nodo(Doc, Cartella).Nodes(1).Text)
+        Next
+        ' The pasted user (its node made anew) is deleted with the Delete key.
+        Dim Copia As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(1).Name)
+        Tasto(Doc, Keys.Delete)
+        Assert.False(Copia.Attivo)
+        Assert.Equal(1, Nodo(Doc, "XA02").Nodes.Count)
+        Main.mnuPopUpTree.HideDropDown()
+        ' The other tests click these items as a fresh start leaves them: enabled.
+        For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
+            Voce.Enabled = True
+        Next
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    ''' <summary>Right-clicks the node: the tree's popup (frmMain's add, copy, paste and delete items) set for it.</summary>
+    Private Sub Popup(ByVal Doc As frmDocument, ByVal n As TreeNode)
+        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Right, 1, 0, 0)})
     End Sub
 
     ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
