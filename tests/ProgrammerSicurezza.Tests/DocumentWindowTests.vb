@@ -104,6 +104,8 @@ Public Class DocumentWindowTests
             Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
             Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
             Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
+            ' The line was left unnamed: an opened plant gives it its default name.
+            Assert.Equal(modCE64.CentraleCorrente.Linee(Linea).GetDefaultName(modCE64.CentraleCorrente.ModelloCentrale), modCE64.CentraleCorrente.Linee(Linea).Nome)
             Assert.Equal(CInt(Strings.Right(Nodo(Doc, "PA02").Nodes(0).Name, 2)) - 1, CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)))
             Assert.False(modCE64.CentraleCorrente.Modificato)
         Finally
@@ -155,6 +157,28 @@ Public Class DocumentWindowTests
         For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
             Voce.Enabled = True
         Next
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LineDraggedOntoAnotherArea()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
+        Main.mnuAddElement(0).PerformClick()
+        Dim Linea As TreeNode = Nodo(Doc, "LA02").Nodes(0)
+        Dim Verso As TreeNode = Nodo(Doc, "LA03")
+        Verso.EnsureVisible()
+        ' The drag the line's ItemDrag starts, over and onto the other area's lines.
+        Dim Punto As Drawing.Point = Doc.trvwCentrale.PointToScreen(Verso.Bounds.Location + New Drawing.Size(2, 2))
+        Dim Dati As New DataObject(Linea)
+        For Each Passo As String In {"OnDragOver", "OnDragDrop"}
+            GetType(Control).GetMethod(Passo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New DragEventArgs(Dati, 0, Punto.X, Punto.Y, DragDropEffects.Move, DragDropEffects.None)})
+        Next
+        Assert.Equal(3, modCE64.CentraleCorrente.Linee(Linea.Name).Area)
+        Assert.Equal(1, Nodo(Doc, "LA03").Nodes.Count)
+        Assert.Equal(0, Nodo(Doc, "LA02").Nodes.Count)
+        Assert.True(modCE64.CentraleCorrente.Modificato)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
