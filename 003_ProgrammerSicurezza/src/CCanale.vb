@@ -205,7 +205,7 @@ Friend Class CCanale
     ''' Marks the channel for sending. On an editable parent it also clears the CRC block that
     ''' holds it: on CE64 panels the first quarter of the channels go four to a block from
     ''' CRC_CANALE_STRUCT (95), the rest twelve to a block from 99; a CT-BUS module's channels
-    ''' clear the module's CRC.
+    ''' clear the module's CRC and mark the plant modified.
     ''' </summary>
     Private Sub SetToBeSent()
         mCanale.ToBeSend = True
@@ -223,6 +223,7 @@ Friend Class CCanale
             Case Pelromex.Utils.PanelFamily.DEFENDER
                 Dim m As CModuloEsterno = mParent.GetMPE(mCanale.ModuloEsterno)
                 If m IsNot Nothing Then m.AzzeraCRC(0)
+                mParent.Modificato = True   ' as the plant's AzzeraCRC does for its own elements
         End Select
     End Sub
 

@@ -178,7 +178,7 @@ Friend Class CProgOrario
         End Get
         Set(ByVal Value As Date)
             ' Only a real change marks the record for sending.
-            If mProgOr.DataOraLegale <> Value Then mProgOr.ToBeSend = True
+            If mProgOr.DataOraLegale <> Value Then SetToBeSent()
             mProgOr.DataOraLegale = Value
         End Set
     End Property
@@ -188,7 +188,7 @@ Friend Class CProgOrario
             DataOraSolare = mProgOr.DataOraSolare
         End Get
         Set(ByVal Value As Date)
-            If mProgOr.DataOraSolare <> Value Then mProgOr.ToBeSend = True
+            If mProgOr.DataOraSolare <> Value Then SetToBeSent()
             mProgOr.DataOraSolare = Value
         End Set
     End Property
@@ -198,7 +198,7 @@ Friend Class CProgOrario
             DataOraCentrale = mProgOr.DataOraCentrale
         End Get
         Set(ByVal Value As Date)
-            If mProgOr.DataOraCentrale <> Value Then mProgOr.ToBeSend = True
+            If mProgOr.DataOraCentrale <> Value Then SetToBeSent()
             mProgOr.DataOraCentrale = Value
         End Set
     End Property
@@ -217,7 +217,7 @@ Friend Class CProgOrario
             Opzioni = mProgOr.Opzioni
         End Get
         Set(ByVal Value As Byte)
-            If mProgOr.Opzioni <> Value Then mProgOr.ToBeSend = True
+            If mProgOr.Opzioni <> Value Then SetToBeSent()
             mProgOr.Opzioni = Value
         End Set
     End Property
@@ -230,7 +230,7 @@ Friend Class CProgOrario
             ' Setting True always marks for sending, even if it was already True. Setting False
             ' never does.
             If (Value) Then
-                mProgOr.ToBeSend = True
+                SetToBeSent()
             End If
             mProgOr.SincronizzaOra = Value
         End Set
@@ -251,6 +251,15 @@ Friend Class CProgOrario
         strSezione = GetLocaleString(IDLingua, "str" & 1342)
 
         mProgOr.ToBeSend = False
+    End Sub
+
+    ''' <summary>
+    ''' Marks the record for sending and, as the plant's other elements do, tells the plant of the
+    ''' edit (CRC_PROG_ORARIO), which then counts as modified.
+    ''' </summary>
+    Private Sub SetToBeSent()
+        mProgOr.ToBeSend = True
+        If mParent IsNot Nothing Then mParent.AzzeraCRC(CRC_PROG_ORARIO)
     End Sub
 
     Public Sub New(ByVal parent As CCentrale)

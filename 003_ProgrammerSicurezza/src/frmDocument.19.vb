@@ -21,7 +21,7 @@ Partial Friend Class frmDocument
         L = Nothing
         P = Nothing
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CentraleCxGold
+            Case Pelromex.Utils.PanelFamily.CE64
                 ' NoNodeClick is True while a key other than Space is held on the output trees
                 ' (set in KeyDown, reset in KeyUp). While it is set, clicks change nothing.
                 If Not NoNodeClick Then
@@ -61,7 +61,7 @@ Partial Friend Class frmDocument
                         End If
                     End If
                 End If
-            Case Pelromex.Utils.PanelFamily.CentraleCx Or Pelromex.Utils.PanelFamily.CentraleLC
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 If Not NoNodeClick Then
                     If Node.Parent IsNot Nothing Then
                         If Node.ImageIndex = -1 Then

@@ -15,7 +15,7 @@ Partial Friend Class frmDocument
         Dim StrTmp As String
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SP008
+            Case PanelFamily.CE64
                 cmbAzioneSuperTasto(0).Items.Clear()
                 Permesso = False
 
@@ -51,7 +51,7 @@ Partial Friend Class frmDocument
                     cmbCmdSuperTasto(0).Enabled = False
                 End If
 
-            Case PanelFamily.SP016
+            Case PanelFamily.DEFENDER
                 For Idx As Short = 0 To 1
                     cmbAzioneSuperTasto(Idx).Items.Clear()
 
@@ -78,7 +78,7 @@ Partial Friend Class frmDocument
         LclUtente.EliminaNodo(trvwCentrale, modCE64.FindNode(trvwCentrale.Nodes, "XU" & VB6.Format(LclUtente.Numero, "00"), True))
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SP008
+            Case PanelFamily.CE64
                 ' &HFF marks an empty slot. InitUtenteUscite skips such slots when it builds the
                 ' assigned list.
                 For Idx As Short = 1 To 8
@@ -86,7 +86,7 @@ Partial Friend Class frmDocument
                     LclUtente.PartizioniDisinseribili(Idx) = &HFF
                     LclUtente.UsciteControllabili(Idx) = &HFF
                 Next Idx
-            Case PanelFamily.SP016
+            Case PanelFamily.DEFENDER
                 For Idx As Short = 1 To Costanti.NMAX_PARTIZIONI
                     LclUtente.OrdinePartizioni(Idx) = &HFF
                     LclUtente.Partizioni(Idx) = &HFF
@@ -225,7 +225,7 @@ Partial Friend Class frmDocument
         Dim CurrEvMem As Short
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SP008
+            Case PanelFamily.CE64
                 '_____EVENTO AZIONE UTENTE O TASTIERA
 
                 For Index = 0 To Costanti.NMAX_EV_SELEZIONATI - 1
@@ -300,7 +300,7 @@ Partial Friend Class frmDocument
                     End If
                     NodoCurr = Nothing
                 Next IndexEv
-            Case PanelFamily.SP016
+            Case PanelFamily.DEFENDER
 
                 ' Evento(0) holds the number of events. Each key from GetEventiUscita is marked
                 ' together with its parent, and its grandparent when one exists.
@@ -330,7 +330,7 @@ Partial Friend Class frmDocument
         Dim Assegnata As Boolean
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SP008
+            Case PanelFamily.CE64
                 For Index = 1 To Costanti.NMAX_EV_CANALE_SEL
                     If LclCanale.Evento(Index) > 0 Then
                         ' FindNode returns Nothing instead of throwing, so events with no node are
@@ -347,7 +347,7 @@ Partial Friend Class frmDocument
                         End If
                     End If
                 Next Index
-            Case PanelFamily.SP016
+            Case PanelFamily.DEFENDER
                 ' For this family the event count sits in Evento(1), while outputs keep theirs in
                 ' Evento(0).
                 If LclCanale.Evento(1) > 0 Then
@@ -429,7 +429,7 @@ Partial Friend Class frmDocument
         If CentraleCorrente IsNot Nothing Then
 
             Select Case fmainform.FamigliaCentrale
-                Case PanelFamily.SP008
+                Case PanelFamily.CE64
                     Me.cmbAzioneCMD.Items.Clear()
                     Index = 0
                     For Each UtenteTmp In CentraleCorrente.Utenti
@@ -447,11 +447,11 @@ Partial Friend Class frmDocument
                         End If
                     Next UtenteTmp
 
-                Case PanelFamily.SP016
+                Case PanelFamily.DEFENDER
                     Me.cmbAzioneCMD.Items.Clear()
                     Index = 0
                     For Each UtenteTmp In CentraleCorrente.Utenti
-                        ' SP016 also leaves out users of Tipo 0.
+                        ' DEFENDER also leaves out users of Tipo 0.
                         If LclAzione.Area = UtenteTmp.Area And UtenteTmp.Attivo And UtenteTmp.Tipo <> 0 Then
                             Me.cmbAzioneCMD.Items.Add(UtenteTmp.Nome)
                             VB6.SetItemData(Me.cmbAzioneCMD, Index, UtenteTmp.Numero)
@@ -491,7 +491,7 @@ Partial Friend Class frmDocument
 
         If CentraleCorrente IsNot Nothing Then
             Select Case fmainform.FamigliaCentrale
-                Case PanelFamily.SP008
+                Case PanelFamily.CE64
                     Me.cmbCmdSuperTasto(Index).Items.Clear()
                     For Each UsciteTmp In CentraleCorrente.Uscite
                         If UsciteTmp.Definita And UsciteTmp.Manuale Then
@@ -509,10 +509,10 @@ Partial Friend Class frmDocument
                         End If
                     Next UsciteTmp
 
-                Case PanelFamily.SP016
+                Case PanelFamily.DEFENDER
                     Me.cmbCmdSuperTasto(Index).Items.Clear()
                     For Each UsciteTmp In CentraleCorrente.Uscite
-                        ' Unlike SP008, this family limits outputs to NMAX_USCITE and puts the
+                        ' Unlike CE64, this family limits outputs to NMAX_USCITE and puts the
                         ' code before the name.
                         If UsciteTmp.Definita And UsciteTmp.Numero <= Costanti.NMAX_USCITE And UsciteTmp.Manuale Then
                             Me.cmbCmdSuperTasto(Index).Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(UsciteTmp.IDChar & VB6.Format(UsciteTmp.Numero, "00") & " - " & UsciteTmp.Nome, UsciteTmp.Numero))

@@ -122,12 +122,15 @@ Partial Friend Class frmDocument
                         ImpostaOpzioniUtente()
                     End If
                 Case "G"
+                    ' The pickers' handler writes to LclProgOr: it is set once they show the
+                    ' dates (a date never set shows as the earliest a picker takes).
+                    LclProgOr = Nothing
+                    With CentraleCorrente.ProgrammatoreOrario
+                        dtpProgOr(0).Value = IIf(.DataOraCentrale < DateTimePicker.MinimumDateTime, DateTimePicker.MinimumDateTime, .DataOraCentrale)
+                        dtpProgOr(1).Value = IIf(.DataOraLegale < DateTimePicker.MinimumDateTime, DateTimePicker.MinimumDateTime, .DataOraLegale)
+                        dtpProgOr(2).Value = IIf(.DataOraSolare < DateTimePicker.MinimumDateTime, DateTimePicker.MinimumDateTime, .DataOraSolare)
+                    End With
                     LclProgOr = CentraleCorrente.ProgrammatoreOrario
-                    If Not LclProgOr Is Nothing Then
-                        dtpProgOr(0).Value = LclProgOr.DataOraCentrale
-                        dtpProgOr(1).Value = LclProgOr.DataOraLegale
-                        dtpProgOr(2).Value = LclProgOr.DataOraSolare
-                    End If
                     If grdFeste.Rows.Count < NMAX_FESTE Then grdFeste.Rows.Add(NMAX_FESTE - grdFeste.Rows.Count)
                     For Each Festa In CentraleCorrente.Feste
                         If Festa.Presente Then AggiornaRigaTabellaFesta(Festa)
@@ -145,7 +148,12 @@ Partial Friend Class frmDocument
                         AssociaCanaliConn(-1)
                     End If
                 Case "N"
-                    LclCanale = CentraleCorrente.Canali(Chiave)
+                    ' A combiner module's channel ("N01-1") is its module's, like the list view's.
+                    If Len(Chiave) > 3 Then
+                        LclCanale = CentraleCorrente(CInt(Strings.Right(Chiave, 1)))(Strings.Left(Chiave, 3))
+                    Else
+                        LclCanale = CentraleCorrente.Canali(Chiave)
+                    End If
                     If Not LclCanale Is Nothing Then
                         txtCanale(1).Text = Trim(LclCanale.Nome)
                         InitComboCanaleVocabolario()

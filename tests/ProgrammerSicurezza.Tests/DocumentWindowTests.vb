@@ -67,32 +67,99 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub EditsSurviveSaveAndOpen()
         Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
+        Doc.txtArea(1).Text = "Cantina"
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
+        Main.mnuAddElement(0).PerformClick()
+        Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA02").Nodes(0).Text, 2)
+        ' A line of an area no area list holds yet: its page shows and takes a type.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02").Nodes(0)
+        Assert.True(Doc.picDocument(3).Visible)
+        Doc.cmbTipoLinea.SelectedIndex = 2
+        ' A user of area 2 arms its partition, chosen on the user's partitions tab.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
+        Tasto(Doc, Keys.Insert)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
+        Tasto(Doc, Keys.Insert)
+        Dim Utente As String = Nodo(Doc, "XA02").Nodes(0).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Utente)
+        Doc.tabControlUtente.SelectedTab = Doc.TabPage33
+        Doc.optAttUser(2).Checked = True
+        Doc.lstUtentePartizioni(0).SelectedIndex = 0
+        Doc.cmdUtentePartizioni(0).PerformClick()
+        Doc = SalvaERiapri(Doc)
+        Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
+        Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
+        Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
+        ' The line was left unnamed: an opened plant gives it its default name.
+        Assert.Equal(modCE64.CentraleCorrente.Linee(Linea).GetDefaultName(modCE64.CentraleCorrente.ModelloCentrale), modCE64.CentraleCorrente.Linee(Linea).Nome)
+        Assert.Equal(CInt(Strings.Right(Nodo(Doc, "PA02").Nodes(0).Name, 2)) - 1, CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)))
+        Assert.False(modCE64.CentraleCorrente.Modificato)
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TimeProgramAndHolidayEditsSurviveSaveAndOpen()
+        Dim Doc As frmDocument = NuovoImpianto()
+        ' The panel's clock board (SchedaRTC, as a read from the panel sets it) shows the node.
+        modCE64.CentraleCorrente.SchedaRTC = 1
+        Doc.InitTreeCentrale("")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
+        Assert.True(Doc.picDocument(13).Visible)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.dtpProgOr(0).Value = New Date(2026, 3, 4, 5, 6, 0)
+        Assert.True(modCE64.CentraleCorrente.Modificato)
+        ' A holiday: its row in the table, then a double click on the day in the calendar.
+        Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(2).Cells(0)
+        Doc.mvwProgOr.SetDate(New Date(2026, 12, 25))
+        For i As Integer = 1 To 2
+            GetType(MyCalendar).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.mvwProgOr, {New MouseEventArgs(MouseButtons.Left, 1, -5, -5, 0)})
+        Next
+        Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
+        Doc = SalvaERiapri(Doc)
+        Assert.Equal(New Date(2026, 3, 4, 5, 6, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraCentrale)
+        Assert.Equal(25, CInt(modCE64.CentraleCorrente.Feste("F03").Giorno))
+        Assert.Equal(12, CInt(modCE64.CentraleCorrente.Feste("F03").Mese))
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChannelEventEditSurvivesSaveAndOpen()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim C As CCentrale = modCE64.CentraleCorrente
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
+        Main.mnuAddElement(0).PerformClick()
+        ' A combiner on module 1 with its first channel in area 1, as a read from the panel
+        ' builds them (not while editing: see the report).
+        C.EditEnabled = False
+        C.ChangeMPEType(1, MPEType.CT_BUS_GSM, 0)
+        C.GetMPE(1).Presente = True
+        C(1)("N01").Presente = 1
+        C(1)("N01").Area = 1
+        C.EditEnabled = True
+        Doc.InitTreeCentrale("")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
+        Assert.True(Doc.picDocument(17).Visible)
+        Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
+        ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
+        Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
+        C.Modificato = False
+        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+        Assert.True(C.Modificato)
+        Doc = SalvaERiapri(Doc)
+        Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(1)("N01").GetEventiCanale(0))
+        Doc.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the plant to a new file with File, Save, closes it and opens the file with File, Open.
+    ''' </summary>
+    Private Function SalvaERiapri(ByVal Doc As frmDocument) As frmDocument
         Dim NomeFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
         Dim StandAlone As Boolean = Main.standAloneMode
         ' As modCE64.Main starts without a LAN connection: a save is not sent to the panel.
         Main.standAloneMode = True
         Try
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
-            Doc.txtArea(1).Text = "Cantina"
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
-            Main.mnuAddElement(0).PerformClick()
-            Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA02").Nodes(0).Text, 2)
-            ' A line of an area no area list holds yet: its page shows and takes a type.
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02").Nodes(0)
-            Assert.True(Doc.picDocument(3).Visible)
-            Doc.cmbTipoLinea.SelectedIndex = 2
-            ' A user of area 2 arms its partition, chosen on the user's partitions tab.
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
-            Tasto(Doc, Keys.Insert)
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
-            Tasto(Doc, Keys.Insert)
-            Dim Utente As String = Nodo(Doc, "XA02").Nodes(0).Name
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Utente)
-            Doc.tabControlUtente.SelectedTab = Doc.TabPage33
-            Doc.optAttUser(2).Checked = True
-            Doc.lstUtentePartizioni(0).SelectedIndex = 0
-            Doc.cmdUtentePartizioni(0).PerformClick()
-            File.Delete(NomeFile)
             NelDialogoFile(NomeFile)
             Main.mnuSalva.PerformClick()
             Assert.False(modCE64.CentraleCorrente.Modificato)
@@ -100,21 +167,12 @@ Public Class DocumentWindowTests
             NelDialogoFile(NomeFile)
             Main.mnuApri.PerformClick()
             Application.DoEvents()
-            Doc = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
-            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
-            Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
-            Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
-            ' The line was left unnamed: an opened plant gives it its default name.
-            Assert.Equal(modCE64.CentraleCorrente.Linee(Linea).GetDefaultName(modCE64.CentraleCorrente.ModelloCentrale), modCE64.CentraleCorrente.Linee(Linea).Nome)
-            Assert.Equal(CInt(Strings.Right(Nodo(Doc, "PA02").Nodes(0).Name, 2)) - 1, CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)))
-            Assert.False(modCE64.CentraleCorrente.Modificato)
+            Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
         Finally
             Main.standAloneMode = StandAlone
-            modCE64.CentraleCorrente.Modificato = False
-            Doc.Close()
             File.Delete(NomeFile)
         End Try
-    End Sub
+    End Function
 
     <Fact>
     Public Sub AreaCopiedAndPastedFromTheMenu()
