@@ -822,13 +822,14 @@ Friend Class CCentrale
     End Property
 
     ''' <summary>
-    ''' 0 when the code is free, 1 when another active user already has it.
+    ''' 0 when the code is free, 1 when another active user already has it (a stored code is
+    ''' padded with &HFF to its length, the code asked for is not).
     ''' </summary>
     Public Function VerificaCodice(ByVal Utente As CUtente, ByVal Codice As String) As Integer
         Dim Cercato As String = Trim(Codice)
         For Each ut As CUtente In mUtenti
             If ut IsNot Utente AndAlso ut.Attivo Then
-                If Trim(modMain.BytesArrayToString(ut.Codice)) = Cercato Then Return 1
+                If Trim(modMain.BytesArrayToString(ut.Codice)).TrimEnd(Chr(&HFF)) = Cercato Then Return 1
             End If
         Next
         Return 0

@@ -15,7 +15,7 @@ Partial Friend Class frmDocument
         Dim StrTmp As String
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CE64
+            Case PanelFamily.SP008
                 cmbAzioneSuperTasto(0).Items.Clear()
                 Permesso = False
 
@@ -51,7 +51,7 @@ Partial Friend Class frmDocument
                     cmbCmdSuperTasto(0).Enabled = False
                 End If
 
-            Case PanelFamily.DEFENDER
+            Case PanelFamily.SP016
                 For Idx As Short = 0 To 1
                     cmbAzioneSuperTasto(Idx).Items.Clear()
 

@@ -241,6 +241,45 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    <Fact>
+    Public Sub AUserCodeAnotherUserHasIsRefused()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
+        Tasto(Doc, Keys.Insert)
+        Tasto(Doc, Keys.Insert)
+        Dim Primo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(0).Name)
+        Dim Secondo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(1).Name)
+        Dim Richieste As New List(Of String)
+        ' The code box asks for the code, then for it again; the second user's same code is
+        ' refused and asked for anew, and cancelling leaves the code as it was.
+        For Each Risposte As String() In {New String() {"1234", "1234"}, New String() {"1234", Nothing}}
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02").Nodes(If(Risposte(1) Is Nothing, 1, 0))
+            Rispondi(Risposte, 0, Richieste, Nothing)
+            GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.txtUtenti(3), {EventArgs.Empty})
+        Next
+        Assert.Equal("1234", modMain.BytesArrayToString(Primo.Codice).TrimEnd(Chr(&HFF)))
+        Assert.Equal("", modMain.BytesArrayToString(Secondo.Codice).TrimEnd(Chr(&HFF)))
+        Assert.Contains(modMain.GetLocaleString(modMain.IDLingua, "str1861"), Richieste(3))
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the program's input boxes in turn from Risposte(Da) on (Nothing cancels), keeping
+    ''' each one's prompt.
+    ''' </summary>
+    Private Shared Sub Rispondi(ByVal Risposte As String(), ByVal Da As Integer, ByVal Richieste As List(Of String), ByVal Ultima As Form)
+        Dialogs.WhenShown(Function(f) f IsNot Ultima AndAlso Not f.GetType().FullName.StartsWith("Programmer"),
+                          Sub(f)
+                              Richieste.Add(String.Join(" ", Dialogs.AllControls(f).OfType(Of Label).Select(Function(l) l.Text)))
+                              If Da + 1 < Risposte.Length Then Rispondi(Risposte, Da + 1, Richieste, f)
+                              For Each c As Control In Dialogs.AllControls(f)
+                                  If TypeOf c Is TextBox Then c.Text = Risposte(Da)
+                                  If TypeOf c Is Button AndAlso c.Text = If(Risposte(Da) Is Nothing, "Cancel", "OK") Then DirectCast(c, Button).PerformClick()
+                              Next
+                          End Sub)
+    End Sub
+
     ''' <summary>Right-clicks the node: the tree's popup (frmMain's add, copy, paste and delete items) set for it.</summary>
     Private Sub Popup(ByVal Doc As frmDocument, ByVal n As TreeNode)
         GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Right, 1, 0, 0)})
