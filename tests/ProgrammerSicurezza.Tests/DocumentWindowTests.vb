@@ -210,6 +210,17 @@ Public Class DocumentWindowTests
         Tasto(Doc, Keys.Delete)
         Assert.False(Copia.Attivo)
         Assert.Equal(1, Nodo(Doc, "XA02").Nodes.Count)
+        ' A line leaves a partition with the Delete key (from its area's folder it is deleted only
+        ' on models this program does not make); it joins first, defined as a panel's board lines.
+        modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA02").Nodes(0).Name).Definita = True
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
+        Tasto(Doc, Keys.Insert)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02").Nodes(0)
+        Tasto(Doc, Keys.Insert)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02").Nodes(0).Nodes(0)
+        Tasto(Doc, Keys.Delete)
+        Assert.Equal(0, Nodo(Doc, "PA02").Nodes(0).Nodes.Count)
+        Assert.Equal(0, CInt(modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA02").Nodes(0).Name).Partizione))
         Main.mnuPopUpTree.HideDropDown()
         ' The other tests click these items as a fresh start leaves them: enabled.
         For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
