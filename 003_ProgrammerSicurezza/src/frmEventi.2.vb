@@ -127,18 +127,19 @@ Partial Friend Class frmEventi
         End If
         With Me
             ' The window starts at 500,200 twips and is 200 twips shorter than the main window's
-            ' client area.
+            ' area for child windows (its Parent, below the menu and toolbars, above the status bar).
             .SetBounds(TwipsToPixelsX(500), _
                        TwipsToPixelsY(200), _
             TwipsToPixelsX(PixelsToTwipsX(.fgrdEventi.Width) + 100), _
-            TwipsToPixelsY(PixelsToTwipsY(fmainform.ClientRectangle.Height) - 200))
+            TwipsToPixelsY(PixelsToTwipsY(.Parent.ClientSize.Height) - 200))
         End With
     End Sub
     Private Sub frmEventi_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
         With Me
-            ' Width is forced to the grid width plus 200 twips, so only the height follows the
-            ' user. The grid fills the height left above the button panel.
-            .Width = CInt(TwipsToPixelsX(PixelsToTwipsX(.fgrdEventi.Width) + 200))
+            ' A normal window's width is forced to the grid width plus 200 twips, so only the height
+            ' follows the user (a maximised one keeps the width the main window gives it). The grid
+            ' fills the height left above the button panel.
+            If .WindowState = FormWindowState.Normal Then .Width = CInt(TwipsToPixelsX(PixelsToTwipsX(.fgrdEventi.Width) + 200))
             .fgrdEventi.Left = 0
             .fgrdEventi.Top = 0
             .fgrdEventi.Height = CInt(ClientRectangle.Height - .picEventi.Height - TwipsToPixelsY(100))
@@ -283,7 +284,7 @@ Partial Friend Class frmEventi
         Dim Pagina As Byte
         Dim NumeroEventi As Byte
         Dim Indice As Short
-        Dim IndiceIniziale As Short
+        Dim IndiceIniziale As Short = 4
         Dim dE As Date
         Dim vsIdx As Short
         Dim pos As Byte
@@ -291,15 +292,15 @@ Partial Friend Class frmEventi
         NumeroFile = FreeFile()
         NomeFile = DRV_EVNT_FILE(NEW_DRV_PATH, mEvArea + 1)
         FileOpen(NumeroFile, NomeFile, OpenMode.Binary)
-        FileGet(NumeroFile, Indice, 1)
-        'può succedere che non sia 0
-        FileGet(NumeroFile, Pagina, 3)
-        ' Only page marker &H16 sets the start offset and row numbering. Otherwise both stay 0.
+        SafeFGet(NumeroFile, Pagina, 3)
+        ' Only page marker &H16 sets the last offset and row numbering. Otherwise (an area never
+        ' read: its file is empty, and SafeFGet leaves 0) the loop below reads no event.
         If Pagina = &H16 Then
+            FileGet(NumeroFile, Indice, 1)
+            'può succedere che non sia 0
             Indice = Indice - 1
             NumeroEventi = Indice \ Len(mEvento)
             pos = 1
-            IndiceIniziale = 4
         End If
         IntestaGrigliaEventi()
 

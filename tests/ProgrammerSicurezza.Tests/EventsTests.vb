@@ -11,6 +11,8 @@ Public Class EventsTests
     Implements IDisposable
 
     Private Const PanelCode As String = "123456"
+    ''' <summary>The code frmLogin is answered with: PanelCode (area 1) unless a test takes another.</summary>
+    Private Code As String = PanelCode
     Private ReadOnly Main As frmMain
     ''' <summary>The download takes the panel's model for the program: given back by Dispose.</summary>
     Private ReadOnly Modello As Pelromex.Utils.PanelModel
@@ -23,7 +25,7 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>Runs the step while a timer answers frmLogin (the code, OK), frmType (OK) and closes message boxes.</summary>
-    Private Shared Sub WithDialogs(ByVal stepToRun As Action)
+    Private Sub WithDialogs(ByVal stepToRun As Action)
         Dim t As New Timer()
         t.Interval = 50
         AddHandler t.Tick,
@@ -31,7 +33,7 @@ Public Class EventsTests
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If Not f.Visible Then Continue For
                     If TypeOf f Is frmLogin Then
-                        CType(f, frmLogin).txtLogin.Text = PanelCode
+                        CType(f, frmLogin).txtLogin.Text = Code
                         CType(f, frmLogin).ssCmdNumeri(12).PerformClick()
                     ElseIf TypeOf f Is frmType Then
                         CType(f, frmType)._ComOk_0.PerformClick()
@@ -180,6 +182,40 @@ Public Class EventsTests
             Finally
                 If File.Exists(csv) Then File.Delete(csv)
             End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' On a CE64 the window ends within the main window's area for windows, so its buttons show;
+    ''' maximised, it takes that area's width (its Resize forced the width and never ended).
+    ''' </summary>
+    <Fact>
+    Public Sub TheWindowAndItsButtonsFitTheMainWindowMaximisedOrNot()
+        Using panel As New StandInPanel(PanelCode, "--model", "0")
+            Dim ev As frmEventi = Download(panel)
+            Dim area As Control = Main.Controls.OfType(Of MdiClient)().Single()
+            Assert.InRange(ev.Bottom, 0, area.ClientSize.Height)
+            ev.WindowState = FormWindowState.Maximized
+            Application.DoEvents()
+            Assert.Equal(area.ClientSize.Width, ev.ClientSize.Width)
+            Assert.InRange(ev.cmdEventi.Right, 0, ev.picEventi.ClientSize.Width)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A code of every area (first digit 9) enables the eight area buttons on a CE64; area 2, whose
+    ''' events were never read, shows no event (its fill read past the end of the empty file and threw).
+    ''' </summary>
+    <Fact>
+    Public Sub AnAreaNeverReadShowsNoEvent()
+        Code = "912345"
+        File.Delete(DRV_EVNT_FILE(modCE64.NEW_DRV_PATH, 2))
+        Using panel As New StandInPanel(Code, "--model", "0")
+            Dim ev As frmEventi = Download(panel)
+            Assert.NotEmpty(Rows(ev))
+            ev.optAreaEv(1).PerformClick()
+            Assert.Equal(1, ev.EvArea)
+            Assert.Empty(Rows(ev))
         End Using
     End Sub
 
