@@ -2432,11 +2432,18 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' A short name table of the new protocol (the table number, then 8 names from Indice * 8).
+    ''' A short name table of the new protocol (130 bytes): the table number, the group, then the
+    ''' 8 names from group * 8.
     ''' </summary>
     Public Function LeggiNomiShort(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
-        If Not System.IO.File.Exists(filename) Then Return False
-        LeggiTabellaNomi(filename, Indice * 8)
+        Dim b() As Byte = LeggiRisposta(filename)
+        If b Is Nothing OrElse b.Length < 2 Then Return False
+        Dim i As Integer = 0
+        For Each o As Object In TabellaNomi(b(0))
+            Dim off As Integer = 2 + (i - b(1) * 8) * LEN_NOME
+            If i >= b(1) * 8 AndAlso off + LEN_NOME <= b.Length Then o.Nome = Trim(GetTesto(b, off, LEN_NOME))
+            i += 1
+        Next
         Return True
     End Function
 

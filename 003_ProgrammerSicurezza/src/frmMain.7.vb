@@ -445,6 +445,13 @@ Partial Friend Class frmMain
         CentraleXMonitor = New CCentrale
         ' Lancia la creazione della struttura base della centrale
 
+        ' The model is the one the panel tells when the session opens: as AttivaSessione does for
+        ' a programming session, wait (30 s at most) while the driver is still opening it.
+        Dim t As Integer = 0
+        While LclCE64DRv.CE64TDrvStatoConnessione = CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso And t < 30000
+            System.Threading.Thread.Sleep(200)
+            t = t + 200
+        End While
         AggiornaModello(fmainform.ModelloDaCentrale, "2.5")
         CentraleXMonitor.CreaStruttura()
         ' The monitor object is built from scratch and its on-board lines are removed, so it does

@@ -341,6 +341,15 @@ namespace PanelStandIn
                 if (kind.Opcode == 12) for (int i = kind.KeyBytes; i < blank.Length; i++) blank[i] = 0xFF;
                 // The panel's record (CENTRALE) starts with its model, the one told when a session opens.
                 if (kind.Opcode == 122) blank[0] = Model;
+                // The line names (O_NOMI_SHORT, table 0): eight of 16 characters from line group * 8 + 1.
+                if (kind.Opcode == 11 && parameters[0] == 0)
+                {
+                    foreach (Line line in Lines.Where(l => l.Number > parameters[1] * 8 && l.Number <= parameters[1] * 8 + 8 && l.Name != null))
+                    {
+                        byte[] name = Encoding.ASCII.GetBytes(line.Name);
+                        Array.Copy(name, 0, blank, 2 + (line.Number - 1 - parameters[1] * 8) * 16, Math.Min(16, name.Length));
+                    }
+                }
                 for (int i = 0; i < kind.KeyBytes && i < blank.Length; i++)
                 {
                     blank[i] = parameters[i];

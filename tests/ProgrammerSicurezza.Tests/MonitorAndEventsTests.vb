@@ -322,4 +322,41 @@ Public Class MonitorAndEventsTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The monitor session chosen at the first login of a program just started (a new driver) on a
+    ''' DEFENDER panel (the stand-in as model 3, a line record in its memory, so no plant has its
+    ''' CRC): the monitor lays out its pages for the model the panel tells when the session opens,
+    ''' and its short read takes the stand-in's line names (the names step, opcode 11).
+    ''' </summary>
+    <Fact>
+    Public Sub FirstDefenderMonitorSessionTakesThePanelsModelAndLineNames()
+        Dim memory As String = Path.GetTempFileName()
+        File.WriteAllText(memory, "117 0 : 00010001000000000000000000" & vbLf)
+        Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
+        Dim livello = modCE64.OperatoreCorrente.Livello
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--memory", memory)
+            Try
+                Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
+                Main.cmbPort.SelectedIndex = -1
+                PointAt(panel)
+                Session = "2"
+                modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+                Connect()
+                Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
+                Assert.True(PumpUntil(Function() mon.Visible AndAlso modCE64.AzioneSelezionata = 0, 30000))
+                ' This family's areas page: one area frame (a CE64T's shows two).
+                Assert.True(PumpUntil(Function() mon.ObjFrameA(0).Visible AndAlso Not mon.ObjFrameA(1).Visible, 10000))
+                Assert.Equal("Line 1", modCE64.CentraleXMonitor.Linee("L01").Nome)
+            Finally
+                Session = "0"
+                modCE64.OperatoreCorrente.Livello = livello
+                Main.TipoInterfacciaSessione = 0
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
+                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                Main.LclCE64DRv = drv
+                File.Delete(memory)
+            End Try
+        End Using
+    End Sub
 End Class
