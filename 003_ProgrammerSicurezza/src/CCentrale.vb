@@ -598,7 +598,11 @@ Friend Class CCentrale
     Public Sub ChangeMPEType(ByVal Indirizzo As Integer, ByVal Tipo As Byte, ByVal Modello As Integer)
         Dim Vecchio As CModuloEsterno = GetMPE(Indirizzo)
         Dim Nuovo As CModuloEsterno
+        Dim Modifica As Boolean = mEditEnabled
         If Vecchio Is Nothing Then Exit Sub
+        ' Built as a read from the panel builds it: its channels and receivers take their default
+        ' names before it stands at this address, where their setters look their module up.
+        mEditEnabled = False
         Select Case Tipo
             Case 0, 1, 4
                 Nuovo = New CCTBUS(Vecchio, Me, Tipo)
@@ -610,6 +614,7 @@ Friend Class CCentrale
                 Nuovo = New CModuloEsterno(Vecchio, Me)
                 Nuovo.Tipo = Tipo
         End Select
+        mEditEnabled = Modifica
         Sostituisci(mModuliEsterni, Chiave("W", Indirizzo), Nuovo)
     End Sub
 

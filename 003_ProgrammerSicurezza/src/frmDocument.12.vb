@@ -4,8 +4,9 @@ Partial Friend Class frmDocument
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Reconfigures the line editor for the line type just picked. Only FP100plus and SP50plus
-	''' panels are handled; for any other family the new type is stored but no control changes.
+	''' Reconfigures the line editor for the line type just picked: CE64 (types 0 to 9, as
+	''' InitComboBoxes lists them) and DEFENDER (types up to 10); for any other family the new type
+	''' is stored but no control changes.
 	''' </summary>
 	Private Sub cmbTipoLinea_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTipoLinea.SelectedIndexChanged
 
@@ -29,7 +30,7 @@ Partial Friend Class frmDocument
 		' bOkMaskLinea bit n enables chkOpzioniLinea(n), and bOkMaskChiave bit n enables
 		' optOpzioniLinea(n). Every type branch sets both masks before the loops that follow.
 		Select Case modCE64.fmainform.FamigliaCentrale
-			Case Pelromex.Utils.PanelFamily.FP100plus
+			Case Pelromex.Utils.PanelFamily.CE64
 				Select Case j
 					'NC,NA,Monostabile
 					Case 0, 1, 2
@@ -243,7 +244,7 @@ Partial Friend Class frmDocument
 						End If
 				End Select
 
-				' On FP100plus every line option stays visible. Options whose bit is clear are
+				' On CE64 every line option stays visible. Options whose bit is clear are
 				' disabled and unchecked, so no stale option survives a type change.
 				For ii = 0 To N_OPT_LINEA - 1
 					chkOpzioniLinea(ii).Left = VB6.TwipsToPixelsX(100)
@@ -282,7 +283,7 @@ Partial Friend Class frmDocument
 					chkOpzioniLinea(0).Visible = True
 				End If
 
-			Case Pelromex.Utils.PanelFamily.SP50plus
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 
 				Select Case j
 
@@ -584,7 +585,7 @@ Partial Friend Class frmDocument
 							optBilanciamento(2).Enabled = True
 							optBilanciamento(3).Enabled = True
 						End If
-						' The SP50plus impulsive line shows only the third time, which is the
+						' The DEFENDER impulsive line shows only the third time, which is the
 						' reverse of NC, NA and monostable.
 						lblLinea(10).Visible = False
 						UpDownLinea(2).Visible = False
@@ -640,7 +641,7 @@ Partial Friend Class frmDocument
 				Next ii
 
 
-				' On SP50plus the key-option radio buttons are never shown. Key settings are shown
+				' On DEFENDER the key-option radio buttons are never shown. Key settings are shown
 				' as the chkoptlineachiave bits below.
 				For ii = 0 To N_OPT_CHIAVE - 1
 					optOpzioniLinea(ii).Visible = False
@@ -714,7 +715,7 @@ Partial Friend Class frmDocument
 				Else
 					fraBilanciamento.Visible = True
 				End If
-				' The pairing list is rebuilt only on SP50plus, after every pairing reset above.
+				' The pairing list is rebuilt only on DEFENDER, after every pairing reset above.
 				ImpostaListaInAndCon()
 
 		End Select

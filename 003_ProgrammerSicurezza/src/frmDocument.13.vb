@@ -474,7 +474,9 @@ Partial Friend Class frmDocument
         End If
     End Sub
     Private Sub lstSupertasto_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstSupertasto.SelectedIndexChanged
-        If mInitialized Then
+        ' As the action combos' handler: the list is also refilled (InitComboBoxes, on a language
+        ' switch) before any keypad is shown.
+        If mInitialized And Not LclTastiera Is Nothing Then
 
             Dim CentraleTastiera As CTastiera
             Dim utenteCorrente As CUtente
@@ -486,15 +488,15 @@ Partial Friend Class frmDocument
             'Copio le descrizioni delle funzioni dei tasti nelle combo
             InitCmbSupertasto()
             Select Case fmainform.FamigliaCentrale
-                Case Pelromex.Utils.PanelFamily.EasyWay
+                Case Pelromex.Utils.PanelFamily.CE64
                     If cmbAzioneSuperTasto(0).Items.Count > 0 Then
                         cmbAzioneSuperTasto(0).Enabled = True
-                        ' EasyWay panels use only the first combo, which shows the key's action
+                        ' CE64 panels use only the first combo, which shows the key's action
                         ' from the default indexer.
                         cmbAzioneSuperTasto(0).SelectedIndex = LclTastiera(lstSupertasto.SelectedIndex)
 
                     End If
-                Case Pelromex.Utils.PanelFamily.Prima
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     For tmp_par = 0 To 1
                         If cmbAzioneSuperTasto(tmp_par).Items.Count > 0 And lstSupertasto.SelectedIndex >= 0 Then
                             cmbAzioneSuperTasto(tmp_par).Enabled = True

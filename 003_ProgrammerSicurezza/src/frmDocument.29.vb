@@ -201,8 +201,10 @@ Partial Friend Class frmDocument
             ' Box 1 is the user name; the tree node label depends on the user number.
             Case 1
 
+                ' A CE64 reads XM1 to XM8, XTI and XTA past NMAX_UTENTI from the panel; a DEFENDER's
+                ' tree counts its extra users past NMAX_UTENTI_PROTOCOLLO, with no XTA.
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.ProSec
+                    Case PanelFamily.CE64
                         ' tipo di modifica fatta in versione 3.0
                         LclUtente.Nome = Testo
                         ' Ordinary users show as XU and two digits, for example XU07. Higher
@@ -211,7 +213,7 @@ Partial Friend Class frmDocument
                             NodoCorrente.Text = "XU" & VB6.Format(LclUtente.Numero, "00") & ": " & LclUtente.Nome
                         Else
                             NAtt = LclUtente.Numero - Costanti.NMAX_UTENTI
-                            ' On ProSec, extra users 1 to 8 show as XM1 to XM8, 9 as XTI and 10 as
+                            ' On CE64, extra users 1 to 8 show as XM1 to XM8, 9 as XTI and 10 as
                             ' XTA. Any other value leaves the node text unchanged.
                             Select Case NAtt
                                 Case 1 To 8
@@ -222,13 +224,13 @@ Partial Friend Class frmDocument
                                     NodoCorrente.Text = "XTA: " & LclUtente.Nome
                             End Select
                         End If
-                    Case PanelFamily.SiRio
+                    Case PanelFamily.DEFENDER
                         ' tipo di modifica famiglia SIRIO
                         LclUtente.Nome = Testo
                         If LclUtente.Numero <= Costanti.NMAX_UTENTI Then
                             NodoCorrente.Text = "XU" & VB6.Format(LclUtente.Numero, "00") & ": " & LclUtente.Nome
                         Else
-                            ' On SiRio, the offset is NMAX_UTENTI_PROTOCOLLO, not NMAX_UTENTI;
+                            ' On DEFENDER, the offset is NMAX_UTENTI_PROTOCOLLO, not NMAX_UTENTI;
                             ' extra user 1 shows as XM1 and 2 as XTI.
                             NAtt = LclUtente.Numero - Costanti.NMAX_UTENTI_PROTOCOLLO
                             Select Case NAtt

@@ -14,8 +14,10 @@ Partial Friend Class frmDocument
         Dim AreeTastiera As Byte
         Dim StrTmp As String
 
+        ' A CE64 keypad has one action a key and its areas (CTastiera.CreaDBReport), a DEFENDER
+        ' keypad a second action on each of its four keys.
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SP008
+            Case PanelFamily.CE64
                 cmbAzioneSuperTasto(0).Items.Clear()
                 Permesso = False
 
@@ -51,7 +53,7 @@ Partial Friend Class frmDocument
                     cmbCmdSuperTasto(0).Enabled = False
                 End If
 
-            Case PanelFamily.SP016
+            Case PanelFamily.DEFENDER
                 For Idx As Short = 0 To 1
                     cmbAzioneSuperTasto(Idx).Items.Clear()
 

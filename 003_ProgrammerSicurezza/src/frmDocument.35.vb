@@ -124,11 +124,12 @@ Partial Friend Class frmDocument
                 ElseIf CDbl(Microsoft.VisualBasic.Right(NodoSelez.Name, 2)) = NMAX_LINEE + 1 Then
                     lclDel = False
                 Else
-                    ' Families other than CE64T and CE64TPZ leave lclDel unchanged.
+                    ' Families other than CE64 and DEFENDER leave lclDel unchanged. DEFENDER is the
+                    ' CE64TPZ of the "N" and "R" cases below: its channels are its modules'.
                     Select Case fmainform.FamigliaCentrale 'verificare che il modello sia diverso da Large .....
-                        Case Pelromex.Utils.PanelFamily.CE64T
+                        Case Pelromex.Utils.PanelFamily.CE64
                             lclDel = True
-                        Case Pelromex.Utils.PanelFamily.CE64TPZ
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
                             lclDel = False
                     End Select
                 End If

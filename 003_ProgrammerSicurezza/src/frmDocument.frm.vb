@@ -346,14 +346,16 @@ Partial Friend Class frmDocument
 		
 		If IsNothing(LclProgOr) Then Exit Sub
 		
+		' Pickers 1 and 2, the summer and winter dates: CE64 is the Italian family (fixed channel
+		' event flags, as cmdAzzeraEvCanale says), DEFENDER the Pelromex one (listed events).
 		Select Case Index
 			Case 0
                 LclProgOr.DataOraCentrale = dtpProgOr(Index).Value
             Case 1
                 Select Case fMainForm.FamigliaCentrale
-                    Case PanelFamily.MODELLO_ITALIANO
+                    Case PanelFamily.CE64
                         LclProgOr.DataOraLegale = dtpProgOr(Index).Value
-                    Case PanelFamily.MODELLO_PELROMEX
+                    Case PanelFamily.DEFENDER
                         If dtpProgOr(Index).Value.Year < 2008 Then
                             ' A year of 2000 is moved to 2008 without a message. Any other year
                             ' before 2008 shows one.
@@ -372,9 +374,9 @@ Partial Friend Class frmDocument
                 End Select
             Case 2
                 Select Case fMainForm.FamigliaCentrale
-                    Case PanelFamily.MODELLO_ITALIANO
+                    Case PanelFamily.CE64
                         LclProgOr.DataOraSolare = dtpProgOr(Index).Value
-                    Case PanelFamily.MODELLO_PELROMEX
+                    Case PanelFamily.DEFENDER
                         If dtpProgOr(Index).Value.Year < 2008 Then
                             If dtpProgOr(Index).Value.Year <> 2000 Then
                                 MsgBox(GetLocaleString(IDLingua, "str8098"))

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 ''' </summary>
 Friend Module Dialogs
 
-    Friend Sub WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
+    Friend Function WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form)) As Timer
         Dim tmr As New Timer With {.Interval = 50}
         Dim started As Date = Now
         AddHandler tmr.Tick, Sub()
@@ -22,7 +22,8 @@ Friend Module Dialogs
                                  If (Now - started).TotalSeconds > 20 Then tmr.Dispose()
                              End Sub
         tmr.Start()
-    End Sub
+        Return tmr      ' disposed, it waits no more
+    End Function
 
     Friend Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
         WhenShown(Function(f) TypeOf f Is T, Sub(f) action(DirectCast(f, T)))

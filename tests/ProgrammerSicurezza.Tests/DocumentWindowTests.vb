@@ -32,6 +32,15 @@ Public Class DocumentWindowTests
         Return modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)
     End Function
 
+    ''' <summary>Shows the hardware tree (its tab, which an administrator's login shows) and selects a node of it.</summary>
+    Private Shared Sub NodoHW(ByVal Doc As frmDocument, ByVal Chiave As String)
+        Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello
+        modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore
+        Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+        modCE64.OperatoreCorrente.Livello = Livello
+        Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True)
+    End Sub
+
     Private Shared Sub Tasto(ByVal Doc As frmDocument, ByVal Key As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New KeyEventArgs(Key)})
     End Sub
@@ -76,6 +85,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02").Nodes(0)
         Assert.True(Doc.picDocument(3).Visible)
         Doc.cmbTipoLinea.SelectedIndex = 2
+        Assert.True(Doc.chkOpzioniLinea(1).Enabled)    ' one of a DEFENDER monostable line's options
         ' A user of area 2 arms its partition, chosen on the user's partitions tab.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
         Tasto(Doc, Keys.Insert)
@@ -109,6 +119,7 @@ Public Class DocumentWindowTests
         modCE64.CentraleCorrente.Modificato = False
         Doc.dtpProgOr(0).Value = New Date(2026, 3, 4, 5, 6, 0)
         Assert.True(modCE64.CentraleCorrente.Modificato)
+        Doc.dtpProgOr(1).Value = New Date(2026, 3, 29, 2, 0, 0)
         ' A holiday: its row in the table, then a double click on the day in the calendar.
         Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(2).Cells(0)
         Doc.mvwProgOr.SetDate(New Date(2026, 12, 25))
@@ -118,6 +129,7 @@ Public Class DocumentWindowTests
         Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
         Doc = SalvaERiapri(Doc)
         Assert.Equal(New Date(2026, 3, 4, 5, 6, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraCentrale)
+        Assert.Equal(New Date(2026, 3, 29, 2, 0, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraLegale)
         Assert.Equal(25, CInt(modCE64.CentraleCorrente.Feste("F03").Giorno))
         Assert.Equal(12, CInt(modCE64.CentraleCorrente.Feste("F03").Mese))
         Doc.Close()
@@ -129,15 +141,15 @@ Public Class DocumentWindowTests
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
-        ' A combiner on module 1 with its first channel in area 1, as a read from the panel
-        ' builds them (not while editing: see the report).
-        C.EditEnabled = False
-        C.ChangeMPEType(1, MPEType.CT_BUS_GSM, 0)
+        ' Module 1 (found by a read from the panel) made a combiner on its page; its first
+        ' channel in area 1, as a read sets it.
         C.GetMPE(1).Presente = True
+        NodoHW(Doc, "W01")
+        Doc.optMPE(1).Checked = True
+        Assert.IsType(Of CCTBUS)(C.GetMPE(1))
         C(1)("N01").Presente = 1
         C(1)("N01").Area = 1
-        C.EditEnabled = True
-        Doc.InitTreeCentrale("")
+        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
         Assert.True(Doc.picDocument(17).Visible)
         Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
@@ -197,8 +209,7 @@ Public Class DocumentWindowTests
             Tasto(Doc, Keys.Insert)
             Dim Primo As TreeNode = Nodo(Doc, Cartella).Nodes(0)
             Doc.trvwCentrale.SelectedNode = Primo
-            ' (the user name box writes only for families this program does not make)
-            If Cartella = "LA02" Then Doc.txtLinea(0).Text = "Porta" Else modCE64.CentraleCorrente.Utenti(Primo.Name).Nome = "Porta"
+            If Cartella = "LA02" Then Doc.txtLinea(0).Text = "Porta" Else Doc.txtUtenti(1).Text = "Porta"
             Popup(Doc, Primo)
             Main.mnuCopia.PerformClick()
             Popup(Doc, Nodo(Doc, Cartella).Nodes(1))
@@ -210,8 +221,8 @@ Public Class DocumentWindowTests
         Tasto(Doc, Keys.Delete)
         Assert.False(Copia.Attivo)
         Assert.Equal(1, Nodo(Doc, "XA02").Nodes.Count)
-        ' A line leaves a partition with the Delete key (from its area's folder it is deleted only
-        ' on models this program does not make); it joins first, defined as a panel's board lines.
+        ' A line leaves a partition with the Delete key (from its area's folder a CE64's is deleted,
+        ' not a DEFENDER's); it joins first, defined as a panel's board lines.
         modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA02").Nodes(0).Name).Definita = True
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
         Tasto(Doc, Keys.Insert)
@@ -253,6 +264,24 @@ Public Class DocumentWindowTests
     End Sub
 
     <Fact>
+    Public Sub AKeypadSuperKeyTakesItsSecondAction()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim Tastiera As CTastiera = modCE64.CentraleCorrente.Tastiere("T01")
+        Tastiera.Presente = True    ' as a read from the panel finds it
+        NodoHW(Doc, "T01")
+        Doc.lstSupertasto.SelectedIndex = 3
+        Assert.Equal(8, Doc.cmbAzioneSuperTasto(1).Items.Count)
+        Doc.cmbAzioneSuperTasto(1).SelectedIndex = 5
+        Assert.Equal(5, CInt(Tastiera.SecondaAzioneTasto(3)))
+        ' The key chosen again shows it.
+        Doc.lstSupertasto.SelectedIndex = 0
+        Doc.lstSupertasto.SelectedIndex = 3
+        Assert.Equal(5, Doc.cmbAzioneSuperTasto(1).SelectedIndex)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    <Fact>
     Public Sub AUserCodeAnotherUserHasIsRefused()
         Dim Doc As frmDocument = NuovoImpianto()
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
@@ -262,12 +291,19 @@ Public Class DocumentWindowTests
         Dim Secondo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(1).Name)
         Dim Richieste As New List(Of String)
         ' The code box asks for the code, then for it again; the second user's same code is
-        ' refused and asked for anew, and cancelling leaves the code as it was.
+        ' refused and asked for anew, and cancelling leaves the code as it was. A message box
+        ' (the code taken, its confirmation cancelled) is closed and kept, so the test fails.
+        Dim Messaggi As Timer = Dialogs.WhenShown(Function(f) f.GetType().Name.Contains("MessageBox"),
+                                                  Sub(f)
+                                                      Richieste.Add(Dialogs.MessageText(f))
+                                                      f.Close()
+                                                  End Sub)
         For Each Risposte As String() In {New String() {"1234", "1234"}, New String() {"1234", Nothing}}
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02").Nodes(If(Risposte(1) Is Nothing, 1, 0))
             Rispondi(Risposte, 0, Richieste, Nothing)
             GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.txtUtenti(3), {EventArgs.Empty})
         Next
+        Messaggi.Dispose()
         Assert.Equal("1234", modMain.BytesArrayToString(Primo.Codice).TrimEnd(Chr(&HFF)))
         Assert.Equal("", modMain.BytesArrayToString(Secondo.Codice).TrimEnd(Chr(&HFF)))
         Assert.Contains(modMain.GetLocaleString(modMain.IDLingua, "str1861"), Richieste(3))
@@ -365,6 +401,8 @@ Public Class DocumentWindowTests
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
             Next
+            ' Its last step re-enables the window through Invoke: the thread ends before it closes.
+            Dialogs.PumpUntil(Function() Doc.Enabled)
             Server.Kill()
             Doc.Close()
         End Try
