@@ -248,9 +248,9 @@ Partial Friend Class frmDocument
             Case 3
             Case 6                          'Numero di attivazione parziali (telefono)
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.ProSec
+                    Case PanelFamily.CE64
                         If IsNumeric(Testo) Then
-                            ' On ProSec, 0 to 4 partial activations are allowed, whatever
+                            ' On CE64, 0 to 4 partial activations are allowed, whatever
                             ' partitions are assigned.
                             If CShort(Testo) >= 0 And CShort(Testo) <= 4 Then
                                 LclUtente.NAttParziali = CByte(Testo)
@@ -259,7 +259,7 @@ Partial Friend Class frmDocument
                             End If
 
                         End If
-                    Case PanelFamily.SiRio
+                    Case PanelFamily.DEFENDER
                         ' tipo di modifica famiglia SIRIO
                         ' Numero massimo attivazioni parziali
                         Dim npm As Byte = 0
