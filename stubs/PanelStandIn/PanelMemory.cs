@@ -331,6 +331,14 @@ namespace PanelStandIn
         {
             lock (SyncRoot)
             {
+                if (isEeprom(kind))
+                {
+                    byte[] page = new byte[kind.Length];
+                    Array.Copy(parameters, page, kind.KeyBytes);
+                    int size = kind.Length - kind.KeyBytes;
+                    Array.Copy(eeprom(), pageNumber(kind, page) * size % EEPROM_SIZE, page, kind.KeyBytes, size);
+                    return page;
+                }
                 byte[] stored;
                 if (m_Blocks.TryGetValue(key(kind, parameters), out stored))
                 {
@@ -363,7 +371,17 @@ namespace PanelStandIn
         {
             lock (SyncRoot)
             {
-                m_Blocks[key(kind, record)] = (byte[])record.Clone();
+                if (isEeprom(kind))
+                {
+                    int size = kind.Length - kind.KeyBytes;
+                    Array.Copy(record, kind.KeyBytes, eeprom(), pageNumber(kind, record) * size % EEPROM_SIZE, size);
+                    readEeprom();
+                }
+                else
+                {
+                    m_Blocks[key(kind, record)] = (byte[])record.Clone();
+                    m_Eeprom = null;
+                }
                 m_ConfigurationWritten = true;
                 Info = 0;
                 saveMemory();
@@ -371,6 +389,64 @@ namespace PanelStandIn
         }
 
         private bool m_ConfigurationWritten;
+
+        /// <summary>
+        /// The EEPROM that a backup reads and a restore writes, a page at a time: O_EEPROM, 32 pages
+        /// of 1024 bytes, or O_EEPROM_B, 512 of 64 (each page named by its key bytes); 32 KiB in
+        /// both. It holds the configuration itself, so a restored page changes what the blocks
+        /// read. Nothing in the driver or the program tells where a block lies in it: here the
+        /// blocks lie one after the other in key order, each as its opcode then its record, and an
+        /// opcode of no block (0) ends them. Laid anew from the blocks after a block is written.
+        /// </summary>
+        private byte[] m_Eeprom;
+        public const int EEPROM_SIZE = 32768;
+
+        private static bool isEeprom(BlockKind kind)
+        {
+            return kind.Opcode == 20 || kind.Opcode == 135;
+        }
+
+        private static int pageNumber(BlockKind kind, byte[] keyBytes)
+        {
+            return kind.KeyBytes == 1 ? keyBytes[0] : keyBytes[0] | keyBytes[1] << 8;
+        }
+
+        private byte[] eeprom()
+        {
+            if (m_Eeprom != null) return m_Eeprom;
+            m_Eeprom = new byte[EEPROM_SIZE];
+            int p = 0;
+            foreach (KeyValuePair<string, byte[]> kv in m_Blocks.OrderBy(kv => kv.Key, StringComparer.Ordinal))
+            {
+                BlockKind kind = FindBlock(Byte.Parse(kv.Key.Split(' ')[0], CultureInfo.InvariantCulture));
+                if (isEeprom(kind)) continue;
+                if (p + 1 + kv.Value.Length >= EEPROM_SIZE)
+                {
+                    Log.Write("memory: the EEPROM is full, " + kv.Key + " and the blocks after it are left out");
+                    break;
+                }
+                m_Eeprom[p++] = kind.Opcode;
+                Array.Copy(kv.Value, 0, m_Eeprom, p, kv.Value.Length);
+                p += kv.Value.Length;
+            }
+            Log.Write("memory: " + p + " of " + EEPROM_SIZE + " EEPROM bytes hold " + m_Blocks.Count + " block(s)");
+            return m_Eeprom;
+        }
+
+        /// <summary>The blocks as the EEPROM holds them now.</summary>
+        private void readEeprom()
+        {
+            m_Blocks.Clear();
+            int p = 0;
+            BlockKind kind;
+            while (p < EEPROM_SIZE && (kind = FindBlock(m_Eeprom[p])) != null && !isEeprom(kind) && p + 1 + kind.Length <= EEPROM_SIZE)
+            {
+                byte[] record = new byte[kind.Length];
+                Array.Copy(m_Eeprom, p + 1, record, 0, kind.Length);
+                m_Blocks[key(kind, record)] = record;
+                p += 1 + kind.Length;
+            }
+        }
 
         /// <summary>The end of a send (O_END_INVIO): logged once for all the blocks written since the last one; the CRC is ready.</summary>
         public void EndOfWrite()

@@ -199,6 +199,34 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Backup (Connessioni, first item) reads the panel's 512 EEPROM pages into NEW_BCK_PATH; once a
+    ''' changed line is sent, restore (second item) writes them back and a read shows the line as it
+    ''' was. A page takes a tick of CicloLocale (100 ms): about 53 seconds each way.
+    ''' </summary>
+    <Fact>
+    Public Sub BackedUpMemoryIsRestoredOverAChangedPlant()
+        Using panel As New StandInPanel(PanelCode, "--model", "3")
+            PointAt(panel)
+            NewPlant()
+            Connect(PanelCode)
+            FillPlant(modCE64.CentraleCorrente)
+            RunAction(Main.mnuDownLoad)
+            RunAction(Main.mnuBackUp(0))
+            Assert.True(IO.File.Exists(modCE64.NEW_BCK_PATH & "EEPR511.dat"))
+            modCE64.CentraleCorrente.Linee("L02").Tipo = 5
+            RunAction(Main.mnuDownLoad)
+            RunAction(Main.mnuBackUp(1))
+
+            Disconnect()
+            NewPlant()
+            Connect(PanelCode)
+            RunAction(Main.mnuUpload)
+            Assert.Equal(CByte(2), modCE64.CentraleCorrente.Linee("L02").Tipo)
+            Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A02").Nome)
+        End Using
+    End Sub
+
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
