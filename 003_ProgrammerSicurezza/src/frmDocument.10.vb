@@ -334,7 +334,7 @@ Partial Friend Class frmDocument
 	
 	
     ''' <summary>
-    ''' CByte of CheckState stores 0 for unchecked and 1 for checked. Compact panels handle only the
+    ''' CByte of CheckState stores 0 for unchecked and 1 for checked. CE64 panels handle only the
     ''' first three options.
     ''' </summary>
     Private Sub chkOptUtente_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles chkoptUtente.CheckStateChanged
@@ -343,10 +343,12 @@ Partial Friend Class frmDocument
         End If
 
         Dim Index As Short = chkoptUtente.GetIndex(eventSender)
+        ' A DEFENDER's user partitions read bit 2 of MaskAttivazioni (InitUtentePartizioni), as
+        ' options 8 and 10 set it here; a CE64's options are the first three.
         Select Case fmainform.FamigliaCentrale
 
 
-            Case Pelromex.Utils.PanelFamily.Compact
+            Case Pelromex.Utils.PanelFamily.CE64
                 If First Then Exit Sub
                 '''''''''''''''''''''''''''''''''''
                 ' ------ OPZUTENTE (14) -------- '
@@ -363,7 +365,7 @@ Partial Friend Class frmDocument
                 ' Called after every change so the dependent user controls follow the new values.
                 ImpostaOpzioniUtente()
 
-            Case Pelromex.Utils.PanelFamily.Advanced
+            Case Pelromex.Utils.PanelFamily.DEFENDER
 
                 '''''''''''''''''''''''''''''''''''
                 ' ------ OPZUTENTE (14) -------- '
@@ -453,9 +455,11 @@ Partial Friend Class frmDocument
         End If
         Dim Index As Short = chkOpzioniLinea.GetIndex(eventSender)
         Dim cl As UShort
+        ' A DEFENDER's line page (fDomotico in RiempiCampiLinea) shows option 5 and the
+        ' confirmation frame it enables here; a CE64's the options alone.
         Select Case fmainform.FamigliaCentrale
 
-            Case Pelromex.Utils.PanelFamily.Compact
+            Case Pelromex.Utils.PanelFamily.CE64
                 If First Then Exit Sub
                 '''''''''''''''''''''''''''''''''''
                 ' ------- OPZLINEA (0) --------- '
@@ -470,7 +474,7 @@ Partial Friend Class frmDocument
                     LclLinea.Opzioni = LclLinea.Opzioni And (Not (cl))
                 End If
 
-            Case Pelromex.Utils.PanelFamily.Advanced
+            Case Pelromex.Utils.PanelFamily.DEFENDER
 
                 '''''''''''''''''''''''''''''''''''
                 ' ------- OPZLINEA (0) --------- '

@@ -361,14 +361,16 @@ Partial Friend Class frmDocument
                 If Mid(NodoCorrente.Name, 2, 1) <> "Y" Then
                     IndexTemp = 6
                 Else
+                    ' The CE64T is a model of the CE64 family (GetFamigliaCentrale): its folder shows
+                    ' the list page, as the other folders do.
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.CE64T
+                        Case Pelromex.Utils.PanelFamily.CE64
                             IndexTemp = 10
                             picDocument(IndexTemp).Visible = True
                             TabControlDocuments.SelectedIndex = IndexTemp
                             Exit Sub
                         Case Pelromex.Utils.PanelFamily.InteliWeb
-                            ' InteliWeb uses page 20 and continues. A family that is neither CE64T
+                            ' InteliWeb uses page 20 and continues. A family that is neither CE64
                             ' nor InteliWeb leaves IndexTemp at 0.
                             IndexTemp = 20
                     End Select

@@ -12,7 +12,7 @@ Partial Friend Class frmDocument
         ' back into the selected output or user.
         If Me.mInitialized = False Then Exit Sub
         ' Box index selects the field: 0 name, 1 description, 2 activation delay, 3 duration; on
-        ' SiRio, 4 and 5 are the remote output's delay and duration.
+        ' a DEFENDER, 4 and 5 are the remote output's delay and duration.
         Dim Index As Short = txtUscita.GetIndex(eventSender)
         Dim Chiave As String
         Dim Label As String
@@ -22,8 +22,10 @@ Partial Friend Class frmDocument
         '
         '   In base al modello, il tipo di modifica di una uscita è differente.
         '                          Paragrafo 2.10
+        ' The families as the user name box beside has them ("versione 3.0" the CE64's, the
+        ' DEFENDER's, like its users, the other).
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.ProSec
+            Case PanelFamily.CE64
                 ' tipo di modifica fatta in versione 3.0
                 Nome = Trim(Me.txtUscita(Index).Text)
                 Select Case Index
@@ -85,8 +87,8 @@ Partial Friend Class frmDocument
                 Label = GetLocaleString(IDLingua, "str" & 1165) & " " & VB6.Format(LclUscita.Morsetto, "00") & ": " & Trim(LclUscita.Nome) & " - " & LclUscita.IDChar & VB6.Format(LclUscita.Numero, "00")
                 nodo = FindNode(Me.trvwHardWare.Nodes, Chiave, True)
                 If nodo IsNot Nothing Then nodo.Text = Label
-            ' Unlike ProSec, SiRio name edits never set NomeModificato.
-            Case PanelFamily.SiRio
+            ' Unlike a CE64's, a DEFENDER's name edits never set NomeModificato.
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 0, 1, 2, 3
                         Nome = Trim(Me.txtUscita(Index).Text)

@@ -180,9 +180,9 @@ Partial Friend Class frmDocument
                     lclDel = False
                 ElseIf Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) <> "Y" Then
                     Select Case fmainform.FamigliaCentrale 'in caso di nodo condizionatore di uscite verificare che ck possano essere altre uscite
-                        Case Pelromex.Utils.PanelFamily.CE64T
+                        Case Pelromex.Utils.PanelFamily.CE64
                             lclDel = True
-                        Case Pelromex.Utils.PanelFamily.CE64TPZ
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
                             lclDel = False
                     End Select
                 End If
@@ -301,8 +301,10 @@ Partial Friend Class frmDocument
                 lclDel = True
 
             Case "N" 'case canali PC
+                ' The plant's channels are a CE64's, a module's (CCTBUS) a DEFENDER's, as the channel
+                ' page has them; the outputs' case above and the connections' below follow the same two.
                 Select Case fmainform.FamigliaCentrale
-                    Case Pelromex.Utils.PanelFamily.CE64T
+                    Case Pelromex.Utils.PanelFamily.CE64
                         If Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "A" Then
                             If CentraleCorrente.PrimoCanaleNonAttivo Is Nothing Then
                                 lclAdd = False
@@ -310,16 +312,16 @@ Partial Friend Class frmDocument
                                 lclAdd = True
                             End If
                         ElseIf Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) <> "A" Then
-                            ' On CE64T, PC channels cannot be deleted on the Plus model.
+                            ' On a CE64, PC channels cannot be deleted on the Plus model.
                             If fmainform.Modello = Pelromex.Utils.PanelModel.Plus Then
                                 lclDel = False
                             Else
                                 lclDel = True
                             End If
                         End If
-                    Case Pelromex.Utils.PanelFamily.CE64TPZ
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         If Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "A" Then
-                            ' On CE64TPZ, channels belong to the module named by the last
+                            ' On a DEFENDER, channels belong to the module named by the last
                             ' character. If GetMPE returns nothing, lclAdd stays as passed.
                             MPE = CentraleCorrente.GetMPE(CInt(Microsoft.VisualBasic.Right(NodoSelez.Name, 1)))
                             If Not MPE Is Nothing Then
@@ -330,13 +332,13 @@ Partial Friend Class frmDocument
                                 End If
                             End If
                         ElseIf Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) <> "A" Then
-                            ' CE64TPZ channels are never deletable.
+                            ' A DEFENDER's channels are never deletable.
                             lclDel = False
                         End If
                 End Select
             Case "R" 'case connessioni 
                 Select Case fmainform.FamigliaCentrale
-                    Case Pelromex.Utils.PanelFamily.CE64T
+                    Case Pelromex.Utils.PanelFamily.CE64
                         ' Both "A" and "Y" count as the add node here.
                         If Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "A" Or Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "Y" Then
                             If CentraleCorrente.PrimaConnessioneDisponibile Is Nothing Then
@@ -348,9 +350,9 @@ Partial Friend Class frmDocument
                             lclDel = True
                         End If
 
-                    Case Pelromex.Utils.PanelFamily.CE64TPZ
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
 
-                        ' On CE64TPZ, connections can be neither added nor deleted from the tree.
+                        ' On a DEFENDER, connections can be neither added nor deleted from the tree.
                         If Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "A" Or Microsoft.VisualBasic.Mid(NodoSelez.Name, 2, 1) = "Y" Then
                             lclAdd = False
                         Else

@@ -36,13 +36,13 @@ Partial Friend Class frmDocument
 		
 		' 13/01/2004 Manage new UMT attivazione
 		Select Case fMainForm.FamigliaCentrale
-			' On the Italian family the activation unit is bit 0 of RitardoAttivazione. Pelromex
-			' keeps it in a separate field.
-			Case PanelFamily.MODELLO_ITALIANO
+			' On the Italian family (CE64) the activation unit is bit 0 of RitardoAttivazione. Pelromex
+			' (DEFENDER) keeps it in a separate field; see cmdAzzeraEvCanale and dtpProgOr.
+			Case PanelFamily.CE64
 				Bit = cmbUMRitAtt.SelectedIndex
 				LclCanale.RitardoAttivazione = LclCanale.RitardoAttivazione And (Not (1))
                 LclCanale.RitardoAttivazione = CByte(LclCanale.RitardoAttivazione Or Bit)
-            Case PanelFamily.MODELLO_PELROMEX
+            Case PanelFamily.DEFENDER
                 LclCanale.UMT_Attivazione = cmbUMRitAtt.SelectedIndex
         End Select
 		
@@ -99,7 +99,7 @@ Partial Friend Class frmDocument
 					Fst.Anno = CShort(mvwProgOr.SelectionRange.Start.Year)
                     ' Pelromex panels accept holiday years 2008..2062 only. Outside that range the
                     ' slot is reset to the empty pattern and the grid row is left unchanged.
-                    If fMainForm.FamigliaCentrale = PanelFamily.MODELLO_PELROMEX AndAlso (Fst.Anno < 2008 Or Fst.Anno > 2062) Then
+                    If fMainForm.FamigliaCentrale = PanelFamily.DEFENDER AndAlso (Fst.Anno < 2008 Or Fst.Anno > 2062) Then
                         MsgBox(GetLocaleString(IDLingua, "str8098"))
                         Fst.Presente = 0
                         Fst.Anno = 9999
@@ -171,11 +171,11 @@ Partial Friend Class frmDocument
 		' The Italian family keeps channel events as flags in indices 1..84. Pelromex keeps a list
 		' whose count is at index 1.
 		Select Case fMainForm.FamigliaCentrale
-			Case PanelFamily.MODELLO_ITALIANO
+			Case PanelFamily.CE64
 				For y = 1 To 84
 					LclCanale(y) = 0
 				Next 
-			Case PanelFamily.MODELLO_PELROMEX
+			Case PanelFamily.DEFENDER
 				If LclCanale(1) > 0 Then
 					For x_Renamed = 0 To CShort(LclCanale(1) - 1)
 						LclCanale.LetEventiCanale(LclCanale.GetEventiCanale(0), False, 0)
@@ -194,7 +194,7 @@ Partial Friend Class frmDocument
 		Dim x As Short
 
 		Select Case fMainForm.FamigliaCentrale
-			Case PanelFamily.MODELLO_ITALIANO
+			Case PanelFamily.CE64
 				' Italian outputs hold 8 line-event bytes and 16 output-event bytes.
 				For x = 0 To 7
 					LclUscita.EvLinee(x) = 0
@@ -209,7 +209,7 @@ Partial Friend Class frmDocument
 				If cmdAzzeraEv.Visible = True Then
 					cmdAzzeraEv.Visible = False
 				End If
-			Case PanelFamily.MODELLO_PELROMEX
+			Case PanelFamily.DEFENDER
 				If LclUscita(0) > 0 Then
 					For x = 0 To CShort(LclUscita(0) - 1)
 						LclUscita.LetEventiUscita(LclUscita.GetEventiUscita(0), False, 0)
@@ -295,9 +295,9 @@ Partial Friend Class frmDocument
 				LclAzione.GiornoInizio = CByte(dtpDataAzione(Index).Value.Day)
 				LclAzione.MeseInizio = CByte(dtpDataAzione(Index).Value.Month)
 				Select Case fMainForm.FamigliaCentrale
-					Case PanelFamily.MODELLO_ITALIANO
+					Case PanelFamily.CE64
 						LclAzione.AnnoInizio = CShort(dtpDataAzione(Index).Value.Year)
-					Case PanelFamily.MODELLO_PELROMEX
+					Case PanelFamily.DEFENDER
 						' Pelromex years are clamped to 2008..2062. Setting Value raises
 						' ValueChanged again, which re-runs this handler with the clamped year.
 						If dtpDataAzione(Index).Value.Year < 2008 Then
@@ -313,9 +313,9 @@ Partial Friend Class frmDocument
 				LclAzione.GiornoFine = CByte(dtpDataAzione(Index).Value.Day)
 				LclAzione.MeseFine = CByte(dtpDataAzione(Index).Value.Month)
 				Select Case fMainForm.FamigliaCentrale
-					Case PanelFamily.MODELLO_ITALIANO
+					Case PanelFamily.CE64
 						LclAzione.AnnoFine = CShort(dtpDataAzione(Index).Value.Year)
-					Case PanelFamily.MODELLO_PELROMEX
+					Case PanelFamily.DEFENDER
 						If dtpDataAzione(Index).Value.Year < 2008 Then
                             MsgBox(GetLocaleString(IDLingua, "str8098"))
                             dtpDataAzione(Index).Value = New DateTime(2008, dtpDataAzione(Index).Value.Month, dtpDataAzione(Index).Value.Day)
@@ -423,9 +423,9 @@ Partial Friend Class frmDocument
 				LclUtente.GiornoScadenza = CByte(dtpValidita(Index).Value.Day)
 				LclUtente.MeseScadenza = CByte(dtpValidita(Index).Value.Month)
                 Select Case fMainForm.FamigliaCentrale
-                    Case PanelFamily.MODELLO_ITALIANO
+                    Case PanelFamily.CE64
                         LclUtente.AnnoScadenza = CShort(dtpValidita(Index).Value.Year)
-                    Case PanelFamily.MODELLO_PELROMEX
+                    Case PanelFamily.DEFENDER
                         If dtpValidita(Index).Value.Year < 2008 Then
                             MsgBox(GetLocaleString(IDLingua, "str8098"))
                             dtpValidita(Index).Value = New DateTime(2008, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)
@@ -440,9 +440,9 @@ Partial Friend Class frmDocument
 				LclUtente.MeseScadenzaInizio = CByte(dtpValidita(Index).Value.Month)
 				
 				Select Case fMainForm.FamigliaCentrale
-					Case PanelFamily.MODELLO_ITALIANO
+					Case PanelFamily.CE64
 						LclUtente.AnnoScadenza = CShort(dtpValidita(Index).Value.Year)
-					Case PanelFamily.MODELLO_PELROMEX
+					Case PanelFamily.DEFENDER
 						If dtpValidita(Index).Value.Year < 2008 Then
                             MsgBox(GetLocaleString(IDLingua, "str8098"))
                             dtpValidita(Index).Value = New DateTime(2008, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)

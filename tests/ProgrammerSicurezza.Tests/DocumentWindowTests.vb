@@ -76,6 +76,12 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub EditsSurviveSaveAndOpen()
         Dim Doc As frmDocument = NuovoImpianto()
+        ' The panel's output 1 in area 2, as a read from the panel files it: its name renames its node.
+        modCE64.CentraleCorrente.Uscite("U01").Area = 2
+        Doc.InitTreeCentrale("")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "U01")
+        Doc.txtUscita(0).Text = "Sirena"
+        Assert.Equal("U01: Sirena - U01", Nodo(Doc, "U01").Text)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Doc.txtArea(1).Text = "Cantina"
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
@@ -86,6 +92,7 @@ Public Class DocumentWindowTests
         Assert.True(Doc.picDocument(3).Visible)
         Doc.cmbTipoLinea.SelectedIndex = 2
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)    ' one of a DEFENDER monostable line's options
+        Doc.chkOpzioniLinea(5).CheckState = CheckState.Checked
         ' A user of area 2 arms its partition, chosen on the user's partitions tab.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
         Tasto(Doc, Keys.Insert)
@@ -97,7 +104,16 @@ Public Class DocumentWindowTests
         Doc.optAttUser(2).Checked = True
         Doc.lstUtentePartizioni(0).SelectedIndex = 0
         Doc.cmdUtentePartizioni(0).PerformClick()
+        ' Its expiry option (CheckState, as a click sets it) enables the expiry date.
+        Doc.chkoptUtente(2).CheckState = CheckState.Checked
+        Assert.True(Doc.dtpValidita(2).Enabled)
+        Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
         Doc = SalvaERiapri(Doc)
+        Assert.Equal("Sirena", modCE64.CentraleCorrente.Uscite("U01").Nome)
+        Assert.Equal(32, modCE64.CentraleCorrente.Linee(Linea).Opzioni And 32)
+        With modCE64.CentraleCorrente.Utenti(Utente)
+            Assert.Equal(New Date(2030, 2, 28), New Date(.AnnoScadenza, .MeseScadenza, .GiornoScadenza))
+        End With
         Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
         Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea).Area)
         Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
