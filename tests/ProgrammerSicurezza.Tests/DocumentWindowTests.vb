@@ -14,6 +14,9 @@ Public Class DocumentWindowTests
 
     Public Sub New(ByVal fixture As MainWindowFixture)
         Main = fixture.Main
+        ' A session the class before left closing (its Dispose waits 10 s at most) keeps the program
+        ' busy: File, Open would then show no dialog.
+        Dialogs.PumpUntil(Function() Not modMain.BkgrndActivity AndAlso Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
     End Sub
 
     Private Function NuovoImpianto() As frmDocument
@@ -188,12 +191,17 @@ Public Class DocumentWindowTests
         ' As modCE64.Main starts without a LAN connection: a save is not sent to the panel.
         Main.standAloneMode = True
         Try
-            NelDialogoFile(NomeFile)
-            Main.mnuSalva.PerformClick()
+            ' Each answer is dropped once its menu returns: one left waiting would answer a later
+            ' test's dialog with this (deleted) file.
+            Using Risposta As Timer = NelDialogoFile(NomeFile)
+                Main.mnuSalva.PerformClick()
+            End Using
+            Assert.True(File.Exists(NomeFile))
             Assert.False(modCE64.CentraleCorrente.Modificato)
             Doc.Close()
-            NelDialogoFile(NomeFile)
-            Main.mnuApri.PerformClick()
+            Using Risposta As Timer = NelDialogoFile(NomeFile)
+                Main.mnuApri.PerformClick()
+            End Using
             Application.DoEvents()
             Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
         Finally
@@ -349,8 +357,8 @@ Public Class DocumentWindowTests
     End Sub
 
     ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
-    Private Shared Sub NelDialogoFile(ByVal NomeFile As String)
-        Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+    Private Shared Function NelDialogoFile(ByVal NomeFile As String) As Timer
+        Return Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
                           Sub(f)
                               For Each c As Control In Dialogs.AllControls(f)
                                   If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
@@ -359,7 +367,7 @@ Public Class DocumentWindowTests
                                   If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
                               Next
                           End Sub)
-    End Sub
+    End Function
 
     <Fact>
     Public Sub AreaAddedFromTheMenuAndDeletedWithTheDeleteKey()
