@@ -68,4 +68,16 @@ Friend Module Dialogs
         Return If(fld Is Nothing, box.Text, CStr(fld.GetValue(box)))
     End Function
 
+    ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports; no code kept.</summary>
+    Friend Sub PointAt(ByVal main As ProgrammerSicurezza.frmMain, ByVal panel As StandInPanel)
+        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
+        ep.HostAddress = "127.0.0.1"
+        ep.Port = panel.ConfigPort
+        ep.AuthenticationPort = panel.AuthPort
+        main.IpEndPoint = ep
+        main.cmbPort.SelectedIndex = main.cmbPort.Items.IndexOf("IP")
+        main.standAloneMode = True
+        main.CodiceUtenteSessione = ""
+    End Sub
+
 End Module

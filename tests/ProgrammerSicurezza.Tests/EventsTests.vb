@@ -57,14 +57,7 @@ Public Class EventsTests
     ''' frmEventi shown.
     ''' </summary>
     Private Function Download(ByVal panel As StandInPanel, ParamArray commands() As String) As frmEventi
-        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
-        ep.HostAddress = "127.0.0.1"
-        ep.Port = panel.ConfigPort
-        ep.AuthenticationPort = panel.AuthPort
-        Main.IpEndPoint = ep
-        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
-        Main.standAloneMode = True
-        Main.CodiceUtenteSessione = ""
+        PointAt(Main, panel)
         Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
         WithDialogs(Sub() Main.mnuNuovo.PerformClick())
         WithDialogs(Sub()

@@ -87,18 +87,6 @@ Public Class MonitorAndEventsTests
         End Try
     End Sub
 
-    ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports; no code kept.</summary>
-    Private Sub PointAt(ByVal panel As StandInPanel)
-        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
-        ep.HostAddress = "127.0.0.1"
-        ep.Port = panel.ConfigPort
-        ep.AuthenticationPort = panel.AuthPort
-        Main.IpEndPoint = ep
-        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
-        Main.standAloneMode = True
-        Main.CodiceUtenteSessione = ""
-    End Sub
-
     ''' <summary>Connetti, answering frmLogin with the code and the session chosen; waits for the session.</summary>
     Private Sub Connect()
         WithDialogs(Sub()
@@ -115,7 +103,7 @@ Public Class MonitorAndEventsTests
     <Fact>
     Public Sub RemoteKeypadShowsThePanelsDisplayAndAKeyChangesIt()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
-            PointAt(panel)
+            PointAt(Main, panel)
             Session = "1"
             ' A technician's login offers the keypad session even with a plant open.
             Dim livello = modCE64.OperatoreCorrente.Livello
@@ -158,7 +146,7 @@ Public Class MonitorAndEventsTests
         ' The download takes the panel's model (CE64T) for the program: given back at the end.
         Dim modello As Pelromex.Utils.PanelModel = Main.Modello
         Using panel As New StandInPanel(PanelCode, "--model", "0")
-            PointAt(panel)
+            PointAt(Main, panel)
             Try
                 ' File, New as a user finds it: enabled again once the last session's end is handled.
                 Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
@@ -221,7 +209,7 @@ Public Class MonitorAndEventsTests
     <Fact>
     Public Sub MonitorShowsThePanelsAreasAndItsArmKeyArmsAnArea()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
-            PointAt(panel)
+            PointAt(Main, panel)
             Session = "2"
             ' A technician's login offers the monitor session even with a plant open.
             Dim livello = modCE64.OperatoreCorrente.Livello
@@ -285,7 +273,7 @@ Public Class MonitorAndEventsTests
     <Fact>
     Public Sub DefenderMonitorShowsThePlantsLinesAndArmsAnArea()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
             WithDialogs(Sub() Main.mnuNuovo.PerformClick())
             Connect()
@@ -339,7 +327,7 @@ Public Class MonitorAndEventsTests
             Try
                 Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
                 Main.cmbPort.SelectedIndex = -1
-                PointAt(panel)
+                PointAt(Main, panel)
                 Session = "2"
                 modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
                 Connect()

@@ -57,18 +57,6 @@ Public Class PanelExchangeTests
 
 
 
-    ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports.</summary>
-    Private Sub PointAt(ByVal panel As StandInPanel)
-        Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
-        ep.HostAddress = "127.0.0.1"
-        ep.Port = panel.ConfigPort
-        ep.AuthenticationPort = panel.AuthPort
-        Main.IpEndPoint = ep
-        Main.cmbPort.SelectedIndex = Main.cmbPort.Items.IndexOf("IP")
-        Main.standAloneMode = True
-        Main.CodiceUtenteSessione = ""
-    End Sub
-
     Private Sub Connect(ByVal code As String)
         WithDialogs(code, Sub()
                               Main.cmdMainConnect.PerformClick()
@@ -79,7 +67,7 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub WrongPanelCodeShowsTheRefusalAndStaysDisconnected()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             Connect("999999")
             PumpUntil(Function() Messages.Count > 0, 10000)
             Assert.Contains(Messages, Function(m) m.Contains("Wrong panel code"))
@@ -96,7 +84,7 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub RightPanelCodeConnectsTheOpenPlantAndDisconnects()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             NewPlant()
             Connect(PanelCode)
             ' The session stays open: no message ends it (the driver's results are not FAIL).
@@ -143,7 +131,7 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub SentPlantReadsBackIntoANewPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             NewPlant()
             Connect(PanelCode)
             FillPlant(modCE64.CentraleCorrente)
@@ -177,7 +165,7 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub ChangedLineAloneIsSentAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             NewPlant()
             Connect(PanelCode)
             ' A new plant goes out whole; then the second line alone is changed and sent.
@@ -207,7 +195,7 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub BackedUpMemoryIsRestoredOverAChangedPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(panel)
+            PointAt(Main, panel)
             NewPlant()
             Connect(PanelCode)
             FillPlant(modCE64.CentraleCorrente)
