@@ -65,11 +65,22 @@ Public NotInheritable Class StandInPanel
         ConfigPort = Integer.Parse(m.Groups(2).Value)
     End Sub
 
-    ''' <summary>Types a console command (status, open LINE, arm AREA ...) and returns the stand-in's answer line.</summary>
+    ''' <summary>
+    ''' Types a console command (status, open LINE, arm AREA ...) and returns the stand-in's answer
+    ''' line. The rest of a status (a line each line, then the sessions) is read too: left unread, it
+    ''' would answer the next commands and, once the pipe is full, stop the stand-in writing it.
+    ''' </summary>
     Public Function Command(ByVal text As String) As String
         m_Process.StandardInput.WriteLine(text)
         m_Process.StandardInput.Flush()
-        Return m_Process.StandardOutput.ReadLine()
+        Dim answer As String = m_Process.StandardOutput.ReadLine()
+        If text = "status" Then
+            Dim rest As String
+            Do
+                rest = m_Process.StandardOutput.ReadLine()
+            Loop Until rest Is Nothing OrElse rest.StartsWith("  sessions open:")
+        End If
+        Return answer
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
