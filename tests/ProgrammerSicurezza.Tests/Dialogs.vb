@@ -80,4 +80,40 @@ Friend Module Dialogs
         main.CodiceUtenteSessione = ""
     End Sub
 
+    ''' <summary>
+    ''' Runs the step while a timer answers the dialogs it opens: frmLogin gets the session whose name
+    ''' starts with session (where one is given), the code and OK, frmType OK (DEFENDER64/64M), a message
+    ''' box is noted in messages (where given) and closed. A form that skip takes is left to it.
+    ''' </summary>
+    Friend Sub WithDialogs(ByVal code As String, ByVal session As String, ByVal messages As List(Of String),
+                           ByVal skip As Func(Of Form, Boolean), ByVal stepToRun As Action)
+        Dim t As New Timer()
+        t.Interval = 50
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not f.Visible OrElse (skip IsNot Nothing AndAlso skip(f)) Then Continue For
+                    If TypeOf f Is ProgrammerSicurezza.frmLogin Then
+                        Dim l As ProgrammerSicurezza.frmLogin = CType(f, ProgrammerSicurezza.frmLogin)
+                        For i As Integer = 0 To If(session Is Nothing, -1, l.cmbTipoInterfaccia.Items.Count - 1)
+                            If CStr(l.cmbTipoInterfaccia.Items(i)).StartsWith(session) Then l.cmbTipoInterfaccia.SelectedIndex = i
+                        Next
+                        l.txtLogin.Text = code
+                        l.ssCmdNumeri(12).PerformClick()
+                    ElseIf TypeOf f Is ProgrammerSicurezza.frmType Then
+                        CType(f, ProgrammerSicurezza.frmType)._ComOk_0.PerformClick()
+                    ElseIf f.GetType().Name.Contains("MessageBox") Then
+                        If messages IsNot Nothing Then messages.Add(MessageText(f))
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            stepToRun()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
 End Module

@@ -26,29 +26,7 @@ Public Class EventsTests
 
     ''' <summary>Runs the step while a timer answers frmLogin (the code, OK), frmType (OK) and closes message boxes.</summary>
     Private Sub WithDialogs(ByVal stepToRun As Action)
-        Dim t As New Timer()
-        t.Interval = 50
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not f.Visible Then Continue For
-                    If TypeOf f Is frmLogin Then
-                        CType(f, frmLogin).txtLogin.Text = Code
-                        CType(f, frmLogin).ssCmdNumeri(12).PerformClick()
-                    ElseIf TypeOf f Is frmType Then
-                        CType(f, frmType)._ComOk_0.PerformClick()
-                    ElseIf f.GetType().Name.Contains("MessageBox") Then
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            stepToRun()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        Dialogs.WithDialogs(Code, Nothing, Nothing, Nothing, stepToRun)
     End Sub
 
     ''' <summary>

@@ -27,34 +27,7 @@ Public Class MonitorAndEventsTests
 
     ''' <summary>Runs the step while a timer answers its dialogs: frmLogin the code and OK, frmType OK, a message box noted and closed.</summary>
     Private Sub WithDialogs(ByVal stepToRun As Action)
-        Dim t As New Timer()
-        t.Interval = 50
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not f.Visible OrElse OtherDialog(f) Then Continue For
-                    If TypeOf f Is frmLogin Then
-                        Dim l As frmLogin = CType(f, frmLogin)
-                        For i As Integer = 0 To l.cmbTipoInterfaccia.Items.Count - 1
-                            If CStr(l.cmbTipoInterfaccia.Items(i)).StartsWith(Session) Then l.cmbTipoInterfaccia.SelectedIndex = i
-                        Next
-                        l.txtLogin.Text = PanelCode
-                        CType(f, frmLogin).ssCmdNumeri(12).PerformClick()
-                    ElseIf TypeOf f Is frmType Then
-                        CType(f, frmType)._ComOk_0.PerformClick()
-                    ElseIf f.GetType().Name.Contains("MessageBox") Then
-                        Messages.Add(MessageText(f))
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            stepToRun()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        Dialogs.WithDialogs(PanelCode, Session, Messages, OtherDialog, stepToRun)
     End Sub
 
     <Fact>

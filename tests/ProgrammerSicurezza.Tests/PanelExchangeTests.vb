@@ -28,31 +28,7 @@ Public Class PanelExchangeTests
     ''' frmType OK (DEFENDER64/64M), a message box is noted and closed.
     ''' </summary>
     Private Sub WithDialogs(ByVal code As String, ByVal stepToRun As Action)
-        Dim t As New Timer()
-        t.Interval = 50
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not f.Visible Then Continue For
-                    If TypeOf f Is frmLogin Then
-                        Dim l As frmLogin = CType(f, frmLogin)
-                        l.txtLogin.Text = code
-                        l.ssCmdNumeri(12).PerformClick()
-                    ElseIf TypeOf f Is frmType Then
-                        CType(f, frmType)._ComOk_0.PerformClick()
-                    ElseIf f.GetType().Name.Contains("MessageBox") Then
-                        Messages.Add(MessageText(f))
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            stepToRun()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        Dialogs.WithDialogs(code, Nothing, Messages, Nothing, stepToRun)
     End Sub
 
 
