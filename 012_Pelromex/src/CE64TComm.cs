@@ -499,18 +499,20 @@ namespace Pelromex
                 }
                 catch (Exception e)
                 {
-                    LinkFailed(e);
+                    // A link gone ends this worker too: left polling, it would share the next connection's link.
+                    if (LinkFailed(e)) work.CompleteAdding();
                 }
             }
         }
 
-        private void LinkFailed(Exception e)
+        /// <summary>True when the link itself is gone.</summary>
+        private bool LinkFailed(Exception e)
         {
             Log("!! " + e.GetType().Name + ": " + e.Message);
             if (e is TimeoutException || e is InvalidDataException)
             {
                 m_Ciclo = m_SessionOpen ? FASE_CONNECT : FASE_TIME_OUT;
-                return;
+                return false;
             }
             // The link itself is gone: the connection is off until it is opened again.
             CloseLink();
@@ -519,6 +521,7 @@ namespace Pelromex
             m_ConnAnsw = ANSW_NOT_CONNECTED;
             m_InterfacciaAttuale = 0;
             m_Ciclo = FASE_CONNECTION_FALLITA;
+            return true;
         }
 
         private bool Enqueue(Action a)
