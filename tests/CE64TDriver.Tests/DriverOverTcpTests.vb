@@ -219,6 +219,30 @@ Public Class DriverOverTcpTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The panel gone under a monitor session: the connection is off, and its worker ends. Left
+    ''' running, it went on polling on the next connection's link beside that one's own worker.
+    ''' </summary>
+    <Fact>
+    Public Sub ALostLinkEndsTheConnectionAndItsWorker()
+        Dim drv As CE64TDrv
+        Using panel As New StandInPanel(PanelCode)
+            drv = TcpDriver(panel, PanelCode)
+            drv.CE64TDrvTipoInterfacciaSessione = CE64TTipoInterfacciaSessione.CE64TSesRS232Mon
+            Assert.True(drv.CE64TDrvApriConnessione() > 0, drv.CE64TDevGetConnResult())
+            OpenSession(drv)
+        End Using
+        Try
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim comm As Object = GetType(CE64TDrv).GetField("mCE64TDrv", flags).GetValue(drv)
+            Dim worker As Threading.Thread = CType(comm.GetType().GetField("m_Worker", flags).GetValue(comm), Threading.Thread)
+            Assert.True(PumpUntil(Function() Not drv.CE64TDrvConnessioneAbilitata), "the lost link was not seen")
+            Assert.True(worker.Join(5000), "the worker of the lost link still runs")
+        Finally
+            drv.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AWrongPanelCodeEndsInTheRefusedState()
         Using panel As New StandInPanel(PanelCode)
