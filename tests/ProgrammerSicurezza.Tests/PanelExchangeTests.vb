@@ -107,18 +107,10 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub SentPlantReadsBackIntoANewPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(Main, panel)
-            NewPlant()
-            Connect(PanelCode)
-            FillPlant(modCE64.CentraleCorrente)
-            RunAction(Main.mnuDownLoad)
+            SendFilledPlant(panel)
 
-            Main.cmdMainConnect.PerformClick()
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            NewPlant()
-            Connect(PanelCode)
+            ReadIntoNewPlant()
             Dim c As CCentrale = modCE64.CentraleCorrente
-            RunAction(Main.mnuUpload)
             Assert.Equal("Ingresso", c.Aree("A01").Nome)
             Assert.Equal("Garage", c.Aree("A02").Nome)
             Assert.True(c.Aree("A02").Definita)
@@ -138,6 +130,23 @@ Public Class PanelExchangeTests
         PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
     End Sub
 
+    ''' <summary>Points at the stand-in, connects a new plant filled as FillPlant fills it and sends it whole.</summary>
+    Private Sub SendFilledPlant(ByVal panel As StandInPanel)
+        PointAt(Main, panel)
+        NewPlant()
+        Connect(PanelCode)
+        FillPlant(modCE64.CentraleCorrente)
+        RunAction(Main.mnuDownLoad)
+    End Sub
+
+    ''' <summary>Disconnects, then reads the panel into a new plant through a new connection.</summary>
+    Private Sub ReadIntoNewPlant()
+        Disconnect()
+        NewPlant()
+        Connect(PanelCode)
+        RunAction(Main.mnuUpload)
+    End Sub
+
     <Fact>
     Public Sub ChangedLineAloneIsSentAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
@@ -154,10 +163,7 @@ Public Class PanelExchangeTests
             Assert.Equal(1, SM_invio.SISM.Totale)
             Assert.Equal({"117 1"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
 
-            Disconnect()
-            NewPlant()
-            Connect(PanelCode)
-            RunAction(Main.mnuUpload)
+            ReadIntoNewPlant()
             Assert.True(modCE64.CentraleCorrente.Linee("L02").Definita)
             Assert.Equal(CByte(5), modCE64.CentraleCorrente.Linee("L02").Tipo)
         End Using
@@ -171,21 +177,14 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub BackedUpMemoryIsRestoredOverAChangedPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            PointAt(Main, panel)
-            NewPlant()
-            Connect(PanelCode)
-            FillPlant(modCE64.CentraleCorrente)
-            RunAction(Main.mnuDownLoad)
+            SendFilledPlant(panel)
             RunAction(Main.mnuBackUp(0))
             Assert.True(IO.File.Exists(modCE64.NEW_BCK_PATH & "EEPR511.dat"))
             modCE64.CentraleCorrente.Linee("L02").Tipo = 5
             RunAction(Main.mnuDownLoad)
             RunAction(Main.mnuBackUp(1))
 
-            Disconnect()
-            NewPlant()
-            Connect(PanelCode)
-            RunAction(Main.mnuUpload)
+            ReadIntoNewPlant()
             Assert.Equal(CByte(2), modCE64.CentraleCorrente.Linee("L02").Tipo)
             Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A02").Nome)
         End Using
@@ -193,10 +192,7 @@ Public Class PanelExchangeTests
 
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
-            Main.cmdMainConnect.PerformClick()
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-        End If
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect()
     End Sub
 
 End Class
