@@ -80,6 +80,12 @@ Friend Module Dialogs
         main.CodiceUtenteSessione = ""
     End Sub
 
+    ''' <summary>Closes the link as a user does (Connetti again) and waits until it is off.</summary>
+    Friend Sub Disconnect(ByVal main As ProgrammerSicurezza.frmMain)
+        main.cmdMainConnect.PerformClick()
+        PumpUntil(Function() Not main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+    End Sub
+
     ''' <summary>
     ''' Runs the step while a timer answers the dialogs it opens: frmLogin gets the session whose name
     ''' starts with session (where one is given), the code and OK, frmType OK (DEFENDER64/64M), a message

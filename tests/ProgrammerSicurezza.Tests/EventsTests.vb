@@ -196,9 +196,6 @@ Public Class EventsTests
             f.Close()
         Next
         Main.Modello = Modello
-        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
-            Main.cmdMainConnect.PerformClick()
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-        End If
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
     End Sub
 End Class

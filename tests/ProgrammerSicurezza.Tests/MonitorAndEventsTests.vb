@@ -102,8 +102,7 @@ Public Class MonitorAndEventsTests
                 Session = "0"
                 modCE64.OperatoreCorrente.Livello = livello
                 Main.TipoInterfacciaSessione = 0
-                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
-                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
             End Try
         End Using
     End Sub
@@ -161,17 +160,13 @@ Public Class MonitorAndEventsTests
             Finally
                 If File.Exists(csv) Then File.Delete(csv)
                 Main.Modello = modello
-                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
-                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
             End Try
         End Using
     End Sub
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then
-            Main.cmdMainConnect.PerformClick()
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-        End If
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
     End Sub
 
     ''' <summary>
@@ -261,8 +256,7 @@ Public Class MonitorAndEventsTests
                                 PumpUntil(Function() modCE64.AzioneSelezionata = 0, 150000)
                             End Sub)
             Next
-            Main.cmdMainConnect.PerformClick()
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Disconnect(Main)
             Session = "2"
             Dim livello = modCE64.OperatoreCorrente.Livello
             modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
@@ -313,8 +307,7 @@ Public Class MonitorAndEventsTests
                 Session = "0"
                 modCE64.OperatoreCorrente.Livello = livello
                 Main.TipoInterfacciaSessione = 0
-                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Main.cmdMainConnect.PerformClick()
-                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
                 Main.LclCE64DRv = drv
                 File.Delete(memory)
             End Try

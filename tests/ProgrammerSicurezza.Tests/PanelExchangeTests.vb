@@ -125,11 +125,6 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
-    Private Sub Disconnect()
-        Main.cmdMainConnect.PerformClick()
-        PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-    End Sub
-
     ''' <summary>Points at the stand-in, connects a new plant filled as FillPlant fills it and sends it whole.</summary>
     Private Sub SendFilledPlant(ByVal panel As StandInPanel)
         PointAt(Main, panel)
@@ -141,7 +136,7 @@ Public Class PanelExchangeTests
 
     ''' <summary>Disconnects, then reads the panel into a new plant through a new connection.</summary>
     Private Sub ReadIntoNewPlant()
-        Disconnect()
+        Disconnect(Main)
         NewPlant()
         Connect(PanelCode)
         RunAction(Main.mnuUpload)
@@ -192,7 +187,7 @@ Public Class PanelExchangeTests
 
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect()
+        If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
     End Sub
 
 End Class
