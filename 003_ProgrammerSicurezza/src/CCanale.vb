@@ -609,7 +609,10 @@ Friend Class CCanale
 
     ''' <summary>
     ''' Adds or updates the channel's row of the report table Canali, keyed like the connections'
-    ''' rows by Numero plus 40 times the module. Only the columns the table has are filled.
+    ''' rows by Numero plus 40 times the module, then adds a row of CanaliEventi for each of its
+    ''' events: on a CE64 the event numbers in bytes 1 to NMAX_EV_CANALE_SEL, on a DEFENDER the
+    ''' names listed after their count (byte 1), as the channel's page reads them. Only the
+    ''' columns the tables have are filled.
     ''' </summary>
     Public Sub CreaDBReport()
         Dim Tabella As DataTable = Recordsets.Canali.Table
@@ -623,6 +626,7 @@ Friend Class CCanale
         If Nuova Then Riga = Tabella.NewRow()
         CUtente.ColonnaReport(Riga, "IDChar", mCanale.IDChar)
         CUtente.ColonnaReport(Riga, "Numero", Chiave)
+        CUtente.ColonnaReport(Riga, "IdCentrale", ID_CENTRALE)
         CUtente.ColonnaReport(Riga, "Nome", Trim(mCanale.Nome))
         CUtente.ColonnaReport(Riga, "Presente", mCanale.Presente)
         CUtente.ColonnaReport(Riga, "Area", mCanale.Area)
@@ -633,6 +637,20 @@ Friend Class CCanale
         CUtente.ColonnaReport(Riga, "ModuloEsterno", mCanale.ModuloEsterno)
         If Nuova Then Tabella.Rows.Add(Riga)
         Recordsets.Canali.UpdateData()
+        Dim Eventi As DataTable = Recordsets.CanaleEventi.Table
+        If Eventi Is Nothing OrElse Not Eventi.Columns.Contains("Evento") Then Exit Sub
+        Dim Defender As Boolean = Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Pelromex.Utils.PanelFamily.DEFENDER
+        Dim i As Integer
+        For i = 1 To IIf(Defender, Evento(1), Costanti.NMAX_EV_CANALE_SEL)
+            If Defender OrElse Evento(i) > 0 Then
+                Dim Ev As DataRow = Eventi.NewRow()
+                CUtente.ColonnaReport(Ev, "IdCentrale", ID_CENTRALE)
+                CUtente.ColonnaReport(Ev, "Canale", Chiave)
+                CUtente.ColonnaReport(Ev, "Evento", IIf(Defender, GetEventiCanale(i - 1), Evento(i)))
+                Eventi.Rows.Add(Ev)
+            End If
+        Next
+        Recordsets.CanaleEventi.UpdateData()
     End Sub
 
     Public Sub AggiungiNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)

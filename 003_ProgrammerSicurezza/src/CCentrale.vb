@@ -1527,12 +1527,13 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Fills the report tables from every element.
+    ''' Fills the report tables: the panel's own row, then every element's.
     ''' </summary>
     Public Sub CreaDBReport(ByVal Worker As System.ComponentModel.BackgroundWorker)
         Dim Gruppi() As Collection = {mAree, mPartizioni, mLinee, mUscite, mUtenti, mTastiere, mModuliInput, mModuliOutput, _
                                       mInseritori, mModuliAudio, mModuliEsterni, mFeste, mAzioni, mConnessioni}
         Dim i As Integer
+        CreaDBReportCentrale()
         For i = 0 To Gruppi.Length - 1
             For Each o As Object In Gruppi(i)
                 o.CreaDBReport()
@@ -1542,6 +1543,32 @@ Friend Class CCentrale
         For Each n As CCanale In mCanali : n.CreaDBReport() : Next
         mDialler.CreaDBReport()
         mProgOrario.CreaDBReport()
+    End Sub
+
+    ''' <summary>
+    ''' The panel's row of the report table Centrale, keyed by IDChar ("Y"), which every element's
+    ''' IdCentrale and the Vw_Centrale views point at: the header's fields under the names the
+    ''' plant's XML gives them. Only the columns the table has are filled.
+    ''' </summary>
+    Private Sub CreaDBReportCentrale()
+        Dim Tabella As DataTable = Recordsets.Centrale.Table
+        If Tabella Is Nothing OrElse Not Tabella.Columns.Contains("IDChar") Then Exit Sub
+        Dim Riga As DataRow = Tabella.NewRow()
+        CUtente.ColonnaReport(Riga, "IDChar", ID_CENTRALE)
+        CUtente.ColonnaReport(Riga, "Numero", mNumero)
+        CUtente.ColonnaReport(Riga, "Modello", mModello)
+        CUtente.ColonnaReport(Riga, "Nome", Trim(mNome))
+        CUtente.ColonnaReport(Riga, "Descrizione", Trim(mDescrizione))
+        CUtente.ColonnaReport(Riga, "Indirizzo", Trim(mIndirizzo))
+        CUtente.ColonnaReport(Riga, "Citta", Trim(mCitta))
+        CUtente.ColonnaReport(Riga, "TelCliente", Trim(mTelCliente))
+        CUtente.ColonnaReport(Riga, "TelCentrale", Trim(mTelCentrale))
+        CUtente.ColonnaReport(Riga, "FirmWare", Trim(mFirmWare))
+        CUtente.ColonnaReport(Riga, "DataModifica", mDataModifica)
+        CUtente.ColonnaReport(Riga, "SchedaRTC", mSchedaRTC)
+        CUtente.ColonnaReport(Riga, "Opzioni", mOpzioni)
+        Tabella.Rows.Add(Riga)
+        Recordsets.Centrale.UpdateData()
     End Sub
 
 #End Region

@@ -837,8 +837,9 @@ Friend Class CUtente
     End Sub
 
     ''' <summary>
-    ''' Adds or updates the user's row of the report table Utenti, keyed by Numero. Only the
-    ''' columns the table has are filled.
+    ''' Adds or updates the user's row of the report table Utenti, keyed by Numero, then adds a row
+    ''' of UtentiOggettiAssociati for each partition it arms and each output it may drive. Only the
+    ''' columns the tables have are filled.
     ''' </summary>
     Public Sub CreaDBReport()
         Dim Tabella As DataTable = Recordsets.Utenti.Table
@@ -851,6 +852,7 @@ Friend Class CUtente
         If Nuova Then Riga = Tabella.NewRow()
         ColonnaReport(Riga, "IDChar", Chiave)
         ColonnaReport(Riga, "Numero", mUtente.Numero)
+        ColonnaReport(Riga, "IdCentrale", ID_CENTRALE)
         ColonnaReport(Riga, "Nome", Trim(mUtente.Nome))
         ColonnaReport(Riga, "Descrizione", Trim(mUtente.Descrizione))
         ColonnaReport(Riga, "Tipo", mUtente.Tipo)
@@ -864,6 +866,28 @@ Friend Class CUtente
         ColonnaReport(Riga, "DataScadenza", Format(mUtente.GiornoScadenza, "00") & "/" & Format(mUtente.MeseScadenza, "00") & "/" & mUtente.AnnoScadenza)
         If Nuova Then Tabella.Rows.Add(Riga)
         Recordsets.Utenti.UpdateData()
+        Dim Oggetti As DataTable = Recordsets.UtentiOggetti.Table
+        If Oggetti Is Nothing OrElse Not Oggetti.Columns.Contains("Numero") Then Exit Sub
+        AggiungiOggetti(Oggetti, ID_PART, mUtente.Partizioni)
+        AggiungiOggetti(Oggetti, ID_USCITA, mUtente.UsciteControllabili)
+        Recordsets.UtentiOggetti.UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' A row of UtentiOggettiAssociati for each slot in use: the user's number, the element's
+    ''' IDChar and number (the slot holds the number - 1, 255 when empty).
+    ''' </summary>
+    Private Sub AggiungiOggetti(ByVal Oggetti As DataTable, ByVal IDOggetto As String, ByVal Slot() As Byte)
+        For Each n As Byte In Slot
+            If n <> 255 Then
+                Dim Riga As DataRow = Oggetti.NewRow()
+                ColonnaReport(Riga, "IdCentrale", ID_CENTRALE)
+                ColonnaReport(Riga, "Utente", mUtente.Numero)
+                ColonnaReport(Riga, "IDChar", IDOggetto)
+                ColonnaReport(Riga, "Numero", n + 1)
+                Oggetti.Rows.Add(Riga)
+            End If
+        Next
     End Sub
 
     ''' <summary>
