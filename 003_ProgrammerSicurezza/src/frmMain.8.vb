@@ -365,11 +365,12 @@ Partial Friend Class frmMain
 
             bAnt = CBool(e.Result)
 
-            ' The builder level checks every bit, the installer level only 32, 32768, 8192 and
-            ' 1024, and any other level the same four bits with reports filtered by
-            ' OperatoreCorrente.Opzioni. The call order below sets the order in which reports are
-            ' shown.
-            If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster Then
+            ' Level 0, whom the report settings (frmSetReport) offer every box, checks every bit;
+            ' level 1, which has no area (its login takes Opzioni 0 and the operators window gives
+            ' area properties from CE64TMaster on), only 32, 32768, 8192 and 1024; any other level
+            ' the same four bits with reports filtered by its area, OperatoreCorrente.Opzioni. The
+            ' call order below sets the order in which reports are shown.
+            If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore Then
 
                 If (OpzioniReport And 16) <> 0 Then
                     ' In this pattern the report is shown once if at least one element qualifies;
@@ -404,8 +405,8 @@ Partial Friend Class frmMain
                 If (OpzioniReport And 1) <> 0 Then
                     ReportHelper.ShowReport(ReportHelper.ReportType.TastierePresenti, Me, bAnt)
 
-                    ' Bit 1 also adds the area LED report, but only for the Yes_Scatolotto family.
-                    If fmainform.FamigliaCentrale = PanelFamily.Yes_Scatolotto Then
+                    ' Bit 1 also adds the area LED report, but only for the DEFENDER family.
+                    If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                         ReportHelper.ShowReport(ReportHelper.ReportType.CentraleAreaLed, Me, bAnt)
                     End If
                 End If
@@ -464,10 +465,11 @@ Partial Friend Class frmMain
                     Next
                 End If
 
-                ' Bit 2048 means the dialler for Yes_2 and external modules for Yes_Scatolotto.
+                ' Bit 2048 means the dialler for CE64 (its channels and phone book are the plant's)
+                ' and external modules for DEFENDER (channels and phone book of its modules).
                 ' Other families get no section from bits 2048, 4096 or 8192.
                 Select Case fmainform.FamigliaCentrale
-                    Case Pelromex.Utils.PanelFamily.Yes_2
+                    Case Pelromex.Utils.PanelFamily.CE64
                         If (OpzioniReport And 2048) <> 0 Then
                             ReportHelper.ShowReport(ReportHelper.ReportType.CentraleDialler, Me, bAnt)
                         End If
@@ -494,7 +496,7 @@ Partial Friend Class frmMain
 
                         End If
 
-                    Case Pelromex.Utils.PanelFamily.Yes_Scatolotto
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         ' Sezione moduli esterni
                         If (OpzioniReport And 2048) <> 0 Then
                             For Each mod_ext As CModuloEsterno In CentraleCorrente.ModuliEsterni
@@ -521,7 +523,7 @@ Partial Friend Class frmMain
                 End If
 
             Else
-                If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore Then
+                If OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore Then
 
                     If (OpzioniReport And 32) <> 0 Then
                         ReportHelper.ShowReport(ReportHelper.ReportType.CentraleAree, Me, bAnt)
@@ -537,7 +539,7 @@ Partial Friend Class frmMain
                     End If
 
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.Yes_2
+                        Case Pelromex.Utils.PanelFamily.CE64
                             If (OpzioniReport And 8192) <> 0 Then
                                 For Each connes As CConnessione In CentraleCorrente.Connessioni
                                     If connes.Definita Then
@@ -546,7 +548,7 @@ Partial Friend Class frmMain
                                     End If
                                 Next
                             End If
-                        Case Pelromex.Utils.PanelFamily.Yes_Scatolotto
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
                             If (OpzioniReport And 8192) <> 0 Then
                                 For Each mod_ext As CModuloEsterno In CentraleCorrente.ModuliEsterni
                                     ' And is not short-circuit, so all three properties are read
@@ -592,7 +594,7 @@ Partial Friend Class frmMain
                     End If
 
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.Yes_2
+                        Case Pelromex.Utils.PanelFamily.CE64
                             If (OpzioniReport And 8192) <> 0 Then
                                 For Each connes As CConnessione In CentraleCorrente.Connessioni
                                     If connes.Definita Then
@@ -601,7 +603,7 @@ Partial Friend Class frmMain
                                     End If
                                 Next
                             End If
-                        Case Pelromex.Utils.PanelFamily.Yes_Scatolotto
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
                             If (OpzioniReport And 8192) <> 0 Then
                                 For Each mod_ext As CModuloEsterno In CentraleCorrente.ModuliEsterni
                                     If mod_ext.Presente And mod_ext.IsCombinatore And Not mod_ext.Escluso Then

@@ -68,8 +68,9 @@ Friend Class frmSetReport
 		Dim Index As Short
 		Dim L As Integer
 		
-		' Small-family panels hide boxes 7, 12 and 13 and relabel box 11.
-		If Pelromex.Utils.GetFamigliaCentrale(fmainform.Modello) = Pelromex.Utils.PanelFamily.ClassicaSMALL Then
+		' DEFENDER panels, whose bit 2048 prints the external modules (printing gives this family
+		' no channels or phone book of the plant), hide boxes 7, 12 and 13 and relabel box 11.
+		If Pelromex.Utils.GetFamigliaCentrale(fmainform.Modello) = Pelromex.Utils.PanelFamily.DEFENDER Then
 			chkRptOpt(7).Visible = False
 			chkRptOpt(12).Visible = False
 			chkRptOpt(13).Visible = False

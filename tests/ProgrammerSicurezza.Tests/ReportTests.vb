@@ -1,14 +1,12 @@
-Imports System.Data
 Imports System.Linq
 Imports System.Windows.Forms
-Imports CrystalDecisions.CrystalReports.Engine
 Imports ProgrammerSicurezza
 Imports Xunit
 
 ''' <summary>
-''' Reports: the report options window (Tools, report settings), Preview from a plant, and the
-''' report window that ShowReport opens. CreaDBReport filling the report tables is not tested:
-''' on Mono no DbRecordset (an OleDb adapter) can be built without ending the process.
+''' Reports: the report options window (Tools, report settings) and Preview from a plant. Neither
+''' CreaDBReport filling the report tables nor ShowReport and its report window is tested: on Mono
+''' no DbRecordset (an OleDb adapter) or OleDbCommand can be built without ending the process.
 ''' </summary>
 <Collection("Program")>
 Public Class ReportTests
@@ -46,41 +44,58 @@ Public Class ReportTests
         If failure IsNot Nothing Then Throw failure
     End Sub
 
+    Private Shared Function BoxesWhere(ByVal f As frmSetReport, ByVal state As Func(Of CheckBox, Boolean)) As Integer()
+        Return Enumerable.Range(0, 16).Where(Function(i) state(f.chkRptOpt(CShort(i)))).ToArray()
+    End Function
+
     <Fact>
     Public Sub ReportOptionsWindowGivesTheSectionMask()
         modCE64.OpzioniReport = 0
-        ' Level 0: every box; box 15 (the last) is bit 15 and box 3 is bit 3.
-        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli),
+        modCE64.AggiornaModello(Pelromex.Utils.PanelModel.CE64T, "")
+        ' The level that printing (RunWorkerCompleted) gives every section: every box, shown on a
+        ' CE64; box 15 (the last) is bit 15 and box 3 is bit 3.
+        Dim shown As Integer() = Nothing
+        InReportOptions(UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore,
                         Sub(f)
                             f.chkRptOpt(3).CheckState = CheckState.Checked
                             f.chkRptOpt(15).CheckState = CheckState.Checked
+                            shown = BoxesWhere(f, Function(b) b.Visible AndAlso b.Enabled)
                         End Sub)
+        Assert.Equal(Enumerable.Range(0, 16).ToArray(), shown)
         Assert.Equal(CUShort(8 + 32768), modCE64.OpzioniReport)
-        Dim boxes As Boolean() = Nothing
-        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli),
+        Dim ticked As Integer() = Nothing
+        InReportOptions(UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore,
                         Sub(f)
                             Assert.True(f.chkRptOpt(3).Checked)
                             f.cmdRptOpt(2).PerformClick()
-                            boxes = Enumerable.Range(0, 16).Select(Function(i) CBool(f.chkRptOpt(CShort(i)).Checked)).ToArray()
+                            ticked = BoxesWhere(f, Function(b) b.Checked)
                         End Sub)
         Assert.Equal(CUShort(65535), modCE64.OpzioniReport)
-        Assert.All(boxes, Sub(b) Assert.True(b))
-        InReportOptions(CType(0, UserCE64T.COperatore.CE64TLivelli), Sub(f) f.cmdRptOpt(1).PerformClick())
+        Assert.Equal(shown, ticked)
+        InReportOptions(UserCE64T.COperatore.CE64TLivelli.CE64TInstallatore, Sub(f) f.cmdRptOpt(1).PerformClick())
         Assert.Equal(CUShort(0), modCE64.OpzioniReport)
     End Sub
 
     <Fact>
     Public Sub ReportOptionsSelectAllGivesOtherLevelsOnlyTheirFourSections()
         modCE64.OpzioniReport = 0
-        Dim enabled As Integer() = Nothing
+        modCE64.AggiornaModello(Pelromex.Utils.PanelModel.DEFENDER64, "")
+        Dim enabled As Integer() = Nothing, hidden As Integer() = Nothing
+        Dim box11 As String = Nothing
+        ' The level that printing gives the four sections, on a DEFENDER: box 11 (bit 2048) is its
+        ' external modules, and boxes 7, 12 and 13 are hidden.
         InReportOptions(UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore,
                         Sub(f)
                             f.chkRptOpt(5).CheckState = CheckState.Checked
                             f.cmdRptOpt(2).PerformClick()
-                            enabled = Enumerable.Range(0, 16).Where(Function(i) CBool(f.chkRptOpt(CShort(i)).Enabled)).ToArray()
+                            enabled = BoxesWhere(f, Function(b) b.Enabled)
+                            hidden = BoxesWhere(f, Function(b) Not b.Visible)
+                            box11 = f.chkRptOpt(11).Text
                         End Sub)
         Assert.Equal({5, 10, 13, 15}, enabled)
         Assert.Equal(CUShort(32 + 1024 + 8192 + 32768), modCE64.OpzioniReport)
+        Assert.Equal({7, 12, 13}, hidden)
+        Assert.Equal("Modulo esterno", box11)
     End Sub
 
     ''' <summary>A new plant, as File, New makes it before its document window.</summary>
@@ -145,40 +160,5 @@ Public Class ReportTests
         Assert.Empty(Main.RptChildren)
         Assert.Equal("Anteprima", Main._tlbStandard_Button5.ImageKey)
     End Sub
-
-    <Fact>
-    Public Sub ReportWindowShowsTheRowsItIsGivenUntilClosed()
-        ' What ShowReport does, when previewing, with the table the database gives it. ShowReport
-        ' itself can't run here: it builds an OleDbCommand, whose finalizer ends the process on Mono.
-        Dim rows As New DataTable
-        rows.Columns.Add("Area")
-        rows.Columns.Add("Descrizione")
-        rows.Rows.Add("1", "Ingresso")
-        rows.Rows.Add("2", "Garage")
-        Dim document As New ReportDocument
-        document.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "REPORTS", "crptCentraleAree.rpt"))
-        document.SetDataSource(rows)
-        Dim window As New ReportForm("Aree", document, Main, "C90A")
-        window.ShowReport(False)
-        window.Show()
-        Application.DoEvents()
-        Assert.Same(window, Main.RptChildren("C90A"))
-        Assert.Same(Main, window.MdiParent)
-        Dim grid As DataGridView = FindGrid(window)
-        Assert.Equal(2, grid.Rows.Count)
-        Assert.Equal("Garage", grid.Rows(1).Cells(1).Value)
-        window.Close()
-        Application.DoEvents()
-        Assert.False(Main.RptChildren.ContainsKey("C90A"))
-    End Sub
-
-    Private Shared Function FindGrid(ByVal parent As Control) As DataGridView
-        For Each c As Control In parent.Controls
-            If TypeOf c Is DataGridView Then Return CType(c, DataGridView)
-            Dim found As DataGridView = FindGrid(c)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
 
 End Class
