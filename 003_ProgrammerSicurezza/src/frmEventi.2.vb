@@ -300,7 +300,8 @@ Partial Friend Class frmEventi
             'può succedere che non sia 0
             Indice = Indice - 1
             NumeroEventi = Indice \ Len(mEvento)
-            pos = 1
+            ' The first event takes the grid's first row, 0 (the header is no row of it).
+            pos = 0
         End If
         IntestaGrigliaEventi()
 

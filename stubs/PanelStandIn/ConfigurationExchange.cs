@@ -116,7 +116,7 @@ namespace PanelStandIn
                 answer = 0;
                 m_User = user;
                 m_SessionType = request[1];
-                m_State.AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_SESSION_OPENED, m_SessionType, request[0]);
+                m_State.AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_SESSION_OPENED, (byte)m_State.Users.IndexOf(user), request[0]);
             }
             Log.Write("config: " + connection.Description + ": session " + (new[] { "programming", "keypad", "monitor" }.ElementAtOrDefault(request[1]) ?? request[1].ToString())
                 + (answer == 0 ? " opened" : " refused (" + answer + ")"));
@@ -209,7 +209,7 @@ namespace PanelStandIn
                     Log.Write("config: area command: " + r.Text);
                     return Status(r.Ok ? CE64TFrame.ST_OK : CE64TFrame.ST_BAD_PARAMETER);
                 case PanelState.O_COM_USC_ALL:
-                    m_State.SetOutputs(record);
+                    m_State.SetOutputs(record, m_User);
                     return Status(CE64TFrame.ST_OK);
                 case PanelState.O_COM_LIN_ALL:
                     if (record.Length != PanelState.L_COM_LIN_ALL) return Status(CE64TFrame.ST_WRONG_LENGTH);

@@ -32,20 +32,27 @@ namespace PanelStandIn
         public bool Writable { get; private set; }
     }
 
-    /// <summary>One entry of the panel's event log, the 10 bytes of an O_MEM_EV_100 event.</summary>
+    /// <summary>
+    /// One entry of the panel's event log. Its code is the old protocol's (O_MEM_EV_100), as 003's
+    /// frmEventi.StringaEvento reads it: 2 and 3 a line's restore and alarm (the item the line from
+    /// 0), 6 and 7 an arm and a disarm (the item the code's user from 0, the partition), 25 an
+    /// output switched (the item the output from 0, the partition 1 on, 0 off), 4 a configuration
+    /// written (a device's, item 0 and partition 0: " n. 00"); 5 and 11 (a session opened, a wrong
+    /// code) carry no detail.
+    /// </summary>
     public class PanelEvent
     {
         /// <summary>The area of an event that belongs to none (003 shows it as "S").</summary>
         public const byte SYSTEM_AREA = 15;
 
-        public const byte EV_ARMED = 1;
-        public const byte EV_DISARMED = 2;
+        public const byte EV_LINE_RESTORED = 2;
         public const byte EV_LINE_ALARM = 3;
         public const byte EV_CONFIGURATION_WRITTEN = 4;
         public const byte EV_SESSION_OPENED = 5;
-        public const byte EV_WRONG_CODE = 6;
-        public const byte EV_LINE_RESTORED = 7;
-        public const byte EV_OUTPUT_CHANGED = 8;
+        public const byte EV_ARMED = 6;
+        public const byte EV_DISARMED = 7;
+        public const byte EV_WRONG_CODE = 11;
+        public const byte EV_OUTPUT_CHANGED = 25;
 
         public DateTime Time;
         public byte Area;
@@ -54,13 +61,13 @@ namespace PanelStandIn
         public byte Partition;
         public byte Extra;
 
-        /// <summary>Year from 2004, month, day, hour, minute, area, event, code, partition, extra.</summary>
+        /// <summary>Year from 2004, month, day, hour, minute, area, event, code, partition, the source (0, a keypad).</summary>
         public byte[] ToRecord()
         {
             return new byte[]
             {
                 (byte)Math.Max(0, Time.Year - 2004), (byte)Time.Month, (byte)Time.Day, (byte)Time.Hour, (byte)Time.Minute,
-                Area, Code, Item, Partition, Extra,
+                Area, Code, Item, Partition, 0,
             };
         }
 
@@ -68,19 +75,40 @@ namespace PanelStandIn
         public const byte EV_NP_ARMED = 52;
 
         /// <summary>
-        /// An O_MEM_EV event: year from 2000, month, day, hour, minute, area (255 none), code,
-        /// subcode (8 bytes); an arm or disarm is EV_NP_ARMED or the next, with two type bytes
-        /// after: the partition and 1 for a total arm (Extra).
+        /// An O_MEM_EV event, as 003's StringaEventoNP and LunghezzaDatiEvento read it: year from
+        /// 2000, month, day, hour, minute, area (255 none), code, subcode (8 bytes). An arm or
+        /// disarm is EV_NP_ARMED or the next (the subcode the user), with two type bytes after: the
+        /// partition and 1 for a total arm (Extra); a line's alarm or restore keeps its code (1 to 8
+        /// are lines'); a session opened is 128 (a connection, the subcode the user); an output
+        /// switched 125 on or 126 off (the subcode the user, Extra; the output a type byte); a
+        /// configuration written 116 and a wrong code 117 (no detail).
         /// </summary>
         public byte[] ToRecordNP()
         {
-            bool arm = Code == EV_ARMED || Code == EV_DISARMED;
+            byte code = Code, sub = Item;
+            byte[] type = new byte[0];
+            switch (Code)
+            {
+                case EV_ARMED:
+                case EV_DISARMED:
+                    code = (byte)(EV_NP_ARMED + Code - EV_ARMED);
+                    type = new byte[] { Partition, Extra };
+                    break;
+                case EV_SESSION_OPENED: code = 128; break;
+                case EV_OUTPUT_CHANGED:
+                    code = (byte)(Partition != 0 ? 125 : 126);
+                    sub = Extra;
+                    type = new byte[] { Item };
+                    break;
+                case EV_CONFIGURATION_WRITTEN: code = 116; break;
+                case EV_WRONG_CODE: code = 117; break;
+            }
             byte[] head = new byte[]
             {
                 (byte)Math.Max(0, Time.Year - 2000), (byte)Time.Month, (byte)Time.Day, (byte)Time.Hour, (byte)Time.Minute,
-                Area == SYSTEM_AREA ? (byte)255 : Area, arm ? (byte)(EV_NP_ARMED + Code - EV_ARMED) : Code, Item,
+                Area == SYSTEM_AREA ? (byte)255 : Area, code, sub,
             };
-            return arm ? head.Concat(new byte[] { Partition, Extra }).ToArray() : head;
+            return head.Concat(type).ToArray();
         }
 
         public override string ToString()
@@ -362,6 +390,15 @@ namespace PanelStandIn
                 {
                     blank[i] = parameters[i];
                 }
+                // The names of table 0 (O_NOMI, as CCentrale.LeggiNomi reads them): the lines', 16 characters each after the table.
+                if (kind.Opcode == O_NOMI && parameters[0] == 0)
+                {
+                    foreach (Line line in Lines.Where(l => l.Number <= 64 && l.Name != null))
+                    {
+                        byte[] name = Encoding.ASCII.GetBytes(line.Name);
+                        Array.Copy(name, 0, blank, 1 + (line.Number - 1) * 16, Math.Min(16, name.Length));
+                    }
+                }
                 return blank;
             }
         }
@@ -563,9 +600,9 @@ namespace PanelStandIn
 
         /// <summary>
         /// O_COM_USC_ALL, 40 bytes: one byte an output, 1 to switch it on, 0 off; outputs past the
-        /// panel's count are left alone.
+        /// panel's count are left alone. The user is the session's, for the event log.
         /// </summary>
-        public void SetOutputs(byte[] record)
+        public void SetOutputs(byte[] record, PanelUser user)
         {
             lock (SyncRoot)
             {
@@ -577,7 +614,8 @@ namespace PanelStandIn
                     {
                         Outputs[i].Active = on;
                         changed.Add(Outputs[i].Id + (on ? " on" : " off"));
-                        AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_OUTPUT_CHANGED, (byte)(i + 1), (byte)(on ? 1 : 0));
+                        AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_OUTPUT_CHANGED, (byte)i, (byte)(on ? 1 : 0));
+                        m_Events[m_Events.Count - 1].Extra = (byte)Users.IndexOf(user);
                     }
                 }
                 if (changed.Count > 0)
@@ -736,26 +774,33 @@ namespace PanelStandIn
         }
 
         /// <summary>
-        /// O_MEM_EV for a group of ten events (group 0 the newest): the count, then each event's
-        /// record (see PanelEvent.ToRecordNP) as many as the page holds, zeros after.
+        /// O_MEM_EV for a group (0 the newest): the count of its events, then ten records, as 003's
+        /// RiempiGrigliaEventiNP reads a group (see PanelEvent.ToRecordNP), newest first, each group
+        /// going on from the last event of the one before. Ten records of 8 bytes leave 3 of the
+        /// page's 83, so a group takes the next events only while each slot left still has its 8
+        /// bytes (one event with type bytes a group); a slot left is empty: code 0 in area 254,
+        /// which 003 does not show.
         /// </summary>
         public byte[] EventGroup(byte group)
         {
             lock (SyncRoot)
             {
-                byte[] page = new byte[L_MEM_EV];
-                int first = m_Events.Count - 1 - group * 10;
-                int count = 0;
-                int p = 1;
-                for (int i = first; i >= 0 && i > first - 10; i--)
+                byte[] page = null;
+                int next = m_Events.Count - 1;
+                for (int g = 0; g <= group; g++)
                 {
-                    byte[] record = m_Events[i].ToRecordNP();
-                    if (p + record.Length > page.Length) break;
-                    Array.Copy(record, 0, page, p, record.Length);
-                    p += record.Length;
-                    count++;
+                    page = new byte[L_MEM_EV];
+                    int count = 0, p = 1;
+                    for (; next >= 0 && count < 10; next--, count++)
+                    {
+                        byte[] record = m_Events[next].ToRecordNP();
+                        if (p + record.Length + (9 - count) * 8 > page.Length) break;
+                        Array.Copy(record, 0, page, p, record.Length);
+                        p += record.Length;
+                    }
+                    page[0] = (byte)count;
+                    for (; count < 10; count++, p += 8) page[p + 5] = 254;
                 }
-                page[0] = (byte)count;
                 return page;
             }
         }
@@ -769,7 +814,7 @@ namespace PanelStandIn
                 {
                     byte partition;
                     Byte.TryParse(id, out partition);
-                    AddEvent((byte)(op.AreaNumber - 1), op.On ? PanelEvent.EV_ARMED : PanelEvent.EV_DISARMED, 0, partition);
+                    AddEvent((byte)(op.AreaNumber - 1), op.On ? PanelEvent.EV_ARMED : PanelEvent.EV_DISARMED, (byte)Users.IndexOf(op.User), partition);
                     m_Events[m_Events.Count - 1].Extra = (byte)(op.Total ? 1 : 0);
                 }
             }
@@ -784,7 +829,7 @@ namespace PanelStandIn
                     Partition partition = FindPartition(line.PartitionId);
                     byte p;
                     Byte.TryParse(line.PartitionId, out p);
-                    AddEvent((byte)(partition.AreaNumber - 1), alarm ? PanelEvent.EV_LINE_ALARM : PanelEvent.EV_LINE_RESTORED, (byte)line.Number, p);
+                    AddEvent((byte)(partition.AreaNumber - 1), alarm ? PanelEvent.EV_LINE_ALARM : PanelEvent.EV_LINE_RESTORED, (byte)(line.Number - 1), p);
                 }
             }
             foreach (Keypad k in m_Keypads.Values)

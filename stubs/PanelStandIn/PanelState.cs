@@ -62,6 +62,8 @@ namespace PanelStandIn
         public string AreaName;
         public bool Total;
         public bool On;
+        /// <summary>The code that armed or disarmed.</summary>
+        public PanelUser User;
         public List<string> ChangedPartitions = new List<string>();
     }
 
@@ -278,7 +280,7 @@ namespace PanelStandIn
                     }
                 }
 
-                ArmOperation operation = new ArmOperation { AreaNumber = area.Number, AreaName = area.Name, Total = total, On = on };
+                ArmOperation operation = new ArmOperation { AreaNumber = area.Number, AreaName = area.Name, Total = total, On = on, User = user };
                 foreach (Partition partition in targets)
                 {
                     if (partition.Armed != on)
