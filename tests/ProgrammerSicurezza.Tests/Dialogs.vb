@@ -42,6 +42,18 @@ Friend Module Dialogs
                   End Sub)
     End Sub
 
+    ''' <summary>Types the file name into the next Open or Save dialog and confirms it; seen first looks at the dialog as shown.</summary>
+    Friend Sub AnswerFileDialog(ByVal fileName As String, Optional ByVal seen As Action(Of Form) = Nothing)
+        WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+                  Sub(f)
+                      If seen IsNot Nothing Then seen(f)
+                      For Each c As Control In AllControls(f)
+                          If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = fileName
+                      Next
+                      f.AcceptButton.PerformClick()
+                  End Sub)
+    End Sub
+
     Friend Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls
             Yield c

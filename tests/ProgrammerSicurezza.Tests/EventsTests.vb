@@ -3,8 +3,9 @@ Imports ProgrammerSicurezza
 Imports Xunit
 
 ''' <summary>
-''' The panel's event log on a DEFENDER panel (the stand-in as model 3, the new protocol) as a user
-''' reaches it: Connetti, Download events, the grid of frmEventi, its details, read again and export.
+''' The panel's event log on a CE64 panel (the stand-in as model 0) and a DEFENDER panel (model 3, the
+''' new protocol) as a user reaches it: Connetti, Download events, the grid of frmEventi, its details,
+''' read again and export.
 ''' </summary>
 <Collection("Program")>
 Public Class EventsTests
@@ -62,114 +63,126 @@ Public Class EventsTests
         Return ev.fgrdEventi.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) <> "!").ToList()
     End Function
 
-    ''' <summary>
-    ''' Download events on a DEFENDER panel lists the arm (code 52, a multiple event "+") and the
-    ''' line's alarm with today's time and a description.
-    ''' </summary>
-    <Fact>
-    Public Sub DefenderDownloadShowsTheArmAndTheLinesAlarm()
-        Using panel As New StandInPanel(PanelCode, "--model", "3")
-            Dim ev As frmEventi = Download(panel)
-            Dim today As String = Now.ToString("dd/MM/yyyy")
-            Dim r = Rows(ev)
-            Assert.Contains(r, Function(x) CStr(x.Cells(0).Value).StartsWith(today) AndAlso CStr(x.Cells(3).Value) = "52" AndAlso CStr(x.Cells(2).Value) = "+" AndAlso CStr(x.Cells(1).Value) <> "")
-            Assert.Contains(r, Function(x) CStr(x.Cells(3).Value) = "3" AndAlso CStr(x.Cells(1).Value) <> "")
-        End Using
-    End Sub
+    ''' <summary>The text of the strings files' id, in the program's language.</summary>
+    Private Shared Function Testo(ByVal id As Integer) As String
+        Return GetLocaleString(IDLingua, "str" & id)
+    End Function
 
-    ''' <summary>
-    ''' A double-click on a multiple event (the arm, "+") opens its details in frmAdvanceEventi:
-    ''' its code and the two type bytes the arm carries (the partition, 1 for a total arm).
-    ''' </summary>
-    <Fact>
-    Public Sub DoubleClickOnAMultipleEventShowsItsDetails()
-        Using panel As New StandInPanel(PanelCode, "--model", "3")
-            Dim ev As frmEventi = Download(panel)
-            ev.fgrdEventi.CurrentCell = Rows(ev).First(Function(x) CStr(x.Cells(2).Value) = "+").Cells(0)
-            Dim details As New List(Of String)
-            Dialogs.WhenShown(Of frmAdvanceEventi)(Sub(f)
-                                                       For Each r As DataGridViewRow In f.fgrdAdvanceEventi.Rows
-                                                           details.Add(r.Cells(0).Value & "=" & r.Cells(1).Value)
-                                                       Next
-                                                       f.Close()
-                                                   End Sub)
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ev.fgrdEventi, {EventArgs.Empty})
-            Assert.Contains("Cod.=52", details)
-            Assert.Contains("Tipo 1=001 - 00000001", details)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Once the download is over, cmdEventi is enabled while the session is open, and reads the
-    ''' events again: a disarm made on the panel since shows (CE64: event 2; DEFENDER: code 53).
-    ''' </summary>
-    <Theory>
-    <InlineData("0", "2")>
-    <InlineData("3", "53")>
-    Public Sub ReadAgainShowsTheEventsSinceTheDownload(ByVal model As String, ByVal disarm As String)
-        Using panel As New StandInPanel(PanelCode, "--model", model)
-            Dim ev As frmEventi = Download(panel)
-            Assert.DoesNotContain(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
-            Assert.True(PumpUntil(Function() ev.cmdEventi.Enabled, 10000))
-            panel.Command("disarm 1")
-            WithDialogs(Sub()
-                            ev.cmdEventi.PerformClick()
-                            PumpUntil(Function() modCE64.AzioneSelezionata = 0, 60000)
-                        End Sub)
-            Assert.Contains(Rows(ev), Function(x) CStr(x.Cells(3).Value) = disarm)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' The newest hundred events all of area 2, which a DEFENDER's grid does not show (only area 1
-    ''' and the panel's own): Export is enabled all the same and writes the header alone, to the
-    ''' file name it suggests for the new protocol.
-    ''' </summary>
-    <Fact>
-    Public Sub ExportWithNoEventShownWritesTheHeaderAlone()
+    ''' <summary>Export, answering the save dialog with a new file: the file's lines; suggested is the name the dialog offered.</summary>
+    Private Function Export(ByVal ev As frmEventi, ByRef suggested As String) As String()
         Dim csv As String = Path.Combine(Path.GetTempPath(), "eventi-" & Guid.NewGuid().ToString("N") & ".csv")
-        Using panel As New StandInPanel(PanelCode, "--model", "3", "--partition", "1:1", "--partition", "2:1", "--partition", "3:2")
-            Try
-                Dim line9 = Enumerable.Range(1, 50).SelectMany(Function(i) {"open Line 9", "close Line 9"})
-                Dim ev As frmEventi = Download(panel, {"arm 2"}.Concat(line9).ToArray())
-                Assert.Empty(Rows(ev))
-                Assert.True(ev.cmdEsportaEventi.Enabled)
-                Dim suggested As String = Nothing
-                Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-                                  Sub(f)
-                                      suggested = Main.dlgCommonDialogSave.FileName
-                                      For Each c As Control In Dialogs.AllControls(f)
-                                          If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = csv
-                                      Next
-                                      For Each c As Control In Dialogs.AllControls(f)
-                                          If TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Salva")) Then CType(c, Button).PerformClick()
-                                      Next
-                                  End Sub)
-                ev.cmdEsportaEventi.PerformClick()
-                Assert.Equal("Memoria_Eventi.csv", suggested)
-                Dim lines As String() = File.ReadAllLines(csv)
-                Assert.Equal(1, lines.Length)
-                Assert.StartsWith("""N."",", lines(0))
-            Finally
-                If File.Exists(csv) Then File.Delete(csv)
-            End Try
-        End Using
-    End Sub
+        Dim seen As String = Nothing
+        Try
+            Dialogs.AnswerFileDialog(csv, Sub(f) seen = Main.dlgCommonDialogSave.FileName)
+            ev.cmdEsportaEventi.PerformClick()
+            suggested = seen
+            Return File.ReadAllLines(csv)
+        Finally
+            If File.Exists(csv) Then File.Delete(csv)
+        End Try
+    End Function
+
+    ''' <summary>A row as the grid shows it: its number, then its visible cells, each quoted as in the CSV file.</summary>
+    Private Shared Function Csv(ByVal ev As frmEventi, ByVal r As DataGridViewRow) As String
+        Dim cells = ev.fgrdEventi.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) r.Cells(c.Index).Value)
+        Return String.Join(",", {r.HeaderCell.Value}.Concat(cells).Select(Function(v) """" & CStr(v) & """"))
+    End Function
 
     ''' <summary>
-    ''' On a CE64 the window ends within the main window's area for windows, so its buttons show;
-    ''' maximised, it takes that area's width (its Resize forced the width and never ended).
+    ''' Download events on a CE64 panel (the stand-in as model 0) after area 1 armed, line 2 opened
+    ''' and closed in it and area 1 disarmed: each event once, newest first from the grid's first
+    ''' row (no "!" row before it), in its area, with the description 003 gives its code: the line's
+    ''' restore (2) and alarm (3) line 2 by number and the stand-in's name for it, the disarms (7) and
+    ''' arms (6) user 1 and the partition, the session opened (5) the panel's own. Export writes the
+    ''' rows shown to the file picked; the window ends within the main window's area (maximised, it
+    ''' takes that area's width); the read-again button reads an arm made since.
     ''' </summary>
     <Fact>
-    Public Sub TheWindowAndItsButtonsFitTheMainWindowMaximisedOrNot()
+    Public Sub CE64DownloadShowsEachEventOnceInOrderAndExportsIt()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
-            Dim ev As frmEventi = Download(panel)
+            Dim ev As frmEventi = Download(panel, "arm 1", "open Line 2", "close Line 2", "disarm 1")
+            Dim r = ev.fgrdEventi.Rows.Cast(Of DataGridViewRow).ToList()
+            Assert.Equal({"7", "7", "2", "3", "6", "6", "5"}, r.Select(Function(x) CStr(x.Cells(3).Value)))
+            Assert.Equal({"1", "1", "1", "1", "1", "1", "S"}, r.Select(Function(x) CStr(x.Cells(1).Value)))
+            Assert.StartsWith(Now.ToString("dd/MM/yyyy"), CStr(r(0).Cells(0).Value))
+            Assert.Equal(Testo(5002) & " " & Testo(1053) & " n. 02 - Line 2", r(2).Cells(2).Value)
+            Assert.Equal(Testo(5003) & " " & Testo(1053) & " n. 02 - Line 2", r(3).Cells(2).Value)
+            Assert.StartsWith(Testo(5006) & " - " & Testo(1289) & " n. 01", CStr(r(5).Cells(2).Value))
+            Assert.Contains(" - Part. 01 - ", CStr(r(5).Cells(2).Value))
+            Assert.Contains(" - Part. 02 - ", CStr(r(0).Cells(2).Value))
+
+            Dim suggested As String = Nothing
+            Dim lines As String() = Export(ev, suggested)
+            Assert.Equal("Eventi_Area_1.csv", suggested)
+            ' The area line, the header, then one line a row shown.
+            Assert.Equal({"""" & Testo(1051) & " 1""", lines(1)}.Concat(r.Select(Function(x) Csv(ev, x))), lines)
+
             Dim area As Control = Main.Controls.OfType(Of MdiClient)().Single()
             Assert.InRange(ev.Bottom, 0, area.ClientSize.Height)
             ev.WindowState = FormWindowState.Maximized
             Application.DoEvents()
             Assert.Equal(area.ClientSize.Width, ev.ClientSize.Width)
             Assert.InRange(ev.cmdEventi.Right, 0, ev.picEventi.ClientSize.Width)
+
+            ReadAgain(ev, panel)
+            Assert.Equal({"6", "6", "7"}, ev.fgrdEventi.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(x) CStr(x.Cells(3).Value)))
+        End Using
+    End Sub
+
+    ''' <summary>Once the download is over, the read-again button (enabled while the session is open) after an arm made on the panel.</summary>
+    Private Sub ReadAgain(ByVal ev As frmEventi, ByVal panel As StandInPanel)
+        Assert.True(PumpUntil(Function() ev.cmdEventi.Enabled, 10000))
+        panel.Command("arm 1")
+        WithDialogs(Sub()
+                        ev.cmdEventi.PerformClick()
+                        PumpUntil(Function() modCE64.AzioneSelezionata = 0, 120000)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Download events on a DEFENDER panel (the stand-in as model 3, the new protocol) after area 1
+    ''' armed, line 2 opened and closed in it, area 1 disarmed and area 2 armed: each event of area
+    ''' 1 and the panel once, newest first, with the description 003 gives its code (area 2's, which
+    ''' a DEFENDER's grid does not show, left out): the disarms (53) and arms (52) of a total arm,
+    ''' multiple events ("+"), the line's restore (2) and alarm (3) with line 2 (from 0) as their
+    ''' subcode, the session opened (128). A double-click on the first arm opens its details: its
+    ''' code and its type bytes (the partition, 1 for a total arm). Export writes the rows shown, to
+    ''' the file name it suggests for this family; the read-again button reads an arm made since.
+    ''' </summary>
+    <Fact>
+    Public Sub DefenderDownloadShowsEachEventOnceInOrderAndExportsIt()
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--partition", "1:1", "--partition", "2:1", "--partition", "3:2")
+            Dim ev As frmEventi = Download(panel, "arm 1", "open Line 2", "close Line 2", "disarm 1", "arm 2")
+            Dim r = Rows(ev)
+            Assert.Equal({"53", "53", "2", "3", "52", "52", "128"}, r.Select(Function(x) CStr(x.Cells(3).Value)))
+            Assert.All(r, Sub(x) Assert.StartsWith(Now.ToString("dd/MM/yyyy"), CStr(x.Cells(0).Value)))
+            Assert.Equal({"1", "1"}, {r(2), r(3)}.Select(Function(x) CStr(x.Cells(4).Value)))
+            Assert.Equal(Testo(7002) & " - " & Testo(1079), r(2).Cells(1).Value)
+            Assert.Equal(Testo(7003) & " - " & Testo(1079), r(3).Cells(1).Value)
+            Assert.Equal({"+", "+", " ", " ", "+", "+", " "}, r.Select(Function(x) CStr(x.Cells(2).Value)))
+            Assert.StartsWith(Testo(7052) & " - " & Testo(1974), CStr(r(5).Cells(1).Value))
+
+            ev.fgrdEventi.CurrentCell = r(5).Cells(0)
+            Dim details As New List(Of String)
+            Dialogs.WhenShown(Of frmAdvanceEventi)(Sub(f)
+                                                       For Each d As DataGridViewRow In f.fgrdAdvanceEventi.Rows
+                                                           details.Add(d.Cells(0).Value & "=" & d.Cells(1).Value)
+                                                       Next
+                                                       f.Close()
+                                                   End Sub)
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ev.fgrdEventi, {EventArgs.Empty})
+            Assert.Contains("Cod.=52", details)
+            Assert.Contains("Tipo 0=001 - 00000001", details)
+            Assert.Contains("Tipo 1=001 - 00000001", details)
+
+            Dim suggested As String = Nothing
+            Dim lines As String() = Export(ev, suggested)
+            Assert.Equal("Memoria_Eventi.csv", suggested)
+            Assert.StartsWith("""N."",", lines(0))
+            Assert.Equal({lines(0)}.Concat(r.Select(Function(x) Csv(ev, x))), lines)
+
+            ReadAgain(ev, panel)
+            Assert.Equal({"52", "52", "53"}, Rows(ev).Take(3).Select(Function(x) CStr(x.Cells(3).Value)))
         End Using
     End Sub
 

@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The modem options as a user reaches them from the main window's connection bar (cmdOption),
-''' and the sessions with the stand-in panel that frmLogin chooses (remote keypad, monitor) and the event log.
+''' and the sessions with the stand-in panel that frmLogin chooses (remote keypad, monitor).
 ''' </summary>
 <Collection("Program")>
 Public Class MonitorAndEventsTests
@@ -107,63 +107,6 @@ Public Class MonitorAndEventsTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Download events on a CE64 panel (the stand-in as model 0): after an area armed and a line
-    ''' opened in it, frmEventi lists those events with time, area and description, and Export
-    ''' writes the rows shown to the CSV file picked in the save dialog.
-    ''' </summary>
-    <Fact>
-    Public Sub EventsDownloadShowsTheStandInsEventsAndExportsThem()
-        Dim csv As String = Path.Combine(Path.GetTempPath(), "eventi-" & Guid.NewGuid().ToString("N") & ".csv")
-        ' The download takes the panel's model (CE64T) for the program: given back at the end.
-        Dim modello As Pelromex.Utils.PanelModel = Main.Modello
-        Using panel As New StandInPanel(PanelCode, "--model", "0")
-            PointAt(Main, panel)
-            Try
-                ' File, New as a user finds it: enabled again once the last session's end is handled.
-                Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
-                WithDialogs(Sub() Main.mnuNuovo.PerformClick())
-                Connect()
-                panel.Command("arm 1")
-                panel.Command("open Line 1")
-                Dim ev As frmEventi = Nothing
-                WithDialogs(Sub()
-                                Main.mnuScaricoEventi.PerformClick()
-                                PumpUntil(Function()
-                                              ev = Application.OpenForms.OfType(Of frmEventi)().FirstOrDefault(Function(f) f.Visible)
-                                              Return ev IsNot Nothing AndAlso modCE64.AzioneSelezionata = 0
-                                          End Function, 30000)
-                            End Sub)
-                Assert.NotNull(ev)
-                Dim rows = ev.fgrdEventi.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) <> "!").ToList()
-                Dim today As String = Now.ToString("dd/MM/yyyy")
-                ' Event 1 (the partitions armed) and 3 (the line's alarm), in area 1, with their text.
-                Assert.Contains(rows, Function(r) CStr(r.Cells(0).Value).StartsWith(today) AndAlso CStr(r.Cells(1).Value) = "1" AndAlso CStr(r.Cells(3).Value) = "1" AndAlso CStr(r.Cells(2).Value) <> "")
-                Assert.Contains(rows, Function(r) CStr(r.Cells(1).Value) = "1" AndAlso CStr(r.Cells(3).Value) = "3")
-
-                ' The save dialog (Mono's file dialog form): the file name typed, Save.
-                Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-                                  Sub(f)
-                                      For Each c As Control In Dialogs.AllControls(f)
-                                          If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = csv
-                                      Next
-                                      For Each c As Control In Dialogs.AllControls(f)
-                                          If TypeOf c Is Button AndAlso (c.Text.Contains("Save") OrElse c.Text.Contains("Salva")) Then CType(c, Button).PerformClick()
-                                      Next
-                                  End Sub)
-                ev.cmdEsportaEventi.PerformClick()
-                Dim lines As String() = File.ReadAllLines(csv)
-                ' The area line, the header, then one line a row shown.
-                Assert.Equal(rows.Count + 2, lines.Length)
-                Assert.Contains(CStr(rows(0).Cells(2).Value), lines(2))
-                ev.Close()
-            Finally
-                If File.Exists(csv) Then File.Delete(csv)
-                Main.Modello = modello
-                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
-            End Try
-        End Using
-    End Sub
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
