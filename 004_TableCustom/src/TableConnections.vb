@@ -118,18 +118,20 @@ Public Class TableConnections
         ' connessioni("2"). The event title Tag "-1--1" splits with an empty first part, so it
         ' matches no case.
         Dim parts() As String = Split(ctrl.Tag, "-")
+        ' Cutting the text puts the caret at the start, so each cut puts it back where it was.
+        Dim caret As Integer = ctrl.SelectionStart
         Select Case parts(0)
 
             Case "0"
                 ' Assigning Text raises TextChanged again, so the nested call also reports the
                 ' shortened value.
-                If ctrl.Text.Length > 16 Then ctrl.Text = ctrl.Text.Substring(0, 16)
+                If ctrl.Text.Length > 16 Then ctrl.Text = ctrl.Text.Substring(0, 16) : ctrl.SelectionStart = caret
                 RaiseEvent changeTextConnessioni(ctrl.Text, Nothing, connessioni("" & parts(1) - 1))
             Case "1"
                 ' A lone "+" is kept so a number can start with a sign; any other non-numeric text
                 ' clears the cell.
                 If IsNumeric(ctrl.Text) Or StrComp(ctrl.Text, "+") = 0 Then
-                    If ctrl.Text.Length > 30 Then ctrl.Text = ctrl.Text.Substring(0, 30)
+                    If ctrl.Text.Length > 30 Then ctrl.Text = ctrl.Text.Substring(0, 30) : ctrl.SelectionStart = caret
                     RaiseEvent changeTextConnessioni(Nothing, ctrl.Text, connessioni("" & parts(1) - 1))
                 Else
                     ctrl.Text = ""

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports TableCustom
 Imports Xunit
@@ -50,13 +51,21 @@ Public Class TableConnectionsTests
 
     <Fact>
     Public Sub ContactEditsAreCutOrClearedAsTheColumnRequires()
-        Using t = Tabella()
+        Using f As New Form(), t = Tabella()
+            f.Controls.Add(t)
+            f.Show()
             Dim visti As New List(Of Object())
             AddHandler t.changeTextConnessioni, Sub(n, tel, obj) visti.Add({n, tel, obj})
             Dim celle = t.Controls(0).Controls.OfType(Of TextBox)().Where(Function(c) c.Name = "txctrl").ToList()
-            celle.Single(Function(c) CStr(c.Tag) = "0-2").Text = "Un nome molto piu lungo"
+            ' Keys typed at the end of the name, as the window system hands them to the cell.
+            Dim nome = celle.Single(Function(c) CStr(c.Tag) = "0-2")
+            nome.SelectionStart = nome.Text.Length
+            Dim wndProc = GetType(TextBox).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each ch In " Maria Verdi Rossi"
+                wndProc.Invoke(nome, {Message.Create(nome.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+            Next
             celle.Single(Function(c) CStr(c.Tag) = "1-1").Text = "abc"
-            Assert.Equal(New Object() {"Un nome molto pi", Nothing, "C2"}, visti.Last(Function(v) v(0) IsNot Nothing))
+            Assert.Equal(New Object() {"Anna Maria Verdi", Nothing, "C2"}, visti.Last(Function(v) v(0) IsNot Nothing))
             Assert.Equal(New Object() {Nothing, "", "C1"}, visti.Last())
         End Using
     End Sub
