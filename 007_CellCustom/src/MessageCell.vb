@@ -18,6 +18,9 @@ Public Class MessageCell
         ' runs only for a text box editor.
         If TypeOf DataGridView.EditingControl Is TextBox Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
+        ' Shared slot naming the cell under edit, which both handlers below write to. Set before
+        ' the editor takes this cell's value.
+        Parameters.Message = Me
 
         ' text view selected
         If TypeOf DataGridView.EditingControl Is TextSMSEditingControl Then
@@ -31,9 +34,6 @@ Public Class MessageCell
             ctl2.Text = Me.Value
         End If
 
-        ' Shared slot naming the cell under edit. Both handlers below write there, not to Me, so
-        ' the value lands in whichever cell last began editing.
-        Parameters.Message = Me
         row = rowIndex
     End Sub
 
@@ -77,7 +77,7 @@ Public Class MessageCell
     ' Donne le type de la valeur normale
     Public Overrides ReadOnly Property ValueType() As System.Type
         Get
-            Return GetType(Date)
+            Return GetType(String)
         End Get
     End Property
     ' Donne la nouvelle valeur par défaut d'une ligne

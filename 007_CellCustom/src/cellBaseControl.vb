@@ -11,7 +11,8 @@ Public Class cellBaseControl
     Dim modeSel As Byte
     ''' <summary>
     ''' While False, changes made from code to the text box or lists raise no ValueChanged. Every
-    ''' writer below sets it back to True at the end.
+    ''' writer below sets it back to True at the end, but fillCombo, which the Text setter calls, to
+    ''' what it was.
     ''' </summary>
     Dim enEvent As Boolean = True
     ''' <summary>
@@ -117,6 +118,7 @@ Public Class cellBaseControl
     Public Sub fillCombo(ByRef st() As String, ByRef st2() As String)
 
         If Not yetComboFilled Then
+            Dim en As Boolean = enEvent
             Dim var As String
             Dim var2 As String
             If st IsNot Nothing Then
@@ -135,7 +137,7 @@ Public Class cellBaseControl
                 ComboBox2.SelectedIndex = 0
                 ComboBox3.SelectedIndex = 0
                 ComboBox4.SelectedIndex = 0
-                enEvent = True
+                enEvent = en
             End If
 
             If st2 IsNot Nothing Then
@@ -145,7 +147,7 @@ Public Class cellBaseControl
 
                 Next
                 ComboBox5.SelectedIndex = 0
-                enEvent = True
+                enEvent = en
             End If
 
             ' Set even when both arrays are Nothing, so a later call with real arrays adds

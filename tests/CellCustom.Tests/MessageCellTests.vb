@@ -5,8 +5,9 @@ Imports Xunit
 Public Class MessageCellTests
 
     ' Edits the first cell of a one-column grid of MessageCells in the given mode, as a user
-    ' would: the grid begins the edit, the user changes the editor, the grid ends the edit.
-    Private Shared Function Modifica(ByVal modo As Byte, ByVal iniziale As String, ByVal azione As Action(Of Control)) As Object
+    ' would: the grid begins the edit, the user changes the editor, the grid ends the edit;
+    ' then poi, if given, goes on in the same grid.
+    Private Shared Function Modifica(ByVal modo As Byte, ByVal iniziale As String, ByVal azione As Action(Of Control), Optional ByVal poi As Action(Of DataGridView) = Nothing) As Object
         Using f As New Form(), g As New DataGridView()
             Dim col As New DataGridViewColumn(New MessageCell())
             g.Columns.Add(col)
@@ -24,17 +25,35 @@ Public Class MessageCellTests
             Assert.True(g.BeginEdit(True))
             azione(g.EditingControl)
             Assert.True(g.EndEdit())
+            If poi IsNot Nothing Then poi(g)
             Assert.Equal(0, errori)
             Return g.Rows(0).Cells(0).Value
         End Using
     End Function
 
     <Fact>
-    Public Sub ATypedSmsCommitsToTheCell()
+    Public Sub ATypedSmsCommitsToTheCellAndStaysWhenAWordCellIsOpenedAndLeft()
         Dim v = Modifica(cellBaseControl.MODE_TEXT, "vecchio",
             Sub(ed)
                 Assert.Equal("vecchio", ed.Text)
                 ed.Controls.OfType(Of TextBox)().Single().Text = "Allarme in casa"
+            End Sub,
+            Sub(g)
+                ' A word cell opened and cancelled keeps its words (QUATTRO is in no list) and
+                ' leaves the SMS edited before as it was.
+                g.Rows.Add()
+                Dim parole As MessageCell = g.Rows(1).Cells(0)
+                parole.selectedMode = cellBaseControl.MODE_COMBO
+                parole.Value = "Nessuna voce-UNO-QUATTRO-TRE-UNO"
+                g.CurrentCell = parole
+                Assert.True(g.BeginEdit(True))
+                Assert.True(g.CancelEdit())
+                Assert.Equal("Nessuna voce-UNO-QUATTRO-TRE-UNO", parole.Value)
+                ' A blank word cell, opened and left for another cell, takes the lists' first words.
+                parole.Value = Nothing
+                Assert.True(g.BeginEdit(True))
+                g.CurrentCell = g.Rows(0).Cells(0)
+                Assert.Equal("Nessuna voce-Nessuna voce-Nessuna voce-Nessuna voce-Nessuna voce", parole.Value)
             End Sub)
         Assert.Equal("Allarme in casa", v)
     End Sub
