@@ -115,6 +115,11 @@ Public Class ContainerPartizioni
         lv = ListViewCollection("" + numero)
         PanelPartizioni.Controls.Remove(lv)
         ListViewCollection.Remove("" + numero)
+        ' The partition's entry and its items' keys go too, so the number can be added again.
+        If Partizioni.Contains("" + numero) Then Partizioni.Remove("" + numero)
+        For i As Integer = ListItems.Count To 1 Step -1
+            If lv.Items.Contains(ListItems(i)) Then ListItems.Remove(i)
+        Next
         Call UpdateGUI()
     End Sub
 

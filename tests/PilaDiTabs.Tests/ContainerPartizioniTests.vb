@@ -40,15 +40,17 @@ Public Class ContainerPartizioniTests
     End Sub
 
     <Fact>
-    Public Sub RemovingTheLastItemBringsBackTheEmptyRowAndRemovePartitionDropsTheList()
+    Public Sub RemovingTheLastItemBringsBackTheEmptyRowAndARemovedPartitionCanBeAddedAgain()
         Using c As New ContainerPartizioni()
             c.addPartizione("Giorno", "1")
-            c.addPartizione("Notte", "2")
+            c.addPartizione("Notte", "2", "P2")
             c.addItem(1, 1, "Ingresso", "L1")
             c.removeItem(1, 1)
             Assert.Equal({""}, Liste(c)(0).Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             c.removePartizione("2")
             Assert.Single(Liste(c))
+            c.addPartizione("Notte", "2", "P2")
+            Assert.Equal({""}, Liste(c)(1).Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             c.clearAll()
             Assert.Empty(Liste(c))
         End Using
