@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its authentication port (the logins and logouts of sessions).
+
 using System;
 using System.Linq;
 using System.Net;

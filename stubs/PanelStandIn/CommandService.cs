@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its command port (arm, disarm and refresh in an area).
+
 using System;
 using System.Net.Sockets;
 using DevicesSupport.ControlPanel.Protocol;

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: a link on which the panel driver exchanges configuration with it.
+
 using System;
 using System.IO;
 

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its side of the panel driver's configuration exchange.
+
 using System;
 using System.IO;
 using System.Linq;

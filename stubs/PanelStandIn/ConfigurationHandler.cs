@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the handler that serves one configuration connection.
+
 namespace PanelStandIn
 {
     /// <summary>

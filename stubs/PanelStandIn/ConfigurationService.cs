@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its configuration port, which hands each session to a handler.
+
 using System;
 using System.Net.Sockets;
 using DevicesSupport.ControlPanel.Protocol;

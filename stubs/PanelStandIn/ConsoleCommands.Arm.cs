@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the console commands arm and disarm.
+
 using System;
 using System.Linq;
 

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its console commands (status, open, close, quit).
+
 using System;
 using System.Threading;
 

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its monitor port, which pushes the panel's status and events.
+
 using System;
 using System.Collections.Generic;
 using System.Linq;

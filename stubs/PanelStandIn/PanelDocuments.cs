@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the STATUS and EVENT documents it sends.
+
 using System.Linq;
 using DevicesSupport.ControlPanel.Protocol;
 

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its memory (configuration blocks, event log, remote keypad).
+
 using System;
 using System.Collections.Generic;
 using System.Globalization;

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the panel on the network (its four ports, sessions and state).
+
 using System;
 
 namespace PanelStandIn

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the settings of its memory, model and serial port.
+
 using System.Collections.Generic;
 
 namespace PanelStandIn

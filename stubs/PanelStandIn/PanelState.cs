@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its state (areas, partitions, lines, outputs, codes) and arming.
+
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its serial port, which carries the configuration exchange.
+
 using System;
 using System.IO;
 using System.IO.Ports;

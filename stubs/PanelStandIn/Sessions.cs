@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: the sessions opened by logins, and their registry.
+
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: one listening port, serving each connection on its own thread.
+
 using System;
 using System.Collections.Generic;
 using System.Net;

@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: how its documents travel on a connection (UTF-8, one after another).
+
 using System;
 using System.IO;
 using System.Text;
