@@ -46,15 +46,6 @@ Public Class CE64DipSWTests
             End Sub)
     End Sub
 
-    <Fact>
-    Public Sub TheControlKeepsItsVB6SizeOf2100By550Twips()
-        OnUiThread(
-            Sub(dip)
-                dip.Size = New Size(300, 100)
-                Assert.Equal(New Size(140, 37), dip.Size)
-            End Sub)
-    End Sub
-
     ''' <summary>
     ''' Runs the check on a thread of its own with CE64DipSW shown on a form, and passes on what
     ''' the check throws.

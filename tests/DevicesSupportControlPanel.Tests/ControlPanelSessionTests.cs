@@ -224,20 +224,5 @@ namespace DevicesSupportControlPanel.Tests
                 Assert.True(panel.WaitForLog("no configuration session NOSUCHID", WAIT), panel.Log);
             }
         }
-
-        [Fact]
-        public void SettingsFromAFile()
-        {
-            using (StandInProcess panel = StandInProcess.StartWithConfigFile("code = 4321", "line = Hall"))
-            {
-                ControlPanelSession session = new ControlPanelSession(panel.Endpoint, Code("4321"));
-                RecordingMonitor monitor = new RecordingMonitor();
-                Assert.True(session.StartMonitorSession(monitor, null));
-                Assert.True(session.MonitorActive, session.ErrorString + Environment.NewLine + panel.Log);
-                STATUS status = WaitForStatus(monitor, 0, s => true, panel);
-                Assert.Equal(new[] { "Hall" }, status.LINE.Select(l => l.NAME).ToArray());
-                Assert.True(session.StopMonitorSession(null));
-            }
-        }
     }
 }

@@ -72,32 +72,6 @@ namespace DevicesSupportControlPanel.Tests
             }.Concat(settings).ToArray());
         }
 
-        /// <summary>Starts the stand-in with its address and four free ports in a settings file, then the given settings.</summary>
-        public static StandInProcess StartWithConfigFile(params string[] settingsLines)
-        {
-            string file = Path.Combine(Path.GetTempPath(), "panelstandin-" + Guid.NewGuid().ToString("N") + ".conf");
-            try
-            {
-                return startWithRetry(ports =>
-                {
-                    File.WriteAllLines(file, new[]
-                    {
-                        "# the stand-in's settings for this test",
-                        "address = 127.0.0.1",
-                        "auth-port = " + ports[0],
-                        "command-port = " + ports[1],
-                        "config-port = " + ports[2],
-                        "monitor-port = " + ports[3],
-                    }.Concat(settingsLines));
-                    return new[] { "--config", file };
-                });
-            }
-            finally
-            {
-                File.Delete(file);
-            }
-        }
-
         private static StandInProcess startWithRetry(Func<int[], string[]> arguments)
         {
             // A port found free may be taken before the stand-in opens it: then it exits, and is
