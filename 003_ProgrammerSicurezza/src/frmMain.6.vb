@@ -413,6 +413,9 @@ Partial Friend Class frmMain
         Else
             'in caso contrario (se esiste un file di inizializzazione in chiaro ) forza il valore in chiaro in memoria e quindi nel file parametri
             CCParam.IpEndPoint = mIpEndPoint
+            ' Into the driver too, on the IP port: Connetti hands it the end point only when stand-alone.
+            LclCE64DRv.CE64TDrvIpEndPoint = mIpEndPoint
+            CCParam.Porta = cmbPort.Items.IndexOf("IP")
         End If
 
 

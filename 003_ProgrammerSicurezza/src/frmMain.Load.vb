@@ -26,6 +26,8 @@ Partial Friend Class frmMain
             mIpEndPoint.Port = LclLanConnectionInfo.HostPort
             mIpEndPoint.AuthenticationPort = LclLanConnectionInfo.AuthenticationPort
             mIpEndPoint.AuthenticationCode = LclLanConnectionInfo.AccessCode
+            ' The code is active (no login at the first Connetti): it opens the session too.
+            CodiceUtenteSessione = LclLanConnectionInfo.AccessCode
         End If
 
         ' Posizione della finestra (twips, salvata alla chiusura)
