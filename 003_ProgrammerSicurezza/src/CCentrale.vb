@@ -99,12 +99,15 @@ Friend Class CCentrale
         End Set
     End Property
 
+    ' Nome to TelCentrale, the customer fields, are the plant's own (no CRC section of the panel):
+    ' an edit marks the plant modified while editing is enabled.
     Public Property Nome() As String
         Get
             Return mNome
         End Get
         Set(ByVal Value As String)
             mNome = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 
@@ -114,6 +117,7 @@ Friend Class CCentrale
         End Get
         Set(ByVal Value As String)
             mDescrizione = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 
@@ -123,6 +127,7 @@ Friend Class CCentrale
         End Get
         Set(ByVal Value As String)
             mIndirizzo = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 
@@ -132,6 +137,7 @@ Friend Class CCentrale
         End Get
         Set(ByVal Value As String)
             mCitta = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 
@@ -141,6 +147,7 @@ Friend Class CCentrale
         End Get
         Set(ByVal Value As String)
             mTelCliente = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 
@@ -150,6 +157,7 @@ Friend Class CCentrale
         End Get
         Set(ByVal Value As String)
             mTelCentrale = Value
+            If mEditEnabled Then mModificato = True
         End Set
     End Property
 

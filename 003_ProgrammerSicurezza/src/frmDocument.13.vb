@@ -177,12 +177,10 @@ Partial Friend Class frmDocument
                     Risposta = MsgBox(GetLocaleString(IDLingua, "str" & CStr(1123)), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, Me.Text)
                     Select Case Risposta
                         Case MsgBoxResult.Yes
-                            ' The value SalvaImpianto returns decides whether the window stays
-                            ' open. ExitOnCompletion is then set, so a later close event skips the
-                            ' prompt.
-                            eventArgs.Cancel = fmainform.SalvaImpianto(CentraleCorrente.Nuovo, True, False)
-                            If eventArgs.Cancel = True Then CentraleCorrente.Modificato = False
-                            LclOptions.ExitOnCompletion = True
+                            ' The window closes once the save succeeds; a save not done (its
+                            ' dialog cancelled) keeps it open.
+                            eventArgs.Cancel = Not fmainform.SalvaImpianto(CentraleCorrente.Nuovo, True, False)
+                            If eventArgs.Cancel = False Then CentraleCorrente.Modificato = False
                         Case MsgBoxResult.No
                             eventArgs.Cancel = False
                         Case MsgBoxResult.Cancel

@@ -67,6 +67,17 @@ Partial Friend Class frmDocument
         mInitialized = False
         Try
             Select Case Tipo
+                Case "Y"
+                    ' The plant page: the boxes txtCliente_TextChanged stores (the firmware's, 6, is hidden).
+                    With CentraleCorrente
+                        txtcliente(0).Text = .Nome
+                        txtcliente(1).Text = .Indirizzo
+                        txtcliente(2).Text = .Città
+                        txtcliente(3).Text = .TelCliente
+                        txtcliente(4).Text = .Descrizione
+                        txtcliente(5).Text = .TelCentrale
+                        txtcliente(7).Text = .DataModifica.ToShortDateString()
+                    End With
                 Case "A"
                     LclArea = CentraleCorrente.Aree("A" & Strings.Right(Chiave, 2))
                     If Not LclArea Is Nothing Then

@@ -86,6 +86,8 @@ Partial Friend Class frmMain
                 m_ProgressMonitor.UpdateUI = False
                 CentraleCorrente.Salva(m_ProgressMonitor, "")
                 m_ProgressMonitor.UpdateUI = True
+                ' Saved under its name: the next Save writes there without asking.
+                CentraleCorrente.Nuovo = False
                 If Not Plant Is Nothing Then
                     ' Update repository
                     PlantsRepository.Add(Plant)

@@ -122,8 +122,23 @@ Public Class PlantFileTests
         AnswerFileDialog(file)
         Main.mnuSaveAs.PerformClick()
         Assert.True(IO.File.Exists(file))
-        Main.mnuChiudi.PerformClick()
-        Application.DoEvents()
+        ' The plant page (the tree's root): a customer field typed marks the plant changed, and
+        ' Save then writes the same file without asking for a name (a dialog shown is cancelled).
+        Dim doc = DirectCast(Main.ActiveMdiChild, frmDocument)
+        doc.trvwCentrale.SelectedNode = doc.trvwCentrale.Nodes(0)
+        doc.txtcliente(2).Text = "Milano"
+        Assert.True(modCE64.CentraleCorrente.Modificato)
+        Using asked As Timer = Dialogs.WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f) f.Close())
+            Main.mnuSalva.PerformClick()
+        End Using
+        Assert.False(modCE64.CentraleCorrente.Modificato)
+        ' Changed again, Close asks whether to save: Yes saves and closes.
+        doc.txtcliente(1).Text = "Via Roma 1"
+        Using yes As Timer = Dialogs.WhenShown(Function(f) f.GetType().Name.Contains("MessageBox"),
+                                               Sub(f) Dialogs.AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Contains("Yes")).PerformClick())
+            Main.mnuChiudi.PerformClick()
+            Application.DoEvents()
+        End Using
         Assert.Empty(Main.MdiChildren.OfType(Of frmDocument)())
         AnswerFileDialog(file)
         Main.mnuApri.PerformClick()
@@ -131,6 +146,9 @@ Public Class PlantFileTests
         Assert.Equal(file, modCE64.CentraleCorrente.NomeFile)
         AssertChanged(modCE64.CentraleCorrente)
         Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+        doc = DirectCast(Main.ActiveMdiChild, frmDocument)
+        doc.trvwCentrale.SelectedNode = doc.trvwCentrale.Nodes(0)
+        Assert.Equal({"Via Roma 1", "Milano"}, {doc.txtcliente(1).Text, doc.txtcliente(2).Text})
     End Sub
 
     <Fact>
