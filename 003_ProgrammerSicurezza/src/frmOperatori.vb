@@ -82,7 +82,7 @@ Partial Friend Class frmOperatori
                         If .Nome = "" Then Exit Sub
                         While .Esiste
                             MsgBox(modMain.GetLocaleString(IDLingua, "str" & "1872"), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
-                            .Nome = InputBox(modMain.GetLocaleString(IDLingua, "str" & "1871"))
+                            .Nome = UCase(InputBox(modMain.GetLocaleString(IDLingua, "str" & "1871")))
                             If .Nome = "" Then Exit Sub
                         End While
                         .Password = ""
@@ -126,6 +126,7 @@ Partial Friend Class frmOperatori
                 End If
                 If OperatoreCorrente.Nome = CurrNode.Text Then
                     VB6.ShowForm(frmPassword, 1, Me)
+                    frmPassword.Dispose()
                 Else
                     MsgBox(modMain.GetLocaleString(IDLingua, "str" & "1878"), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
                 End If

@@ -29,12 +29,20 @@ Friend Module Dialogs
         WhenShown(Function(f) TypeOf f Is T, Sub(f) action(DirectCast(f, T)))
     End Sub
 
-    ''' <summary>Types the answer into an input box (a form of the VB run-time) and presses OK.</summary>
-    Friend Sub AnswerInputBox(ByVal answer As String)
-        WhenShown(Function(f) f.GetType().Namespace Is Nothing OrElse Not f.GetType().Namespace.StartsWith("Programmer"),
+    ''' <summary>
+    ''' Types each answer into the next input box (a form of the VB run-time) in turn and presses OK;
+    ''' a message box between them takes its OK only.
+    ''' </summary>
+    Friend Sub AnswerInputBox(ByVal ParamArray answers As String())
+        AnswerInputBox(Nothing, answers)
+    End Sub
+
+    Private Sub AnswerInputBox(ByVal answered As Form, ByVal answers As String())
+        WhenShown(Function(f) f IsNot answered AndAlso (f.GetType().Namespace Is Nothing OrElse Not f.GetType().Namespace.StartsWith("Programmer")),
                   Sub(f)
+                      If answers.Length > 1 Then AnswerInputBox(f, answers.Skip(1).ToArray())
                       For Each c As Control In AllControls(f)
-                          If TypeOf c Is TextBox Then c.Text = answer
+                          If TypeOf c Is TextBox Then c.Text = answers(0)
                       Next
                       For Each c As Control In AllControls(f)
                           If TypeOf c Is Button AndAlso c.Text = "OK" Then DirectCast(c, Button).PerformClick()

@@ -65,16 +65,21 @@ Public Class OperatorsTests
         Assert.True(SignIn("INST"))
         ' The areas the list offers are those of the plant's model (8 for a DEFENDER64).
         modCE64.AggiornaModello(3, "")
-        Dim added As String = Nothing, options As String = Nothing, password As String = Nothing
-        Dim removed As Boolean
+        Dim added As String = Nothing, options As String = Nothing, password As String = Nothing, confirm As String = Nothing
+        Dim removed, signsIn As Boolean
+        Dim texts As String() = Nothing
+        Dim passwordBox As frmPassword = Nothing
         Dialogs.WhenShown(Of frmOperatori)(
             Sub(f)
+                texts = {f.CmdOp(0).Text, f.CmdOp(3).Text, f.CmdOp(4).Text}
                 Dim tree As TreeView = f.treeOperatore
-                ' Add under the "user" level.
+                ' Add under the "user" level: "inst" is taken ("already present"), so the name is typed again.
                 ClickNode(tree, tree.Nodes("LVL3"))
-                Dialogs.AnswerInputBox("tecnico1")
+                Dialogs.AnswerInputBox("inst", "", "tecnico1")
                 f.CmdOp(1).PerformClick()
                 added = GetSetting(App, "TECNICO1", "Livello", "")
+                signsIn = SignIn("TECNICO1")
+                SignIn("INST")
                 ' Its area: the third of the list (below the installer's level "all areas" is not offered).
                 ClickNode(tree, tree.Nodes("LVL3").Nodes(0))
                 Dialogs.WhenShown(Of frmParOperatori)(Sub(p)
@@ -87,6 +92,8 @@ Public Class OperatorsTests
                 ' The signed-in operator's own password.
                 ClickNode(tree, tree.Nodes("LVL0").Nodes(0))
                 Dialogs.WhenShown(Of frmPassword)(Sub(p)
+                                                      passwordBox = p
+                                                      confirm = p.cmdOperatore(0).Text
                                                       p.txtPwd(0).Text = "segreta"
                                                       p.txtPwd(1).Text = "segreta"
                                                       p.cmdOperatore(0).PerformClick()
@@ -101,7 +108,12 @@ Public Class OperatorsTests
             End Sub)
         Main.mnuOperatori.PerformClick()
 
+        Assert.Equal({"Chiudi", "Modifica password", "Proprietà"}, texts)
+        Assert.Equal("Modifica password", confirm)
+        ' Closed, the password dialog is disposed: its finalizer no longer ends the program at Exit.
+        Assert.True(passwordBox.IsDisposed)
         Assert.Equal("3", added)
+        Assert.True(signsIn)
         Assert.Equal("3", options)
         Assert.Equal("segreta", password)
         Assert.True(removed)
