@@ -1010,7 +1010,8 @@ Friend Class CArea
 
             Case Else
                 'se è un centrale ma non un defender vecchio visualizzo le aree con lo stesso stile
-                NodoArea = Radice.Nodes.Add(mArea.IDChar & VB6.Format(mArea.Numero, "00"), GetLocaleString(IDLingua, "str" & CStr(1552)), 0 + 1) ': Area non definita
+                ' Number and name, as the area page writes them when the name is edited.
+                NodoArea = Radice.Nodes.Add(mArea.IDChar & VB6.Format(mArea.Numero, "00"), mArea.IDChar & VB6.Format(mArea.Numero, "00") & ": " & Trim(mArea.Nome), 0 + 1)
 
         End Select
 

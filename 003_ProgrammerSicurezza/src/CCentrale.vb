@@ -729,6 +729,19 @@ Friend Class CCentrale
         End Get
     End Property
 
+    ''' <summary>
+    ''' First output on the panel (defined) that no area holds (Area 0), the one an area's outputs
+    ''' folder takes in.
+    ''' </summary>
+    Public ReadOnly Property PrimaUscitaSenzaArea() As CUscita
+        Get
+            For Each u As CUscita In mUscite
+                If u.Numero <= NMAX_USCITE And u.Definita And u.Area = 0 Then Return u
+            Next
+            Return Nothing
+        End Get
+    End Property
+
     Public ReadOnly Property PrimaUscitaNonDefinita() As CUscita
         Get
             For Each u As CUscita In mUscite
@@ -1488,13 +1501,14 @@ Friend Class CCentrale
 #Region "Albero e report"
 
     ''' <summary>
-    ''' The plant's tree: the root "Y" + window number, then each area's branch.
+    ''' The plant's tree: the root "Y" + window number, then the branch of each defined area (an
+    ''' area added from the root is defined, one deleted is no longer).
     ''' </summary>
     Public Sub AggiungiNodo(ByVal frmKey As Short, ByRef tvwCorr As System.Windows.Forms.TreeView, ByVal Livello As UserCE64T.COperatore.CE64TLivelli, ByVal opOpzioni As Short)
         Dim Radice As System.Windows.Forms.TreeNode
         Radice = tvwCorr.Nodes.Add(ID_CENTRALE & Format(frmKey, "00"), Pelromex.Utils.GetModelloCentraleString(mModello) & " : " & mNome & " : " & mDescrizione, 0)
         For Each a As CArea In mAree
-            a.AggiungiNodo(tvwCorr, Radice, Livello, opOpzioni)
+            If a.Definita Then a.AggiungiNodo(tvwCorr, Radice, Livello, opOpzioni)
         Next
     End Sub
 

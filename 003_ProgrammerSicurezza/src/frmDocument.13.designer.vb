@@ -238,6 +238,7 @@ Partial Friend Class frmDocument
 		Me._UpDownUtentePartizioni_0.Size = New System.Drawing.Size(21, 41)
 		Me._UpDownUtentePartizioni_0.TabIndex = 457
 		Me._UpDownUtentePartizioni_0.Value = 0
+		Me.UpDownUtentePartizioni.SetIndex(Me._UpDownUtentePartizioni_0, CType(0, Short))
 		Me._UpDownUtentePartizioni_1.Location = New System.Drawing.Point(610, 201)
 		Me._UpDownUtentePartizioni_1.Margin = New System.Windows.Forms.Padding(4)
 		Me._UpDownUtentePartizioni_1.Maximum = 100
@@ -246,6 +247,7 @@ Partial Friend Class frmDocument
 		Me._UpDownUtentePartizioni_1.Size = New System.Drawing.Size(21, 37)
 		Me._UpDownUtentePartizioni_1.TabIndex = 466
 		Me._UpDownUtentePartizioni_1.Value = 0
+		Me.UpDownUtentePartizioni.SetIndex(Me._UpDownUtentePartizioni_1, CType(1, Short))
 		Me._lblUtenti_10.AutoSize = True
 		Me._lblUtenti_10.BackColor = System.Drawing.SystemColors.Control
 		Me._lblUtenti_10.Cursor = System.Windows.Forms.Cursors.Default

@@ -230,7 +230,9 @@ Partial Friend Class frmDocument
                     NodoCorrente.SelectedImageIndex = LclLinea.TipoRFL + 4
 
                     'UpgradeWarning: Couldn't resolve default property of object cmbTipoLinea.ListIndex. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    cmbTipoLinea.SelectedItem = typLineeColl.Item(LclLinea.Tipo)
+                    ' The types are keyed "0" up, as the DEFENDER branch below looks them up (a
+                    ' number would be a position from 1, and type 0 none).
+                    If typLineeColl.Contains("" & LclLinea.Tipo) Then cmbTipoLinea.SelectedItem = typLineeColl.Item("" & LclLinea.Tipo)
 
                     'UpgradeWarning: Couldn't resolve default property of object LclLinea.Impulsi. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     UpDownLinea(0).Value = LclLinea.Impulsi

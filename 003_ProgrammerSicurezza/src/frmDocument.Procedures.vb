@@ -70,6 +70,7 @@ Partial Friend Class frmDocument
                 Case "A"
                     LclArea = CentraleCorrente.Aree("A" & Strings.Right(Chiave, 2))
                     If Not LclArea Is Nothing Then
+                        txtArea(0).Text = LclArea.Numero.ToString("00")
                         txtArea(1).Text = Trim(LclArea.Nome)
                         txtArea(2).Text = Trim(LclArea.Descrizione)
                         ImpostaOpzioniArea()
@@ -86,11 +87,19 @@ Partial Friend Class frmDocument
                     End If
                     LclPartizione = CentraleCorrente.Partizioni(Chiave)
                     If Not LclPartizione Is Nothing Then
+                        txtPartizione(0).Text = LclPartizione.Numero.ToString("00")
                         txtPartizione(1).Text = Trim(LclPartizione.Nome)
+                        txtPartizione(2).Text = Trim(LclPartizione.Descrizione)
+                        cmbPartArea.SelectedIndex = IndiceAreaLinea(LclPartizione.Area, cmbPartArea)
                         InitLineeAssociate()
                     End If
                 Case "L"
                     RiempiCampiLinea()
+                    ' The option panel laid out for the type shown, as choosing the type lays it out.
+                    If Not LclLinea Is Nothing AndAlso TypeOf cmbTipoLinea.SelectedItem Is keyItem AndAlso CType(cmbTipoLinea.SelectedItem, keyItem).k = CStr(LclLinea.Tipo) Then
+                        mInitialized = True
+                        cmbTipoLinea_SelectedIndexChanged(cmbTipoLinea, EventArgs.Empty)
+                    End If
                 Case "U"
                     LclUscita = CentraleCorrente.Uscite("U" & Strings.Right(NodoCorrente.Text, 2))
                     If Not LclUscita Is Nothing Then
@@ -117,6 +126,18 @@ Partial Friend Class frmDocument
                     LclUtente = CentraleCorrente.Utenti(Chiave)
                     If Not LclUtente Is Nothing Then
                         txtUtenti(1).Text = Trim(LclUtente.Nome)
+                        txtUtenti(2).Text = Trim(LclUtente.Descrizione)
+                        chkUtenteAbilitato.CheckState = IIf(LclUtente.Abilitato <> 0, CheckState.Checked, CheckState.Unchecked)
+                        chkoptUtente(0).CheckState = IIf(LclUtente.Festivi <> 0, CheckState.Checked, CheckState.Unchecked)
+                        chkoptUtente(1).CheckState = IIf(LclUtente.Validità <> 0, CheckState.Checked, CheckState.Unchecked)
+                        chkoptUtente(2).CheckState = IIf(LclUtente.Scadenza <> 0, CheckState.Checked, CheckState.Unchecked)
+                        ' The button whose index is the stored value, as its handler stores it.
+                        For Each Opzione As RadioButton In optAttUser
+                            Opzione.Checked = optAttUser.GetIndex(Opzione) = LclUtente.MaskAttivazioni
+                        Next
+                        For Each Opzione As RadioButton In optDisattUser
+                            Opzione.Checked = optDisattUser.GetIndex(Opzione) = LclUtente.MaskDisattivazioni
+                        Next
                         InitUtentePartizioni()
                         InitUtenteUscite()
                         ImpostaOpzioniUtente()
@@ -232,11 +253,13 @@ Partial Friend Class frmDocument
     End Sub
 
     ''' <summary>
-    ''' The row of cmbLineaArea whose item data is the area Area (0, the leading "none"), or -1.
+    ''' The row of Lista (cmbLineaArea when not given) whose item data is the area Area (0, the
+    ''' leading "none"), or -1.
     ''' </summary>
-    Private Function IndiceAreaLinea(ByVal Area As Short) As Short
-        For IndiceAreaLinea = 0 To cmbLineaArea.Items.Count - 1
-            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbLineaArea, IndiceAreaLinea) = Area Then Exit Function
+    Private Function IndiceAreaLinea(ByVal Area As Short, Optional ByVal Lista As ComboBox = Nothing) As Short
+        If Lista Is Nothing Then Lista = cmbLineaArea
+        For IndiceAreaLinea = 0 To Lista.Items.Count - 1
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(Lista, IndiceAreaLinea) = Area Then Exit Function
         Next
         Return -1
     End Function
@@ -456,6 +479,15 @@ Partial Friend Class frmDocument
     End Sub
 
     ''' <summary>
+    ''' The arrows of list 1 and 2 follow its selection as lstPartArea's do: the first row at
+    ''' Maximum, so Up stops at it and Down is not stopped at 0 (the arrows' Minimum).
+    ''' </summary>
+    Private Sub lstUtentePartizioni_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _lstUtentePartizioni_1.SelectedIndexChanged, _lstUtentePartizioni_2.SelectedIndexChanged
+        Dim Frecce As UpDown = UpDownUtentePartizioni(lstUtentePartizioni.GetIndex(eventSender) - 1)
+        If eventSender.SelectedIndex >= 0 Then Frecce.Value = Frecce.Maximum - eventSender.SelectedIndex
+    End Sub
+
+    ''' <summary>
     ''' Moves the selected partition of list 1 (the user's partitions) or list 2 (the disarmable
     ''' ones) one row by Passo, in the list and in the user's slots 1 to 8.
     ''' </summary>
@@ -598,6 +630,12 @@ Partial Friend Class frmDocument
                 Uscita.Assegnata = True
                 Uscita.Area = 255
                 Uscita.AggiungiNodo(tvwCorr, Nodo)
+            Case "OA"
+                Uscita = CentraleCorrente.PrimaUscitaSenzaArea
+                If Uscita Is Nothing Then Exit Sub
+                Uscita.Assegnata = True
+                Uscita.Area = NumArea
+                Uscita.AggiungiNodo(tvwCorr, Nodo)
             Case "XA"
                 Utente = CentraleCorrente.PrimoUtenteNonDefinito
                 If Utente Is Nothing Then Exit Sub
@@ -703,7 +741,8 @@ Partial Friend Class frmDocument
 
     ''' <summary>
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
-    ''' emptied, a line or output leaves its area or partition, a user is no longer active.
+    ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
+    ''' of an area.
     ''' </summary>
     Public Sub EliminaElemento()
         Dim Nodo As TreeNode = NodoCorrente
@@ -750,7 +789,9 @@ Partial Friend Class frmDocument
                 Uscita.Area = 0
             Case "X"
                 Utente = CentraleCorrente.Utenti(Nodo.Name)
+                ' Of no area, as a deleted line or output: no area lists it again.
                 Utente.Attivo = False
+                Utente.Area = 0
                 Utente.EliminaNodo(Nodo.TreeView, Nodo)
             Case "P"
                 Partizione = CentraleCorrente.Partizioni(Nodo.Name)

@@ -164,6 +164,8 @@ Partial Friend Class frmMain
                 AggiornaModello(Model, "")
                 CentraleCorrente.CreaStruttura()
                 CentraleCorrente.ImpostaUsciteOnBoard()
+                ' Area 1, which can never be deleted; the others are added from the plant's node.
+                CentraleCorrente.Aree("A01").Definita = True
             End If
             VisualizzaGaugeBar(False)
         Else

@@ -35,6 +35,12 @@ Public Class DocumentWindowTests
         Return modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)
     End Function
 
+    ''' <summary>Adds the plant's next area from its node, as a user adds area 2 to a new plant.</summary>
+    Private Sub AggiungiArea(ByVal Doc As frmDocument)
+        Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
+        Main.mnuAddElement(0).PerformClick()
+    End Sub
+
     ''' <summary>Shows the hardware tree (its tab, which an administrator's login shows) and selects a node of it.</summary>
     Private Shared Sub NodoHW(ByVal Doc As frmDocument, ByVal Chiave As String)
         Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello
@@ -50,13 +56,22 @@ Public Class DocumentWindowTests
 
     <Fact>
     Public Sub SelectingANodeShowsItsPageFilledFromThePlant()
-        Dim Doc As frmDocument = NuovoImpianto()
+        ' A CE64 plant, as the command line's -OPN0 makes it.
+        Main.CaricaImpianto(True, Pelromex.Utils.PanelModel.CE64T)
+        Application.DoEvents()
+        Dim Doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
         modCE64.CentraleCorrente.Aree("A01").Nome = "Ingresso"
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
         Assert.True(Doc.picDocument(1).Visible)
+        Assert.Equal("01", Doc.txtArea(0).Text)
         Assert.Equal("Ingresso", Doc.txtArea(1).Text)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Assert.True(Doc.picDocument(10).Visible)
+        ' A new line (type 0) shows its page with its type.
+        Main.mnuAddElement(0).PerformClick()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01").Nodes(0)
+        Assert.True(Doc.picDocument(3).Visible)
+        Assert.Equal(0, Doc.cmbTipoLinea.SelectedIndex)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Assert.True(Doc.picDocument(11).Visible)
         Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
@@ -79,40 +94,56 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub EditsSurviveSaveAndOpen()
         Dim Doc As frmDocument = NuovoImpianto()
-        ' The panel's output 1 in area 2, as a read from the panel files it: its name renames its node.
-        modCE64.CentraleCorrente.Uscite("U01").Area = 2
-        Doc.InitTreeCentrale("")
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "U01")
+        AggiungiArea(Doc)
+        ' An output added from area 2's outputs folder: its name renames its node.
+        Assert.Equal("Uscite", Nodo(Doc, "OA02").Text)
+        Popup(Doc, Nodo(Doc, "OA02"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim Uscita As String = Nodo(Doc, "OA02").Nodes(0).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Doc.txtUscita(0).Text = "Sirena"
-        Assert.Equal("U01: Sirena - U01", Nodo(Doc, "U01").Text)
+        Assert.Equal(Uscita & ": Sirena - " & Uscita, Nodo(Doc, Uscita).Text)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Doc.txtArea(1).Text = "Cantina"
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
         Main.mnuAddElement(0).PerformClick()
         Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA02").Nodes(0).Text, 2)
-        ' A line of an area no area list holds yet: its page shows and takes a type.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02").Nodes(0)
         Assert.True(Doc.picDocument(3).Visible)
         Doc.cmbTipoLinea.SelectedIndex = 2
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)    ' one of a DEFENDER monostable line's options
         Doc.chkOpzioniLinea(5).CheckState = CheckState.Checked
-        ' A user of area 2 arms its partition, chosen on the user's partitions tab.
+        ' Two partitions of area 2, the first described on its page.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
         Tasto(Doc, Keys.Insert)
+        Tasto(Doc, Keys.Insert)
+        Dim Partizioni As String() = Nodo(Doc, "PA02").Nodes.Cast(Of TreeNode).Select(Function(n) n.Name).ToArray()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Partizioni(0))
+        Doc.txtPartizione(2).Text = "Piano terra"
+        ' A user of area 2 arms both, chosen on the user's partitions tab, the first moved down
+        ' with the arrows; a second user is deleted.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
         Tasto(Doc, Keys.Insert)
+        Tasto(Doc, Keys.Insert)
         Dim Utente As String = Nodo(Doc, "XA02").Nodes(0).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02").Nodes(1)
+        Tasto(Doc, Keys.Delete)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Utente)
+        Doc.txtUtenti(2).Text = "Titolare"
         Doc.tabControlUtente.SelectedTab = Doc.TabPage33
         Doc.optAttUser(2).Checked = True
-        Doc.lstUtentePartizioni(0).SelectedIndex = 0
-        Doc.cmdUtentePartizioni(0).PerformClick()
+        For i As Integer = 0 To 1
+            Doc.lstUtentePartizioni(0).SelectedIndex = i
+            Doc.cmdUtentePartizioni(0).PerformClick()
+        Next
+        Doc.lstUtentePartizioni(1).SelectedIndex = 0
+        Doc._UpDownUtentePartizioni_0.ButtonDown.PerformClick()
         ' Its expiry option (CheckState, as a click sets it) enables the expiry date.
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
         Doc = SalvaERiapri(Doc)
-        Assert.Equal("Sirena", modCE64.CentraleCorrente.Uscite("U01").Nome)
+        Assert.Equal("Sirena", modCE64.CentraleCorrente.Uscite(Uscita).Nome)
         Assert.Equal(32, modCE64.CentraleCorrente.Linee(Linea).Opzioni And 32)
         With modCE64.CentraleCorrente.Utenti(Utente)
             Assert.Equal(New Date(2030, 2, 28), New Date(.AnnoScadenza, .MeseScadenza, .GiornoScadenza))
@@ -122,7 +153,28 @@ Public Class DocumentWindowTests
         Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee(Linea).Tipo))
         ' The line was left unnamed: an opened plant gives it its default name.
         Assert.Equal(modCE64.CentraleCorrente.Linee(Linea).GetDefaultName(modCE64.CentraleCorrente.ModelloCentrale), modCE64.CentraleCorrente.Linee(Linea).Nome)
-        Assert.Equal(CInt(Strings.Right(Nodo(Doc, "PA02").Nodes(0).Name, 2)) - 1, CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)))
+        Assert.Equal({CInt(Strings.Right(Partizioni(1), 2)) - 1, CInt(Strings.Right(Partizioni(0), 2)) - 1}, {CInt(modCE64.CentraleCorrente.Utenti(Utente)(1)), CInt(modCE64.CentraleCorrente.Utenti(Utente)(2))})
+        Assert.False(modCE64.CentraleCorrente.Modificato)
+        ' The opened plant's tree and pages show what was stored.
+        Assert.Equal({"A01", "A02"}, Doc.trvwCentrale.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+        Assert.Equal("A02: Cantina", Nodo(Doc, "A02").Text)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
+        Assert.Equal("02", Doc.txtArea(0).Text)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Linea)
+        Assert.True(Doc.chkOpzioniLinea(1).Enabled)
+        Assert.Equal(CheckState.Checked, Doc.chkOpzioniLinea(5).CheckState)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Partizioni(0))
+        Assert.Equal("Piano terra", Doc.txtPartizione(2).Text)
+        Assert.Equal("A02: Cantina", Doc.cmbPartArea.Text)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Partizioni(1))
+        Assert.Equal(Strings.Right(Partizioni(1), 2), Doc.txtPartizione(0).Text)
+        Assert.Equal("", Doc.txtPartizione(2).Text)
+        Assert.Single(Nodo(Doc, "XA02").Nodes)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Utente)
+        Assert.Equal("Titolare", Doc.txtUtenti(2).Text)
+        Assert.True(Doc.optAttUser(2).Checked)
+        Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
+        Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
         Assert.False(modCE64.CentraleCorrente.Modificato)
         Doc.Close()
     End Sub
@@ -216,10 +268,13 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
         Doc.txtArea(1).Text = "Uffici"
         Main.mnuCopia.PerformClick()
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A03")
+        AggiungiArea(Doc)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Main.mnuIncolla.PerformClick()
-        Assert.Equal("Uffici", modCE64.CentraleCorrente.Aree("A03").Nome)
-        Assert.Equal(3, modCE64.CentraleCorrente.Aree("A03").Numero)
+        Assert.Equal("Uffici", modCE64.CentraleCorrente.Aree("A02").Nome)
+        Assert.Equal(2, modCE64.CentraleCorrente.Aree("A02").Numero)
+        ' The tree built again keeps the areas' names.
+        Assert.Equal("A02: Uffici", Nodo(Doc, "A02").Text)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
@@ -227,13 +282,14 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub LinesAndUsersAddedCopiedPastedAndDeletedFromThePopupAndKeys()
         Dim Doc As frmDocument = NuovoImpianto()
-        For Each Cartella As String In {"LA02", "XA02"}
+        For Each Cartella As String In {"LA01", "XA01"}
             Popup(Doc, Nodo(Doc, Cartella))
+            If Cartella = "LA01" Then Assert.Equal("Aggiungi Linea", Main.mnuAddElement(0).Text)
             Main.mnuAddElement(0).PerformClick()
             Tasto(Doc, Keys.Insert)
             Dim Primo As TreeNode = Nodo(Doc, Cartella).Nodes(0)
             Doc.trvwCentrale.SelectedNode = Primo
-            If Cartella = "LA02" Then Doc.txtLinea(0).Text = "Porta" Else Doc.txtUtenti(1).Text = "Porta"
+            If Cartella = "LA01" Then Doc.txtLinea(0).Text = "Porta" Else Doc.txtUtenti(1).Text = "Porta"
             Popup(Doc, Primo)
             Main.mnuCopia.PerformClick()
             Popup(Doc, Nodo(Doc, Cartella).Nodes(1))
@@ -241,21 +297,21 @@ Public Class DocumentWindowTests
             Assert.Contains("Porta", Nodo(Doc, Cartella).Nodes(1).Text)
         Next
         ' The pasted user (its node made anew) is deleted with the Delete key.
-        Dim Copia As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(1).Name)
+        Dim Copia As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA01").Nodes(1).Name)
         Tasto(Doc, Keys.Delete)
         Assert.False(Copia.Attivo)
-        Assert.Equal(1, Nodo(Doc, "XA02").Nodes.Count)
+        Assert.Equal(1, Nodo(Doc, "XA01").Nodes.Count)
         ' A line leaves a partition with the Delete key (from its area's folder a CE64's is deleted,
         ' not a DEFENDER's); it joins first, defined as a panel's board lines.
-        modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA02").Nodes(0).Name).Definita = True
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
+        modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA01").Nodes(0).Name).Definita = True
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Tasto(Doc, Keys.Insert)
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02").Nodes(0)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01").Nodes(0)
         Tasto(Doc, Keys.Insert)
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02").Nodes(0).Nodes(0)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01").Nodes(0).Nodes(0)
         Tasto(Doc, Keys.Delete)
-        Assert.Equal(0, Nodo(Doc, "PA02").Nodes(0).Nodes.Count)
-        Assert.Equal(0, CInt(modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA02").Nodes(0).Name).Partizione))
+        Assert.Equal(0, Nodo(Doc, "PA01").Nodes(0).Nodes.Count)
+        Assert.Equal(0, CInt(modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA01").Nodes(0).Name).Partizione))
         Main.mnuPopUpTree.HideDropDown()
         ' The other tests click these items as a fresh start leaves them: enabled.
         For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
@@ -268,10 +324,11 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub LineDraggedOntoAnotherArea()
         Dim Doc As frmDocument = NuovoImpianto()
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
+        AggiungiArea(Doc)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
-        Dim Linea As TreeNode = Nodo(Doc, "LA02").Nodes(0)
-        Dim Verso As TreeNode = Nodo(Doc, "LA03")
+        Dim Linea As TreeNode = Nodo(Doc, "LA01").Nodes(0)
+        Dim Verso As TreeNode = Nodo(Doc, "LA02")
         Verso.EnsureVisible()
         ' The drag the line's ItemDrag starts, over and onto the other area's lines.
         Dim Punto As Drawing.Point = Doc.trvwCentrale.PointToScreen(Verso.Bounds.Location + New Drawing.Size(2, 2))
@@ -279,9 +336,9 @@ Public Class DocumentWindowTests
         For Each Passo As String In {"OnDragOver", "OnDragDrop"}
             GetType(Control).GetMethod(Passo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New DragEventArgs(Dati, 0, Punto.X, Punto.Y, DragDropEffects.Move, DragDropEffects.None)})
         Next
-        Assert.Equal(3, modCE64.CentraleCorrente.Linee(Linea.Name).Area)
-        Assert.Equal(1, Nodo(Doc, "LA03").Nodes.Count)
-        Assert.Equal(0, Nodo(Doc, "LA02").Nodes.Count)
+        Assert.Equal(2, modCE64.CentraleCorrente.Linee(Linea.Name).Area)
+        Assert.Equal(1, Nodo(Doc, "LA02").Nodes.Count)
+        Assert.Equal(0, Nodo(Doc, "LA01").Nodes.Count)
         Assert.True(modCE64.CentraleCorrente.Modificato)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
@@ -308,11 +365,11 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub AUserCodeAnotherUserHasIsRefused()
         Dim Doc As frmDocument = NuovoImpianto()
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA01")
         Tasto(Doc, Keys.Insert)
         Tasto(Doc, Keys.Insert)
-        Dim Primo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(0).Name)
-        Dim Secondo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA02").Nodes(1).Name)
+        Dim Primo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA01").Nodes(0).Name)
+        Dim Secondo As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA01").Nodes(1).Name)
         Dim Richieste As New List(Of String)
         ' The code box asks for the code, then for it again; the second user's same code is
         ' refused and asked for anew, and cancelling leaves the code as it was. A message box
@@ -323,7 +380,7 @@ Public Class DocumentWindowTests
                                                       f.Close()
                                                   End Sub)
         For Each Risposte As String() In {New String() {"1234", "1234"}, New String() {"1234", Nothing}}
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA02").Nodes(If(Risposte(1) Is Nothing, 1, 0))
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA01").Nodes(If(Risposte(1) Is Nothing, 1, 0))
             Rispondi(Risposte, 0, Richieste, Nothing)
             GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.txtUtenti(3), {EventArgs.Empty})
         Next
@@ -331,6 +388,7 @@ Public Class DocumentWindowTests
         Assert.Equal("1234", modMain.BytesArrayToString(Primo.Codice).TrimEnd(Chr(&HFF)))
         Assert.Equal("", modMain.BytesArrayToString(Secondo.Codice).TrimEnd(Chr(&HFF)))
         Assert.Contains(modMain.GetLocaleString(modMain.IDLingua, "str1861"), Richieste(3))
+        Assert.StartsWith("Attenzione", Richieste(3))
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
@@ -376,6 +434,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
         ' Area 1 can never be deleted: the second one added can, being the last.
         Main.mnuAddElement(0).PerformClick()
+        Assert.Equal({"A01", "A02"}, Doc.trvwCentrale.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         Libera = modCE64.CentraleCorrente.PrimaAreaLibera
         Main.mnuAddElement(0).PerformClick()
         Assert.True(Libera.Definita)
