@@ -211,6 +211,8 @@ Partial Friend Class frmDocument
 
     Private Sub frmDocument_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Visualizzata = False
+        ' The window leaves the main window's list, so a count of 0 tells Connetti to read again.
+        If fmainform.frmChildren.Contains(frmKey) Then fmainform.frmChildren.Remove(frmKey)
         Try
             CentraleCorrente = ElencoCentrali.GetCentrale(frmKey)
         Catch ex As Exception

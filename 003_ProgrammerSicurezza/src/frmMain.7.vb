@@ -487,6 +487,15 @@ Partial Friend Class frmMain
             CentraleXScarico.Numero = CentraleCorrente.Numero
             CentraleXScarico.Connessa = True
         End If
+        ' The structure follows the panel's model, told when the session opens: as ApriMonitor,
+        ' wait (30 s at most) while the driver is still opening it.
+        Dim t As Integer = 0
+        While LclCE64DRv.CE64TDrvStatoConnessione = CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso And t < 30000
+            System.Threading.Thread.Sleep(200)
+            t = t + 200
+        End While
+        AggiornaModello(ModelloDaCentrale, "2.5")
+        CentraleXScarico.ModelloCentrale = ModelloDaCentrale
         CentraleXScarico.CreaStruttura()
         CentraleXScarico.ImpostaUsciteOnBoard()
         StartReadingConfigurationFromDevice()

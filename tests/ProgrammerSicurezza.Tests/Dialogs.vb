@@ -80,6 +80,33 @@ Friend Module Dialogs
         main.CodiceUtenteSessione = ""
     End Sub
 
+    ''' <summary>The node of the plant's tree with this key.</summary>
+    Friend Function Nodo(ByVal Doc As ProgrammerSicurezza.frmDocument, ByVal Chiave As String) As TreeNode
+        Return ProgrammerSicurezza.modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)
+    End Function
+
+    ''' <summary>Clicks the node of a tree with the mouse button.</summary>
+    Friend Sub ClickNode(ByVal tree As TreeView, ByVal n As TreeNode, ByVal button As MouseButtons)
+        GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {New TreeNodeMouseClickEventArgs(n, button, 1, 0, 0)})
+    End Sub
+
+    ''' <summary>Right-clicks the node: the tree's popup (frmMain's add, copy, paste and delete items) set for it.</summary>
+    Friend Sub Popup(ByVal Doc As ProgrammerSicurezza.frmDocument, ByVal n As TreeNode)
+        ClickNode(Doc.trvwCentrale, n, MouseButtons.Right)
+    End Sub
+
+    ''' <summary>Closes every plant window with File, Chiudi; their changes are thrown away (no save question).</summary>
+    Friend Sub CloseDocuments(ByVal main As ProgrammerSicurezza.frmMain)
+        For Each plant As ProgrammerSicurezza.CCentrale In ProgrammerSicurezza.modCE64.ElencoCentrali.Elenco
+            plant.Modificato = False
+        Next
+        For Each doc As Form In main.MdiChildren.OfType(Of ProgrammerSicurezza.frmDocument)()
+            doc.Activate()
+            main.mnuChiudi.PerformClick()
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Closes the link as a user does (Connetti again) and waits until it is off.</summary>
     Friend Sub Disconnect(ByVal main As ProgrammerSicurezza.frmMain)
         main.cmdMainConnect.PerformClick()

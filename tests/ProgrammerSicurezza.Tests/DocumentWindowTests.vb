@@ -31,10 +31,6 @@ Public Class DocumentWindowTests
         Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
     End Function
 
-    Private Shared Function Nodo(ByVal Doc As frmDocument, ByVal Chiave As String) As TreeNode
-        Return modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)
-    End Function
-
     ''' <summary>Shows the hardware tree (its tab, which an administrator's login shows) and selects a node of it.</summary>
     Private Shared Sub NodoHW(ByVal Doc As frmDocument, ByVal Chiave As String)
         Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello
@@ -175,7 +171,7 @@ Public Class DocumentWindowTests
         ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
         Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
         C.Modificato = False
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+        ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
         Assert.True(C.Modificato)
         Doc = SalvaERiapri(Doc)
         Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(1)("N01").GetEventiCanale(0))
@@ -349,11 +345,6 @@ Public Class DocumentWindowTests
                                   If TypeOf c Is Button AndAlso c.Text = If(Risposte(Da) Is Nothing, "Cancel", "OK") Then DirectCast(c, Button).PerformClick()
                               Next
                           End Sub)
-    End Sub
-
-    ''' <summary>Right-clicks the node: the tree's popup (frmMain's add, copy, paste and delete items) set for it.</summary>
-    Private Sub Popup(ByVal Doc As frmDocument, ByVal n As TreeNode)
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Right, 1, 0, 0)})
     End Sub
 
     ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>

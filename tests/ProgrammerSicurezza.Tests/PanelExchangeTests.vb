@@ -52,6 +52,30 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
+    ''' model's areas, partitions, lines and users, and its line folder offers to add a line. Once
+    ''' File, Chiudi has closed it, Connetti reads the panel again.
+    ''' </summary>
+    <Fact>
+    Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
+        Using panel As New StandInPanel(PanelCode, "--model", "0")
+            PointAt(Main, panel)
+            For i As Integer = 1 To 2
+                CloseDocuments(Main)
+                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                Connect(PanelCode)
+                Dim doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                Dim c As CCentrale = modCE64.CentraleCorrente
+                Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
+                Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
+                Popup(doc, Nodo(doc, "LA01"))
+                Assert.True(Main.mnuAddElement(0).Enabled)
+                Main.mnuPopUpTree.HideDropDown()
+            Next
+        End Using
+    End Sub
+
     ''' <summary>New, frmType's first model: DEFENDER64/64M.</summary>
     Private Sub NewPlant()
         WithDialogs(PanelCode, Sub() Main.mnuNuovo.PerformClick())

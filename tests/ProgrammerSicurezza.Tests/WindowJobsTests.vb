@@ -25,18 +25,6 @@ Public Class WindowJobsTests
         Application.DoEvents()
     End Sub
 
-    Private Sub CloseDocuments()
-        ' Unchanged plants close without the save question.
-        For Each plant As CCentrale In modCE64.ElencoCentrali.Elenco
-            plant.Modificato = False
-        Next
-        For Each doc As Form In Main.MdiChildren.OfType(Of frmDocument)()
-            doc.Activate()
-            Main.mnuChiudi.PerformClick()
-        Next
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub ModelPickerButtonsReachTheHandlerWithTheirIndex()
         Try
@@ -48,7 +36,7 @@ Public Class WindowJobsTests
             Assert.Equal(3, CInt(ProgrammerSicurezza.My.MyProject.Forms.frmType.ModelloType))
             Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
         Finally
-            CloseDocuments()
+            CloseDocuments(Main)
         End Try
     End Sub
 
@@ -78,7 +66,7 @@ Public Class WindowJobsTests
             Assert.NotEqual(docs(0).Left, docs(1).Left)
             Assert.NotEqual(docs(0).Top, docs(1).Top)
         Finally
-            CloseDocuments()
+            CloseDocuments(Main)
         End Try
     End Sub
 
@@ -100,7 +88,7 @@ Public Class WindowJobsTests
             Assert.True(Main.mnuVisTipo(0).Checked And Not Main.mnuVisTipo(1).Checked)
         Finally
             SaveSetting("CE64T", "Settings", "Icon", "0")
-            CloseDocuments()
+            CloseDocuments(Main)
         End Try
     End Sub
 
