@@ -2453,6 +2453,22 @@ Friend Class CCentrale
     End Function
 
     ''' <summary>
+    ''' The short name table that LeggiNomiShort reads, for the send: the table number, the group,
+    ''' then the 8 names from group * 8.
+    ''' </summary>
+    Public Sub ScriviNomiShort(ByVal Tabella As Integer, ByVal Gruppo As Integer)
+        Dim b(129) As Byte
+        Dim i As Integer = 0
+        b(0) = Tabella
+        b(1) = Gruppo
+        For Each o As Object In TabellaNomi(Tabella)
+            If i >= Gruppo * 8 And i < Gruppo * 8 + 8 Then PutTesto(b, 2 + (i - Gruppo * 8) * LEN_NOME, o.Nome, LEN_NOME)
+            i += 1
+        Next
+        ScriviRichiesta(DRV_NOMI_LINEE_FILE, 11, b)
+    End Sub
+
+    ''' <summary>
     ''' Tags (640 bytes): ten bytes a tag, the code (4, as the tag's record holds it) and the user.
     ''' </summary>
     Public Sub ScriviTags()
@@ -2532,10 +2548,42 @@ Friend Class CCentrale
     End Function
 
     ''' <summary>
-    ''' The download calls it after each event reply; nothing in the program fixes that reply's
-    ''' layout, so it reads nothing into the panel.
+    ''' Event Gruppo of an output (Family 0), a keypad's LED (1: an output after NMAX_USCITE) or a
+    ''' channel of the module at Indirizzo (2), as the driver reads it (L_EVENTI_STRUCT, 6 bytes):
+    ''' the request's family, number and group, the event's two characters (code, item) and 1 when
+    ''' more events follow. Group 0 empties the element's events first; code 0 is no event.
     ''' </summary>
-    Public Sub LeggiEventiNP()
+    Public Function LeggiEventiNP(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Gruppo As Integer, ByVal Indirizzo As Integer) As Boolean
+        Dim b() As Byte = LeggiRisposta(filename)
+        If b Is Nothing OrElse b.Length < 6 Then Return False
+        Dim Evento As String = Chr(b(3)) & Chr(b(4))
+        If Family = 2 Then
+            Dim n As CCanale = CanaliModulo(Indirizzo)("N" & (Indice + 1).ToString("00"))
+            If Gruppo = 0 Then Do While n(1) > 0 : n.LetEventiCanale(n.GetEventiCanale(0), False) : Loop
+            If b(3) <> 0 Then n.LetEventiCanale(Evento, True, b(5))
+        Else
+            Dim u As CUscita = mUscite(Chiave("U", Indice + 1 + IIf(Family = 1, NMAX_USCITE, 0)))
+            If Gruppo = 0 Then Do While u(0) > 0 : u.LetEventiUscita(u.GetEventiUscita(0), False) : Loop
+            If b(3) <> 0 Then u.LetEventiUscita(Evento, True, b(5))
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Event Gruppo of output Indice as LeggiEventiNP reads it: none past the output's last.
+    ''' </summary>
+    Public Sub ScriviEventiUscita(ByVal Indice As Integer, ByVal Gruppo As Integer)
+        Dim b(5) As Byte
+        Dim u As CUscita = mUscite(Chiave("U", Indice + 1))
+        b(1) = Indice
+        b(2) = Gruppo
+        If Gruppo < u(0) Then
+            Dim Evento As String = u.GetEventiUscita(Gruppo) & Chr(0) & Chr(0)
+            b(3) = Asc(Evento(0))
+            b(4) = Asc(Evento(1))
+            b(5) = IIf(Gruppo < u(0) - 1, 1, 0)
+        End If
+        ScriviRichiesta(DRV_AZIONE_FILE, 119, b)
     End Sub
 
 #End Region

@@ -10,7 +10,7 @@ Module SM_invio
     ''' <summary>
     ''' One block to send. Scrivi writes the CCentrale record into Filename, Invia queues the
     ''' download of that file with the block's Index; Elemento is the item whose ToBeSend is
-    ''' cleared once the panel took the block.
+    ''' cleared once the panel took the block (none for a block of names).
     ''' </summary>
     Structure InvioStep
         Dim Scrivi As ScriviFn
@@ -42,8 +42,8 @@ Module SM_invio
     End Function
 
     ''' <summary>
-    ''' Queues the changed areas, partitions, lines, outputs and users, in that order. With nothing
-    ''' marked, Start goes straight to Fine.
+    ''' Queues the changed areas, partitions, lines, outputs and their events, users, then the names
+    ''' of lines and users, in that order. With nothing marked, Start goes straight to Fine.
     ''' </summary>
     Public Sub IniziaInvioCompletoSM()
         If ListStep Is Nothing Then
@@ -58,7 +58,10 @@ Module SM_invio
             AddBlocchi(c.Partizioni, "P", Costanti.NMAX_PARTIZIONI, AddressOf c.ScriviPartizione, AddressOf fmainform.InviaPartizioneNP, Costanti.DRV_PART_FILE, 1686)
             AddBlocchi(c.Linee, "L", Costanti.NMAX_LINEE, AddressOf c.ScriviLinea, AddressOf fmainform.InviaLineaNP, Costanti.DRV_LINEA_FILE, 1690)
             AddBlocchi(c.Uscite, "U", Costanti.NMAX_USCITE, AddressOf c.ScriviUscita, AddressOf fmainform.InviaUscitaNP, Costanti.DRV_USCITA_FILE, 1691)
+            AddEventiUscite(c)
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
+            AddNomi(c, Tipi_nomi.Linee, SM_Scarico.NMAXs.NomiLinee)
+            AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
         End If
 
         SISM.Totale = ListStep.Count
@@ -88,6 +91,48 @@ Module SM_invio
                     ListStep.Enqueue(st)
                 End If
             End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The events of each output sent, one O_EVENTI_STRUCT record an event as the read takes them
+    ''' (at least one: the first of an output left with none tells the panel so).
+    ''' </summary>
+    Private Sub AddEventiUscite(ByVal c As CCentrale)
+        Dim st As InvioStep
+        For i As Integer = 0 To Costanti.NMAX_USCITE - 1
+            Dim u As CUscita = c.Uscite("U" & VB6.Format(i + 1, "00"))
+            If u.ToBeSend Then
+                For g As Integer = 0 To Math.Max(CInt(u(0)), 1) - 1
+                    Dim gruppo As Integer = g
+                    st.Scrivi = Sub(n) c.ScriviEventiUscita(n, gruppo)
+                    st.Invia = Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaEventiUscita(f, CByte(n), p)
+                    st.Filename = NEW_DRV_PATH & Costanti.DRV_AZIONE_FILE
+                    st.Index = i
+                    st.Elemento = u
+                    st.ResStr = 1691
+                    ListStep.Enqueue(st)
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The short names of a table whose names changed, in the groups of 8 the read takes
+    ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does.
+    ''' </summary>
+    Private Sub AddNomi(ByVal c As CCentrale, ByVal tabella As Integer, ByVal gruppi As Integer)
+        Dim st As InvioStep
+        If Not c.ToBeSent_Nomi(tabella) Then Exit Sub
+        c.ToBeSent_Nomi(tabella) = False
+        For g As Integer = 0 To SM_Scarico.GetNMAXValue(gruppi) - 1
+            st.Scrivi = Sub(n) c.ScriviNomiShort(tabella, n)
+            st.Invia = Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaNomiShort(CByte(tabella), CByte(n), f, modMain.GetLocaleString(IDLingua, "str1677"))
+            st.Filename = NEW_DRV_PATH & Costanti.DRV_NOMI_LINEE_FILE
+            st.Index = g
+            st.Elemento = Nothing
+            st.ResStr = 1677
+            ListStep.Enqueue(st)
         Next
     End Sub
 
@@ -128,7 +173,7 @@ Module SM_invio
                         SISM.Operation = SM_Scarico.Op.Send
                     Case Else
                         N_Attempt = 0
-                        SISM.CurrentStep.Elemento.ToBeSend = False
+                        If SISM.CurrentStep.Elemento IsNot Nothing Then SISM.CurrentStep.Elemento.ToBeSend = False
                         SISM.Inviati += 1
                         If ProssimoInvio() Then
                             SISM.Operation = SM_Scarico.Op.Send

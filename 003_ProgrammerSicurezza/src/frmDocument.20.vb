@@ -213,7 +213,7 @@ Partial Friend Class frmDocument
 
                 End If
 
-            Case Pelromex.Utils.PanelFamily.CIAS
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 'Nessun altro evento puo' essere selezionato nel top level
                 'posso annullare la selezione di ogni evento
 

@@ -288,7 +288,8 @@ Partial Friend Class frmDocument
 
 #Region "Alberi degli eventi"
     ''' <summary>
-    ''' Tree 0 lists the output events, keyed "Ev" plus 3000 + code like the strings that name them;
+    ''' Tree 0 lists the output events, keyed "Ev" plus 3000 + code like the strings that name them
+    ''' (a DEFENDER's: the code's character and Chr(0));
     ''' tree 1 lists the defined lines, keyed "Ev" plus the two-digit line number, and the armed
     ''' event "Ev3513" that both trees share.
     ''' </summary>
@@ -302,9 +303,12 @@ Partial Friend Class frmDocument
         trvwEvUscita(0).Nodes.Clear()
         trvwEvUscita(1).Nodes.Clear()
         Gruppo = trvwEvUscita(0).Nodes.Add("EAU_CENTRALE", GetLocaleString(IDLingua, "str" & 1473))
-        For Codice = 1 To 999
+        ' A DEFENDER keeps an output's event as two characters, its code (a byte) and its item (none
+        ' here), as LetEventiUscita stores it and the panel's record carries it.
+        Dim Defender As Boolean = fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER
+        For Codice = 1 To IIf(Defender, 255, 999)
             Testo = GetLocaleString(IDLingua, "str" & (3000 + Codice))
-            If Testo <> "" Then Gruppo.Nodes.Add("Ev" & (3000 + Codice), Testo).ImageIndex = -1
+            If Testo <> "" Then Gruppo.Nodes.Add(IIf(Defender, Chr(Codice) & Chr(0), "Ev" & (3000 + Codice)), Testo).ImageIndex = -1
         Next
         Gruppo = trvwEvUscita(1).Nodes.Add("EAU_LINEE", GetLocaleString(IDLingua, "str" & 1847))
         If Not CentraleCorrente Is Nothing Then
@@ -589,6 +593,7 @@ Partial Friend Class frmDocument
             Case "LA"
                 Linea = CentraleCorrente.PrimaLineaNonAssegnata
                 If Linea Is Nothing Then Exit Sub
+                Linea.Definita = True
                 Linea.Assegnata = True
                 Linea.Area = NumArea
                 Linea.AggiungiNodo(tvwCorr, Nodo)

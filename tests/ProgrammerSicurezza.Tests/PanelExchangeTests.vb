@@ -110,53 +110,86 @@ Public Class PanelExchangeTests
                                End Sub)
     End Sub
 
-    ''' <summary>Two named areas, three lines in the second one, a user.</summary>
-    Private Shared Sub FillPlant(ByVal c As CCentrale)
+    ''' <summary>
+    ''' In the plant's window: two areas named, three lines added to the second one from its popup,
+    ''' each named and typed, a user added to the first one, named and typed, two events ticked on
+    ''' output 1's page. Returns the lines' keys.
+    ''' </summary>
+    Private Function FillPlant() As String()
+        Dim c As CCentrale = modCE64.CentraleCorrente
+        Dim doc As frmDocument = Main.frmChildren.Item(CStr(c.Numero))
         For Each a As String() In {New String() {"A01", "Ingresso"}, New String() {"A02", "Garage"}}
-            Dim area As CArea = c.Aree(a(0))
-            area.Definita = True
-            area.Nome = a(1)
+            doc.trvwCentrale.SelectedNode = Nodo(doc, a(0))
+            doc.txtArea(1).Text = a(1)
         Next
-        For n As Integer = 1 To 3
-            Dim l As CLinea = c.Linee("L0" & n)
-            l.Definita = True
-            l.Tipo = CByte(n)
-            l.Area = 1
+        For n As Integer = 0 To 2
+            Popup(doc, Nodo(doc, "LA02"))
+            Main.mnuAddElement(0).PerformClick()
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "LA02").Nodes(n)
+            doc.txtLinea(0).Text = "Porta " & (n + 1)
+            doc.cmbTipoLinea.SelectedIndex = n + 1
         Next
-        Dim u As CUtente = c.Utenti("XU01")
-        u.Tipo = 2
-        u.Area = 1
+        Popup(doc, Nodo(doc, "XA01"))
+        Main.mnuAddElement(0).PerformClick()
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "XA01").Nodes(0)
+        doc.txtUtenti(1).Text = "Mario"
+        doc.optTipoUtente(2).Checked = True
+        TickOutputEvents(doc, 5, 7)
+        Return Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Ticks events (code, no item) on output 1's page. The output is in area 1, as a read from the
+    ''' panel files it (a DEFENDER's output page offers no area).
+    ''' </summary>
+    Private Sub TickOutputEvents(ByVal doc As frmDocument, ParamArray codici() As Integer)
+        modCE64.CentraleCorrente.Uscite("U01").Area = 1
+        doc.InitTreeCentrale("")
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
+        For Each codice As Integer In codici
+            ClickNode(doc.trvwEvUscita(0), modCE64.FindNode(doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
+        Next
     End Sub
 
     <Fact>
     Public Sub SentPlantReadsBackIntoANewPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            SendFilledPlant(panel)
+            Dim linee As String() = SendFilledPlant(panel)
+            Dim sent As CCentrale = modCE64.CentraleCorrente
+            ' The panel keeps the short names of lines (table 0) and users (16) and a record an
+            ' event of output 1.
+            Dim memory As String() = IO.File.ReadAllLines(panel.MemoryFile)
+            For Each k As String In {"11 0 0 :", "11 16 0 :", "119 0 0 0 :", "119 0 0 1 :"}
+                Assert.Contains(memory, Function(l) l.StartsWith(k))
+            Next
 
             ReadIntoNewPlant()
             Dim c As CCentrale = modCE64.CentraleCorrente
             Assert.Equal("Ingresso", c.Aree("A01").Nome)
             Assert.Equal("Garage", c.Aree("A02").Nome)
-            Assert.True(c.Aree("A02").Definita)
-            For n As Integer = 1 To 3
-                Assert.True(c.Linee("L0" & n).Definita)
-                Assert.Equal(CByte(n), c.Linee("L0" & n).Tipo)
-                Assert.Equal(CShort(1), c.Linee("L0" & n).Area)
+            For n As Integer = 0 To 2
+                Assert.True(c.Linee(linee(n)).Definita)
+                Assert.Equal("Porta " & (n + 1), c.Linee(linee(n)).Nome)
+                Assert.Equal(sent.Linee(linee(n)).Tipo, c.Linee(linee(n)).Tipo)
+                Assert.Equal(CShort(2), c.Linee(linee(n)).Area)
             Next
-            Assert.False(c.Linee("L04").Definita)
+            Assert.False(c.Linee("L" & Format(CInt(Strings.Right(linee(2), 2)) + 1, "00")).Definita)
+            Assert.Equal("Mario", c.Utenti("XU01").Nome)
             Assert.Equal(CByte(2), c.Utenti("XU01").Tipo)
             Assert.Equal(CByte(1), c.Utenti("XU01").Area)
+            Assert.Equal(CShort(2), c.Uscite("U01")(0))
+            Assert.Equal({Chr(5) & Chr(0), Chr(7) & Chr(0)}, {c.Uscite("U01").GetEventiUscita(0), c.Uscite("U01").GetEventiUscita(1)})
         End Using
     End Sub
 
-    ''' <summary>Points at the stand-in, connects a new plant filled as FillPlant fills it and sends it whole.</summary>
-    Private Sub SendFilledPlant(ByVal panel As StandInPanel)
+    ''' <summary>Points at the stand-in, connects a new plant filled as FillPlant fills it and sends it whole; returns FillPlant's lines.</summary>
+    Private Function SendFilledPlant(ByVal panel As StandInPanel) As String()
         PointAt(Main, panel)
         NewPlant()
         Connect(PanelCode)
-        FillPlant(modCE64.CentraleCorrente)
+        SendFilledPlant = FillPlant()
         RunAction(Main.mnuDownLoad)
-    End Sub
+    End Function
 
     ''' <summary>Disconnects, then reads the panel into a new plant through a new connection.</summary>
     Private Sub ReadIntoNewPlant()
@@ -167,24 +200,29 @@ Public Class PanelExchangeTests
     End Sub
 
     <Fact>
-    Public Sub ChangedLineAloneIsSentAndReadBack()
+    Public Sub ChangedLineAndOutputEventAloneAreSentAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
             PointAt(Main, panel)
             NewPlant()
             Connect(PanelCode)
-            ' A new plant goes out whole; then the second line alone is changed and sent.
+            Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            TickOutputEvents(doc)
+            ' A new plant goes out whole; then the second line alone is changed and an event ticked
+            ' on output 1's page: the line, the output and its event are sent.
             RunAction(Main.mnuDownLoad)
             Dim before As String() = IO.File.ReadAllLines(panel.MemoryFile)
             Dim l As CLinea = modCE64.CentraleCorrente.Linee("L02")
             l.Definita = True
             l.Tipo = 5
+            TickOutputEvents(doc, 9)
             RunAction(Main.mnuDownLoad)
-            Assert.Equal(1, SM_invio.SISM.Totale)
-            Assert.Equal({"117 1"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
+            Assert.Equal(3, SM_invio.SISM.Totale)
+            Assert.Equal({"117 1", "119 0 0 0"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
 
             ReadIntoNewPlant()
             Assert.True(modCE64.CentraleCorrente.Linee("L02").Definita)
             Assert.Equal(CByte(5), modCE64.CentraleCorrente.Linee("L02").Tipo)
+            Assert.Equal(Chr(9) & Chr(0), modCE64.CentraleCorrente.Uscite("U01").GetEventiUscita(0))
         End Using
     End Sub
 
@@ -196,15 +234,16 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub BackedUpMemoryIsRestoredOverAChangedPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
-            SendFilledPlant(panel)
+            Dim linea As String = SendFilledPlant(panel)(1)
+            Dim tipo As Byte = modCE64.CentraleCorrente.Linee(linea).Tipo
             RunAction(Main.mnuBackUp(0))
             Assert.True(IO.File.Exists(modCE64.NEW_BCK_PATH & "EEPR511.dat"))
-            modCE64.CentraleCorrente.Linee("L02").Tipo = 5
+            modCE64.CentraleCorrente.Linee(linea).Tipo = 5
             RunAction(Main.mnuDownLoad)
             RunAction(Main.mnuBackUp(1))
 
             ReadIntoNewPlant()
-            Assert.Equal(CByte(2), modCE64.CentraleCorrente.Linee("L02").Tipo)
+            Assert.Equal(tipo, modCE64.CentraleCorrente.Linee(linea).Tipo)
             Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A02").Nome)
         End Using
     End Sub
