@@ -69,7 +69,6 @@
         Me.cmbTipoInterfaccia.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.cmbTipoInterfaccia.Size = New System.Drawing.Size(187, 22)
         Me.cmbTipoInterfaccia.TabIndex = 2
-        Me.cmbTipoInterfaccia.Enabled = False
         '
         'cmbTipoUSer
         '

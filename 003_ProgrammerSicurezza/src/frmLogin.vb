@@ -67,6 +67,8 @@ Friend Class frmLogin
                     cmbTipoInterfaccia.Items.Add("1 - " & GetLocaleString(IDLingua, "str" & CStr(1832)))
                 Else
                     cmbTipoInterfaccia.Items.Add("0 - " & GetLocaleString(IDLingua, "str" & CStr(1881)))
+                    ' The only item, whatever session was asked before (Tastiera remota asks the keypad).
+                    TipoInterfaccia = 0
                 End If
 
             Case 1, 2

@@ -169,7 +169,8 @@ Partial Friend Class frmMain
         ' per aprirne un' altra
         '
         If BkgrndActivity Then Exit Sub
-        Select Case LclCE64DRv.CE64TDrvTipoInterfacciaSessione
+        ' The session in use, not the one asked next (Tastiera remota asks the keypad before this).
+        Select Case LclCE64DRv.CE64TDrvTipoInterfacciaCentraleCorrente
             Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232
 
                 If Not CentraleCorrente Is Nothing Then
@@ -181,6 +182,8 @@ Partial Friend Class frmMain
                     d.Close() ' devo chiudere la videata client
 
                     If d.Visualizzata Then Exit Sub
+                    ' Its closing ended the session and asked for the link to close: a change keeps it.
+                    Disconnect_needed = False
                 End If
 
             Case CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Tast
@@ -199,6 +202,8 @@ Partial Friend Class frmMain
         My.Forms.frmLogin.Riconnessione = True
 
         Call VB6.ShowForm(My.Forms.frmLogin, 1, Me)
+        ' Only this box keeps the code: Connetti's asks for it again.
+        My.Forms.frmLogin.Riconnessione = False
         Call CambiaSessione()
     End Sub
 
@@ -261,6 +266,8 @@ Partial Friend Class frmMain
         ' The send and download state machines are stopped and the child forms locked before the
         ' operator state is cleared.
         strServer = ""
+        ' With the link gone the session asked next is configuration again, as at start (the menus follow it).
+        TipoInterfacciaSessione = CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232
         Call EndSendingConfigurationToDevice()
         Call SM_Scarico.StopScaricoSM()
         Call SM_invio.StopInvioSM()

@@ -454,7 +454,10 @@ Partial Friend Class frmMain
 	
 	Public Sub mnuTastieraRemota_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTastieraRemota.Click
 		If BkgrnDActivity Then Exit Sub
-		frmTastiera.Show()
+		' The keypad session, chosen in the login box as the list offers it: a change of session when
+		' connected, else Connetti. Its first state shows the keypad (GestioneTastiera).
+		TipoInterfacciaSessione = CE64TDriver.CE64TTipoInterfacciaSessione.CE64TSesRS232Tast
+		If LclCE64DRv.CE64TDrvConnessioneAbilitata Then cmdChSessione_Click(cmdChSessione, eventArgs) Else Connetti(True)
 	End Sub
 	
 	Public Sub mnuToolBars_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuToolBars.Click

@@ -577,7 +577,8 @@ Partial Friend Class frmMain
         ADebug("Fine")
     End Sub
     Public Sub CambiaSessione()
-        ' A return value of 0 means the switch succeeded. Login runs whether or not it did.
+        ' A return value of 0 means the switch succeeded: the driver opens the new session. Login
+        ' (whose AttivaSessione would close it again) runs only when it did not.
         If LclCE64DRv.CE64TDrvCambiaSessione() = 0 Then ' La commutazione è avvenuta correttamente
             ResetComunicazione()
             ' Nel caso di centrale connessa e sessione telefono testo
@@ -608,8 +609,9 @@ Partial Friend Class frmMain
                     fmainform.cmdChSessione.Enabled = False
                     fmainform.ApriMonitor()
             End Select
+        Else
+            Login()
         End If
-        Login()
     End Sub
     Public Function NomeFile() As String
         NomeFile = LclCE64DRv.CE64TDrvNomeFile

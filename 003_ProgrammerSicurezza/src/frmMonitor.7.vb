@@ -92,6 +92,8 @@ Partial Friend Class frmMonitor
         ' mDisponibile first; only a close by the user ends the session from here.
         If UnloadMode <> System.Windows.Forms.CloseReason.ApplicationExitCall And mDisponibile Then
             fmainform.AttivaSessione(False)
+            ' As a document's closing does: the link goes too (left open, Connetti would reopen the session).
+            fmainform.Disconnect_needed = True
         End If
         eventArgs.Cancel = Cancel
     End Sub

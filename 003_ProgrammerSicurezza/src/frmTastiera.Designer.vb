@@ -82,7 +82,7 @@ Partial Class frmTastiera
         '
         'frmTastiera
         '
-        Me.ClientSize = New System.Drawing.Size(226, 230)
+        Me.ClientSize = New System.Drawing.Size(226, 262)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Name = "frmTastiera"

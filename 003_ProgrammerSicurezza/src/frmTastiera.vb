@@ -23,6 +23,8 @@ Friend Class frmTastiera
         If mDisponibile And eventArgs.CloseReason <> System.Windows.Forms.CloseReason.ApplicationExitCall Then
             mDisponibile = False
             fmainform.AttivaSessione(False)
+            ' As a document's closing does: the link goes too (left open, Connetti would reopen the session).
+            fmainform.Disconnect_needed = True
         End If
         mDisponibile = False
     End Sub

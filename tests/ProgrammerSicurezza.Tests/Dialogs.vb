@@ -68,6 +68,17 @@ Friend Module Dialogs
         Return If(fld Is Nothing, box.Text, CStr(fld.GetValue(box)))
     End Function
 
+    ''' <summary>
+    ''' As modCE64.Main does for the operator a calling program gives (-u): a new frmVerifica checks it
+    ''' without asking, and it becomes the current operator.
+    ''' </summary>
+    Friend Function SignIn(ByVal user As String) As Boolean
+        Using verifica As New ProgrammerSicurezza.frmVerifica
+            verifica.CurrOp = ProgrammerSicurezza.modCE64.OperatoreCorrente
+            Return verifica.Authenticate(user, "", False)
+        End Using
+    End Function
+
     ''' <summary>The settings point the link at the stand-in: port "IP", host 127.0.0.1, its ports; no code kept.</summary>
     Friend Sub PointAt(ByVal main As ProgrammerSicurezza.frmMain, ByVal panel As StandInPanel)
         Dim ep As New CE64TDriver.CE64TDrv.LclIpEndPoint()
@@ -88,7 +99,8 @@ Friend Module Dialogs
 
     ''' <summary>
     ''' Runs the step while a timer answers the dialogs it opens: frmLogin gets the session whose name
-    ''' starts with session (where one is given), the code and OK, frmType OK (DEFENDER64/64M), a message
+    ''' starts with session (where one is given), the code (where its box takes one) and OK, as a user
+    ''' can in its enabled list and box; frmType OK (DEFENDER64/64M), a message
     ''' box is noted in messages (where given) and closed. A form that skip takes is left to it.
     ''' </summary>
     Friend Sub WithDialogs(ByVal code As String, ByVal session As String, ByVal messages As List(Of String),
@@ -101,10 +113,10 @@ Friend Module Dialogs
                     If Not f.Visible OrElse (skip IsNot Nothing AndAlso skip(f)) Then Continue For
                     If TypeOf f Is ProgrammerSicurezza.frmLogin Then
                         Dim l As ProgrammerSicurezza.frmLogin = CType(f, ProgrammerSicurezza.frmLogin)
-                        For i As Integer = 0 To If(session Is Nothing, -1, l.cmbTipoInterfaccia.Items.Count - 1)
+                        For i As Integer = 0 To If(session Is Nothing Or Not l.cmbTipoInterfaccia.Enabled, -1, l.cmbTipoInterfaccia.Items.Count - 1)
                             If CStr(l.cmbTipoInterfaccia.Items(i)).StartsWith(session) Then l.cmbTipoInterfaccia.SelectedIndex = i
                         Next
-                        l.txtLogin.Text = code
+                        If l.txtLogin.Enabled Then l.txtLogin.Text = code
                         l.ssCmdNumeri(12).PerformClick()
                     ElseIf TypeOf f Is ProgrammerSicurezza.frmType Then
                         CType(f, ProgrammerSicurezza.frmType)._ComOk_0.PerformClick()

@@ -69,22 +69,26 @@ Public Class MonitorAndEventsTests
     End Sub
 
     ''' <summary>
-    ''' The remote keypad session chosen at login: the keypad window shows the stand-in keypad's
-    ''' display, the keys typed change it (a code and ENT arm the first area), and Disconnect
-    ''' closes the session through the driver and the window.
+    ''' Connessioni, Tastiera remota in a configuration session of a new plant, for a master (the operator
+    ''' a calling program gives): the document closes, the login box comes with the keypad session chosen and the session changes to it
+    ''' on the same link; the keypad shows the stand-in keypad's display, the keys typed change it (a code
+    ''' and ENT arm the first area), and closing the keypad ends the session and the link, as closing a
+    ''' document does: Connetti again, and the menus of a configuration.
     ''' </summary>
     <Fact>
     Public Sub RemoteKeypadShowsThePanelsDisplayAndAKeyChangesIt()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(Main, panel)
-            Session = "1"
-            ' A technician's login offers the keypad session even with a plant open.
-            Dim livello = modCE64.OperatoreCorrente.Livello
-            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
             Try
+                Assert.True(SignIn("MASTER"))
+                Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
+                WithDialogs(Sub() Main.mnuNuovo.PerformClick())
                 Connect()
+                Session = Nothing
+                WithDialogs(Sub() Main.mnuTastieraRemota.PerformClick())
                 Dim keypad As frmTastiera = ProgrammerSicurezza.My.MyProject.Forms.frmTastiera
                 Assert.True(PumpUntil(Function() keypad.Visible AndAlso keypad.lblLCD2.Text.StartsWith("ENTER CODE"), 15000))
+                Assert.True(Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
                 Assert.StartsWith("A1 UNARMED", keypad.lblLCD1.Text)
                 keypad.cmdTasto(1).PerformClick()
                 Assert.True(PumpUntil(Function() keypad.lblLCD2.Text.StartsWith("CODE *"), 10000), keypad.lblLCD2.Text)
@@ -92,17 +96,14 @@ Public Class MonitorAndEventsTests
                     keypad.cmdTasto(k).PerformClick()
                 Next
                 Assert.True(PumpUntil(Function() keypad.lblLCD1.Text.StartsWith("A1 TOTAL ARMED"), 10000), keypad.lblLCD1.Text)
-                ' Disconnect closes the keypad session through the driver, the window and the link.
-                Main.cmdMainConnect.PerformClick()
-                Assert.False(keypad.Visualizzata)
+                ' ENT, the last key, lies inside the window a user sees.
+                Assert.True(keypad.ClientRectangle.Contains(keypad.cmdTasto(11).Bounds))
+                keypad.Close()
                 Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
-                Assert.Equal(0S, Main.LclCE64DRv.CE64TDrvTipoInterfacciaCentraleCorrente)
-                Assert.False(keypad.Visible)
+                Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 5000))
             Finally
                 Session = "0"
-                modCE64.OperatoreCorrente.Livello = livello
-                Main.TipoInterfacciaSessione = 0
-                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
+                SignIn("INST")
             End Try
         End Using
     End Sub
@@ -173,15 +174,16 @@ Public Class MonitorAndEventsTests
     ''' The monitor session chosen at login on a CE64 panel: frmMonitor opens on the stand-in's
     ''' areas; its arm key (the second command key) arms area 1 on the stand-in, the area's lamp
     ''' turns green (and is drawn green), and a line opened in the armed area turns it orange (alarm).
+    ''' Change session to the keypad (chosen in the login's list) closes the monitor and keeps the link:
+    ''' the keypad shows the panel's display.
     ''' </summary>
     <Fact>
     Public Sub MonitorShowsThePanelsAreasAndItsArmKeyArmsAnArea()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(Main, panel)
             Session = "2"
-            ' A technician's login offers the monitor session even with a plant open.
-            Dim livello = modCE64.OperatoreCorrente.Livello
-            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+            ' A master's login (the operator a calling program gives) offers the monitor session.
+            Assert.True(SignIn("MASTER"))
             Try
                 Connect()
                 Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
@@ -198,10 +200,16 @@ Public Class MonitorAndEventsTests
                 Assert.StartsWith("Area 1 TOTAL ARMED", panel.Command("status"))
                 panel.Command("open Line 1")
                 Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 33023, 10000), mon.shpStatoA(0).FillColor.ToString())
+                Session = "1"
+                WithDialogs(Sub() Main.cmdChSessione.PerformClick())
+                Dim keypad As frmTastiera = ProgrammerSicurezza.My.MyProject.Forms.frmTastiera
+                Assert.True(PumpUntil(Function() keypad.Visible AndAlso keypad.lblLCD2.Text.StartsWith("ENTER CODE"), 15000), keypad.lblLCD2.Text)
+                Assert.False(mon.Visible)
+                Assert.True(Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
             Finally
                 Session = "0"
-                modCE64.OperatoreCorrente.Livello = livello
-                Main.TipoInterfacciaSessione = 0
+                SignIn("INST")
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
             End Try
         End Using
     End Sub
@@ -258,8 +266,7 @@ Public Class MonitorAndEventsTests
             Next
             Disconnect(Main)
             Session = "2"
-            Dim livello = modCE64.OperatoreCorrente.Livello
-            modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+            Assert.True(SignIn("MASTER"))
             Try
                 Connect()
                 Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
@@ -272,8 +279,8 @@ Public Class MonitorAndEventsTests
                 Assert.True(PumpUntil(Function() mon.ObjFrame(0).Enabled AndAlso Drawing.ColorTranslator.ToOle(mon.shpStato4(0).FillColor) = 65280, 10000))
             Finally
                 Session = "0"
-                modCE64.OperatoreCorrente.Livello = livello
-                Main.TipoInterfacciaSessione = 0
+                SignIn("INST")
+                If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
             End Try
         End Using
     End Sub
@@ -289,14 +296,13 @@ Public Class MonitorAndEventsTests
         Dim memory As String = Path.GetTempFileName()
         File.WriteAllText(memory, "117 0 : 00010001000000000000000000" & vbLf)
         Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
-        Dim livello = modCE64.OperatoreCorrente.Livello
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--memory", memory)
             Try
                 Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
                 Main.cmbPort.SelectedIndex = -1
                 PointAt(Main, panel)
                 Session = "2"
-                modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TMaster
+                Assert.True(SignIn("MASTER"))
                 Connect()
                 Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
                 Assert.True(PumpUntil(Function() mon.Visible AndAlso modCE64.AzioneSelezionata = 0, 30000))
@@ -305,8 +311,7 @@ Public Class MonitorAndEventsTests
                 Assert.Equal("Line 1", modCE64.CentraleXMonitor.Linee("L01").Nome)
             Finally
                 Session = "0"
-                modCE64.OperatoreCorrente.Livello = livello
-                Main.TipoInterfacciaSessione = 0
+                SignIn("INST")
                 If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
                 Main.LclCE64DRv = drv
                 File.Delete(memory)

@@ -37,14 +37,6 @@ Public Class OperatorsTests
         End Try
     End Sub
 
-    ''' <summary>As modCE64.Main does: a new frmVerifica checks the operator without asking.</summary>
-    Private Function SignIn(ByVal user As String) As Boolean
-        Using verifica As New frmVerifica
-            verifica.CurrOp = modCE64.OperatoreCorrente
-            Return verifica.Authenticate(user, "", False)
-        End Using
-    End Function
-
     Private Shared Sub ClickNode(ByVal tree As TreeView, ByVal node As TreeNode)
         tree.SelectedNode = node
         Dim raise As MethodInfo = GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
