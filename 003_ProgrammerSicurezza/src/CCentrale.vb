@@ -593,13 +593,15 @@ Friend Class CCentrale
     ''' <summary>
     ''' Replaces the external module at this address with the class of its type: 0, 1 and 4 a
     ''' CT-BUS dialler, 2 a wireless module of the given model, 3 a LAN module, any other a plain
-    ''' module of that type.
+    ''' module of that type. A module of that type already (its type is set here only, the read's
+    ''' module info leaves it) is kept, with its channels and settings: the classes build their
+    ''' defaults only when the type changes.
     ''' </summary>
     Public Sub ChangeMPEType(ByVal Indirizzo As Integer, ByVal Tipo As Byte, ByVal Modello As Integer)
         Dim Vecchio As CModuloEsterno = GetMPE(Indirizzo)
         Dim Nuovo As CModuloEsterno
         Dim Modifica As Boolean = mEditEnabled
-        If Vecchio Is Nothing Then Exit Sub
+        If Vecchio Is Nothing OrElse Vecchio.Tipo = Tipo Then Exit Sub
         ' Built as a read from the panel builds it: its channels and receivers take their default
         ' names before it stands at this address, where their setters look their module up.
         mEditEnabled = False
@@ -1507,6 +1509,13 @@ Friend Class CCentrale
         Radice = tvwCorr.Nodes.Add(ID_CENTRALE & Format(frmKey, "00"), Pelromex.Utils.GetModelloCentraleString(mModello) & " : " & mNome, 0)
         For Each m As CModuloInOut In mModuliInput : m.AggiungiNodo(tvwCorr, Radice) : Next
         For Each m As CModuloInOut In mModuliOutput : m.AggiungiNodo(tvwCorr, Radice) : Next
+        ' Under a module's node, the lines or outputs tied to its terminals, as its page ties them.
+        For Each l As CLinea In mLinee
+            If l.Ingresso > 0 Then l.AggiungiNodo(tvwCorr, modCE64.FindNode(Radice.Nodes, Chiave("I", l.ModuloIngressi), False))
+        Next
+        For Each u As CUscita In mUscite
+            If u.Morsetto > 0 Then u.AggiungiNodo(tvwCorr, modCE64.FindNode(Radice.Nodes, Chiave("O", u.ModuloUscite), False))
+        Next
         For Each t As CTastiera In mTastiere : t.AggiungiNodo(tvwCorr, Radice) : Next
         For Each c As CInseritore In mInseritori : c.AggiungiNodo(tvwCorr, Radice) : Next
         For Each h As CMicrofono In mModuliAudio : h.AggiungiNodo(tvwCorr, Radice) : Next
@@ -1738,7 +1747,7 @@ Friend Class CCentrale
         b(1) = IIf(t.Presente, 1, 0)
         b(2) = IIf(t.Escluso, 1, 0)
         b(3) = t.AreeTastiera
-        ScriviRichiesta(DRV_KEYB_FILE, 9, b)
+        ScriviRecord(DRV_KEYB_FILE, 9, 124, 7, b)
     End Sub
 
     Public Sub AggiornaTastieraDaCentrale()
@@ -1756,35 +1765,42 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' All keypads (records of 7 bytes); returns the numbers of the keypads present, whose keys
-    ''' the download then reads.
+    ''' A keypad (records of 7 bytes); returns the super keys (0 to NMAX_SUPERTASTI - 1) of a keypad
+    ''' present, which the download then reads (SM_Scarico takes each as the group of its step).
     ''' </summary>
     Public Function AggiornaTastieraDaCentraleNP() As List(Of Integer)
-        Dim Presenti As New List(Of Integer)
+        Dim SuperTasti As New List(Of Integer)
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_KEYB_FILE_ALL)
         Dim i As Integer
-        If b Is Nothing Then Return Presenti
+        If b Is Nothing Then Return SuperTasti
         For i = 0 To b.Length \ 7 - 1
             Dim r(6) As Byte
             Array.Copy(b, i * 7, r, 0, 7)
             AggiornaTastiera(r, r(0))
-            If r(1) <> 0 Then Presenti.Add(r(0))
+            If r(1) <> 0 Then SuperTasti.AddRange(Enumerable.Range(0, NMAX_SUPERTASTI))
         Next i
-        Return Presenti
+        Return SuperTasti
     End Function
 
     ''' <summary>
-    ''' Keys of the keypads: the supertasti reply (number, then the key bytes) goes into the keypad
-    ''' of that number, in its output-key slots.
+    ''' A super key of a keypad (7 bytes): keypad, key, action, output, second action, second
+    ''' output (their low bytes). Indice is the keypad * NMAX_SUPERTASTI + the key.
     ''' </summary>
+    Public Sub ScriviSupertasto(ByVal Indice As Integer)
+        Dim t As CTastiera = mTastiere(Chiave("T", Indice \ NMAX_SUPERTASTI))
+        Dim k As Byte = Indice Mod NMAX_SUPERTASTI
+        ScriviRichiesta(DRV_SUPERT_FILE, 125, New Byte() {t.Numero, k, t(k), t.UscitaTasto(k) And 255, t.SecondaAzioneTasto(k), t.SecondaUscitaTasto(k) And 255, 0})
+    End Sub
+
     Public Sub AggiornaSupertasti()
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_SUPERT_FILE)
-        If b Is Nothing OrElse b.Length < 4 Then Exit Sub
-        If Not mTastiere.Contains(Chiave("T", b(0))) Then Exit Sub
+        If b Is Nothing OrElse b.Length < 6 Then Exit Sub
+        If Not mTastiere.Contains(Chiave("T", b(0))) Or b(1) >= NMAX_SUPERTASTI Then Exit Sub
         Dim t As CTastiera = mTastiere(Chiave("T", b(0)))
-        t.UscitaTasto(0) = b(1)
-        t.UscitaTasto(1) = b(2)
-        t.UscitaTasto(2) = b(3)
+        t(b(1)) = b(2)
+        t.UscitaTasto(b(1)) = b(3)
+        t.SecondaAzioneTasto(b(1)) = b(4)
+        t.SecondaUscitaTasto(b(1)) = b(5)
     End Sub
 
     ''' <summary>
@@ -1806,15 +1822,26 @@ Friend Class CCentrale
         ScriviRichiesta(DRV_MOD_IO_FILE, 13, b)
     End Sub
 
-    Public Sub AggiornaModIODaCentrale()
+    ''' <summary>
+    ''' An input module (Tipo 2) or an output module (3) from the panel: its terminals are tied to
+    ''' lines or outputs (AssociaMorsetto), so that the reads of the lines and outputs that follow
+    ''' ask the panel for them.
+    ''' </summary>
+    Public Sub AggiornaModIODaCentrale(Optional ByVal Tipo As Integer = 2)
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_MOD_IO_FILE)
+        Dim k As Integer
         If b Is Nothing OrElse b.Length < 4 Then Exit Sub
+        Dim Moduli As Collection = IIf(Tipo = 3, mModuliOutput, mModuliInput)
         Dim m As CModuloInOut = Nothing
-        If mModuliInput.Contains(Chiave("I", b(0) - 2)) Then m = mModuliInput(Chiave("I", b(0) - 2))
+        If Moduli.Contains(Chiave(IIf(Tipo = 3, "O", "I"), b(0) - 2)) Then m = Moduli(Chiave(IIf(Tipo = 3, "O", "I"), b(0) - 2))
         If m Is Nothing Then Exit Sub
         m.Presente = b(1) <> 0
         m.Escluso = b(2) <> 0
         m.NMorsetti = b(3)
+        If Not m.Presente Then Exit Sub
+        For k = 0 To m.NMorsetti - 1
+            AssociaMorsetto(m, k, Nothing)
+        Next k
     End Sub
 
     ''' <summary>
@@ -2284,20 +2311,25 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Modules present (the family, then one record of 2 bytes a module address: type, version); a type this
-    ''' program does not know is noted in Rilevato_ModuloSconosciuto.
+    ''' Modules present (the family, then one record of 2 bytes a module address: type, version):
+    ''' family 0 the keypads, 1 the inserters, 2 the input and 3 the output modules, any other the
+    ''' external modules, whose type this program may not know (noted in Rilevato_ModuloSconosciuto).
     ''' </summary>
     Public Sub LeggiInfoModuliNP(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer)
         Dim b() As Byte = LeggiRisposta(filename)
         Dim i As Integer
         If b Is Nothing Then Exit Sub
         For i = 0 To (b.Length - 1) \ 2 - 1
+            If Family <= 3 Then
+                Dim Elenco As Collection = Choose(Family + 1, mTastiere, mInseritori, mModuliInput, mModuliOutput)
+                If i < Elenco.Count Then Elenco(i + 1).Presente = b(1 + 2 * i) <> 255
+                Continue For
+            End If
             Dim m As CModuloEsterno = GetMPE(i)
             If m IsNot Nothing Then
                 m.Presente = b(1 + 2 * i) <> 255
                 If m.Presente Then
                     If b(1 + 2 * i) > 4 Then mRilevatoModuloSconosciuto = True
-                    m.Tipo = b(1 + 2 * i)
                     m.Versione = b(2 + 2 * i)
                 End If
             End If

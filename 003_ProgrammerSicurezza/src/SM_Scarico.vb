@@ -380,7 +380,10 @@ Module SM_Scarico
                         fmainform.ApriScaricato(True)
                         DumpCRC(CentraleCorrente.CodiceCRC)
 
+                        ' As a session that starts: the window unlocked, then the transfers of the
+                        ' connected plant enabled again (AbilitaMenu turns them off).
                         BloccaChildForm(True)
+                        fmainform.SetAllMenu(True)
 
                         CentraleCorrente.ClearCRCModificato()
                         modCE64.SetToBeSend(False)
@@ -1146,7 +1149,7 @@ Module SM_Scarico
     End Function
 
     Public Function AggiornaModIODaCentrale(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
-        CentraleXScarico.AggiornaModIODaCentrale()
+        CentraleXScarico.AggiornaModIODaCentrale(Family)
         Return True
     End Function
 

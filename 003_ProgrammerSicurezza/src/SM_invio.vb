@@ -59,6 +59,7 @@ Module SM_invio
             AddBlocchi(c.Linee, "L", Costanti.NMAX_LINEE, AddressOf c.ScriviLinea, AddressOf fmainform.InviaLineaNP, Costanti.DRV_LINEA_FILE, 1690)
             AddBlocchi(c.Uscite, "U", Costanti.NMAX_USCITE, AddressOf c.ScriviUscita, AddressOf fmainform.InviaUscitaNP, Costanti.DRV_USCITA_FILE, 1691)
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
+            AddTastiere(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -89,6 +90,31 @@ Module SM_invio
                 End If
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The keypads present and changed, each followed by its super keys, whose Index is the keypad
+    ''' * NMAX_SUPERTASTI + the key.
+    ''' </summary>
+    Private Sub AddTastiere(ByVal c As CCentrale)
+        Dim st As InvioStep
+        For Each t As CTastiera In c.Tastiere
+            If t.Presente And t.ToBeSend Then
+                For k As Integer = -1 To Costanti.NMAX_SUPERTASTI - 1
+                    st.Scrivi = If(k < 0, New ScriviFn(AddressOf c.ScriviTastiera), New ScriviFn(AddressOf c.ScriviSupertasto))
+                    st.Invia = If(k < 0, New InviaFn(AddressOf fmainform.InviaTastieraNP), New InviaFn(AddressOf InviaSupertasto))
+                    st.Filename = NEW_DRV_PATH & If(k < 0, Costanti.DRV_KEYB_FILE, Costanti.DRV_SUPERT_FILE)
+                    st.Index = If(k < 0, t.Numero, t.Numero * Costanti.NMAX_SUPERTASTI + k)
+                    st.Elemento = t
+                    st.ResStr = 1687
+                    ListStep.Enqueue(st)
+                Next
+            End If
+        Next
+    End Sub
+
+    Private Sub InviaSupertasto(ByRef NomeFile As String, ByVal Numero As Integer, ByVal par As Integer)
+        fmainform.InviaSupertasti(NomeFile, Numero \ Costanti.NMAX_SUPERTASTI, Numero Mod Costanti.NMAX_SUPERTASTI)
     End Sub
 
     Public Sub StopInvioSM()
@@ -187,6 +213,8 @@ Module SM_invio
             fmainform.ScriviCaption(progress)
 
             fmainform.ResetRisultatoRichiesta()
+            ' The panel's own blocks, whatever module a read asked last.
+            fmainform.IndirizzoModulo = CStr(SM_Scarico.INDIRIZZO_CENTRALE)
             .Invia(.Filename, .Index, 0)
         End With
     End Sub

@@ -803,7 +803,8 @@ namespace Pelromex
 
         #region Reads and writes
         /// <summary>
-        /// Reads a block: sends the driver's request (opcode, Par1..Par5, 0, 0) and writes the
+        /// Reads a block: sends the module address and the driver's request (opcode, Par1..Par5,
+        /// 0, 0) and writes the
         /// reply into file as 003 reads it: a 2-byte length (the reply length + 1), the opcode,
         /// then the reply; so the file is the reply length + 3 bytes long, the data from byte 3.
         /// 0 when the request is on its way (ResultDataReady goes from 1 to 0 once the file is written),
@@ -813,8 +814,9 @@ namespace Pelromex
         {
             if (!m_Abilitata || !m_SessionOpen || m_Result == RESULT_BUSY || request == null) return 1;
             int n = Math.Min(Math.Max(requestLen, 8), request.Length);
-            byte[] req = new byte[8];
-            Buffer.BlockCopy(request, 0, req, 0, Math.Min(8, n));
+            byte[] req = new byte[9];
+            req[0] = IndirizzoModulo;
+            Buffer.BlockCopy(request, 0, req, 1, Math.Min(8, n));
             m_Result = RESULT_BUSY;
             if (!Enqueue(() => Upload(req, replyLen, file)))
             {
@@ -840,7 +842,7 @@ namespace Pelromex
                 if (r[1] != 0) m_Info = r[1];
                 byte[] data = new byte[r.Length - 2];
                 Buffer.BlockCopy(r, 2, data, 0, data.Length);
-                if (req[0] == O_STATO_KEYB) ReadKeypad(data);
+                if (req[1] == O_STATO_KEYB) ReadKeypad(data);
                 if (!string.IsNullOrEmpty(file))
                 {
                     try
@@ -851,7 +853,7 @@ namespace Pelromex
                         int l = data.Length + 1;
                         f[0] = (byte)(l & 0xFF);
                         f[1] = (byte)(l >> 8);
-                        f[2] = req[0];
+                        f[2] = req[1];
                         Buffer.BlockCopy(data, 0, f, 3, data.Length);
                         File.WriteAllBytes(file, f);
                     }
@@ -876,8 +878,8 @@ namespace Pelromex
         }
 
         /// <summary>
-        /// Writes a block: sends the first len bytes of file (the opcode 003 wrote first, then the
-        /// record). 0 when on its way (ResultDataReady becomes 7 when the panel took it), 1 when
+        /// Writes a block: sends the module address and the first len bytes of file (the opcode
+        /// 003 wrote first, then the record). 0 when on its way (ResultDataReady becomes 7 when the panel took it), 1 when
         /// the link is busy or not open. A file that cannot be read is still taken (0) and ends in
         /// ResultDataReady 4, so the driver does not send it again on every tick.
         /// </summary>
@@ -890,8 +892,9 @@ namespace Pelromex
                 byte[] all = File.ReadAllBytes(file);
                 if (all.Length >= len && len > 0)
                 {
-                    data = new byte[len];
-                    Buffer.BlockCopy(all, 0, data, 0, len);
+                    data = new byte[len + 1];
+                    data[0] = IndirizzoModulo;
+                    Buffer.BlockCopy(all, 0, data, 1, len);
                 }
             }
             catch (Exception e)

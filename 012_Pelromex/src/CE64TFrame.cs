@@ -9,14 +9,16 @@
 //
 //   'A' open a session   [user type][session type][user code, ASCII]   'a' [answer][model][info]
 //   'C' close a session  (empty)                                      'c' [0]
-//   'U' read a block     the driver's 8-byte request                  'u' [status][info][record]
-//   'D' write a block    [opcode][record], as 003 writes the file     'd' [status][info]
+//   'U' read a block     [module][the driver's 8-byte request]        'u' [status][info][record]
+//   'D' write a block    [module][opcode][record], as 003 writes it   'd' [status][info]
 //   'M' monitor poll     (empty)                                      'm' entries
 //
 // answer: 0 accepted, 1 wrong code, 2 session type not allowed, 3 another session is open.
 // status: 0 done, 1 no session, 2 unknown opcode, 3 wrong length, 4 bad parameter.
 // info: what the panel has to tell besides the reply (0 nothing; 114, O_CRC_REQ, when its CRC
 // is ready to be read). A monitor entry is [name length][name, ASCII][data length][data].
+// module: the address the block is for (the driver's IndirizzoModulo; 30 the panel itself, else
+// an external module on its bus).
 using System;
 using System.Collections.Generic;
 using System.IO;

@@ -71,9 +71,9 @@ namespace PanelStandIn
                     CloseSession();
                     return new byte[] { 0 };
                 case CE64TFrame.UPLOAD:
-                    return Read(request);
+                    return Read(request.Skip(1).ToArray(), request.FirstOrDefault());
                 case CE64TFrame.DOWNLOAD:
-                    return Write(request);
+                    return Write(request.Skip(1).ToArray(), request.FirstOrDefault());
                 case CE64TFrame.MONITOR:
                     return m_User == null ? new byte[0] : CE64TFrame.MonitorEntries(m_State.MonitorEntries());
                 default:
@@ -133,10 +133,10 @@ namespace PanelStandIn
         }
 
         /// <summary>
-        /// The driver's 8-byte request: the opcode, then Par1..Par5. The reply is [status][info]
-        /// and the record.
+        /// The driver's 8-byte request: the opcode, then Par1..Par5, for the module at address
+        /// module (see PanelModules). The reply is [status][info] and the record.
         /// </summary>
-        private byte[] Read(byte[] request)
+        private byte[] Read(byte[] request, byte module)
         {
             if (m_User == null) return Status(CE64TFrame.ST_NO_SESSION);
             if (request.Length < 1) return Status(CE64TFrame.ST_BAD_PARAMETER);
@@ -162,7 +162,7 @@ namespace PanelStandIn
                     data = m_State.Crc(PanelState.L_CRC_REQ);
                     break;
                 case PanelState.O_CRC_REQ_B:
-                    data = m_State.Crc(PanelState.L_CRC_REQ_B);
+                    data = m_State.Crc(PanelState.L_CRC_REQ_B, module);
                     break;
                 case PanelState.O_SW_VERSION:
                     data = m_State.Version(2);
@@ -177,7 +177,7 @@ namespace PanelStandIn
                         Log.Write("config: read of unknown opcode " + opcode);
                         return Status(CE64TFrame.ST_UNKNOWN_OPCODE);
                     }
-                    data = m_State.ReadBlock(kind, p);
+                    data = m_State.ReadBlock(kind, p, module);
                     break;
             }
             byte[] reply = new byte[2 + data.Length];
@@ -187,8 +187,8 @@ namespace PanelStandIn
             return reply;
         }
 
-        /// <summary>[opcode][record], as 003 wrote the file. The reply is [status][info].</summary>
-        private byte[] Write(byte[] request)
+        /// <summary>[opcode][record], as 003 wrote the file, for the module at address module. The reply is [status][info].</summary>
+        private byte[] Write(byte[] request, byte module)
         {
             if (m_User == null) return Status(CE64TFrame.ST_NO_SESSION);
             if (request.Length < 1) return Status(CE64TFrame.ST_BAD_PARAMETER);
@@ -227,7 +227,7 @@ namespace PanelStandIn
                 Log.Write("config: write of " + kind.Name + ": " + record.Length + " byte(s), expected " + kind.Length);
                 return Status(CE64TFrame.ST_WRONG_LENGTH);
             }
-            m_State.WriteBlock(kind, record);
+            m_State.WriteBlock(kind, record, module);
             return Status(CE64TFrame.ST_OK);
         }
 

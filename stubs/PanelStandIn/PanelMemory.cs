@@ -275,6 +275,9 @@ namespace PanelStandIn
                     if (line.Trim().Length == 0) continue;
                     int colon = line.IndexOf(':');
                     string[] head = (colon < 0 ? "" : line.Substring(0, colon)).Split(new[] { ' ', '\t' }, StringSplitOptions.RemoveEmptyEntries);
+                    // A block of an external module starts with "W" and its address.
+                    string prefix = head.Length > 0 && head[0].StartsWith("W") ? head[0] + " " : "";
+                    head = head.Skip(prefix.Length > 0 ? 1 : 0).ToArray();
                     byte opcode;
                     BlockKind kind = head.Length > 0 && Byte.TryParse(head[0], out opcode) ? FindBlock(opcode) : null;
                     if (kind == null || head.Length != 1 + kind.KeyBytes)
@@ -291,7 +294,7 @@ namespace PanelStandIn
                     {
                         record[i] = item[i];
                     }
-                    m_Blocks[key(kind, item)] = record;
+                    m_Blocks[prefix + key(kind, item)] = record;
                 }
                 Log.Write("memory: " + m_Blocks.Count + " block(s) read from " + fileName);
             }
@@ -326,8 +329,11 @@ namespace PanelStandIn
             return b;
         }
 
-        /// <summary>The record of a block for the item named by the request's parameters; blank when never written.</summary>
-        public byte[] ReadBlock(BlockKind kind, byte[] parameters)
+        /// <summary>
+        /// The record of a block for the item named by the request's parameters, at the address
+        /// module; when never written, what the installed modules give (PanelModules) or blank.
+        /// </summary>
+        public byte[] ReadBlock(BlockKind kind, byte[] parameters, byte module)
         {
             lock (SyncRoot)
             {
@@ -340,13 +346,14 @@ namespace PanelStandIn
                     return page;
                 }
                 byte[] stored;
-                if (m_Blocks.TryGetValue(key(kind, parameters), out stored))
+                if (kind.Opcode != O_MODULI && kind.Opcode != O_MOD_IN_OUT && kind.Opcode != O_MPE
+                    && m_Blocks.TryGetValue(modulePrefix(kind.Opcode, module) + key(kind, parameters), out stored))
                 {
                     return (byte[])stored.Clone();
                 }
-                byte[] blank = new byte[kind.Length];
-                // No module is installed: each module of a MODULI family reads as type 255.
-                if (kind.Opcode == 12) for (int i = kind.KeyBytes; i < blank.Length; i++) blank[i] = 0xFF;
+                byte[] blank = moduleRecord(kind, parameters, module);
+                if (blank != null) return blank;
+                blank = new byte[kind.Length];
                 // The panel's record (CENTRALE) starts with its model, the one told when a session opens.
                 if (kind.Opcode == 122) blank[0] = Model;
                 // The line names (O_NOMI_SHORT, table 0): eight of 16 characters from line group * 8 + 1.
@@ -366,8 +373,8 @@ namespace PanelStandIn
             }
         }
 
-        /// <summary>Keeps a written record, for the item its first bytes name.</summary>
-        public void WriteBlock(BlockKind kind, byte[] record)
+        /// <summary>Keeps a written record, for the item its first bytes name, at the address module.</summary>
+        public void WriteBlock(BlockKind kind, byte[] record, byte module)
         {
             lock (SyncRoot)
             {
@@ -379,7 +386,7 @@ namespace PanelStandIn
                 }
                 else
                 {
-                    m_Blocks[key(kind, record)] = (byte[])record.Clone();
+                    m_Blocks[modulePrefix(kind.Opcode, module) + key(kind, record)] = (byte[])record.Clone();
                     m_Eeprom = null;
                 }
                 m_ConfigurationWritten = true;
@@ -416,7 +423,7 @@ namespace PanelStandIn
             if (m_Eeprom != null) return m_Eeprom;
             m_Eeprom = new byte[EEPROM_SIZE];
             int p = 0;
-            foreach (KeyValuePair<string, byte[]> kv in m_Blocks.OrderBy(kv => kv.Key, StringComparer.Ordinal))
+            foreach (KeyValuePair<string, byte[]> kv in m_Blocks.Where(kv => !kv.Key.StartsWith("W")).OrderBy(kv => kv.Key, StringComparer.Ordinal))
             {
                 BlockKind kind = FindBlock(Byte.Parse(kv.Key.Split(' ')[0], CultureInfo.InvariantCulture));
                 if (isEeprom(kind)) continue;
@@ -433,10 +440,10 @@ namespace PanelStandIn
             return m_Eeprom;
         }
 
-        /// <summary>The blocks as the EEPROM holds them now.</summary>
+        /// <summary>The panel's blocks as the EEPROM holds them now (the modules keep theirs).</summary>
         private void readEeprom()
         {
-            m_Blocks.Clear();
+            foreach (string panelKey in m_Blocks.Keys.Where(k => !k.StartsWith("W")).ToList()) m_Blocks.Remove(panelKey);
             int p = 0;
             BlockKind kind;
             while (p < EEPROM_SIZE && (kind = FindBlock(m_Eeprom[p])) != null && !isEeprom(kind) && p + 1 + kind.Length <= EEPROM_SIZE)
@@ -464,36 +471,41 @@ namespace PanelStandIn
 
         /// <summary>
         /// The sections of O_CRC_REQ_B (the new protocol's blocks), two bytes each, as 003 reads them
-        /// (SM_Scarico.VerificaCRCNP): 0 areas and users, 2 partitions, 3 lines, 5 outputs, 19 tags,
-        /// 20 actions, 21 holidays, 23 short names.
+        /// (SM_Scarico.VerificaCRCNP): 0 areas and users, 2 partitions, 3 lines, 5 outputs, 10
+        /// keypads and their super keys, 19 tags, 20 actions, 21 holidays, 23 short names.
         /// </summary>
         private static readonly byte[][] CrcSectionsB =
         {
             new byte[] { 116, 121 }, null, new byte[] { 120 }, new byte[] { 117 }, null, new byte[] { 118 },
-            null, null, null, null, null, null, null, null, null, null, null, null, null,
+            null, null, null, null, new byte[] { 124, 125 }, null, null, null, null, null, null, null, null,
             new byte[] { 137 }, new byte[] { 139 }, new byte[] { 8 }, null, new byte[] { 11 },
         };
 
         /// <summary>
         /// O_CRC_REQ: two bytes for each written block kind, in the order of BlockKinds: the CRC-16
         /// (CCITT) of all its records in key order, 0 for a kind never written. O_CRC_REQ_B: the
-        /// same for each section of CrcSectionsB.
+        /// same for each section of CrcSectionsB, with what the installed modules add to it; at
+        /// an external module's address, section 0 for all of that module's blocks.
         /// </summary>
-        public byte[] Crc(int length)
+        public byte[] Crc(int length, byte module = PANEL_ADDRESS)
         {
             lock (SyncRoot)
             {
                 byte[] crc = new byte[length];
+                string w = modulePrefix(O_CRC_REQ_B, module);
                 for (int k = 0; k < BlockKinds.Length && 2 * k + 1 < length; k++)
                 {
                     byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : new[] { BlockKinds[k].Opcode };
                     string[] prefixes = opcodes.Select(o => o.ToString(CultureInfo.InvariantCulture)).ToArray();
                     ushort c = 0xFFFF;
                     bool any = false;
-                    foreach (KeyValuePair<string, byte[]> kv in m_Blocks.Where(kv => prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " "))).OrderBy(kv => kv.Key, StringComparer.Ordinal))
+                    IEnumerable<byte[]> records = m_Blocks.Where(kv => w.Length > 0 ? k == 0 && kv.Key.StartsWith(w) : prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " ")))
+                        .OrderBy(kv => kv.Key, StringComparer.Ordinal).Select(kv => kv.Value);
+                    byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k) : null;
+                    foreach (byte[] record in modules == null ? records : records.Concat(new[] { modules }))
                     {
                         any = true;
-                        foreach (byte b in kv.Value)
+                        foreach (byte b in record)
                         {
                             c ^= (ushort)(b << 8);
                             for (int i = 0; i < 8; i++) c = (ushort)((c & 0x8000) != 0 ? (c << 1) ^ 0x1021 : c << 1);

@@ -20,6 +20,8 @@ namespace PanelStandIn
             keys.Add("firmware");
             keys.Add("serial");
             keys.Add("serial-baud");
+            keys.Add("module");
+            repeatableKeys.Add("module");
         }
 
         public string MemoryFile { get { return Get("memory"); } }
@@ -53,6 +55,7 @@ namespace PanelStandIn
             FirmwareMajor = fw[0];
             FirmwareMinor = fw[1];
             LoadMemory(settings.MemoryFile);
+            ApplyModuleSettings(settings);
         }
     }
 }

@@ -185,6 +185,78 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs the step logged in as the administrator, the one operator who sees the hardware tree,
+    ''' as modCE64.Main logs in the user of its command line (-u); then as the installer again.
+    ''' </summary>
+    Private Shared Sub AsAdministrator(ByVal stepToRun As Action)
+        Dim Verifica As frmVerifica = ProgrammerSicurezza.My.MyProject.Forms.frmVerifica
+        Verifica.CurrOp = modCE64.OperatoreCorrente
+        Verifica.Authenticate("ADMIN", "", False)
+        Try
+            stepToRun()
+        Finally
+            Verifica.Authenticate("INST", "", False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A panel with a keypad, an input module of 8 terminals, an output module and a LAN module read
+    ''' into a new plant: the hardware tree shows them; the input module's page its address on the
+    ''' DIP switches and the lines the read tied to its terminals, after the board's 8.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadShowsTheInstalledModulesAndTheirLines()
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1")
+            AsAdministrator(Sub()
+                                PointAt(Main, panel)
+                                NewPlant()
+                                Connect(PanelCode)
+                                RunAction(Main.mnuUpload)
+                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                For Each Chiave As String In {"T01", "I02", "O00", "W01"}
+                                    Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True))
+                                Next
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.True(Doc.picDocument(4).Visible)
+                                Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
+                                Assert.Equal(8, Doc.grdModuloIN.RowCount)
+                                For n As Integer = 1 To 8
+                                    Assert.EndsWith("L" & (8 + n).ToString("00"), Doc.grdModuloIN(n - 1))
+                                    Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee("L" & (8 + n).ToString("00")).ModuloIngressi))
+                                Next
+                                Assert.True(modCE64.CentraleCorrente.Uscite("U08").Definita)
+                                Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A keypad read from the panel: its super key's second action, chosen on its page, is sent and
+    ''' read back into a new plant.
+    ''' </summary>
+    <Fact>
+    Public Sub ModuleEditsSurviveSendAndReadBack()
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1")
+            AsAdministrator(Sub()
+                                PointAt(Main, panel)
+                                NewPlant()
+                                Connect(PanelCode)
+                                RunAction(Main.mnuUpload)
+                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
+                                Doc.lstSupertasto.SelectedIndex = 2
+                                Doc.cmbAzioneSuperTasto(1).SelectedIndex = 5
+                                RunAction(Main.mnuDownLoad)
+
+                                ReadIntoNewPlant()
+                                Assert.Equal(5, CInt(modCE64.CentraleCorrente.Tastiere("T01").SecondaAzioneTasto(2)))
+                            End Sub)
+        End Using
+    End Sub
+
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)

@@ -1,0 +1,165 @@
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+
+namespace PanelStandIn
+{
+    /// <summary>
+    /// A module installed on the panel's bus, as 003 reads it (SM_Scarico, CCentrale): its family
+    /// in the module info record (O_MODULI, 12): 0 keypads, 2 input modules, 3 output modules, 10
+    /// external modules; its address (0 to 3, the four addresses a module info record holds); for
+    /// an external module its type (0, 1 or 4 a CT-BUS dialler, 3 a LAN module); for an input or
+    /// output module its terminals.
+    /// </summary>
+    public class PanelModule
+    {
+        public const byte KEYPADS = 0;
+        public const byte INPUTS = 2;
+        public const byte OUTPUTS = 3;
+        public const byte EXTERNAL = 10;
+
+        public byte Family;
+        public byte Address;
+        public byte Type;
+        public byte Terminals;
+        /// <summary>1.2, as 003 shows it (high nibble the major): a LAN module below 1.2 is told to be updated.</summary>
+        public byte Version = 0x12;
+    }
+
+    public partial class PanelSettings
+    {
+        /// <summary>--module KIND:ADDRESS[:TERMINALS], repeatable (see PanelState.ApplyModuleSettings).</summary>
+        public IList<string> Modules { get { return GetAll("module"); } }
+    }
+
+    public partial class PanelState
+    {
+        /// <summary>003's INDIRIZZO_CENTRALE: the address of the panel itself.</summary>
+        public const byte PANEL_ADDRESS = 30;
+        public const byte O_MODULI = 12;
+        public const byte O_MOD_IN_OUT = 13;
+        public const byte O_LINEA_B = 117;
+        public const byte O_USCITA_B = 118;
+        public const byte O_KEYB_B = 124;
+        public const byte O_MPE = 126;
+
+        /// <summary>The board's own lines and outputs, which come before those of the modules (003's N_LINEE_ONBOARD, N_USCITE_ONBOARD).</summary>
+        public const int BOARD_LINES = 8;
+        public const int BOARD_OUTPUTS = 4;
+
+        /// <summary>
+        /// The blocks that 003 reads and writes at an external module's address (SM_Scarico's steps
+        /// of DestModule 1, its CRC and names): at the address of an installed external module
+        /// they are that module's own, kept apart from the panel's.
+        /// </summary>
+        private static readonly byte[] s_ModuleOpcodes = { 11, 119, 126, 127, 128, 129, 130, 133, 134, 140, 143, 144, 145, 146, 147, 148 };
+
+        public readonly List<PanelModule> Modules = new List<PanelModule>();
+
+        public void ApplyModuleSettings(PanelSettings settings)
+        {
+            foreach (string text in settings.Modules)
+            {
+                string[] f = text.Split(':');
+                byte address, n = 8;
+                string[] kinds = { "keypad", "input", "output", "lan", "dialler" };
+                int kind = Array.IndexOf(kinds, f[0]);
+                if (kind < 0 || f.Length > 3 || !Byte.TryParse(f[f.Length > 1 ? 1 : 0], NumberStyles.None, CultureInfo.InvariantCulture, out address)
+                    || address > 3 || (f.Length == 3 && (kind > 2 || !Byte.TryParse(f[2], NumberStyles.None, CultureInfo.InvariantCulture, out n))))
+                {
+                    throw new SettingsException("module must be KIND:ADDRESS[:TERMINALS], KIND one of " + string.Join(", ", kinds) + ", ADDRESS 0 to 3, not '" + text + "'");
+                }
+                Modules.Add(new PanelModule
+                {
+                    Family = new[] { PanelModule.KEYPADS, PanelModule.INPUTS, PanelModule.OUTPUTS, PanelModule.EXTERNAL, PanelModule.EXTERNAL }[kind],
+                    Address = address,
+                    Type = (byte)(kind == 3 ? 3 : 0),
+                    Terminals = (byte)(kind == 1 || kind == 2 ? n : 0),
+                });
+                Log.Write("module: " + text);
+            }
+        }
+
+        private PanelModule findModule(byte family, int address)
+        {
+            return Modules.FirstOrDefault(m => m.Family == family && m.Address == address);
+        }
+
+        /// <summary>The key prefix of a block at a module's address: "W" and the address for an installed external module's own blocks, else none.</summary>
+        private string modulePrefix(byte opcode, byte module)
+        {
+            return module != PANEL_ADDRESS && s_ModuleOpcodes.Contains(opcode) && findModule(PanelModule.EXTERNAL, module) != null ? "W" + module + " " : "";
+        }
+
+        /// <summary>
+        /// The records that the installed modules give, where no block was written: the module info
+        /// of a family (the family, then type and version at each of the four addresses, 255 for
+        /// none), an input or output module (its address + 2, as CCentrale.ScriviModuliIO writes it,
+        /// present, excluded, terminals), a keypad (number, present), an external module (type,
+        /// version), and the lines and outputs on the modules' terminals: after the board's, module
+        /// by module in address order, as CCentrale.AssociaMorsetto ties them (index, defined, type,
+        /// area, module, terminal). Null for any other.
+        /// </summary>
+        private byte[] moduleRecord(BlockKind kind, byte[] p, byte module)
+        {
+            byte[] r = new byte[kind.Length];
+            switch (kind.Opcode)
+            {
+                case O_MODULI:
+                    r[0] = p[0];
+                    for (int a = 0; 2 * a + 2 < r.Length; a++)
+                    {
+                        PanelModule m = findModule(p[0], a);
+                        r[2 * a + 1] = m == null ? (byte)255 : m.Type;
+                        r[2 * a + 2] = m == null ? (byte)255 : m.Version;
+                    }
+                    return r;
+                case O_MOD_IN_OUT:
+                    PanelModule io = findModule((byte)(PanelModule.INPUTS + p[0]), p[1]);
+                    r[0] = (byte)(p[1] + 2);
+                    r[1] = (byte)(io == null ? 0 : 1);
+                    r[3] = io == null ? (byte)0 : io.Terminals;
+                    return r;
+                case O_KEYB_B:
+                    if (findModule(PanelModule.KEYPADS, p[0]) == null) return null;
+                    r[0] = p[0];
+                    r[1] = 1;
+                    return r;
+                case O_MPE:
+                    PanelModule w = findModule(PanelModule.EXTERNAL, module);
+                    return w == null ? new byte[] { 255, 0 } : new[] { w.Type, w.Version };
+                case O_LINEA_B:
+                case O_USCITA_B:
+                    bool lines = kind.Opcode == O_LINEA_B;
+                    int n = p[0] - (lines ? BOARD_LINES : BOARD_OUTPUTS);
+                    foreach (PanelModule m in Modules.Where(m => m.Family == (lines ? PanelModule.INPUTS : PanelModule.OUTPUTS)).OrderBy(m => m.Address))
+                    {
+                        if (n >= 0 && n < m.Terminals)
+                        {
+                            r[0] = p[0];
+                            r[1] = 1;
+                            r[lines ? 4 : 3] = m.Address;
+                            r[lines ? 5 : 4] = (byte)(n + 1);
+                            return r;
+                        }
+                        n -= m.Terminals;
+                    }
+                    return null;
+            }
+            return null;
+        }
+
+        /// <summary>
+        /// What the modules add to a section of O_CRC_REQ_B (two bytes each, as 003's VerificaCRCNP
+        /// reads them): 9 and 10 the keypads, 13 and 14 the input modules, 15 and 16 the output
+        /// modules, their module info record.
+        /// </summary>
+        private byte[] moduleSection(int section)
+        {
+            int family = section == 9 || section == 10 ? PanelModule.KEYPADS : section >= 13 && section <= 16 ? (section + 1) / 2 - 5 : -1;
+            if (family < 0 || !Modules.Any(m => m.Family == family)) return null;
+            return moduleRecord(FindBlock(O_MODULI), new[] { (byte)family }, PANEL_ADDRESS);
+        }
+    }
+}
