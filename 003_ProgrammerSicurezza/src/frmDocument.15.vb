@@ -311,7 +311,10 @@ Partial Friend Class frmDocument
         Dim LogicalPin As Short
         Dim PrevSize As Short
 
-        If Not mInitialized Then Exit Sub
+        ' Mono's RadioButton takes its mnemonic ("&2", "&4", "&8") without asking, as Windows does,
+        ' whether it can be selected: a digit typed anywhere in the window checked the hidden
+        ' module page's box. Only a box the user can reach changes the module.
+        If Not mInitialized Or Not eventSender.CanSelect Then Exit Sub
 		If eventSender.Checked Then
             PrevSize = LclModulo.NLinee
             Dim Index As Short = optNlinee.GetIndex(eventSender)
@@ -355,7 +358,7 @@ Partial Friend Class frmDocument
     End Sub
     Private Sub optNUscite_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optNUscite.CheckedChanged
         Dim jLoop, PrevSize As Short
-        If Not mInitialized Then Exit Sub
+        If Not mInitialized Or Not eventSender.CanSelect Then Exit Sub   ' as optNlinee's
         If eventSender.Checked Then
             PrevSize = LclModulo.NUscite
             jLoop = optNUscite.GetIndex(eventSender)

@@ -64,6 +64,21 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    ''' <summary>
+    ''' Digits typed in the window, as Mono hands a typed key to the form (its dialog chars), are
+    ''' no shortcuts of the hidden module pages' line and output counts ("&amp;2", "&amp;4", "&amp;8"):
+    ''' with no module on show, that ended the program.
+    ''' </summary>
+    <Fact>
+    Public Sub DigitsTypedInTheWindowLeaveTheHiddenModulePagesAlone()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        For Each Cifra As Char In "248"
+            GetType(Control).GetMethod("ProcessDialogChar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.TabControlTrees, {Cifra})
+        Next
+        Doc.Close()
+    End Sub
+
     <Fact>
     Public Sub EditingTheAreaNameRenamesItsNode()
         Dim Doc As frmDocument = NuovoImpianto()
