@@ -80,6 +80,19 @@ Friend Module Dialogs
         main.CodiceUtenteSessione = ""
     End Sub
 
+    ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
+    Friend Function NelDialogoFile(ByVal NomeFile As String) As Timer
+        Return Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+                          Sub(f)
+                              For Each c As Control In Dialogs.AllControls(f)
+                                  If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
+                              Next
+                              For Each c As Control In Dialogs.AllControls(f)
+                                  If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
+                              Next
+                          End Sub)
+    End Function
+
     ''' <summary>Closes the link as a user does (Connetti again) and waits until it is off.</summary>
     Friend Sub Disconnect(ByVal main As ProgrammerSicurezza.frmMain)
         main.cmdMainConnect.PerformClick()

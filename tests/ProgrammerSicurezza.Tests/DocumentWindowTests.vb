@@ -371,19 +371,6 @@ Public Class DocumentWindowTests
         GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Right, 1, 0, 0)})
     End Sub
 
-    ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
-    Private Shared Function NelDialogoFile(ByVal NomeFile As String) As Timer
-        Return Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-                          Sub(f)
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
-                              Next
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
-                              Next
-                          End Sub)
-    End Function
-
     <Fact>
     Public Sub AreaAddedFromTheMenuAndDeletedWithTheDeleteKey()
         Dim Doc As frmDocument = NuovoImpianto()
@@ -401,57 +388,5 @@ Public Class DocumentWindowTests
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
-
-    <Fact>
-    Public Sub FileUploadedToTheLanModuleArrivesInTheFtpServerFolder()
-        Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
-        Dim Porta As Integer = PortaLibera()
-        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & Porta & " -w -d " & Cartella) With {.UseShellExecute = False})
-        Dim Doc As frmDocument = NuovoImpianto()
-        Dim Sorgente As String = Path.Combine(Path.GetTempPath(), "lan" & Porta & ".bin")
-        Try
-            File.WriteAllText(Sorgente, "firmware")
-            ' The LAN module's address: the driver's host, here the stand-in server.
-            Main.strServer = "127.0.0.1:" & Porta
-            Doc.RiempiCampiModuloLAN()
-            Doc.txtUpFile.Text = Sorgente   ' what cmdUp's file dialog sets
-            For i As Integer = 1 To 50      ' until the server listens
-                Try
-                    Using c As New Net.Sockets.TcpClient("127.0.0.1", Porta)
-                    End Using
-                    Exit For
-                Catch ex As Net.Sockets.SocketException
-                    Threading.Thread.Sleep(100)
-                End Try
-            Next
-            GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.cmdConnect, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-            Dim Arrivato As String = Path.Combine(Cartella, Path.GetFileName(Sorgente))
-            For i As Integer = 1 To 100
-                If File.Exists(Arrivato) AndAlso File.ReadAllText(Arrivato) = "firmware" Then Exit For
-                Application.DoEvents()     ' the upload thread's state changes wait for the window
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal("firmware", File.ReadAllText(Arrivato))
-        Finally
-            ' The upload thread ends on its "written" message box.
-            For i As Integer = 1 To 50
-                Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-                If Box IsNot Nothing Then Box.Invoke(Sub() Box.Close()) : Exit For
-                Application.DoEvents()
-                Threading.Thread.Sleep(100)
-            Next
-            ' Its last step re-enables the window through Invoke: the thread ends before it closes.
-            Dialogs.PumpUntil(Function() Doc.Enabled)
-            Server.Kill()
-            Doc.Close()
-        End Try
-    End Sub
-
-    Private Shared Function PortaLibera() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        PortaLibera = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-    End Function
 
 End Class

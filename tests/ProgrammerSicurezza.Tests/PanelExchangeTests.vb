@@ -257,6 +257,63 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A LAN module read from the panel: its page, under an area of the plant, offers the upload
+    ''' once the link is up, and a file chosen with its button goes to the driver's host (the
+    ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module.
+    ''' </summary>
+    <Fact>
+    Public Sub FileUploadedFromTheLanModulePageArrivesAtTheModule()
+        Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim Sorgente As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".bin")
+        File.WriteAllText(Sorgente, "firmware")
+        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -d " & Cartella) With {.UseShellExecute = False})
+        Dim Doc As frmDocument = Nothing
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
+            Try
+                PointAt(Main, panel)
+                NewPlant()
+                Connect(PanelCode)
+                RunAction(Main.mnuUpload)
+                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Assert.True(Doc.picDocument(21).Visible)
+                Assert.True(Doc.cmdUp.Visible)
+                Using Risposta As Timer = NelDialogoFile(Sorgente)
+                    Clic(Doc.cmdUp)
+                End Using
+                Assert.True(PumpUntil(Function()
+                                          Try
+                                              Using c As New Net.Sockets.TcpClient("127.0.0.1", 21)
+                                              End Using
+                                              Return True
+                                          Catch ex As Net.Sockets.SocketException
+                                              Return False
+                                          End Try
+                                      End Function, 10000), "pyftpdlib does not listen on port 21")
+                Clic(Doc.cmdConnect)
+                Dim Arrivato As String = Path.Combine(Cartella, Path.GetFileName(Sorgente))
+                ' The upload thread's state changes wait for the window.
+                PumpUntil(Function() File.Exists(Arrivato) AndAlso File.ReadAllText(Arrivato) = "firmware", 10000)
+                Assert.Equal("firmware", File.ReadAllText(Arrivato))
+            Finally
+                ' The upload thread ends on its "written" message box, then re-enables the window.
+                PumpUntil(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name.Contains("MessageBox")), 5000)
+                For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+                    Box.Close()
+                Next
+                If Doc IsNot Nothing Then PumpUntil(Function() Doc.Enabled)
+                Server.Kill()
+                File.Delete(Sorgente)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A left click on the button, whose handler is its MouseClick.</summary>
+    Private Shared Sub Clic(ByVal Pulsante As Control)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
