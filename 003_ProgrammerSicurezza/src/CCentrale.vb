@@ -970,7 +970,12 @@ Friend Class CCentrale
         For Each t As CTastiera In mTastiere : t.ToBeSend = Valore : Next
         For Each m As CModuloInOut In mModuliInput : m.ToBeSend = Valore : Next
         For Each m As CModuloInOut In mModuliOutput : m.ToBeSend = Valore : Next
-        For Each w As CModuloEsterno In mModuliEsterni : w.ToBeSent = Valore : Next
+        For Each w As CModuloEsterno In mModuliEsterni
+            w.ToBeSent = Valore
+            If TypeOf w Is CCTBUS Then
+                For Each n As CCanale In CType(w, CCTBUS).Canali : n.ToBeSend = Valore : Next
+            End If
+        Next
         For Each z As CAzione In mAzioni : z.ToBeSend = Valore : Next
         For Each n As CCanale In mCanali : n.ToBeSend = Valore : Next
         For Each r As CConnessione In mConnessioni : r.ToBeSend = Valore : Next
@@ -2169,17 +2174,52 @@ Friend Class CCentrale
         AggiornaCanaleDaCentraleNP()
     End Sub
 
-    Public Function AggiornaCanaleDaCentraleNP() As Boolean
+    ''' <summary>
+    ''' A channel from the panel, of the CT-BUS module at Indirizzo (the panel's own for any
+    ''' other): as ScriviCanale writes it, or an AD channel's two records as ScriviCanaleAD writes
+    ''' them, whose second one brings its events. True when its events are still to be read.
+    ''' </summary>
+    Public Function AggiornaCanaleDaCentraleNP(Optional ByVal Indirizzo As Integer = -1) As Boolean
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_CANALE_FILE)
+        Dim i As Integer
         If b Is Nothing OrElse b.Length < 20 Then Return False
-        If Not mCanali.Contains(Chiave("N", b(0) + 1)) Then Return False
-        Dim n As CCanale = mCanali(Chiave("N", b(0) + 1))
+        If Not CanaliModulo(Indirizzo).Contains(Chiave("N", b(0) + 1)) Then Return False
+        Dim n As CCanale = CanaliModulo(Indirizzo)(Chiave("N", b(0) + 1))
+        If b.Length = 85 Then
+            For i = 1 To 84
+                n(i) = b(i)
+            Next i
+            Return False
+        End If
         n.Tipo = b(1)
         n.Area = b(2)
         n.Presente = b(3)
         n.Nome = Trim(GetTesto(b, 4, LEN_NOME))
-        Return True
+        Return b.Length <> 103
     End Function
+
+    ''' <summary>
+    ''' A channel of the CT-BUS module at Indirizzo in the new protocol's two records of an AD
+    ''' channel: O_CANALE_AD1 (103 bytes) starts as ScriviCanale's record (index, type, area,
+    ''' present, name 4 (16)), O_CANALE_AD2 (Secondo; 85 bytes) is the index and its 84 event bytes.
+    ''' </summary>
+    Public Sub ScriviCanaleAD(ByVal Indirizzo As Integer, ByVal Indice As Integer, ByVal Secondo As Boolean)
+        Dim n As CCanale = CanaliModulo(Indirizzo)(Chiave("N", Indice + 1))
+        Dim b(IIf(Secondo, 84, 102)) As Byte
+        Dim i As Integer
+        b(0) = Indice
+        If Secondo Then
+            For i = 1 To 84
+                b(i) = n(i)
+            Next i
+        Else
+            b(1) = n.Tipo
+            b(2) = n.Area
+            b(3) = n.Presente
+            PutTesto(b, 4, n.Nome, LEN_NOME)
+        End If
+        ScriviRichiesta(DRV_CANALE_FILE, IIf(Secondo, 130, 129), b)
+    End Sub
 
     ''' <summary>
     ''' Connection record (35 bytes): index, defined, area, phone number 3 (30).

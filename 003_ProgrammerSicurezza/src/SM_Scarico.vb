@@ -199,7 +199,7 @@ Module SM_Scarico
             New ScaricoStepStruct(1, 133, 0, 0, NMAXs.None, AddressOf ScaricaDiallerNP, AddressOf AggiornaDiallerDaCentraleNP, DRV_DIALLER_FILE, 1662),
             New ScaricoStepStruct(1, 134, 0, 0, NMAXs.Areas, AddressOf ScaricaDiallerArea, AddressOf AggiornaDiallerAreaDaCentrale, DRV_DIALLER_FILE, 1662),
             New ScaricoStepStruct(1, 128, 0, 0, NMAXs.Canali, AddressOf ScaricaCanali, AddressOf LeggiCanali, DRV_CANALE_FILE, 1662),
-            New ScaricoStepStruct(1, 129, 0, 0, NMAXs.Canali, AddressOf ScaricaCanaleAD1, Nothing, DRV_CANALE_FILE, 1662),
+            New ScaricoStepStruct(1, 129, 0, 0, NMAXs.Canali, AddressOf ScaricaCanaleAD1, AddressOf LeggiCanali, DRV_CANALE_FILE, 1662),
             New ScaricoStepStruct(1, 130, 0, 0, NMAXs.Canali, AddressOf ScaricaCanaleAD2, AddressOf LeggiCanali, DRV_CANALE_FILE, 1662),
             New ScaricoStepStruct(1, 127, 0, 0, NMAXs.Connessioni, AddressOf ScaricaRubricaNP, AddressOf AggiornaRubricaDaCentraleNP, DRV_CONN_FILE, 1662),
             New ScaricoStepStruct(1, 143, 0, 0, NMAXs.None, AddressOf ScaricaConfLAN, AddressOf LeggiConfModLAN, DRV_MOD_EST_FILE, 1631),
@@ -1410,8 +1410,9 @@ Module SM_Scarico
                         Case 3
                             fmainform.ScaricaCanaleTELE(filename, index)
                     End Select
+                    ' Type 0 sent nothing: no reply is awaited, its two steps read it.
+                    res = canale.Tipo <> 0
                     canale = Nothing
-                    res = True
                 End If
             End If
             mod_target = Nothing
@@ -1433,7 +1434,7 @@ Module SM_Scarico
     End Function
 
     Public Function LeggiCanali(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
-        If CentraleXScarico.AggiornaCanaleDaCentraleNP() Then
+        If CentraleXScarico.AggiornaCanaleDaCentraleNP(SCSM.CurrentStep.ModuleAddress) Then
             ' A changed channel queues its event step (family 2), all groups, on this module.
             AddScaricoStep(119, 2, index, SCSM_ALL, SCSM.CurrentStep.ModuleAddress)
         End If

@@ -19,6 +19,10 @@ Module SM_invio
         Dim Index As Integer
         Dim Elemento As Object
         Dim ResStr As Integer
+        ''' <summary>The external module the block is for (its address); Nothing for the panel's own.</summary>
+        Dim Modulo As CModuloEsterno
+        ''' <summary>Invia's last parameter.</summary>
+        Dim Par As Integer
     End Structure
 
     Structure SISM_Struct
@@ -60,6 +64,7 @@ Module SM_invio
             AddBlocchi(c.Uscite, "U", Costanti.NMAX_USCITE, AddressOf c.ScriviUscita, AddressOf fmainform.InviaUscitaNP, Costanti.DRV_USCITA_FILE, 1691)
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
             AddTastiere(c)
+            AddCanali(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -111,6 +116,39 @@ Module SM_invio
                 Next
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The changed AD channels (type 0) of each CT-BUS module present, in their two records (Par 0
+    ''' and 1), to the module's address.
+    ''' </summary>
+    Private Sub AddCanali(ByVal c As CCentrale)
+        Dim st As InvioStep
+        For Each m As CModuloEsterno In c.ModuliEsterni
+            If m.Presente AndAlso TypeOf m Is CCTBUS Then
+                For Each n As CCanale In CType(m, CCTBUS).Canali
+                    If n.ToBeSend And n.Tipo = 0 Then
+                        For Secondo As Integer = 0 To 1
+                            Dim Indirizzo As Integer = m.Numero
+                            Dim Eventi As Boolean = Secondo = 1
+                            st.Scrivi = Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi)
+                            st.Invia = AddressOf InviaCanaleAD
+                            st.Filename = NEW_DRV_PATH & Costanti.DRV_CANALE_FILE
+                            st.Index = n.Numero - 1
+                            st.Elemento = n
+                            st.ResStr = 1697
+                            st.Modulo = m
+                            st.Par = Secondo
+                            ListStep.Enqueue(st)
+                        Next
+                    End If
+                Next
+            End If
+        Next
+    End Sub
+
+    Private Sub InviaCanaleAD(ByRef NomeFile As String, ByVal Numero As Integer, ByVal Secondo As Integer)
+        If Secondo = 0 Then fmainform.InviaCanaleAD1(Numero, NomeFile) Else fmainform.InviaCanaleAD2(Numero, NomeFile)
     End Sub
 
     Private Sub InviaSupertasto(ByRef NomeFile As String, ByVal Numero As Integer, ByVal par As Integer)
@@ -213,9 +251,9 @@ Module SM_invio
             fmainform.ScriviCaption(progress)
 
             fmainform.ResetRisultatoRichiesta()
-            ' The panel's own blocks, whatever module a read asked last.
-            fmainform.IndirizzoModulo = CStr(SM_Scarico.INDIRIZZO_CENTRALE)
-            .Invia(.Filename, .Index, 0)
+            ' The module the block is for; the panel's own, whatever module a read asked last.
+            fmainform.IndirizzoModulo = CStr(If(.Modulo Is Nothing, SM_Scarico.INDIRIZZO_CENTRALE, .Modulo.Numero))
+            .Invia(.Filename, .Index, .Par)
         End With
     End Sub
 

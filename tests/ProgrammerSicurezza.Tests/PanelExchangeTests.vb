@@ -233,11 +233,11 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A keypad read from the panel: its super key's second action, chosen on its page, is sent and
-    ''' read back into a new plant.
+    ''' A keypad read from the panel: the action chosen for one of its super keys on its page (in the
+    ''' hardware tree, an administrator's) is sent and read back into a new plant.
     ''' </summary>
     <Fact>
-    Public Sub ModuleEditsSurviveSendAndReadBack()
+    Public Sub KeypadSuperKeySurvivesSendAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1")
             AsAdministrator(Sub()
                                 PointAt(Main, panel)
@@ -255,6 +255,37 @@ Public Class PanelExchangeTests
                                 Assert.Equal(5, CInt(modCE64.CentraleCorrente.Tastiere("T01").SecondaAzioneTasto(2)))
                             End Sub)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A CT-BUS dialler read from the panel, whose memory holds its first channel in area 1: an event
+    ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
+    ''' login) is sent to the module and read back into a new plant (a read asks the module's 32
+    ''' channels and 64 receivers: about 25 seconds).
+    ''' </summary>
+    <Fact>
+    Public Sub DiallerChannelEventSurvivesSendAndReadBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllText(Memoria, "W2 129 0 : 00000101" & New String("0"c, 198))
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:2", "--memory", Memoria)
+            PointAt(Main, panel)
+            NewPlant()
+            Connect(PanelCode)
+            RunAction(Main.mnuUpload)
+            Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+            Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "LA01", True)
+            Main.mnuAddElement(0).PerformClick()
+            Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "N01-2", True)
+            Assert.True(Doc.picDocument(17).Visible)
+            ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
+            Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+            RunAction(Main.mnuDownLoad)
+
+            ReadIntoNewPlant()
+            Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(2)("N01").GetEventiCanale(0))
+        End Using
+        File.Delete(Memoria)
     End Sub
 
     ''' <summary>
