@@ -1,3 +1,5 @@
+// The alarm panel's stand-in: its state (areas, partitions, lines, outputs, codes) and arming.
+
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -62,6 +64,8 @@ namespace PanelStandIn
         public string AreaName;
         public bool Total;
         public bool On;
+        /// <summary>The code that armed or disarmed.</summary>
+        public PanelUser User;
         public List<string> ChangedPartitions = new List<string>();
     }
 
@@ -278,7 +282,7 @@ namespace PanelStandIn
                     }
                 }
 
-                ArmOperation operation = new ArmOperation { AreaNumber = area.Number, AreaName = area.Name, Total = total, On = on };
+                ArmOperation operation = new ArmOperation { AreaNumber = area.Number, AreaName = area.Name, Total = total, On = on, User = user };
                 foreach (Partition partition in targets)
                 {
                     if (partition.Armed != on)
