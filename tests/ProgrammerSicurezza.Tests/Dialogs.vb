@@ -42,9 +42,12 @@ Friend Module Dialogs
                   End Sub)
     End Sub
 
-    ''' <summary>Types the file name into the next Open or Save dialog and confirms it; seen first looks at the dialog as shown.</summary>
-    Friend Sub AnswerFileDialog(ByVal fileName As String, Optional ByVal seen As Action(Of Form) = Nothing)
-        WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+    ''' <summary>
+    ''' Types the file name into the next Open or Save dialog and confirms it; seen first looks at
+    ''' the dialog as shown. Disposed, the answer waits no more.
+    ''' </summary>
+    Friend Function AnswerFileDialog(ByVal fileName As String, Optional ByVal seen As Action(Of Form) = Nothing) As Timer
+        Return WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
                   Sub(f)
                       If seen IsNot Nothing Then seen(f)
                       For Each c As Control In AllControls(f)
@@ -52,7 +55,7 @@ Friend Module Dialogs
                       Next
                       f.AcceptButton.PerformClick()
                   End Sub)
-    End Sub
+    End Function
 
     Friend Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls
@@ -91,19 +94,6 @@ Friend Module Dialogs
         main.standAloneMode = True
         main.CodiceUtenteSessione = ""
     End Sub
-
-    ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
-    Friend Function NelDialogoFile(ByVal NomeFile As String) As Timer
-        Return Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-                          Sub(f)
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
-                              Next
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
-                              Next
-                          End Sub)
-    End Function
 
     ''' <summary>Closes the link as a user does (Connetti again) and waits until it is off.</summary>
     Friend Sub Disconnect(ByVal main As ProgrammerSicurezza.frmMain)

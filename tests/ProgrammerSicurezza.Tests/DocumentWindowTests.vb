@@ -208,13 +208,13 @@ Public Class DocumentWindowTests
         Try
             ' Each answer is dropped once its menu returns: one left waiting would answer a later
             ' test's dialog with this (deleted) file.
-            Using Risposta As Timer = NelDialogoFile(NomeFile)
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(NomeFile)
                 Main.mnuSalva.PerformClick()
             End Using
             Assert.True(File.Exists(NomeFile))
             Assert.False(modCE64.CentraleCorrente.Modificato)
             Doc.Close()
-            Using Risposta As Timer = NelDialogoFile(NomeFile)
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(NomeFile)
                 Main.mnuApri.PerformClick()
             End Using
             Application.DoEvents()

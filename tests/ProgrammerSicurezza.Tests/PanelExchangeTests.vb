@@ -310,7 +310,7 @@ Public Class PanelExchangeTests
                 Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
                 Assert.True(Doc.picDocument(21).Visible)
                 Assert.True(Doc.cmdUp.Visible)
-                Using Risposta As Timer = NelDialogoFile(Sorgente)
+                Using Risposta As Timer = Dialogs.AnswerFileDialog(Sorgente)
                     Clic(Doc.cmdUp)
                 End Using
                 Assert.True(PumpUntil(Function()
