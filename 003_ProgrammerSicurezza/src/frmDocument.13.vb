@@ -511,7 +511,7 @@ Partial Friend Class frmDocument
                         End If
                     Next tmp_par
                     If lstSupertasto.SelectedIndex <> -1 Then
-                        If Not CentraleCorrente Is Nothing Then
+                        If Not CentraleCorrente Is Nothing AndAlso CentraleCorrente.Tastiere.Contains(NodoCorrente.Name) Then
                             ' The keypad is looked up by the current tree node's Name, so that
                             ' node must be a keypad for the checks below to be set.
                             CentraleTastiera = CType(CentraleCorrente.Tastiere.Item(NodoCorrente.Name), CTastiera)

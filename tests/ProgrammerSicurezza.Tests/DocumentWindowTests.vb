@@ -316,6 +316,10 @@ Public Class DocumentWindowTests
         Doc.lstSupertasto.SelectedIndex = 0
         Doc.lstSupertasto.SelectedIndex = 3
         Assert.Equal(5, Doc.cmbAzioneSuperTasto(1).SelectedIndex)
+        ' Another node shown, a language chosen sets the key list's text again: no keypad then.
+        Doc.trvwHardWare.SelectedNode = Doc.trvwHardWare.Nodes(0)
+        Main.mnuSetLingua(1).PerformClick()
+        Main.mnuSetLingua(0).PerformClick()
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
