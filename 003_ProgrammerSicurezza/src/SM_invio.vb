@@ -19,6 +19,10 @@ Module SM_invio
         Dim Index As Integer
         Dim Elemento As Object
         Dim ResStr As Integer
+        ''' <summary>The external module the block is for (its address); Nothing for the panel's own.</summary>
+        Dim Modulo As CModuloEsterno
+        ''' <summary>Invia's last parameter.</summary>
+        Dim Par As Integer
     End Structure
 
     Structure SISM_Struct
@@ -62,6 +66,8 @@ Module SM_invio
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
             AddNomi(c, Tipi_nomi.Linee, SM_Scarico.NMAXs.NomiLinee)
             AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
+            AddTastiere(c)
+            AddCanali(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -118,6 +124,27 @@ Module SM_invio
     End Sub
 
     ''' <summary>
+    ''' The keypads present and changed, each followed by its super keys, whose Index is the keypad
+    ''' * NMAX_SUPERTASTI + the key.
+    ''' </summary>
+    Private Sub AddTastiere(ByVal c As CCentrale)
+        Dim st As InvioStep
+        For Each t As CTastiera In c.Tastiere
+            If t.Presente And t.ToBeSend Then
+                For k As Integer = -1 To Costanti.NMAX_SUPERTASTI - 1
+                    st.Scrivi = If(k < 0, New ScriviFn(AddressOf c.ScriviTastiera), New ScriviFn(AddressOf c.ScriviSupertasto))
+                    st.Invia = If(k < 0, New InviaFn(AddressOf fmainform.InviaTastieraNP), New InviaFn(AddressOf InviaSupertasto))
+                    st.Filename = NEW_DRV_PATH & If(k < 0, Costanti.DRV_KEYB_FILE, Costanti.DRV_SUPERT_FILE)
+                    st.Index = If(k < 0, t.Numero, t.Numero * Costanti.NMAX_SUPERTASTI + k)
+                    st.Elemento = t
+                    st.ResStr = 1687
+                    ListStep.Enqueue(st)
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The short names of a table whose names changed, in the groups of 8 the read takes
     ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does.
     ''' </summary>
@@ -134,6 +161,42 @@ Module SM_invio
             st.ResStr = 1677
             ListStep.Enqueue(st)
         Next
+    End Sub
+
+    ''' The changed AD channels (type 0) of each CT-BUS module present, in their two records (Par 0
+    ''' and 1), to the module's address.
+    ''' </summary>
+    Private Sub AddCanali(ByVal c As CCentrale)
+        Dim st As InvioStep
+        For Each m As CModuloEsterno In c.ModuliEsterni
+            If m.Presente AndAlso TypeOf m Is CCTBUS Then
+                For Each n As CCanale In CType(m, CCTBUS).Canali
+                    If n.ToBeSend And n.Tipo = 0 Then
+                        For Secondo As Integer = 0 To 1
+                            Dim Indirizzo As Integer = m.Numero
+                            Dim Eventi As Boolean = Secondo = 1
+                            st.Scrivi = Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi)
+                            st.Invia = AddressOf InviaCanaleAD
+                            st.Filename = NEW_DRV_PATH & Costanti.DRV_CANALE_FILE
+                            st.Index = n.Numero - 1
+                            st.Elemento = n
+                            st.ResStr = 1697
+                            st.Modulo = m
+                            st.Par = Secondo
+                            ListStep.Enqueue(st)
+                        Next
+                    End If
+                Next
+            End If
+        Next
+    End Sub
+
+    Private Sub InviaCanaleAD(ByRef NomeFile As String, ByVal Numero As Integer, ByVal Secondo As Integer)
+        If Secondo = 0 Then fmainform.InviaCanaleAD1(Numero, NomeFile) Else fmainform.InviaCanaleAD2(Numero, NomeFile)
+    End Sub
+
+    Private Sub InviaSupertasto(ByRef NomeFile As String, ByVal Numero As Integer, ByVal par As Integer)
+        fmainform.InviaSupertasti(NomeFile, Numero \ Costanti.NMAX_SUPERTASTI, Numero Mod Costanti.NMAX_SUPERTASTI)
     End Sub
 
     Public Sub StopInvioSM()
@@ -232,7 +295,9 @@ Module SM_invio
             fmainform.ScriviCaption(progress)
 
             fmainform.ResetRisultatoRichiesta()
-            .Invia(.Filename, .Index, 0)
+            ' The module the block is for; the panel's own, whatever module a read asked last.
+            fmainform.IndirizzoModulo = CStr(If(.Modulo Is Nothing, SM_Scarico.INDIRIZZO_CENTRALE, .Modulo.Numero))
+            .Invia(.Filename, .Index, .Par)
         End With
     End Sub
 

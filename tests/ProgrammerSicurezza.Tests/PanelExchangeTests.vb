@@ -248,6 +248,166 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs the step logged in as the administrator, the one operator who sees the hardware tree,
+    ''' as modCE64.Main logs in the user of its command line (-u); then as the installer again.
+    ''' </summary>
+    Private Shared Sub AsAdministrator(ByVal stepToRun As Action)
+        Dim Verifica As frmVerifica = ProgrammerSicurezza.My.MyProject.Forms.frmVerifica
+        Verifica.CurrOp = modCE64.OperatoreCorrente
+        Verifica.Authenticate("ADMIN", "", False)
+        Try
+            stepToRun()
+        Finally
+            Verifica.Authenticate("INST", "", False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A panel with a keypad, an input module of 8 terminals, an output module and a LAN module read
+    ''' into a new plant: the hardware tree shows them; the input module's page its address on the
+    ''' DIP switches and the lines the read tied to its terminals, after the board's 8.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadShowsTheInstalledModulesAndTheirLines()
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1")
+            AsAdministrator(Sub()
+                                PointAt(Main, panel)
+                                NewPlant()
+                                Connect(PanelCode)
+                                RunAction(Main.mnuUpload)
+                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                For Each Chiave As String In {"T01", "I02", "O00", "W01"}
+                                    Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True))
+                                Next
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.True(Doc.picDocument(4).Visible)
+                                Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
+                                Assert.Equal(8, Doc.grdModuloIN.RowCount)
+                                For n As Integer = 1 To 8
+                                    Assert.EndsWith("L" & (8 + n).ToString("00"), Doc.grdModuloIN(n - 1))
+                                    Assert.Equal(2, CInt(modCE64.CentraleCorrente.Linee("L" & (8 + n).ToString("00")).ModuloIngressi))
+                                Next
+                                Assert.True(modCE64.CentraleCorrente.Uscite("U08").Definita)
+                                Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A keypad read from the panel: the action chosen for one of its super keys on its page (in the
+    ''' hardware tree, an administrator's) is sent and read back into a new plant.
+    ''' </summary>
+    <Fact>
+    Public Sub KeypadSuperKeySurvivesSendAndReadBack()
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1")
+            AsAdministrator(Sub()
+                                PointAt(Main, panel)
+                                NewPlant()
+                                Connect(PanelCode)
+                                RunAction(Main.mnuUpload)
+                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
+                                Doc.lstSupertasto.SelectedIndex = 2
+                                Doc.cmbAzioneSuperTasto(1).SelectedIndex = 5
+                                RunAction(Main.mnuDownLoad)
+
+                                ReadIntoNewPlant()
+                                Assert.Equal(5, CInt(modCE64.CentraleCorrente.Tastiere("T01").SecondaAzioneTasto(2)))
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A CT-BUS dialler read from the panel, whose memory holds its first channel in area 1: an event
+    ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
+    ''' login) is sent to the module and read back into a new plant (a read asks the module's 32
+    ''' channels and 64 receivers: about 25 seconds).
+    ''' </summary>
+    <Fact>
+    Public Sub DiallerChannelEventSurvivesSendAndReadBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllText(Memoria, "W2 129 0 : 00000101" & New String("0"c, 198))
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:2", "--memory", Memoria)
+            PointAt(Main, panel)
+            NewPlant()
+            Connect(PanelCode)
+            RunAction(Main.mnuUpload)
+            Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+            Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "LA01", True)
+            Main.mnuAddElement(0).PerformClick()
+            Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "N01-2", True)
+            Assert.True(Doc.picDocument(17).Visible)
+            ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
+            Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+            RunAction(Main.mnuDownLoad)
+
+            ReadIntoNewPlant()
+            Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(2)("N01").GetEventiCanale(0))
+        End Using
+        File.Delete(Memoria)
+    End Sub
+
+    ''' <summary>
+    ''' A LAN module read from the panel: its page, under an area of the plant, offers the upload
+    ''' once the link is up, and a file chosen with its button goes to the driver's host (the
+    ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module.
+    ''' </summary>
+    <Fact>
+    Public Sub FileUploadedFromTheLanModulePageArrivesAtTheModule()
+        Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim Sorgente As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".bin")
+        File.WriteAllText(Sorgente, "firmware")
+        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -d " & Cartella) With {.UseShellExecute = False})
+        Dim Doc As frmDocument = Nothing
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
+            Try
+                PointAt(Main, panel)
+                NewPlant()
+                Connect(PanelCode)
+                RunAction(Main.mnuUpload)
+                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Assert.True(Doc.picDocument(21).Visible)
+                Assert.True(Doc.cmdUp.Visible)
+                Using Risposta As Timer = Dialogs.AnswerFileDialog(Sorgente)
+                    Clic(Doc.cmdUp)
+                End Using
+                Assert.True(PumpUntil(Function()
+                                          Try
+                                              Using c As New Net.Sockets.TcpClient("127.0.0.1", 21)
+                                              End Using
+                                              Return True
+                                          Catch ex As Net.Sockets.SocketException
+                                              Return False
+                                          End Try
+                                      End Function, 10000), "pyftpdlib does not listen on port 21")
+                Clic(Doc.cmdConnect)
+                Dim Arrivato As String = Path.Combine(Cartella, Path.GetFileName(Sorgente))
+                ' The upload thread's state changes wait for the window.
+                PumpUntil(Function() File.Exists(Arrivato) AndAlso File.ReadAllText(Arrivato) = "firmware", 10000)
+                Assert.Equal("firmware", File.ReadAllText(Arrivato))
+            Finally
+                ' The upload thread ends on its "written" message box, then re-enables the window.
+                PumpUntil(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name.Contains("MessageBox")), 5000)
+                For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+                    Box.Close()
+                Next
+                If Doc IsNot Nothing Then PumpUntil(Function() Doc.Enabled)
+                Server.Kill()
+                File.Delete(Sorgente)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A left click on the button, whose handler is its MouseClick.</summary>
+    Private Shared Sub Clic(ByVal Pulsante As Control)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
