@@ -498,6 +498,8 @@ Partial Friend Class frmMain
         CentraleXScarico.ModelloCentrale = ModelloDaCentrale
         CentraleXScarico.CreaStruttura()
         CentraleXScarico.ImpostaUsciteOnBoard()
+        ' Area 1, which can never be deleted, as a new plant has it (CaricaImpianto).
+        CentraleXScarico.Aree("A01").Definita = True
         StartReadingConfigurationFromDevice()
 
     End Sub

@@ -115,6 +115,12 @@ Friend Module Dialogs
         ClickNode(Doc.trvwCentrale, n, MouseButtons.Right)
     End Sub
 
+    ''' <summary>Adds the plant's next area from its node, as a user adds area 2 to a new plant.</summary>
+    Friend Sub AggiungiArea(ByVal Doc As ProgrammerSicurezza.frmDocument)
+        Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
+        ProgrammerSicurezza.modCE64.fmainform.mnuAddElement(0).PerformClick()
+    End Sub
+
     ''' <summary>Closes every plant window with File, Chiudi; their changes are thrown away (no save question).</summary>
     Friend Sub CloseDocuments(ByVal main As ProgrammerSicurezza.frmMain)
         For Each plant As ProgrammerSicurezza.CCentrale In ProgrammerSicurezza.modCE64.ElencoCentrali.Elenco

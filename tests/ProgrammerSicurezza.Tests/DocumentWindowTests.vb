@@ -31,12 +31,6 @@ Public Class DocumentWindowTests
         Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
     End Function
 
-    ''' <summary>Adds the plant's next area from its node, as a user adds area 2 to a new plant.</summary>
-    Private Sub AggiungiArea(ByVal Doc As frmDocument)
-        Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
-        Main.mnuAddElement(0).PerformClick()
-    End Sub
-
     ''' <summary>Shows the hardware tree (its tab, which an administrator's login shows) and selects a node of it.</summary>
     Private Shared Sub NodoHW(ByVal Doc As frmDocument, ByVal Chiave As String)
         Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello

@@ -111,13 +111,14 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' In the plant's window: two areas named, three lines added to the second one from its popup,
-    ''' each named and typed, a user added to the first one, named and typed, two events ticked on
-    ''' output 1's page. Returns the lines' keys.
+    ''' In the plant's window: area 2 added from the plant's node, two areas named, three lines added
+    ''' to the second one from its popup, each named and typed, a user added to the first one, named
+    ''' and typed, two events ticked on output 1's page. Returns the lines' keys.
     ''' </summary>
     Private Function FillPlant() As String()
         Dim c As CCentrale = modCE64.CentraleCorrente
         Dim doc As frmDocument = Main.frmChildren.Item(CStr(c.Numero))
+        AggiungiArea(doc)
         For Each a As String() In {New String() {"A01", "Ingresso"}, New String() {"A02", "Garage"}}
             doc.trvwCentrale.SelectedNode = Nodo(doc, a(0))
             doc.txtArea(1).Text = a(1)
@@ -139,12 +140,14 @@ Public Class PanelExchangeTests
     End Function
 
     ''' <summary>
-    ''' Ticks events (code, no item) on output 1's page. The output is in area 1, as a read from the
-    ''' panel files it (a DEFENDER's output page offers no area).
+    ''' Ticks events (code, no item) on output 1's page. The output is first taken into area 1 with
+    ''' the area's outputs folder's "Aggiungi Uscita" (a DEFENDER's output page offers no area).
     ''' </summary>
     Private Sub TickOutputEvents(ByVal doc As frmDocument, ParamArray codici() As Integer)
-        modCE64.CentraleCorrente.Uscite("U01").Area = 1
-        doc.InitTreeCentrale("")
+        If Nodo(doc, "U01") Is Nothing Then
+            Popup(doc, Nodo(doc, "OA01"))
+            Main.mnuAddElement(0).PerformClick()
+        End If
         doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
         For Each codice As Integer In codici
             ClickNode(doc.trvwEvUscita(0), modCE64.FindNode(doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
