@@ -5,7 +5,7 @@ Partial Friend Class frmDocument
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Counts events ticked in tree view 0 for CSA panels; ticking stops at
+    ''' Counts events ticked in tree view 0 for CE64 panels; ticking stops at
     ''' Costanti.NMAX_EV_SELEZIONATI and unticking never takes it below 0.
     ''' </summary>
     Dim EvSelezionati As Short
@@ -45,7 +45,7 @@ Partial Friend Class frmDocument
         LclIndex = Me.trvwEvUscita.GetIndex(eventSender)
 
         Select Case modCE64.fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CSA
+            Case Pelromex.Utils.PanelFamily.CE64
                 ' Exit Select still reaches the SelectedImageIndex copy at the end, so icons stay
                 ' in step even when the click is ignored.
                 If NoNodeClick Then Exit Select

@@ -342,7 +342,7 @@ Partial Friend Class frmDocument
         Dim Defender As Boolean = fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER
         For Codice = 1 To IIf(Defender, 255, 999)
             Testo = GetLocaleString(IDLingua, "str" & (3000 + Codice))
-            If Testo <> "" Then Gruppo.Nodes.Add(IIf(Defender, Chr(Codice) & Chr(0), "Ev" & (3000 + Codice)), Testo).ImageIndex = -1
+            If Testo <> "" Then Gruppo.Nodes.Add(If(Defender, Chr(Codice) & Chr(0), "Ev" & (3000 + Codice)), Testo).ImageIndex = -1
         Next
         Gruppo = trvwEvUscita(1).Nodes.Add("EAU_LINEE", GetLocaleString(IDLingua, "str" & 1847))
         If Not CentraleCorrente Is Nothing Then

@@ -65,6 +65,16 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Assert.True(Doc.picDocument(11).Visible)
         Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
+        ' An output added to area 1: an event ticked on its page is kept in its slots and shown again.
+        Popup(Doc, Nodo(Doc, "OA01"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim Uscita As String = Nodo(Doc, "OA01").Nodes(0).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        ClickNode(Doc.trvwEvUscita(0), modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True), MouseButtons.Left)
+        Assert.Equal(CShort(5), modCE64.CentraleCorrente.Uscite(Uscita)(0))
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        Assert.Equal(1, modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True).ImageIndex)
         modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
