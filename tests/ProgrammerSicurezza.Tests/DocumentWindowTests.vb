@@ -31,12 +31,6 @@ Public Class DocumentWindowTests
         Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
     End Function
 
-    ''' <summary>Adds the plant's next area from its node, as a user adds area 2 to a new plant.</summary>
-    Private Sub AggiungiArea(ByVal Doc As frmDocument)
-        Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
-        Main.mnuAddElement(0).PerformClick()
-    End Sub
-
     ''' <summary>Shows the hardware tree (its tab, which an administrator's login shows) and selects a node of it.</summary>
     Private Shared Sub NodoHW(ByVal Doc As frmDocument, ByVal Chiave As String)
         Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello
@@ -71,6 +65,16 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Assert.True(Doc.picDocument(11).Visible)
         Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
+        ' An output added to area 1: an event ticked on its page is kept in its slots and shown again.
+        Popup(Doc, Nodo(Doc, "OA01"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim Uscita As String = Nodo(Doc, "OA01").Nodes(0).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        ClickNode(Doc.trvwEvUscita(0), modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True), MouseButtons.Left)
+        Assert.Equal(CShort(5), modCE64.CentraleCorrente.Uscite(Uscita)(0))
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        Assert.Equal(1, modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True).ImageIndex)
         modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
