@@ -50,9 +50,12 @@ Friend Module Dialogs
                   End Sub)
     End Sub
 
-    ''' <summary>Types the file name into the next Open or Save dialog and confirms it; seen first looks at the dialog as shown.</summary>
-    Friend Sub AnswerFileDialog(ByVal fileName As String, Optional ByVal seen As Action(Of Form) = Nothing)
-        WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+    ''' <summary>
+    ''' Types the file name into the next Open or Save dialog and confirms it; seen first looks at
+    ''' the dialog as shown. Disposed, the answer waits no more.
+    ''' </summary>
+    Friend Function AnswerFileDialog(ByVal fileName As String, Optional ByVal seen As Action(Of Form) = Nothing) As Timer
+        Return WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
                   Sub(f)
                       If seen IsNot Nothing Then seen(f)
                       For Each c As Control In AllControls(f)
@@ -60,7 +63,7 @@ Friend Module Dialogs
                       Next
                       f.AcceptButton.PerformClick()
                   End Sub)
-    End Sub
+    End Function
 
     Friend Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls

@@ -94,6 +94,44 @@ Public Class DocumentWindowTests
     <Fact>
     Public Sub EditsSurviveSaveAndOpen()
         Dim Doc As frmDocument = NuovoImpianto()
+        ' Values set in the plant (areas, lines, a user, a channel, the phone book), besides the pages' edits.
+        PlantFileTests.Change(modCE64.CentraleCorrente)
+        ' The panel's clock board (SchedaRTC, as a read from the panel sets it) shows the node.
+        modCE64.CentraleCorrente.SchedaRTC = 1
+        Doc.InitTreeCentrale("")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
+        Assert.True(Doc.picDocument(13).Visible)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.dtpProgOr(0).Value = New Date(2026, 3, 4, 5, 6, 0)
+        Assert.True(modCE64.CentraleCorrente.Modificato)
+        Doc.dtpProgOr(1).Value = New Date(2026, 3, 29, 2, 0, 0)
+        ' A holiday: its row in the table, then a double click on the day in the calendar.
+        Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(2).Cells(0)
+        Doc.mvwProgOr.SetDate(New Date(2026, 12, 25))
+        For i As Integer = 1 To 2
+            GetType(MyCalendar).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.mvwProgOr, {New MouseEventArgs(MouseButtons.Left, 1, -5, -5, 0)})
+        Next
+        Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
+        Dim C As CCentrale = modCE64.CentraleCorrente
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
+        Main.mnuAddElement(0).PerformClick()
+        ' Module 1 (found by a read from the panel) made a combiner on its page; its first
+        ' channel in area 1, as a read sets it.
+        C.GetMPE(1).Presente = True
+        NodoHW(Doc, "W01")
+        Doc.optMPE(1).Checked = True
+        Assert.IsType(Of CCTBUS)(C.GetMPE(1))
+        C(1)("N01").Presente = 1
+        C(1)("N01").Area = 1
+        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
+        Assert.True(Doc.picDocument(17).Visible)
+        Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
+        ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
+        Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
+        C.Modificato = False
+        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+        Assert.True(C.Modificato)
         AggiungiArea(Doc)
         ' An output added from area 2's outputs folder: its name renames its node.
         Assert.Equal("Uscite", Nodo(Doc, "OA02").Text)
@@ -143,6 +181,14 @@ Public Class DocumentWindowTests
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
         Doc = SalvaERiapri(Doc)
+        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER64), modCE64.CentraleCorrente.ModelloCentrale)
+        Assert.Equal(65, modCE64.CentraleCorrente.Linee.Count)   ' the model's lines and the one after them
+        PlantFileTests.AssertChanged(modCE64.CentraleCorrente)
+        Assert.Equal(New Date(2026, 3, 4, 5, 6, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraCentrale)
+        Assert.Equal(New Date(2026, 3, 29, 2, 0, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraLegale)
+        Assert.Equal(25, CInt(modCE64.CentraleCorrente.Feste("F03").Giorno))
+        Assert.Equal(12, CInt(modCE64.CentraleCorrente.Feste("F03").Mese))
+        Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(1)("N01").GetEventiCanale(0))
         Assert.Equal("Sirena", modCE64.CentraleCorrente.Uscite(Uscita).Nome)
         Assert.Equal(32, modCE64.CentraleCorrente.Linee(Linea).Opzioni And 32)
         With modCE64.CentraleCorrente.Utenti(Utente)
@@ -179,86 +225,68 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
-    <Fact>
-    Public Sub TimeProgramAndHolidayEditsSurviveSaveAndOpen()
-        Dim Doc As frmDocument = NuovoImpianto()
-        ' The panel's clock board (SchedaRTC, as a read from the panel sets it) shows the node.
-        modCE64.CentraleCorrente.SchedaRTC = 1
-        Doc.InitTreeCentrale("")
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
-        Assert.True(Doc.picDocument(13).Visible)
-        modCE64.CentraleCorrente.Modificato = False
-        Doc.dtpProgOr(0).Value = New Date(2026, 3, 4, 5, 6, 0)
-        Assert.True(modCE64.CentraleCorrente.Modificato)
-        Doc.dtpProgOr(1).Value = New Date(2026, 3, 29, 2, 0, 0)
-        ' A holiday: its row in the table, then a double click on the day in the calendar.
-        Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(2).Cells(0)
-        Doc.mvwProgOr.SetDate(New Date(2026, 12, 25))
-        For i As Integer = 1 To 2
-            GetType(MyCalendar).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.mvwProgOr, {New MouseEventArgs(MouseButtons.Left, 1, -5, -5, 0)})
-        Next
-        Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
-        Doc = SalvaERiapri(Doc)
-        Assert.Equal(New Date(2026, 3, 4, 5, 6, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraCentrale)
-        Assert.Equal(New Date(2026, 3, 29, 2, 0, 0), modCE64.CentraleCorrente.ProgrammatoreOrario.DataOraLegale)
-        Assert.Equal(25, CInt(modCE64.CentraleCorrente.Feste("F03").Giorno))
-        Assert.Equal(12, CInt(modCE64.CentraleCorrente.Feste("F03").Mese))
-        Doc.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ChannelEventEditSurvivesSaveAndOpen()
-        Dim Doc As frmDocument = NuovoImpianto()
-        Dim C As CCentrale = modCE64.CentraleCorrente
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
-        Main.mnuAddElement(0).PerformClick()
-        ' Module 1 (found by a read from the panel) made a combiner on its page; its first
-        ' channel in area 1, as a read sets it.
-        C.GetMPE(1).Presente = True
-        NodoHW(Doc, "W01")
-        Doc.optMPE(1).Checked = True
-        Assert.IsType(Of CCTBUS)(C.GetMPE(1))
-        C(1)("N01").Presente = 1
-        C(1)("N01").Area = 1
-        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
-        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
-        Assert.True(Doc.picDocument(17).Visible)
-        Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
-        ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
-        Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
-        C.Modificato = False
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
-        Assert.True(C.Modificato)
-        Doc = SalvaERiapri(Doc)
-        Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(1)("N01").GetEventiCanale(0))
-        Doc.Close()
-    End Sub
-
     ''' <summary>
-    ''' Saves the plant to a new file with File, Save, closes it and opens the file with File, Open.
+    ''' Saves the plant with File, Save (a new plant asks for its name; saved, it is in the repository,
+    ''' which the browser lists) and Save As another file; then a customer field typed on the plant page
+    ''' (the tree's root) marks it changed and Save writes that file without asking, another typed is
+    ''' saved by Yes to File, Chiudi's question, and File, Open opens the file with both shown.
     ''' </summary>
     Private Function SalvaERiapri(ByVal Doc As frmDocument) As frmDocument
-        Dim NomeFile As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
+        Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim NomeFile As String = Path.Combine(Cartella, "impianto.dat")
         Dim StandAlone As Boolean = Main.standAloneMode
         ' As modCE64.Main starts without a LAN connection: a save is not sent to the panel.
         Main.standAloneMode = True
+        ' The repository folder is this test's own: the one plant the browser lists is this one.
+        CE64Repository.CE64Repository.RepositoryFolder = Path.Combine(Cartella, "Repository")
         Try
             ' Each answer is dropped once its menu returns: one left waiting would answer a later
             ' test's dialog with this (deleted) file.
-            Using Risposta As Timer = NelDialogoFile(NomeFile)
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Cartella, "villa.dat"))
                 Main.mnuSalva.PerformClick()
             End Using
-            Assert.True(File.Exists(NomeFile))
+            Assert.True(File.Exists(Path.Combine(Cartella, "villa.dat")))
             Assert.False(modCE64.CentraleCorrente.Modificato)
-            Doc.Close()
-            Using Risposta As Timer = NelDialogoFile(NomeFile)
+            Assert.NotEmpty(Directory.GetFiles(Path.Combine(CE64Repository.CE64Repository.RepositoryFolder, "PSPLANT_" & Main.IpKey), "*.DAT"))
+            Main.tspRepository.PerformClick()
+            Dim Browser = Application.OpenForms.OfType(Of RepositoryBrowser.MainForm)().Single()
+            Assert.Single(DirectCast(Browser.Controls.Find("lstPlants", True).Single(), ListBox).Items)
+            Browser.Close()
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(NomeFile)
+                Main.mnuSaveAs.PerformClick()
+            End Using
+            Assert.True(File.Exists(NomeFile))
+            Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
+            Doc.txtcliente(2).Text = "Milano"
+            Assert.True(modCE64.CentraleCorrente.Modificato)
+            ' A dialog shown is cancelled.
+            Using Chiesto As Timer = Dialogs.WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(f) f.Close())
+                Main.mnuSalva.PerformClick()
+            End Using
+            Assert.False(modCE64.CentraleCorrente.Modificato)
+            Doc.txtcliente(1).Text = "Via Roma 1"
+            Using Si As Timer = Dialogs.WhenShown(Function(f) f.GetType().Name.Contains("MessageBox"),
+                                                  Sub(f) Dialogs.AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Contains("Yes")).PerformClick())
+                Main.mnuChiudi.PerformClick()
+                Application.DoEvents()
+            End Using
+            ' Plants other test classes left open stay.
+            Assert.DoesNotContain(Doc, Main.MdiChildren)
+            Dim Aperti As Integer = Main.MdiChildren.OfType(Of frmDocument)().Count()
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(NomeFile)
                 Main.mnuApri.PerformClick()
             End Using
             Application.DoEvents()
-            Return Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            Assert.Equal(Aperti + 1, Main.MdiChildren.OfType(Of frmDocument)().Count())
+            Assert.Equal(NomeFile, modCE64.CentraleCorrente.NomeFile)
+            Doc = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)
+            Assert.Equal({"Via Roma 1", "Milano"}, {Doc.txtcliente(1).Text, Doc.txtcliente(2).Text})
+            Return Doc
         Finally
+            CE64Repository.CE64Repository.RepositoryFolder = String.Empty
             Main.standAloneMode = StandAlone
-            File.Delete(NomeFile)
+            Directory.Delete(Cartella, True)
         End Try
     End Function
 
@@ -413,19 +441,6 @@ Public Class DocumentWindowTests
     Private Sub Popup(ByVal Doc As frmDocument, ByVal n As TreeNode)
         GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Right, 1, 0, 0)})
     End Sub
-
-    ''' <summary>Types the file name into the program's next Open or Save dialog and confirms it.</summary>
-    Private Shared Function NelDialogoFile(ByVal NomeFile As String) As Timer
-        Return Dialogs.WhenShown(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-                          Sub(f)
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox) Then c.Text = NomeFile
-                              Next
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is Button AndAlso (c.Text = "Save" Or c.Text = "Open") Then DirectCast(c, Button).PerformClick()
-                              Next
-                          End Sub)
-    End Function
 
     <Fact>
     Public Sub AreaAddedFromTheMenuAndDeletedWithTheDeleteKey()
