@@ -153,6 +153,16 @@ Friend Module Dialogs
         PumpUntil(Function() Not main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
     End Sub
 
+    ''' <summary>Connetti, frmLogin answered as WithDialogs does; waits until the session is made or refused and the program idle.</summary>
+    Friend Sub Connect(ByVal main As ProgrammerSicurezza.frmMain, ByVal code As String, ByVal session As String,
+                       ByVal messages As List(Of String), ByVal skip As Func(Of Form, Boolean), ByVal timeoutMs As Integer)
+        WithDialogs(code, session, messages, skip,
+                    Sub()
+                        main.cmdMainConnect.PerformClick()
+                        PumpUntil(Function() main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso ProgrammerSicurezza.modCE64.AzioneSelezionata = 0, timeoutMs)
+                    End Sub)
+    End Sub
+
     ''' <summary>
     ''' Runs the step while a timer answers the dialogs it opens: frmLogin gets the session whose name
     ''' starts with session (where one is given), the code (where its box takes one) and OK, as a user

@@ -345,8 +345,7 @@ Public Class DocumentWindowTests
         Assert.False(Copia.Attivo)
         Assert.Equal(1, Nodo(Doc, "XA01").Nodes.Count)
         ' A line leaves a partition with the Delete key (from its area's folder a CE64's is deleted,
-        ' not a DEFENDER's); it joins first, defined as a panel's board lines.
-        modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA01").Nodes(0).Name).Definita = True
+        ' not a DEFENDER's); it joins first.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Tasto(Doc, Keys.Insert)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01").Nodes(0)

@@ -39,10 +39,7 @@ Public Class EventsTests
         PointAt(Main, panel)
         Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
         WithDialogs(Sub() Main.mnuNuovo.PerformClick())
-        WithDialogs(Sub()
-                        Main.cmdMainConnect.PerformClick()
-                        PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 60000)
-                    End Sub)
+        Dialogs.Connect(Main, Code, Nothing, Nothing, Nothing, 60000)
         For Each c As String In If(commands.Length = 0, {"arm 1", "open Line 1"}, commands)
             panel.Command(c)
         Next

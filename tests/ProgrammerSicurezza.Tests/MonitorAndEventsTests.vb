@@ -62,10 +62,7 @@ Public Class MonitorAndEventsTests
 
     ''' <summary>Connetti, answering frmLogin with the code and the session chosen; waits for the session.</summary>
     Private Sub Connect()
-        WithDialogs(Sub()
-                        Main.cmdMainConnect.PerformClick()
-                        PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 30000)
-                    End Sub)
+        Dialogs.Connect(Main, PanelCode, Session, Messages, OtherDialog, 30000)
     End Sub
 
     ''' <summary>
@@ -196,10 +193,10 @@ Public Class MonitorAndEventsTests
             Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 10000))
             WithDialogs(Sub() Main.mnuNuovo.PerformClick())
             Connect()
+            Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
             For n As Integer = 1 To 3
-                Dim l As CLinea = modCE64.CentraleCorrente.Linee("L0" & n)
-                l.Definita = True
-                l.Area = 1
+                Popup(doc, Nodo(doc, "LA01"))
+                Main.mnuAddElement(0).PerformClick()
             Next
             For Each item As ToolStripItem In {Main.mnuDownLoad, Main.mnuUpload}
                 WithDialogs(Sub()

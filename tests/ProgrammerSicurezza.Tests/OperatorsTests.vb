@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports ProgrammerSicurezza
 Imports UserCE64T
@@ -39,8 +38,7 @@ Public Class OperatorsTests
 
     Private Shared Sub ClickNode(ByVal tree As TreeView, ByVal node As TreeNode)
         tree.SelectedNode = node
-        Dim raise As MethodInfo = GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-        raise.Invoke(tree, {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0)})
+        Dialogs.ClickNode(tree, node, MouseButtons.Left)
     End Sub
 
     <Fact>

@@ -34,10 +34,7 @@ Public Class PanelExchangeTests
 
 
     Private Sub Connect(ByVal code As String)
-        WithDialogs(code, Sub()
-                              Main.cmdMainConnect.PerformClick()
-                              PumpUntil(Function() Main.LclCE64DRv.CE64TDrvStatoConnessione <> CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso AndAlso modCE64.AzioneSelezionata = 0, 150000)
-                          End Sub)
+        Dialogs.Connect(Main, code, Nothing, Messages, Nothing, 150000)
     End Sub
 
     <Fact>
@@ -202,6 +199,15 @@ Public Class PanelExchangeTests
         RunAction(Main.mnuUpload)
     End Sub
 
+    ''' <summary>Points at the stand-in, connects a new plant and reads the panel into it; returns its window.</summary>
+    Private Function ReadPanel(ByVal panel As StandInPanel) As frmDocument
+        PointAt(Main, panel)
+        NewPlant()
+        Connect(PanelCode)
+        RunAction(Main.mnuUpload)
+        Return Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+    End Function
+
     <Fact>
     Public Sub ChangedLineAndOutputEventAloneAreSentAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
@@ -210,21 +216,26 @@ Public Class PanelExchangeTests
             Connect(PanelCode)
             Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
             TickOutputEvents(doc)
-            ' A new plant goes out whole; then the second line alone is changed and an event ticked
-            ' on output 1's page: the line, the output and its event are sent.
+            ' A new plant with a line added to area 1 from its popup goes out whole; then the line
+            ' alone is typed on its page and an event ticked on output 1's page: the line, the
+            ' output and its event are sent.
+            Popup(doc, Nodo(doc, "LA01"))
+            Main.mnuAddElement(0).PerformClick()
             RunAction(Main.mnuDownLoad)
             Dim before As String() = IO.File.ReadAllLines(panel.MemoryFile)
-            Dim l As CLinea = modCE64.CentraleCorrente.Linee("L02")
-            l.Definita = True
-            l.Tipo = 5
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "LA01").Nodes(0)
+            doc.cmbTipoLinea.SelectedIndex = 5
+            Dim chiave As String = doc.trvwCentrale.SelectedNode.Name
+            Dim l As CLinea = modCE64.CentraleCorrente.Linee(chiave)
             TickOutputEvents(doc, 9)
             RunAction(Main.mnuDownLoad)
             Assert.Equal(3, SM_invio.SISM.Totale)
-            Assert.Equal({"117 1", "119 0 0 0"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
+            Assert.Equal({"117 " & (l.Numero - 1), "119 0 0 0"}, IO.File.ReadAllLines(panel.MemoryFile).Except(before).Select(Function(b) b.Substring(0, b.IndexOf(":")).Trim()))
 
             ReadIntoNewPlant()
-            Assert.True(modCE64.CentraleCorrente.Linee("L02").Definita)
-            Assert.Equal(CByte(5), modCE64.CentraleCorrente.Linee("L02").Tipo)
+            Assert.True(modCE64.CentraleCorrente.Linee(chiave).Definita)
+            Assert.Equal(l.Tipo, modCE64.CentraleCorrente.Linee(chiave).Tipo)
+            Assert.NotEqual(CByte(0), l.Tipo)
             Assert.Equal(Chr(9) & Chr(0), modCE64.CentraleCorrente.Uscite("U01").GetEventiUscita(0))
         End Using
     End Sub
@@ -241,7 +252,10 @@ Public Class PanelExchangeTests
             Dim tipo As Byte = modCE64.CentraleCorrente.Linee(linea).Tipo
             RunAction(Main.mnuBackUp(0))
             Assert.True(IO.File.Exists(modCE64.NEW_BCK_PATH & "EEPR511.dat"))
-            modCE64.CentraleCorrente.Linee(linea).Tipo = 5
+            Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            doc.trvwCentrale.SelectedNode = Nodo(doc, linea)
+            doc.cmbTipoLinea.SelectedIndex = 5
+            Assert.NotEqual(tipo, modCE64.CentraleCorrente.Linee(linea).Tipo)
             RunAction(Main.mnuDownLoad)
             RunAction(Main.mnuBackUp(1))
 
@@ -275,11 +289,7 @@ Public Class PanelExchangeTests
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1")
             AsAdministrator(Sub()
-                                PointAt(Main, panel)
-                                NewPlant()
-                                Connect(PanelCode)
-                                RunAction(Main.mnuUpload)
-                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Dim Doc As frmDocument = ReadPanel(panel)
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 For Each Chiave As String In {"T01", "I02", "O00", "W01"}
                                     Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True))
@@ -306,11 +316,7 @@ Public Class PanelExchangeTests
     Public Sub KeypadSuperKeySurvivesSendAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1")
             AsAdministrator(Sub()
-                                PointAt(Main, panel)
-                                NewPlant()
-                                Connect(PanelCode)
-                                RunAction(Main.mnuUpload)
-                                Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Dim Doc As frmDocument = ReadPanel(panel)
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
                                 Doc.lstSupertasto.SelectedIndex = 2
@@ -334,18 +340,14 @@ Public Class PanelExchangeTests
         Dim Memoria As String = Path.GetTempFileName()
         File.WriteAllText(Memoria, "W2 129 0 : 00000101" & New String("0"c, 198))
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:2", "--memory", Memoria)
-            PointAt(Main, panel)
-            NewPlant()
-            Connect(PanelCode)
-            RunAction(Main.mnuUpload)
-            Dim Doc As frmDocument = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+            Dim Doc As frmDocument = ReadPanel(panel)
             Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "LA01", True)
             Main.mnuAddElement(0).PerformClick()
             Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "N01-2", True)
             Assert.True(Doc.picDocument(17).Visible)
             ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
             Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
-            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Doc.trvwEvCanale, {New TreeNodeMouseClickEventArgs(Evento, MouseButtons.Left, 1, 0, 0)})
+            ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
             RunAction(Main.mnuDownLoad)
 
             ReadIntoNewPlant()
@@ -368,11 +370,7 @@ Public Class PanelExchangeTests
         Dim Doc As frmDocument = Nothing
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
             Try
-                PointAt(Main, panel)
-                NewPlant()
-                Connect(PanelCode)
-                RunAction(Main.mnuUpload)
-                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                Doc = ReadPanel(panel)
                 Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
                 Assert.True(Doc.picDocument(21).Visible)
                 Assert.True(Doc.cmdUp.Visible)
