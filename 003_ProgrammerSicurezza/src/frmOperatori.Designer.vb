@@ -140,6 +140,7 @@
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Text = "Gestione Operatori"
         Me.ClientSize = New System.Drawing.Size(386, 303)
         Me.ControlBox = False
         Me.Controls.Add(Me._CmdOp_4)
@@ -160,7 +161,6 @@
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Tag = "1826"
-        Me.Text = "Gestione Operatori"
         CType(Me.CmdOp, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

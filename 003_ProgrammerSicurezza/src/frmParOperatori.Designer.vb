@@ -171,6 +171,7 @@ Partial Class frmParOperatori
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Text = "Operatori"
         Me.ClientSize = New System.Drawing.Size(352, 101)
         Me.ControlBox = False
         Me.Controls.Add(Me._picOptions_4)
@@ -186,7 +187,6 @@ Partial Class frmParOperatori
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Tag = "1819"
-        Me.Text = "Operatori"
         Me._picOptions_4.ResumeLayout(False)
         CType(Me.cmdOperatore, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.lblOperatore, System.ComponentModel.ISupportInitialize).EndInit()

@@ -145,6 +145,7 @@ Partial Class frmPassword
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Text = "Form1"
         Me.ClientSize = New System.Drawing.Size(254, 91)
         Me.ControlBox = False
         Me.Controls.Add(Me._cmdOperatore_1)
@@ -165,7 +166,6 @@ Partial Class frmPassword
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Tag = "1820"
-        Me.Text = "Form1"
         CType(Me.cmdOperatore, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.lblPassword, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtPwd, System.ComponentModel.ISupportInitialize).EndInit()

@@ -106,6 +106,7 @@ Partial Class frmType
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Text = "Modello Centrale :"
         Me.ClientSize = New System.Drawing.Size(352, 62)
         Me.ControlBox = False
         Me.Controls.Add(Me.MenuModello)
@@ -123,7 +124,6 @@ Partial Class frmType
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "1968"
-        Me.Text = "Modello Centrale :"
         CType(Me.ComOk, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

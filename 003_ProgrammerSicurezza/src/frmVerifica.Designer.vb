@@ -214,6 +214,7 @@ Partial Class frmVerifica
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.CancelButton = Me._cmdOperatore_1
+        Me.Text = "Verifica Operatore"
         Me.ClientSize = New System.Drawing.Size(190, 137)
         Me.ControlBox = False
         Me.Controls.Add(Me.GroupBox1)
@@ -234,7 +235,6 @@ Partial Class frmVerifica
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "1818"
-        Me.Text = "Verifica Operatore"
         CType(Me.cmdOperatore, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.lblOperatore, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtOperatore, System.ComponentModel.ISupportInitialize).EndInit()

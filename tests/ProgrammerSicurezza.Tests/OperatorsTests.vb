@@ -56,12 +56,13 @@ Public Class OperatorsTests
         ' The areas the list offers are those of the plant's model (8 for a DEFENDER64).
         modCE64.AggiornaModello(3, "")
         Dim added As String = Nothing, options As String = Nothing, password As String = Nothing, confirm As String = Nothing
-        Dim removed, signsIn As Boolean
+        Dim removed, signsIn, closeShown, confirmShown As Boolean
         Dim texts As String() = Nothing
         Dim passwordBox As frmPassword = Nothing
         Dialogs.WhenShown(Of frmOperatori)(
             Sub(f)
                 texts = {f.CmdOp(0).Text, f.CmdOp(3).Text, f.CmdOp(4).Text}
+                closeShown = f.CmdOp(0).Bottom <= f.ClientSize.Height
                 Dim tree As TreeView = f.treeOperatore
                 ' Add under the "user" level: "inst" is taken ("already present"), so the name is typed again.
                 ClickNode(tree, tree.Nodes("LVL3"))
@@ -84,6 +85,7 @@ Public Class OperatorsTests
                 Dialogs.WhenShown(Of frmPassword)(Sub(p)
                                                       passwordBox = p
                                                       confirm = p.cmdOperatore(0).Text
+                                                      confirmShown = p.cmdOperatore(0).Bottom <= p.ClientSize.Height
                                                       p.txtPwd(0).Text = "segreta"
                                                       p.txtPwd(1).Text = "segreta"
                                                       p.cmdOperatore(0).PerformClick()
@@ -100,6 +102,8 @@ Public Class OperatorsTests
 
         Assert.Equal({"Chiudi", "Modifica password", "Proprietà"}, texts)
         Assert.Equal("Modifica password", confirm)
+        ' The buttons lie within the dialogs (under Mono a caption set after the client size hid them).
+        Assert.True(closeShown And confirmShown)
         ' Closed, the password dialog is disposed: its finalizer no longer ends the program at Exit.
         Assert.True(passwordBox.IsDisposed)
         Assert.Equal("3", added)
