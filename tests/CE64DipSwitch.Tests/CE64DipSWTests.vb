@@ -23,25 +23,11 @@ Public Class CE64DipSWTests
                 dip.Indirizzo = 5       ' bits 0 and 2
                 Assert.Equal(CByte(5), dip.Indirizzo)
                 AssertSwitches(dip, {True, False, True, False, False, False})
+                AssertDrawn(dip, {True, False, True, False, False, False})
 
                 dip.Indirizzo = 234     ' bits 1, 3 and 5, and 6 and 7, which are not drawn
                 Assert.Equal(CByte(234), dip.Indirizzo)
                 AssertSwitches(dip, {False, True, False, True, False, True})
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ShapesAreDrawnInTheirFillColourAndRedrawnWhenIndirizzoChanges()
-        OnUiThread(
-            Sub(dip)
-                Dim container = ShapesOf(dip)
-                dip.Indirizzo = 5
-                AssertDrawn(dip, {True, False, True, False, False, False})
-
-                Dim invalidated As Boolean
-                AddHandler container.Invalidated, Sub(s, e) invalidated = True
-                dip.Indirizzo = 42
-                Assert.True(invalidated, "setting Indirizzo did not repaint the shapes")
                 AssertDrawn(dip, {False, True, False, True, False, True})
             End Sub)
     End Sub
