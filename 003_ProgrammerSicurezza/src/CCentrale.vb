@@ -1887,7 +1887,8 @@ Friend Class CCentrale
         If b Is Nothing OrElse b.Length < 4 Then Exit Sub
         Dim Moduli As Collection = IIf(Tipo = 3, mModuliOutput, mModuliInput)
         Dim m As CModuloInOut = Nothing
-        If Moduli.Contains(Chiave(IIf(Tipo = 3, "O", "I"), b(0) - 2)) Then m = Moduli(Chiave(IIf(Tipo = 3, "O", "I"), b(0) - 2))
+        Dim ChiaveModulo As String = Chiave(IIf(Tipo = 3, "O", "I"), b(0) - 2)
+        If Moduli.Contains(ChiaveModulo) Then m = Moduli(ChiaveModulo)
         If m Is Nothing Then Exit Sub
         m.Presente = b(1) <> 0
         m.Escluso = b(2) <> 0

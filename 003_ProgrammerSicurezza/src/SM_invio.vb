@@ -80,24 +80,30 @@ Module SM_invio
     ''' item numbered 1.
     ''' </summary>
     Private Sub AddBlocchi(ByVal elenco As Collection, ByVal prefisso As String, ByVal quanti As Integer, ByVal scrivi As ScriviFn, ByVal invia As InviaFn, ByVal file As String, ByVal resStr As Integer)
-        Dim st As InvioStep
         Dim chiave As String
 
         If elenco Is Nothing Then Exit Sub
         For i As Integer = 0 To quanti - 1
             chiave = prefisso & VB6.Format(i + 1, "00")
             If elenco.Contains(chiave) Then
-                If elenco(chiave).ToBeSend Then
-                    st.Scrivi = scrivi
-                    st.Invia = invia
-                    st.Filename = NEW_DRV_PATH & file
-                    st.Index = i
-                    st.Elemento = elenco(chiave)
-                    st.ResStr = resStr
-                    ListStep.Enqueue(st)
-                End If
+                If elenco(chiave).ToBeSend Then Accoda(scrivi, invia, file, i, elenco(chiave), resStr)
             End If
         Next
+    End Sub
+
+    ''' <summary>Queues one block: its file in NEW_DRV_PATH, for the module given (Nothing: the panel's own).</summary>
+    Private Sub Accoda(ByVal scrivi As ScriviFn, ByVal invia As InviaFn, ByVal file As String, ByVal indice As Integer, ByVal elemento As Object, ByVal resStr As Integer,
+                       Optional ByVal modulo As CModuloEsterno = Nothing, Optional ByVal par As Integer = 0)
+        Dim st As InvioStep
+        st.Scrivi = scrivi
+        st.Invia = invia
+        st.Filename = NEW_DRV_PATH & file
+        st.Index = indice
+        st.Elemento = elemento
+        st.ResStr = resStr
+        st.Modulo = modulo
+        st.Par = par
+        ListStep.Enqueue(st)
     End Sub
 
     ''' <summary>
@@ -105,19 +111,13 @@ Module SM_invio
     ''' (at least one: the first of an output left with none tells the panel so).
     ''' </summary>
     Private Sub AddEventiUscite(ByVal c As CCentrale)
-        Dim st As InvioStep
         For i As Integer = 0 To Costanti.NMAX_USCITE - 1
             Dim u As CUscita = c.Uscite("U" & VB6.Format(i + 1, "00"))
             If u.ToBeSend Then
                 For g As Integer = 0 To Math.Max(CInt(u(0)), 1) - 1
                     Dim gruppo As Integer = g
-                    st.Scrivi = Sub(n) c.ScriviEventiUscita(n, gruppo)
-                    st.Invia = Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaEventiUscita(f, CByte(n), p)
-                    st.Filename = NEW_DRV_PATH & Costanti.DRV_AZIONE_FILE
-                    st.Index = i
-                    st.Elemento = u
-                    st.ResStr = 1691
-                    ListStep.Enqueue(st)
+                    Accoda(Sub(n) c.ScriviEventiUscita(n, gruppo), Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaEventiUscita(f, CByte(n), p),
+                           Costanti.DRV_AZIONE_FILE, i, u, 1691)
                 Next
             End If
         Next
@@ -128,17 +128,14 @@ Module SM_invio
     ''' * NMAX_SUPERTASTI + the key.
     ''' </summary>
     Private Sub AddTastiere(ByVal c As CCentrale)
-        Dim st As InvioStep
         For Each t As CTastiera In c.Tastiere
             If t.Presente And t.ToBeSend Then
                 For k As Integer = -1 To Costanti.NMAX_SUPERTASTI - 1
-                    st.Scrivi = If(k < 0, New ScriviFn(AddressOf c.ScriviTastiera), New ScriviFn(AddressOf c.ScriviSupertasto))
-                    st.Invia = If(k < 0, New InviaFn(AddressOf fmainform.InviaTastieraNP), New InviaFn(AddressOf InviaSupertasto))
-                    st.Filename = NEW_DRV_PATH & If(k < 0, Costanti.DRV_KEYB_FILE, Costanti.DRV_SUPERT_FILE)
-                    st.Index = If(k < 0, t.Numero, t.Numero * Costanti.NMAX_SUPERTASTI + k)
-                    st.Elemento = t
-                    st.ResStr = 1687
-                    ListStep.Enqueue(st)
+                    If k < 0 Then
+                        Accoda(AddressOf c.ScriviTastiera, AddressOf fmainform.InviaTastieraNP, Costanti.DRV_KEYB_FILE, t.Numero, t, 1687)
+                    Else
+                        Accoda(AddressOf c.ScriviSupertasto, AddressOf InviaSupertasto, Costanti.DRV_SUPERT_FILE, t.Numero * Costanti.NMAX_SUPERTASTI + k, t, 1687)
+                    End If
                 Next
             End If
         Next
@@ -149,25 +146,20 @@ Module SM_invio
     ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does.
     ''' </summary>
     Private Sub AddNomi(ByVal c As CCentrale, ByVal tabella As Integer, ByVal gruppi As Integer)
-        Dim st As InvioStep
         If Not c.ToBeSent_Nomi(tabella) Then Exit Sub
         c.ToBeSent_Nomi(tabella) = False
         For g As Integer = 0 To SM_Scarico.GetNMAXValue(gruppi) - 1
-            st.Scrivi = Sub(n) c.ScriviNomiShort(tabella, n)
-            st.Invia = Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaNomiShort(CByte(tabella), CByte(n), f, modMain.GetLocaleString(IDLingua, "str1677"))
-            st.Filename = NEW_DRV_PATH & Costanti.DRV_NOMI_LINEE_FILE
-            st.Index = g
-            st.Elemento = Nothing
-            st.ResStr = 1677
-            ListStep.Enqueue(st)
+            Accoda(Sub(n) c.ScriviNomiShort(tabella, n),
+                   Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaNomiShort(CByte(tabella), CByte(n), f, modMain.GetLocaleString(IDLingua, "str1677")),
+                   Costanti.DRV_NOMI_LINEE_FILE, g, Nothing, 1677)
         Next
     End Sub
 
+    ''' <summary>
     ''' The changed AD channels (type 0) of each CT-BUS module present, in their two records (Par 0
     ''' and 1), to the module's address.
     ''' </summary>
     Private Sub AddCanali(ByVal c As CCentrale)
-        Dim st As InvioStep
         For Each m As CModuloEsterno In c.ModuliEsterni
             If m.Presente AndAlso TypeOf m Is CCTBUS Then
                 For Each n As CCanale In CType(m, CCTBUS).Canali
@@ -175,15 +167,7 @@ Module SM_invio
                         For Secondo As Integer = 0 To 1
                             Dim Indirizzo As Integer = m.Numero
                             Dim Eventi As Boolean = Secondo = 1
-                            st.Scrivi = Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi)
-                            st.Invia = AddressOf InviaCanaleAD
-                            st.Filename = NEW_DRV_PATH & Costanti.DRV_CANALE_FILE
-                            st.Index = n.Numero - 1
-                            st.Elemento = n
-                            st.ResStr = 1697
-                            st.Modulo = m
-                            st.Par = Secondo
-                            ListStep.Enqueue(st)
+                            Accoda(Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi), AddressOf InviaCanaleAD, Costanti.DRV_CANALE_FILE, n.Numero - 1, n, 1697, m, Secondo)
                         Next
                     End If
                 Next

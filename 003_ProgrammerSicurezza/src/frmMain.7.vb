@@ -438,6 +438,18 @@ Partial Friend Class frmMain
         LclCE64DRv.CE64TDrvNomeFile = NomeFile
         LclCE64DRv.CE64TDrvInviaEEPROMNP(NEEPROM)
     End Sub
+    ''' <summary>
+    ''' Takes the model the panel tells when the session opens: as AttivaSessione does for a
+    ''' programming session, waits (30 s at most) while the driver is still opening it.
+    ''' </summary>
+    Private Sub AggiornaModelloDaSessione()
+        Dim t As Integer = 0
+        While LclCE64DRv.CE64TDrvStatoConnessione = CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso And t < 30000
+            System.Threading.Thread.Sleep(200)
+            t = t + 200
+        End While
+        AggiornaModello(ModelloDaCentrale, "2.5")
+    End Sub
     Public Sub ApriMonitor()
         ' Stipula la Centrale XMonitor, con le stesse montature
         ' di quella presente (presunta connessa) nell'area di lavoro
@@ -445,14 +457,7 @@ Partial Friend Class frmMain
         CentraleXMonitor = New CCentrale
         ' Lancia la creazione della struttura base della centrale
 
-        ' The model is the one the panel tells when the session opens: as AttivaSessione does for
-        ' a programming session, wait (30 s at most) while the driver is still opening it.
-        Dim t As Integer = 0
-        While LclCE64DRv.CE64TDrvStatoConnessione = CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso And t < 30000
-            System.Threading.Thread.Sleep(200)
-            t = t + 200
-        End While
-        AggiornaModello(fmainform.ModelloDaCentrale, "2.5")
+        AggiornaModelloDaSessione()
         CentraleXMonitor.CreaStruttura()
         ' The monitor object is built from scratch and its on-board lines are removed, so it does
         ' not share state with the current panel.
@@ -487,14 +492,8 @@ Partial Friend Class frmMain
             CentraleXScarico.Numero = CentraleCorrente.Numero
             CentraleXScarico.Connessa = True
         End If
-        ' The structure follows the panel's model, told when the session opens: as ApriMonitor,
-        ' wait (30 s at most) while the driver is still opening it.
-        Dim t As Integer = 0
-        While LclCE64DRv.CE64TDrvStatoConnessione = CE64TDriver.CE64TStatoDrv.CE64TSesConnInCorso And t < 30000
-            System.Threading.Thread.Sleep(200)
-            t = t + 200
-        End While
-        AggiornaModello(ModelloDaCentrale, "2.5")
+        ' The structure follows the panel's model, as the monitor's does.
+        AggiornaModelloDaSessione()
         CentraleXScarico.ModelloCentrale = ModelloDaCentrale
         CentraleXScarico.CreaStruttura()
         CentraleXScarico.ImpostaUsciteOnBoard()
