@@ -34,18 +34,24 @@ Friend Module Dialogs
     ''' a message box between them takes its OK only.
     ''' </summary>
     Friend Sub AnswerInputBox(ByVal ParamArray answers As String())
-        AnswerInputBox(Nothing, answers)
+        AnswerInputBox(Nothing, answers, Nothing)
     End Sub
 
-    Private Sub AnswerInputBox(ByVal answered As Form, ByVal answers As String())
+    ''' <summary>As above, keeping each box's prompt in prompts; an answer Nothing presses Cancel.</summary>
+    Friend Sub AnswerInputBox(ByVal prompts As List(Of String), ByVal answers As String())
+        AnswerInputBox(Nothing, answers, prompts)
+    End Sub
+
+    Private Sub AnswerInputBox(ByVal answered As Form, ByVal answers As String(), ByVal prompts As List(Of String))
         WhenShown(Function(f) f IsNot answered AndAlso (f.GetType().Namespace Is Nothing OrElse Not f.GetType().Namespace.StartsWith("Programmer")),
                   Sub(f)
-                      If answers.Length > 1 Then AnswerInputBox(f, answers.Skip(1).ToArray())
+                      If prompts IsNot Nothing Then prompts.Add(String.Join(" ", AllControls(f).OfType(Of Label).Select(Function(l) l.Text)))
+                      If answers.Length > 1 Then AnswerInputBox(f, answers.Skip(1).ToArray(), prompts)
                       For Each c As Control In AllControls(f)
                           If TypeOf c Is TextBox Then c.Text = answers(0)
                       Next
                       For Each c As Control In AllControls(f)
-                          If TypeOf c Is Button AndAlso c.Text = "OK" Then DirectCast(c, Button).PerformClick()
+                          If TypeOf c Is Button AndAlso c.Text = If(answers(0) Is Nothing, "Cancel", "OK") Then DirectCast(c, Button).PerformClick()
                       Next
                   End Sub)
     End Sub

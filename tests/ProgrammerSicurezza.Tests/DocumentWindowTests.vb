@@ -427,7 +427,7 @@ Public Class DocumentWindowTests
                                                   End Sub)
         For Each Risposte As String() In {New String() {"1234", "1234"}, New String() {"1234", Nothing}}
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA01").Nodes(If(Risposte(1) Is Nothing, 1, 0))
-            Rispondi(Risposte, 0, Richieste, Nothing)
+            Dialogs.AnswerInputBox(Richieste, Risposte)
             GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.txtUtenti(3), {EventArgs.Empty})
         Next
         Messaggi.Dispose()
@@ -437,22 +437,6 @@ Public Class DocumentWindowTests
         Assert.StartsWith("Attenzione", Richieste(3))
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Answers the program's input boxes in turn from Risposte(Da) on (Nothing cancels), keeping
-    ''' each one's prompt.
-    ''' </summary>
-    Private Shared Sub Rispondi(ByVal Risposte As String(), ByVal Da As Integer, ByVal Richieste As List(Of String), ByVal Ultima As Form)
-        Dialogs.WhenShown(Function(f) f IsNot Ultima AndAlso Not f.GetType().FullName.StartsWith("Programmer"),
-                          Sub(f)
-                              Richieste.Add(String.Join(" ", Dialogs.AllControls(f).OfType(Of Label).Select(Function(l) l.Text)))
-                              If Da + 1 < Risposte.Length Then Rispondi(Risposte, Da + 1, Richieste, f)
-                              For Each c As Control In Dialogs.AllControls(f)
-                                  If TypeOf c Is TextBox Then c.Text = Risposte(Da)
-                                  If TypeOf c Is Button AndAlso c.Text = If(Risposte(Da) Is Nothing, "Cancel", "OK") Then DirectCast(c, Button).PerformClick()
-                              Next
-                          End Sub)
     End Sub
 
 

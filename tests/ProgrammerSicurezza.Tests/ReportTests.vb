@@ -119,8 +119,7 @@ Public Class ReportTests
                 CType(sender, Timer).Stop()
                 busyWhileShown = modMain.BkgrndActivity
                 gaugeWhileShown = Main.lblGauge.Text
-                ' Mono's message box draws its text itself and keeps it in this field.
-                shownMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                shownMessage = Dialogs.MessageText(f)
                 f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                 Exit For
             End If
