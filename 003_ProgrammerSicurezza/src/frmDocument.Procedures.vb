@@ -136,6 +136,7 @@ Partial Friend Class frmDocument
                 Case "X"
                     LclUtente = CentraleCorrente.Utenti(Chiave)
                     If Not LclUtente Is Nothing Then
+                        lblUtenti(0).Text = LclUtente.Numero.ToString("00")
                         txtUtenti(1).Text = Trim(LclUtente.Nome)
                         txtUtenti(2).Text = Trim(LclUtente.Descrizione)
                         chkUtenteAbilitato.CheckState = IIf(LclUtente.Abilitato <> 0, CheckState.Checked, CheckState.Unchecked)

@@ -427,6 +427,7 @@ Public Class DocumentWindowTests
                                                   End Sub)
         For Each Risposte As String() In {New String() {"1234", "1234"}, New String() {"1234", Nothing}}
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA01").Nodes(If(Risposte(1) Is Nothing, 1, 0))
+            Assert.Equal(Strings.Right(Doc.trvwCentrale.SelectedNode.Name, 2), Doc.lblUtenti(0).Text)   ' the user's number
             Dialogs.AnswerInputBox(Richieste, Risposte)
             GetType(Control).GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.txtUtenti(3), {EventArgs.Empty})
         Next
