@@ -456,17 +456,24 @@ Partial Friend Class frmMain
         ' Carica i menu dall'active language dll
         AggiornaStringhe(Me)
         Dim frmDoc As frmDocument
+        Dim Attiva As CCentrale = CentraleCorrente
         ' Child windows are rebuilt after their strings are updated, so combos and trees show text
-        ' in the new language.
+        ' in the new language; each from its own plant and model, under its plant's caption, as its
+        ' Activated and Load take them.
         For Each frmDoc In frmChildren
+            CentraleCorrente = ElencoCentrali.GetCentrale(frmDoc.frmKey)
+            AggiornaModello(CentraleCorrente.ModelloCentrale, CentraleCorrente.FirmWare)
             AggiornaStringhe(frmDoc)
             With frmDoc
+                .Text = Trim(CentraleCorrente.Nome) & " - " & Trim(CentraleCorrente.Descrizione)
                 .InitComboBoxes()
                 .InitTreeCentrale("")
                 .InitTreeHardWare("")
                 .InitPicDocument()
             End With
         Next frmDoc
+        CentraleCorrente = Attiva
+        If Not Attiva Is Nothing Then AggiornaModello(Attiva.ModelloCentrale, Attiva.FirmWare)
     End Sub
 #Region "Modifica delle proprieta'"
 

@@ -15,10 +15,10 @@ Public Class WindowJobsTests
         Main = fixture.Main
     End Sub
 
-    ''' <summary>File, New: the model picker comes up; its button (index) closes it.</summary>
-    Private Sub NewPlant(ByVal button As Integer)
+    ''' <summary>File, New: the model picker comes up; its button (index) closes it, with the model (index) chosen.</summary>
+    Private Sub NewPlant(ByVal button As Integer, Optional ByVal model As Integer = 0)
         Dialogs.WhenShown(Of frmType)(Sub(f)
-                                          f.MenuModello.SelectedIndex = 0
+                                          f.MenuModello.SelectedIndex = model
                                           f.ComOk(button).PerformClick()
                                       End Sub)
         Main.mnuNuovo.PerformClick()
@@ -41,9 +41,9 @@ Public Class WindowJobsTests
     End Sub
 
     <Fact>
-    Public Sub WindowMenuTilesAndCascadesTwoDocuments()
+    Public Sub TwoDocumentsTiledCascadedAndKeptAcrossALanguageChange()
         Try
-            NewPlant(0)
+            NewPlant(0, 3)  ' a DEFENDER64T, whose line types a DEFENDER64's lack
             NewPlant(0)
             Dim docs() As frmDocument = Main.MdiChildren.OfType(Of frmDocument)().ToArray()
             Assert.Equal(2, docs.Length)
@@ -65,6 +65,13 @@ Public Class WindowJobsTests
             Application.DoEvents()
             Assert.NotEqual(docs(0).Left, docs(1).Left)
             Assert.NotEqual(docs(0).Top, docs(1).Top)
+
+            ' A language chosen: each window keeps its caption and shows its own plant and model.
+            Dim Finestra As Func(Of frmDocument, String) = Function(d) d.Text & " / " & d.trvwCentrale.Nodes(0).Text & " / " & d.cmbTipoLinea.Items.Count
+            Dim Prima() As String = docs.Select(Finestra).ToArray()
+            Main.mnuSetLingua(1).PerformClick()
+            Main.mnuSetLingua(0).PerformClick()
+            Assert.Equal(Prima, docs.Select(Finestra))
         Finally
             CloseDocuments(Main)
         End Try
