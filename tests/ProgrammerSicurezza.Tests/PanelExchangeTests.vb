@@ -359,14 +359,15 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A LAN module read from the panel: its page, under an area of the plant, offers the upload
     ''' once the link is up, and a file chosen with its button goes to the driver's host (the
-    ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module.
+    ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module. Sent before the
+    ''' server is started, the upload says it failed.
     ''' </summary>
     <Fact>
     Public Sub FileUploadedFromTheLanModulePageArrivesAtTheModule()
         Dim Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Dim Sorgente As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".bin")
         File.WriteAllText(Sorgente, "firmware")
-        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -d " & Cartella) With {.UseShellExecute = False})
+        Dim Server As Process = Nothing
         Dim Doc As frmDocument = Nothing
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
             Try
@@ -377,6 +378,9 @@ Public Class PanelExchangeTests
                 Using Risposta As Timer = Dialogs.AnswerFileDialog(Sorgente)
                     Clic(Doc.cmdUp)
                 End Using
+                Clic(Doc.cmdConnect)
+                Assert.True(PumpUntil(Function() Doc.Enabled AndAlso Doc.lblInfo(5).Text = "Invio non riuscito", 10000), Doc.lblInfo(5).Text)
+                Server = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -d " & Cartella) With {.UseShellExecute = False})
                 Assert.True(PumpUntil(Function()
                                           Try
                                               Using c As New Net.Sockets.TcpClient("127.0.0.1", 21)
@@ -398,7 +402,7 @@ Public Class PanelExchangeTests
                     Box.Close()
                 Next
                 If Doc IsNot Nothing Then PumpUntil(Function() Doc.Enabled)
-                Server.Kill()
+                If Server IsNot Nothing Then Server.Kill()
                 File.Delete(Sorgente)
             End Try
         End Using
