@@ -646,7 +646,7 @@ Friend Class CCanale
                 Dim Ev As DataRow = Eventi.NewRow()
                 CUtente.ColonnaReport(Ev, "IdCentrale", ID_CENTRALE)
                 CUtente.ColonnaReport(Ev, "Canale", Chiave)
-                CUtente.ColonnaReport(Ev, "Evento", IIf(Defender, GetEventiCanale(i - 1), Evento(i)))
+                If Defender Then CUtente.ColonnaReport(Ev, "Evento", GetEventiCanale(i - 1)) Else CUtente.ColonnaReport(Ev, "Evento", Evento(i))
                 Eventi.Rows.Add(Ev)
             End If
         Next
