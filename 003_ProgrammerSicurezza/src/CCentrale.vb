@@ -1371,6 +1371,7 @@ Friend Class CCentrale
         For Each a As CArea In mAree : a.Esporta(f) : Next
         For Each p As CPartizione In mPartizioni : p.Esporta(f) : Next
         For Each l As CLinea In mLinee : l.Esporta(f) : Next
+        For Each u As CUscita In mUscite : u.Esporta(f) : Next
         For Each ut As CUtente In mUtenti : ut.Esporta(f) : Next
         For Each t As CTastiera In mTastiere : t.Esporta(f) : Next
         For Each m As CModuloInOut In mModuliInput : m.Esporta(f) : Next
@@ -1429,6 +1430,7 @@ Friend Class CCentrale
         For Each a As CArea In mAree : a.Importa(f) : Next
         For Each p As CPartizione In mPartizioni : p.Importa(f) : Next
         For Each l As CLinea In mLinee : l.Importa(f) : Next
+        For Each u As CUscita In mUscite : u.Importa(f) : Next
         For Each ut As CUtente In mUtenti : ut.Importa(f) : Next
         For Each t As CTastiera In mTastiere : t.Importa(f) : Next
         For Each m As CModuloInOut In mModuliInput : m.Importa(f) : Next

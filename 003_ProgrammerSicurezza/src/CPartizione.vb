@@ -547,7 +547,7 @@ Friend Class CPartizione
     ''' </summary>
     Public Sub Importa(ByRef NomeProFile As String)
         Dim vNum As New VB6.FixedLengthString(5)
-        Dim vAssegnata As New VB6.FixedLengthString(2)
+        Dim vAssegnata As New VB6.FixedLengthString(5)
 
         mPartizione.Numero = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & (1067)), 1, NomeProFile))
         Call GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & (1068)), "", vAssegnata.Value, Len(vAssegnata.Value) + 1, NomeProFile)

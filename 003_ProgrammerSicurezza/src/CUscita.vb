@@ -107,6 +107,96 @@ Partial Friend Class CUscita
         CaricaEvento = 8
     End Function
 
+    ''' <summary>
+    ''' Writes the output to the INI file under strSezione ("Uscita N"), one key per field: flags
+    ''' as 0 or -1, the event slots as lists, a DEFENDER's events as CodiciEventi gives them.
+    ''' </summary>
+    Public Sub Esporta(ByRef NomeProFile As String)
+        WritePrivateProfileString(strSezione, "Nome", Trim(mUscita.Nome), NomeProFile)
+        WritePrivateProfileString(strSezione, "Descrizione", Trim(mUscita.Descrizione), NomeProFile)
+        WritePrivateProfileString(strSezione, "Definita", CStr(CInt(mUscita.Definita)), NomeProFile)
+        WritePrivateProfileString(strSezione, "Assegnata", CStr(CInt(mUscita.Assegnata)), NomeProFile)
+        WritePrivateProfileString(strSezione, "Manuale", CStr(CInt(mUscita.Manuale)), NomeProFile)
+        WritePrivateProfileString(strSezione, "IgnoraTempoPartSet", CStr(CInt(mUscita.IgnoraTempoPartSet)), NomeProFile)
+        WritePrivateProfileString(strSezione, "Esclusa", CStr(CInt(mUscita.Esclusa)), NomeProFile)
+        WritePrivateProfileString(strSezione, "ModuloUscite", CStr(mUscita.ModuloUscite), NomeProFile)
+        WritePrivateProfileString(strSezione, "Morsetto", CStr(mUscita.Morsetto), NomeProFile)
+        WritePrivateProfileString(strSezione, "Area", CStr(mUscita.Area), NomeProFile)
+        WritePrivateProfileString(strSezione, "Tipo", CStr(mUscita.Tipo), NomeProFile)
+        WritePrivateProfileString(strSezione, "Stato", CStr(mUscita.Stato), NomeProFile)
+        WritePrivateProfileString(strSezione, "Sicurezza", CStr(mUscita.Sicurezza), NomeProFile)
+        WritePrivateProfileString(strSezione, "RitardoAttivazione", CStr(mUscita.RitardoAttivazione), NomeProFile)
+        WritePrivateProfileString(strSezione, "UMRitardoAttivazione", CStr(mUscita.UMRitardoAttivazione), NomeProFile)
+        WritePrivateProfileString(strSezione, "Durata", CStr(mUscita.Durata), NomeProFile)
+        WritePrivateProfileString(strSezione, "UMDurata", CStr(mUscita.UMDurata), NomeProFile)
+        WritePrivateProfileString(strSezione, "EvLinee", String.Join(",", mUscita.EvLinee), NomeProFile)
+        WritePrivateProfileString(strSezione, "EvAnomalie", String.Join(",", mUscita.EvAnomalie), NomeProFile)
+        WritePrivateProfileString(strSezione, "EvUscita", CodiciEventi(), NomeProFile)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the section Esporta wrote, named by the number the output has (CCentrale creates its
+    ''' outputs numbered). Fields are written directly: ToBeSend is not raised and no CRC is cleared.
+    ''' </summary>
+    Public Sub Importa(ByRef NomeProFile As String)
+        Dim s As String = ""
+        Dim v() As String
+        Dim i As Integer
+        GetPrivateProfileString(strSezione, "Nome", "", s, 0, NomeProFile)
+        mUscita.Nome = s
+        GetPrivateProfileString(strSezione, "Descrizione", "", s, 0, NomeProFile)
+        mUscita.Descrizione = s
+        mUscita.Definita = GetPrivateProfileInt(strSezione, "Definita", 0, NomeProFile) <> 0
+        mUscita.Assegnata = GetPrivateProfileInt(strSezione, "Assegnata", 0, NomeProFile) <> 0
+        mUscita.Manuale = GetPrivateProfileInt(strSezione, "Manuale", 0, NomeProFile) <> 0
+        mUscita.IgnoraTempoPartSet = GetPrivateProfileInt(strSezione, "IgnoraTempoPartSet", 0, NomeProFile) <> 0
+        mUscita.Esclusa = GetPrivateProfileInt(strSezione, "Esclusa", 0, NomeProFile) <> 0
+        mUscita.ModuloUscite = GetPrivateProfileInt(strSezione, "ModuloUscite", mUscita.ModuloUscite, NomeProFile)
+        mUscita.Morsetto = GetPrivateProfileInt(strSezione, "Morsetto", mUscita.Morsetto, NomeProFile)
+        mUscita.Area = GetPrivateProfileInt(strSezione, "Area", 0, NomeProFile)
+        mUscita.Tipo = GetPrivateProfileInt(strSezione, "Tipo", mUscita.Tipo, NomeProFile)
+        mUscita.Stato = GetPrivateProfileInt(strSezione, "Stato", mUscita.Stato, NomeProFile)
+        mUscita.Sicurezza = GetPrivateProfileInt(strSezione, "Sicurezza", mUscita.Sicurezza, NomeProFile)
+        mUscita.RitardoAttivazione = GetPrivateProfileInt(strSezione, "RitardoAttivazione", mUscita.RitardoAttivazione, NomeProFile)
+        mUscita.UMRitardoAttivazione = GetPrivateProfileInt(strSezione, "UMRitardoAttivazione", mUscita.UMRitardoAttivazione, NomeProFile)
+        mUscita.Durata = GetPrivateProfileInt(strSezione, "Durata", mUscita.Durata, NomeProFile)
+        mUscita.UMDurata = GetPrivateProfileInt(strSezione, "UMDurata", mUscita.UMDurata, NomeProFile)
+        ' The slots keep their lengths (the record's): a missing list leaves them as they are.
+        GetPrivateProfileString(strSezione, "EvLinee", "", s, 0, NomeProFile)
+        v = s.Split(","c)
+        For i = 0 To Math.Min(v.Length, mUscita.EvLinee.Length) - 1
+            If v(i) <> "" Then mUscita.EvLinee(i) = CByte(v(i))
+        Next
+        GetPrivateProfileString(strSezione, "EvAnomalie", "", s, 0, NomeProFile)
+        v = s.Split(","c)
+        For i = 0 To Math.Min(v.Length, mUscita.EvAnomalie.Length) - 1
+            If v(i) <> "" Then mUscita.EvAnomalie(i) = CShort(v(i))
+        Next
+        GetPrivateProfileString(strSezione, "EvUscita", "", s, 0, NomeProFile)
+        LeggiCodiciEventi(s)
+    End Sub
+
+    ''' <summary>A DEFENDER's events (EvUscita) as the codes of their two characters: "5,0,7,0".</summary>
+    Private Function CodiciEventi() As String
+        Dim Codici As New List(Of String)
+        If EvUscita IsNot Nothing Then
+            For Each e As String In EvUscita
+                Codici.Add(Asc(Left(e, 1)) & "," & Asc(Right(e, 1)))
+            Next
+        End If
+        Return String.Join(",", Codici)
+    End Function
+
+    ''' <summary>Sets EvUscita from the codes CodiciEventi gives; the count stays EvAnomalie(0)'s.</summary>
+    Private Sub LeggiCodiciEventi(ByVal Codici As String)
+        If Codici = "" Then Exit Sub
+        Dim c() As String = Codici.Split(","c)
+        ReDim EvUscita(c.Length \ 2 - 1)
+        For i As Integer = 0 To UBound(EvUscita)
+            EvUscita(i) = Chr(CInt(c(2 * i))) & Chr(CInt(c(2 * i + 1)))
+        Next
+    End Sub
+
 #End Region
 
 #Region "Proprieta' e metodi accessibili con indice"

@@ -293,6 +293,8 @@ Partial Module modCE64
         Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(CultureString)
         ' Number and date formatting follow the same culture as the interface text.
         Threading.Thread.CurrentThread.CurrentCulture = Threading.Thread.CurrentThread.CurrentUICulture
+        ' The text the INI exports write for a false flag (CStr), which each element's Importa reads as false.
+        Falso.Value = CStr(False)
 
         ' Runs after the culture is set, so the dictionary loads under the new culture.
         modMain.InitLocaleDictionary(langId)
