@@ -1451,7 +1451,7 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' The CENTRALE element of a repository document: header values, then every area, partition,
-    ''' line, output, keypad, module and inserter element through the element's LoadFromXml.
+    ''' line, output, user, keypad, module and inserter element through the element's LoadFromXml.
     ''' </summary>
     Private Sub ImportaXml(ByVal NomeXml As String)
         Dim doc As New System.Xml.XmlDocument
@@ -1489,6 +1489,9 @@ Friend Class CCentrale
                     Case "USCITE"
                         Dim u As New CUscita(Me)
                         If CUscita.IsValidNode(y) AndAlso u.LoadFromXml(y) Then Sostituisci(mUscite, Chiave("U", u.Numero), u)
+                    Case "UTENTI"
+                        Dim ut As New CUtente(Me)
+                        If CUtente.IsValidNode(y) AndAlso ut.LoadFromXml(y) Then Sostituisci(mUtenti, ChiaveUtente(ut.Numero), ut)
                     Case "TASTIERE"
                         Dim t As New CTastiera(Me)
                         If CTastiera.IsValidNode(y) AndAlso t.LoadFromXml(y) Then Sostituisci(mTastiere, Chiave("T", t.Numero), t)

@@ -260,6 +260,14 @@ Friend Class CLinea
             xchild.InnerText = TipoRFL.ToString
             xDeserialization.AppendChild(xchild)
 
+            xchild = xDeserialization.OwnerDocument.CreateNode(XmlNodeType.Element, "Tipo", "")
+            xchild.InnerText = Tipo.ToString
+            xDeserialization.AppendChild(xchild)
+
+            xchild = xDeserialization.OwnerDocument.CreateNode(XmlNodeType.Element, "MaxAllLinea", "")
+            xchild.InnerText = MaxAllLinea.ToString
+            xDeserialization.AppendChild(xchild)
+
             xchild = xDeserialization.OwnerDocument.CreateNode(XmlNodeType.Element, "TIngresso", "")
             xchild.InnerText = TIngresso.ToString
             xDeserialization.AppendChild(xchild)
@@ -394,6 +402,10 @@ Friend Class CLinea
                             Area = Convert.ToInt32(xchild.InnerText)
                         Case "TipoRFL"
                             TipoRFL = Convert.ToInt32(xchild.InnerText)
+                        Case "Tipo"
+                            Tipo = Convert.ToByte(xchild.InnerText)
+                        Case "MaxAllLinea"
+                            MaxAllLinea = Convert.ToByte(xchild.InnerText)
                         Case "TIngresso"
                             TIngresso = Convert.ToByte(xchild.InnerText)
                         Case "Sensibilità"

@@ -259,7 +259,7 @@ Partial Friend Class CUscita
         End Sub
 
         Public Shared Function IsValidNode(ByVal node As Xml.XmlNode) As Boolean
-            If node.Name = "CANALE" Then Return True Else Return False
+            If node.Name = "USCITA" Then Return True Else Return False
         End Function
         Public Function LoadFromXml(ByVal root As Xml.XmlNode) As Boolean
             Dim i As Int32
@@ -324,6 +324,10 @@ Partial Friend Class CUscita
                             Me.Esclusa = Convert.ToBoolean(xnode.InnerText)
                         Case "Manuale"
                             Me.Manuale = Convert.ToBoolean(xnode.InnerText)
+                        Case "Assegnata"
+                            Me.Assegnata = Convert.ToBoolean(xnode.InnerText)
+                        Case "IgnoraTempoPartSet"
+                            Me.IgnoraTempoPartSet = Convert.ToBoolean(xnode.InnerText)
 
                     End Select
 
@@ -472,6 +476,7 @@ Partial Friend Class CUscita
     End Sub
 
     Public Function LoadFromXml(ByVal root As Xml.XmlNode) As Boolean
+        If root("EvUscita") IsNot Nothing Then LeggiCodiciEventi(root("EvUscita").InnerText)
         Return mUscita.LoadFromXml(root)
     End Function
     Public Shared Function IsValidNode(ByVal root As Xml.XmlNode) As Boolean

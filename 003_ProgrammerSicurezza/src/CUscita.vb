@@ -71,6 +71,10 @@ Partial Friend Class CUscita
 
         'Salvataggio su file xml
         mUscita.SaveXml(xmlParentNode)
+        ' A DEFENDER's events go in the element just written, which LoadFromXml reads them from.
+        If xmlParentNode IsNot Nothing AndAlso EvUscita IsNot Nothing Then
+            xmlParentNode.LastChild.AppendChild(xmlParentNode.OwnerDocument.CreateElement("EvUscita")).InnerText = CodiciEventi()
+        End If
 
         Salva = (ris - pos)
 

@@ -245,6 +245,59 @@ Friend Class CUtente
             AddXml(xmod, "PartizioneIngombro", ByteList(PartizioneIngombro))
             AddXml(xmod, "UsciteControllabili", ByteList(UsciteControllabili))
         End Sub
+
+        ''' <summary>
+        ''' Reads an UTENTE element as SaveXml writes it (no code: it keeps none). Elements not
+        ''' listed are ignored and missing ones keep their values; a value that does not convert
+        ''' returns False, with the fields read before it changed.
+        ''' </summary>
+        Public Function LoadFromXml(ByVal root As System.Xml.XmlNode) As Boolean
+            Try
+                For Each x As System.Xml.XmlNode In root.ChildNodes
+                    Dim v As String = x.InnerText
+                    Select Case x.Name
+                        Case "IDChar" : IDChar = v
+                        Case "Numero" : Numero = CShort(v)
+                        Case "Nome" : Nome = v
+                        Case "Descrizione" : Descrizione = v
+                        Case "Tipo" : Tipo = CByte(v)
+                        Case "Attivo" : Attivo = CBool(v)
+                        Case "Abilitato" : Abilitato = CByte(v)
+                        Case "Area" : Area = CByte(v)
+                        Case "MaskAttivazioni" : MaskAttivazioni = CByte(v)
+                        Case "MaskDisattivazioni" : MaskDisattivazioni = CByte(v)
+                        Case "ResettaEventi" : ResettaEventi = CByte(v)
+                        Case "AbiSet" : AbiSet = CShort(v)
+                        Case "Festivi" : Festivi = CByte(v)
+                        Case "Validita" : Validita = CByte(v)
+                        Case "Scadenza" : Scadenza = CByte(v)
+                        Case "Ritardare" : Ritardare = CByte(v)
+                        Case "UsciteManuali" : UsciteManuali = CByte(v)
+                        Case "AscoltoRemoto" : AscoltoRemoto = CByte(v)
+                        Case "OraInizio" : OraInizio = CByte(v)
+                        Case "MinutiInizio" : MinutiInizio = CByte(v)
+                        Case "OraFine" : OraFine = CByte(v)
+                        Case "MinutiFine" : MinutiFine = CByte(v)
+                        Case "GiornoScadenza" : GiornoScadenza = CByte(v)
+                        Case "MeseScadenza" : MeseScadenza = CByte(v)
+                        Case "GiornoScadenzaInizio" : GiornoScadenzaInizio = CByte(v)
+                        Case "MeseScadenzaInizio" : MeseScadenzaInizio = CByte(v)
+                        Case "AnnoScadenza" : AnnoScadenza = CShort(v)
+                        Case "NAttParziali" : NAttParziali = CByte(v)
+                        Case "NAttParzialiDTMF" : NAttParzialiDTMF = CByte(v)
+                        Case "NUsciteRem" : NUsciteRem = CByte(v)
+                        Case "Partizioni" : Partizioni = FixedBytes(ListBytes(v), N_SLOT_PART, &HFF)
+                        Case "PartizioniDisinseribili" : PartizioniDisinseribili = FixedBytes(ListBytes(v), N_SLOT_PART, &HFF)
+                        Case "OrdinePartizioni" : OrdinePartizioni = FixedBytes(ListBytes(v), N_SLOT_PART, &HFF)
+                        Case "PartizioneIngombro" : PartizioneIngombro = FixedBytes(ListBytes(v), N_SLOT_PART, &HFF)
+                        Case "UsciteControllabili" : UsciteControllabili = FixedBytes(ListBytes(v), N_SLOT_USCITE, &HFF)
+                    End Select
+                Next
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
     End Structure
 
     Private xmlParentNode As System.Xml.XmlNode
@@ -835,6 +888,14 @@ Friend Class CUtente
             mUtente.UsciteControllabili(n - 1) = GetPrivateProfileInt(Sezione, "UsciteControllabili" & n, &HFF, NomeProFile)
         Next
     End Sub
+
+    Public Function LoadFromXml(ByVal root As System.Xml.XmlNode) As Boolean
+        Return mUtente.LoadFromXml(root)
+    End Function
+
+    Public Shared Function IsValidNode(ByVal root As System.Xml.XmlNode) As Boolean
+        Return root.Name = "UTENTE"
+    End Function
 
     ''' <summary>
     ''' Adds or updates the user's row of the report table Utenti, keyed by Numero, then adds a row
