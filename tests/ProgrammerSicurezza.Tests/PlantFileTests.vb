@@ -89,30 +89,82 @@ Public Class PlantFileTests
         Assert.True(doc.trvwCentrale.Nodes.Count > 0)
     End Sub
 
-    Private Sub ExportThenImportFromTheMenus(ByVal file As String)
+    ''' <summary>
+    ''' A new plant with Change's values, filled in its window as PanelExchangeTests fills one:
+    ''' area 2 added from the plant's node, the areas named, a user added to area 2 and named,
+    ''' output 1 taken into area 1, renamed and given two events. Exported to the file and imported
+    ''' from it into a new plant, whose tree shows the same nodes (and nothing more) and whose
+    ''' output keeps its name and events. Returns the imported plant.
+    ''' </summary>
+    Private Function ExportThenImportFromTheMenus(ByVal file As String) As CCentrale
         NewPlant()
-        Change(modCE64.CentraleCorrente)
+        Dim c As CCentrale = modCE64.CentraleCorrente
+        Change(c)
+        Dim doc As frmDocument = Main.frmChildren.Item(CStr(c.Numero))
+        AggiungiArea(doc)
+        For Each a As String() In {New String() {"A01", "Garage"}, New String() {"A02", "Ufficio"}}
+            doc.trvwCentrale.SelectedNode = Nodo(doc, a(0))
+            doc.txtArea(1).Text = a(1)
+        Next
+        Popup(doc, Nodo(doc, "LA02"))
+        Main.mnuAddElement(0).PerformClick()
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "LA02").Nodes(0)
+        doc.txtLinea(0).Text = "Porta"
+        doc.cmbTipoLinea.SelectedIndex = 2
+        doc.chkOpzioniLinea(5).CheckState = CheckState.Checked
+        Dim linea As String = "L" & Strings.Right(Nodo(doc, "LA02").Nodes(0).Text, 2)
+        Popup(doc, Nodo(doc, "XA02"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim utente As String = Nodo(doc, "XA02").Nodes(0).Name
+        doc.trvwCentrale.SelectedNode = Nodo(doc, utente)
+        doc.txtUtenti(1).Text = "Luca"
+        doc.optTipoUtente(2).Checked = True
+        Popup(doc, Nodo(doc, "OA01"))
+        Main.mnuAddElement(0).PerformClick()
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
+        doc.txtUscita(0).Text = "Sirena"
+        For Each codice As Integer In {5, 7}
+            ClickNode(doc.trvwEvUscita(0), modCE64.FindNode(doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
+        Next
         Dialogs.AnswerFileDialog(file)
         Main.mnuEsporta.PerformClick()
         Dialogs.AnswerFileDialog(file)
         Main.mnuImporta.PerformClick()
         Application.DoEvents()
-        Assert.Equal(file, modCE64.CentraleCorrente.NomeExpFile)
-        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER12), modCE64.CentraleCorrente.ModelloCentrale)
-    End Sub
+        Dim i As CCentrale = modCE64.CentraleCorrente
+        Assert.NotSame(c, i)
+        Assert.Equal(file, i.NomeExpFile)
+        Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER12), i.ModelloCentrale)
+        Assert.Equal(Albero(doc), Albero(Main.frmChildren.Item(CStr(i.Numero))))
+        Assert.Equal({"Porta", c.Linee(linea).Tipo, c.Linee(linea).Opzioni}, {i.Linee(linea).Nome, i.Linee(linea).Tipo, i.Linee(linea).Opzioni})
+        Assert.Equal({"Luca", CByte(2)}, {i.Utenti(utente).Nome, i.Utenti(utente).Tipo})
+        Assert.Equal("Sirena", i.Uscite("U01").Nome)
+        Assert.Equal({Chr(5) & Chr(0), Chr(7) & Chr(0)}, {i.Uscite("U01").GetEventiUscita(0), i.Uscite("U01").GetEventiUscita(1)})
+        Return i
+    End Function
+
+    ''' <summary>The texts of the plant tree's nodes under its root, each after its parent.</summary>
+    Private Shared Function Albero(ByVal doc As frmDocument) As List(Of String)
+        Dim testi As New List(Of String)
+        Dim aggiungi As Action(Of TreeNodeCollection) = Nothing
+        aggiungi = Sub(nodi)
+                       For Each n As TreeNode In nodi
+                           testi.Add(n.Text)
+                           aggiungi(n.Nodes)
+                       Next
+                   End Sub
+        aggiungi(doc.trvwCentrale.Nodes(0).Nodes)
+        Return testi
+    End Function
 
     <Fact>
-    Public Sub ExportAndImportXmlFromTheMenusKeepAreasAndLines()
+    Public Sub ExportAndImportXmlFromTheMenusKeepAreasLinesUsersAndOutputs()
         ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.xml"))
-        ' The repository document holds areas, partitions, lines, outputs, keypads and modules.
-        Assert.Equal("Magazzino", Trim(modCE64.CentraleCorrente.Aree(3).Nome))
-        Assert.Equal("Porta retro", Trim(modCE64.CentraleCorrente.Linee(3).Nome))
     End Sub
 
     <Fact>
     Public Sub AnIniExportImportedFromTheMenusIntoAnotherPlantGivesTheSameValues()
-        ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.txt"))
-        AssertChanged(modCE64.CentraleCorrente)
+        AssertChanged(ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.txt")))
     End Sub
 
     <Fact>
