@@ -1371,6 +1371,7 @@ Friend Class CCentrale
         For Each a As CArea In mAree : a.Esporta(f) : Next
         For Each p As CPartizione In mPartizioni : p.Esporta(f) : Next
         For Each l As CLinea In mLinee : l.Esporta(f) : Next
+        For Each u As CUscita In mUscite : u.Esporta(f) : Next
         For Each ut As CUtente In mUtenti : ut.Esporta(f) : Next
         For Each t As CTastiera In mTastiere : t.Esporta(f) : Next
         For Each m As CModuloInOut In mModuliInput : m.Esporta(f) : Next
@@ -1429,6 +1430,7 @@ Friend Class CCentrale
         For Each a As CArea In mAree : a.Importa(f) : Next
         For Each p As CPartizione In mPartizioni : p.Importa(f) : Next
         For Each l As CLinea In mLinee : l.Importa(f) : Next
+        For Each u As CUscita In mUscite : u.Importa(f) : Next
         For Each ut As CUtente In mUtenti : ut.Importa(f) : Next
         For Each t As CTastiera In mTastiere : t.Importa(f) : Next
         For Each m As CModuloInOut In mModuliInput : m.Importa(f) : Next
@@ -1449,7 +1451,7 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' The CENTRALE element of a repository document: header values, then every area, partition,
-    ''' line, output, keypad, module and inserter element through the element's LoadFromXml.
+    ''' line, output, user, keypad, module and inserter element through the element's LoadFromXml.
     ''' </summary>
     Private Sub ImportaXml(ByVal NomeXml As String)
         Dim doc As New System.Xml.XmlDocument
@@ -1487,6 +1489,9 @@ Friend Class CCentrale
                     Case "USCITE"
                         Dim u As New CUscita(Me)
                         If CUscita.IsValidNode(y) AndAlso u.LoadFromXml(y) Then Sostituisci(mUscite, Chiave("U", u.Numero), u)
+                    Case "UTENTI"
+                        Dim ut As New CUtente(Me)
+                        If CUtente.IsValidNode(y) AndAlso ut.LoadFromXml(y) Then Sostituisci(mUtenti, ChiaveUtente(ut.Numero), ut)
                     Case "TASTIERE"
                         Dim t As New CTastiera(Me)
                         If CTastiera.IsValidNode(y) AndAlso t.LoadFromXml(y) Then Sostituisci(mTastiere, Chiave("T", t.Numero), t)
