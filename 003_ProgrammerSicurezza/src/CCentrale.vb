@@ -443,6 +443,11 @@ Friend Class CCentrale
         CreaElementi(NMAX_AREE, NMAX_PARTIZIONI, NMAX_LINEE + 1, NMAX_USCITE + NMAX_TASTIERE * 4, NMAX_UTENTI + 10, NMAX_TASTIERE, _
                      NMAX_MODULI_INPUT, NMAX_MODULI_OUTPUT, NMAX_INSERITORI, NMAX_AUDIO, NMAX_MPE, NMAX_FESTE, _
                      NMAX_AZIONI, NMAX_CANALI, NMAX_CONN, NMAX_CHIAVI_EL, NMAX_SERIALS)
+        ' A hybrid's wireless receiver is inside the panel, at its own module address (the areas' tree shows it).
+        If Pelromex.Utils.Is_DEFENDER_HYBRID(mModello) Then
+            ChangeMPEType(INTERNAL_WL_MODULE_ADDRESS, 2, 2)
+            CType(GetMPE(INTERNAL_WL_MODULE_ADDRESS), CModuloWL).InternalModule = True
+        End If
     End Sub
 
     Private Sub CreaElementi(ByVal nAree As Integer, ByVal nPart As Integer, ByVal nLinee As Integer, ByVal nUscite As Integer, _

@@ -199,6 +199,8 @@ Partial Friend Class frmDocument
                     RiempiCampiDialler()
                 Case "l"
                     RiempiCampiModuloLAN()
+                Case "w"
+                    RiempiCampiModuloWireless()
             End Select
         Finally
             mInitialized = True

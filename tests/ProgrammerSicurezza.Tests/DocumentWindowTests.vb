@@ -19,11 +19,11 @@ Public Class DocumentWindowTests
         Dialogs.PumpUntil(Function() Not modMain.BkgrndActivity AndAlso Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata)
     End Sub
 
-    Private Function NuovoImpianto() As frmDocument
+    Private Function NuovoImpianto(Optional ByVal Modello As String = "DEFENDER64/64M") As frmDocument
         Dim Tipo As frmType = ProgrammerSicurezza.My.MyProject.Forms.frmType
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               If Tipo.Visible Then t.Stop() : Tipo._ComOk_0.PerformClick()
+                               If Tipo.Visible Then t.Stop() : Tipo.MenuModello.SelectedItem = Modello : Tipo._ComOk_0.PerformClick()
                            End Sub
         t.Start()
         Main.mnuNuovo.PerformClick()
@@ -318,6 +318,17 @@ Public Class DocumentWindowTests
         Assert.Equal(2, modCE64.CentraleCorrente.Aree("A02").Numero)
         ' The tree built again keeps the areas' names.
         Assert.Equal("A02: Uffici", Nodo(Doc, "A02").Text)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ANewHybridShowsItsWirelessReceiverAndItsPage()
+        ' The receiver inside a DEFENDER HYBRID is the plant's module 0, which area 1's tree shows.
+        Dim Doc As frmDocument = NuovoImpianto("DEFENDER HYBRID")
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01").Nodes(0)
+        Assert.Equal(3, Doc.trvwCentrale.SelectedNode.Nodes.Count)  ' sensors, outputs, remotes
+        Assert.Equal("60 min", Doc.IFR_Supervisione.Text)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
