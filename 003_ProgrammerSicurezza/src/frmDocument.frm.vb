@@ -456,16 +456,19 @@ Partial Friend Class frmDocument
 	End Sub
 	
 	''' <summary>
-	''' Runs on every activation. The panel lookup and status bar refresh happen only while First is
-	''' False.
+	''' Runs on every activation, and when a tree takes the focus: under Mono a click into the window
+	''' gives its control the focus before the window is made active, which then raises no Activated,
+	''' and a right-click makes no window active. The panel lookup and status bar refresh happen only
+	''' while First is False.
 	''' </summary>
-	Private Sub frmDocument_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
+	Private Sub frmDocument_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated, trvwCentrale.GotFocus, trvwHardWare.GotFocus
 		Dim Index As Integer
 		Dim CurTb As ToolStripButton
 		Dim tb As ToolStripButton
 		Dim CurSb As ToolStripStatusLabel
 		
 		If First = False Then
+            If fMainForm.ActiveMdiChild IsNot Me Then Activate()
             ' frmKey must convert to a Short panel key.
             CentraleCorrente = ElencoCentrali.GetCentrale(CType(frmKey, Short))
 			

@@ -72,6 +72,21 @@ Public Class WindowJobsTests
             Main.mnuSetLingua(1).PerformClick()
             Main.mnuSetLingua(0).PerformClick()
             Assert.Equal(Prima, docs.Select(Finestra))
+
+            ' A right-click into a window's tree (Mono gives the tree the focus, and makes no window
+            ' active) makes its plant the one edited: the status bar names it and a line added from
+            ' the popup lands in it and in its tree.
+            For Each d As frmDocument In docs
+                d.trvwCentrale.Focus()
+                Application.DoEvents()
+                Dim Impianto As CCentrale = modCE64.ElencoCentrali.GetCentrale(CShort(d.frmKey))
+                Assert.Equal(Impianto.Descrizione, Main.sbStatusBar.Items(0).Text)
+                Popup(d, Nodo(d, "LA01"))
+                Main.mnuAddElement(0).PerformClick()
+                Main.mnuPopUpTree.HideDropDown()
+                Assert.Equal(1, Impianto.Linee.Cast(Of CLinea).Count(Function(l) l.Assegnata))
+                Assert.Equal(1, Nodo(d, "LA01").Nodes.Count)
+            Next
         Finally
             CloseDocuments(Main)
         End Try
