@@ -62,6 +62,9 @@ Partial Friend Class frmMain
                     Me.Cursor = System.Windows.Forms.Cursors.Default
                     CodiceOperatoreAttivo = False
                     Disconnect_needed = True
+                    ' No link: the session asked next is configuration again, as ReallyDisconnect
+                    ' leaves it (the login may have asked the keypad; the menus follow it).
+                    TipoInterfacciaSessione = CE64TTipoInterfacciaSessione.CE64TSesRS232
                 End If
             End If
         Else

@@ -87,4 +87,19 @@ Public Class MainWindowTests
         Assert.True(Main.mnuToolBars(2).Checked)
     End Sub
 
+    ''' <summary>
+    ''' Connessioni, Tastiera remota with no link and a wrong code in the login box: the panel refuses
+    ''' it, and the program is left with the menus of a disconnected one (File's Nuovo, Apri, Importa).
+    ''' </summary>
+    <Fact>
+    Public Sub RefusedKeypadLoginLeavesTheFileMenuOfADisconnectedProgram()
+        Using panel As New StandInPanel("123456", "--model", "0")
+            PointAt(Main, panel)
+            Dim messages As New List(Of String)
+            WithDialogs("999999", Nothing, messages, Nothing, Sub() Main.mnuTastieraRemota.PerformClick())
+            Assert.Contains(messages, Function(m) m.Contains("Wrong panel code"))
+            Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled And Main.mnuApri.Enabled And Main.mnuImporta.Enabled, 5000))
+        End Using
+    End Sub
+
 End Class
