@@ -639,6 +639,10 @@ Module modMain
                                     frmMain.Disconnect_needed = True
 
                             End Select
+                            ' The driver stays in session 4, link open, after a refusal: the link is
+                            ' closed here, so the message comes once and the next status, with no
+                            ' session, ends it as Disconnetti does.
+                            fmainform.LclCE64DRv.CE64TDrvChiudiConnessione()
 
                         Else
                             ' With AutoConnect no dialog is shown; the exit code becomes 64 + RA,

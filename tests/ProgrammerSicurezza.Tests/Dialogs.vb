@@ -120,6 +120,28 @@ Friend Module Dialogs
         main.CodiceUtenteSessione = ""
     End Sub
 
+    ''' <summary>
+    ''' Runs the step as the program started with -o127.0.0.1 -t -p (the stand-in's ports) -c code -u user
+    ''' is left by GetCommandLineArguments, modCE64.Main and frmMain's Load (LeggiParametriCom hands the
+    ''' end point to the driver); then stand-alone again, as the installer.
+    ''' </summary>
+    Friend Sub FromCommandLine(ByVal main As ProgrammerSicurezza.frmMain, ByVal panel As StandInPanel, ByVal code As String, ByVal user As String, ByVal stepToRun As Action)
+        ProgrammerSicurezza.modCE64.LclLanConnectionInfo.Valid = True
+        ProgrammerSicurezza.modCE64.CodiceOperatoreAttivo = True
+        SignIn(user)
+        main.standAloneMode = False
+        main.mIpEndPoint = New CE64TDriver.CE64TDrv.LclIpEndPoint With {.HostAddress = "127.0.0.1", .Port = panel.ConfigPort, .AuthenticationPort = panel.AuthPort, .AuthenticationCode = code}
+        main.CodiceUtenteSessione = code
+        main.LeggiParametriCom()
+        Try
+            stepToRun()
+        Finally
+            ProgrammerSicurezza.modCE64.LclLanConnectionInfo.Valid = False
+            SignIn("INST")
+            main.standAloneMode = True
+        End Try
+    End Sub
+
     ''' <summary>The node of the plant's tree with this key.</summary>
     Friend Function Nodo(ByVal Doc As ProgrammerSicurezza.frmDocument, ByVal Chiave As String) As TreeNode
         Return ProgrammerSicurezza.modCE64.FindNode(Doc.trvwCentrale.Nodes, Chiave, True)

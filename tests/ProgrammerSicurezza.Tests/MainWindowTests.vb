@@ -102,4 +102,33 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Started by a calling program for a master (-c the panel code): the first Connetti opens the
+    ''' session with that code, a later one asks the code in the login box; a wrong one there with the
+    ''' monitor chosen is refused by the panel: one message that says so, and the program disconnected.
+    ''' </summary>
+    <Fact>
+    Public Sub SessionRefusedInCommandLineModeGivesOneMessageAndDisconnects()
+        Using panel As New StandInPanel("123456", "--model", "0")
+            FromCommandLine(Main, panel, "123456", "MASTER",
+                            Sub()
+                                Connect(Main, Nothing, Nothing, Nothing, Nothing, 30000)
+                                Disconnect(Main)
+                                Dim messages As New List(Of String)
+                                ' Should the message come again, the link is ended from outside, as the user had to, so the test ends.
+                                Dim again As Func(Of Form, Boolean) = Function(f)
+                                                                          If f.GetType().Name.Contains("MessageBox") And messages.Count > 0 Then Main.LclCE64DRv.CE64TDrvChiudiConnessione()
+                                                                          Return False
+                                                                      End Function
+                                Connect(Main, "111111", "2", messages, again, 30000)
+                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 3000)
+                                PumpUntil(Function() messages.Count > 1, 1000)
+                                Assert.Equal({"La centrale ha rifiutato la sessione: codice errato"}, messages)
+                                Assert.Contains("session monitor refused (1)", panel.ErrorLog)
+                                Assert.Equal("Connetti", Main.cmdMainConnect.Text)
+                            End Sub)
+            CloseDocuments(Main)
+        End Using
+    End Sub
+
 End Class
