@@ -1417,6 +1417,10 @@ Public Class CE64TDrv
     '-----------------------------------------------------------------
     Public Function CE64TDrvAbilitaDisabilitaSessione() As Short
 
+        ' A request still waiting (a keypad's last status read, kept while no session took it) was
+        ' for the session before: sent in the next one, it would stand in for that one's first.
+        RichiestaUpLoad = OpCodeConst.O_EMPTY
+        RichiestaDnLoad = OpCodeConst.O_EMPTY
         CE64TDrvAbilitaDisabilitaSessione = mCE64TDrv.AbilitaDisabilitaSessione
 
 
@@ -1424,6 +1428,9 @@ Public Class CE64TDrv
 
     Public Function CE64TDrvCambiaSessione() As Short
 
+        ' As above: the requests still waiting were for the session before.
+        RichiestaUpLoad = OpCodeConst.O_EMPTY
+        RichiestaDnLoad = OpCodeConst.O_EMPTY
         CE64TDrvCambiaSessione = mCE64TDrv.RiAbilitaSessione
 
     End Function

@@ -70,7 +70,7 @@ Public Class MonitorAndEventsTests
     ''' a calling program gives): the document closes, the login box comes with the keypad session chosen and the session changes to it
     ''' on the same link; the keypad shows the stand-in keypad's display, the keys typed change it (a code
     ''' and ENT arm the first area), and closing the keypad ends the session and the link, as closing a
-    ''' document does: Connetti again, and the menus of a configuration.
+    ''' document does: Connetti again (configuration) reads the panel into a plant, the menus on.
     ''' </summary>
     <Fact>
     Public Sub RemoteKeypadShowsThePanelsDisplayAndAKeyChangesIt()
@@ -98,6 +98,11 @@ Public Class MonitorAndEventsTests
                 keypad.Close()
                 Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
                 Assert.True(PumpUntil(Function() Main.mnuNuovo.Enabled, 5000))
+                CloseDocuments(Main)
+                Connect()
+                Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                Assert.True(PumpUntil(Function() Main.mnuUpload.Enabled And Main.mnuDownLoad.Enabled, 5000))
+                CloseDocuments(Main)
             Finally
                 Session = "0"
                 SignIn("INST")
