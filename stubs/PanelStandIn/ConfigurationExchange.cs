@@ -99,14 +99,16 @@ namespace PanelStandIn
             {
                 user = m_State.FindUser(code);
             }
+            // 003 reads a refusal one higher on a model past 2 (a wrong code 2, a session not allowed 3).
+            byte shift = (byte)(m_State.Model > 2 ? 1 : 0);
             if (user == null)
             {
-                answer = 1;
+                answer = (byte)(1 + shift);
                 m_State.AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_WRONG_CODE, request[1], 0);
             }
             else if (request[1] > 2)
             {
-                answer = 2;
+                answer = (byte)(2 + shift);
             }
             else if (m_User == null && Interlocked.Increment(ref s_OpenSessions) > 1)
             {
