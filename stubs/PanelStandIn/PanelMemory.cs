@@ -521,10 +521,42 @@ namespace PanelStandIn
         };
 
         /// <summary>
-        /// O_CRC_REQ: two bytes for each written block kind, in the order of BlockKinds: the CRC-16
-        /// (CCITT) of all its records in key order, 0 for a kind never written. O_CRC_REQ_B: the
-        /// same for each section of CrcSectionsB, with what the installed modules add to it; at
-        /// an external module's address, section 0 for all of that module's blocks.
+        /// The sections of O_CRC_REQ (the old protocol's, a CE64's), two bytes each, as 003 reads them
+        /// (modCE64.VerificaCRC): the opcode and the first and last key of the records each covers.
+        /// </summary>
+        private static readonly int[][] CrcSections = crcSections();
+
+        private static int[][] crcSections()
+        {
+            int[][] s = new int[L_CRC_REQ / 2][];
+            for (int i = 0; i < 8; i++) s[i] = new[] { 1, i, i };
+            s[8] = new[] { 2, 0, 255 };
+            for (int i = 0; i < 2; i++) s[9 + i] = new[] { 3, 20 * i, 20 * i + 19 };
+            s[11] = new[] { 4, 0, 255 };
+            for (int i = 0; i < 5; i++) s[12 + i] = new[] { 5, 16 * i, 16 * i + 15 };
+            for (int i = 0; i < 8; i++) s[17 + i] = new[] { 27, i, i };
+            s[25] = new[] { 8, 0, 255 };
+            s[26] = new[] { 9, 0, 255 };
+            int[] names = { 27, 28, 31, 34, 36, 37, 33 };
+            for (int i = 0; i < names.Length; i++) s[names[i]] = new[] { 10, i, i };
+            s[39] = new[] { 12, 0, 255 };
+            s[40] = new[] { 13, 0, 255 };
+            for (int i = 0; i < 4; i++) s[43 + i] = new[] { 16, 16 * i, 16 * i + 15 };
+            s[47] = new[] { 17, 0, 3 };
+            s[48] = new[] { 17, 4, 7 };
+            s[49] = new[] { 17, 8, 19 };
+            s[50] = new[] { 17, 20, 31 };
+            s[51] = new[] { 31, 0, 255 };
+            s[52] = new[] { 112, 0, 255 };
+            return s;
+        }
+
+        /// <summary>
+        /// O_CRC_REQ: two bytes for each section of CrcSections: the CRC-16 (CCITT) of its records in
+        /// key order, 0 for a section never written; the modules' two (12, 13) with the input
+        /// modules' info record, which the board always gives. O_CRC_REQ_B: the same for each section of
+        /// CrcSectionsB, with what the installed modules add to it; at an external module's address,
+        /// section 0 for all of that module's blocks.
         /// </summary>
         public byte[] Crc(int length, byte module = PANEL_ADDRESS)
         {
@@ -534,13 +566,16 @@ namespace PanelStandIn
                 string w = modulePrefix(O_CRC_REQ_B, module);
                 for (int k = 0; k < BlockKinds.Length && 2 * k + 1 < length; k++)
                 {
-                    byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : new[] { BlockKinds[k].Opcode };
+                    int[] old = length == L_CRC_REQ ? CrcSections[k] : null;
+                    byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : old == null ? new byte[0] : new[] { (byte)old[0] };
                     string[] prefixes = opcodes.Select(o => o.ToString(CultureInfo.InvariantCulture)).ToArray();
                     ushort c = 0xFFFF;
                     bool any = false;
                     IEnumerable<byte[]> records = m_Blocks.Where(kv => w.Length > 0 ? k == 0 && kv.Key.StartsWith(w) : prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " ")))
+                        .Where(kv => old == null || firstKey(kv.Key) >= old[1] && firstKey(kv.Key) <= old[2])
                         .OrderBy(kv => kv.Key, StringComparer.Ordinal).Select(kv => kv.Value);
-                    byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k) : null;
+                    byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k)
+                        : old != null && (old[0] == O_MODULI || old[0] == O_MOD_IN_OUT) ? moduleRecord(FindBlock(O_MODULI), new[] { PanelModule.INPUTS }, PANEL_ADDRESS) : null;
                     foreach (byte[] record in modules == null ? records : records.Concat(new[] { modules }))
                     {
                         any = true;
@@ -557,6 +592,13 @@ namespace PanelStandIn
                 Info = O_CRC_REQ;
                 return crc;
             }
+        }
+
+        /// <summary>The first key byte of a block's key ("opcode key ..."), 0 for a block with none.</summary>
+        private static int firstKey(string key)
+        {
+            string[] t = key.Split(' ');
+            return t.Length > 1 ? Int32.Parse(t[1], CultureInfo.InvariantCulture) : 0;
         }
 
         /// <summary>O_SW_VERSION (2 bytes: major, minor) or O_SW_VERSION_B (8 bytes: major, minor, model, zeros).</summary>
