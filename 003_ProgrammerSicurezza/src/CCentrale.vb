@@ -1327,11 +1327,11 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' After a download: a line or output stays assigned only while its module is present (the
-    ''' board's own outputs, module NMAX_MODULI_OUTPUT, always are).
+    ''' board's own lines, on no terminal, and outputs, module NMAX_MODULI_OUTPUT, always are).
     ''' </summary>
     Public Sub VerificaLineeUscite()
         For Each l As CLinea In mLinee
-            If l.Definita And mModuliInput.Contains(Chiave("I", l.ModuloIngressi)) Then
+            If l.Definita And l.Ingresso > 0 And mModuliInput.Contains(Chiave("I", l.ModuloIngressi)) Then
                 l.Assegnata = CType(mModuliInput(Chiave("I", l.ModuloIngressi)), CModuloInOut).Presente
             End If
         Next
@@ -1929,6 +1929,7 @@ Friend Class CCentrale
         l.Definita = b(1) <> 0
         l.Tipo = b(2)
         l.Area = b(3)
+        l.Assegnata = l.Definita And l.Area <> 0
         l.ModuloIngressi = b(4)
         l.Ingresso = b(5)
         l.Opzioni = b(6)
@@ -1944,7 +1945,7 @@ Friend Class CCentrale
     Public Sub ResetLinee()
         For Each l As CLinea In mLinee
             l.Definita = l.Numero <= N_LINEE_ONBOARD
-            l.Assegnata = l.Definita
+            l.Assegnata = l.Definita And l.Area <> 0
         Next
     End Sub
 
