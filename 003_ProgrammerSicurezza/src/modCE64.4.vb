@@ -2129,6 +2129,7 @@ Partial Module modCE64
                             If Not (RichiestaDiVerifica) Then
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
+                                frmLogin.Riconnessione = False
                                 RitardoTimer = 1
                                 fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
@@ -2171,6 +2172,7 @@ Partial Module modCE64
                                 RitardoTimer = 5
                                 frmLogin.Riconnessione = True
                                 fmainform.CambiaSessione()
+                                frmLogin.Riconnessione = False
                                 fmainform.ReqDaEvadereDn = OpCodeConst.O_RUBRICA_STRUCT
                                 fmainform.ReqDaEvadereUp = OpCodeConst.O_EMPTY
                                 AzioneSelezionata = 2
