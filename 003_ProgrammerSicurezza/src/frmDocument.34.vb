@@ -304,12 +304,13 @@ Partial Friend Class frmDocument
                 Next IndexEv
             Case PanelFamily.DEFENDER
 
-                ' Evento(0) holds the number of events. Each key from GetEventiUscita is marked
-                ' together with its parent, and its grandparent when one exists.
+                ' Evento(0) holds the number of events. Each key from GetEventiUscita is marked, in
+                ' either tree, together with its parent, and its grandparent when one exists.
                 If LclUscita.EvAnomalie(0) > 0 Then
                     For Idx As Short = 0 To LclUscita.EvAnomalie(0) - 1
                         'numero nodi da analizzare
                         NodoCurr = FindNode(Me.trvwEvUscita(0).Nodes, LclUscita.GetEventiUscita(Idx), True)
+                        If NodoCurr Is Nothing Then NodoCurr = FindNode(Me.trvwEvUscita(1).Nodes, LclUscita.GetEventiUscita(Idx), True)
                         If NodoCurr IsNot Nothing Then
                             NodoCurr.ImageIndex = 1
                             NodoCurr.Parent.ImageIndex = 1

@@ -324,8 +324,9 @@ Partial Friend Class frmDocument
     ''' <summary>
     ''' Tree 0 lists the output events, keyed "Ev" plus 3000 + code like the strings that name them
     ''' (a DEFENDER's: the code's character and Chr(0));
-    ''' tree 1 lists the defined lines, keyed "Ev" plus the two-digit line number, and the armed
-    ''' event "Ev3513" that both trees share.
+    ''' tree 1 lists the defined lines, keyed "Ev" plus the two-digit line number (a DEFENDER's: the
+    ''' code EAU_LINEE_ALLARME_ON and the line's number as the item, which tree 0 leaves at Chr(0)),
+    ''' and the armed event "Ev3513" that both trees share.
     ''' </summary>
     Private Sub InitTreeEventiUscita()
         Dim Gruppo As TreeNode
@@ -348,7 +349,7 @@ Partial Friend Class frmDocument
         If Not CentraleCorrente Is Nothing Then
             For Each Linea In CentraleCorrente.Linee
                 If Linea.Definita And Linea.Numero <= NMAX_LINEE Then
-                    Gruppo.Nodes.Add("Ev" & Linea.Numero.ToString("00"), Linea.IDChar & Linea.Numero.ToString("00") & " - " & Trim(Linea.Nome)).ImageIndex = -1
+                    Gruppo.Nodes.Add(If(Defender, Chr(EAU_LINEE_ALLARME_ON) & Chr(Linea.Numero), "Ev" & Linea.Numero.ToString("00")), Linea.IDChar & Linea.Numero.ToString("00") & " - " & Trim(Linea.Nome)).ImageIndex = -1
                 End If
             Next
         End If
