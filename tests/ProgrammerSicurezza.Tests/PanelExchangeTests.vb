@@ -51,8 +51,9 @@ Public Class PanelExchangeTests
 
     ''' <summary>
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
-    ''' model's areas, partitions, lines and users, and its line folder offers to add a line. Once
-    ''' File, Chiudi has closed it, Connetti reads the panel again.
+    ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
+    ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
+    ''' again: the line shows in its folder.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
@@ -66,9 +67,16 @@ Public Class PanelExchangeTests
                 Dim c As CCentrale = modCE64.CentraleCorrente
                 Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
+                Assert.Equal(i - 1, Nodo(doc, "LA01").Nodes.Count)
                 Popup(doc, Nodo(doc, "LA01"))
                 Assert.True(Main.mnuAddElement(0).Enabled)
-                Main.mnuPopUpTree.HideDropDown()
+                If i = 1 Then
+                    Main.mnuAddElement(0).PerformClick()
+                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+                    RunAction(Main.mnuDownLoad)
+                Else
+                    Main.mnuPopUpTree.HideDropDown()
+                End If
             Next
         End Using
     End Sub
@@ -110,7 +118,7 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' In the plant's window: area 2 added from the plant's node, two areas named, three lines added
     ''' to the second one from its popup, each named and typed, a user added to the first one, named
-    ''' and typed, two events ticked on output 1's page. Returns the lines' keys.
+    ''' and typed, two events and the first line's ticked on output 1's page. Returns the lines' keys.
     ''' </summary>
     Private Function FillPlant() As String()
         Dim c As CCentrale = modCE64.CentraleCorrente
@@ -133,7 +141,14 @@ Public Class PanelExchangeTests
         doc.txtUtenti(1).Text = "Mario"
         doc.optTipoUtente(2).Checked = True
         TickOutputEvents(doc, 5, 7)
-        Return Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
+        Dim linee As String() = Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
+        ClickNode(doc.trvwEvUscita(1), EventoLinea(doc, linee(0)), MouseButtons.Left)
+        Return linee
+    End Function
+
+    ''' <summary>The line's node in the line events of the output's page (its text starts with the line's key).</summary>
+    Private Shared Function EventoLinea(ByVal doc As frmDocument, ByVal linea As String) As TreeNode
+        Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith(linea & " "))
     End Function
 
     ''' <summary>
@@ -167,6 +182,8 @@ Public Class PanelExchangeTests
             Dim c As CCentrale = modCE64.CentraleCorrente
             Assert.Equal("Ingresso", c.Aree("A01").Nome)
             Assert.Equal("Garage", c.Aree("A02").Nome)
+            Dim doc As frmDocument = Main.frmChildren(CStr(c.Numero))
+            Assert.Equal(linee, Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) l.Name))
             For n As Integer = 0 To 2
                 Assert.True(c.Linee(linee(n)).Definita)
                 Assert.Equal("Porta " & (n + 1), c.Linee(linee(n)).Nome)
@@ -177,8 +194,10 @@ Public Class PanelExchangeTests
             Assert.Equal("Mario", c.Utenti("XU01").Nome)
             Assert.Equal(CByte(2), c.Utenti("XU01").Tipo)
             Assert.Equal(CByte(1), c.Utenti("XU01").Area)
-            Assert.Equal(CShort(2), c.Uscite("U01")(0))
+            Assert.Equal(CShort(3), c.Uscite("U01")(0))
             Assert.Equal({Chr(5) & Chr(0), Chr(7) & Chr(0)}, {c.Uscite("U01").GetEventiUscita(0), c.Uscite("U01").GetEventiUscita(1)})
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
+            Assert.Equal(1, EventoLinea(doc, linee(0)).ImageIndex)
         End Using
     End Sub
 
