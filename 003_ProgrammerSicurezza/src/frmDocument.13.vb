@@ -221,6 +221,8 @@ Partial Friend Class frmDocument
         If Not CentraleCorrente Is Nothing Then
             ChiudiImpianto()
         End If
+        ' Mono makes another window active without raising its Activated: its plant becomes current.
+        If TypeOf fmainform.ActiveMdiChild Is frmDocument AndAlso fmainform.ActiveMdiChild IsNot Me Then CType(fmainform.ActiveMdiChild, frmDocument).frmDocument_Activated(Me, EventArgs.Empty)
     End Sub
 
     Public Sub RipristinaPicDocument()

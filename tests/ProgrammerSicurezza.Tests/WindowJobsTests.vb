@@ -87,6 +87,16 @@ Public Class WindowJobsTests
                 Assert.Equal(1, Impianto.Linee.Cast(Of CLinea).Count(Function(l) l.Assegnata))
                 Assert.Equal(1, Nodo(d, "LA01").Nodes.Count)
             Next
+            ' Closing one window (File, Chiudi) leaves the other's plant the one edited.
+            modCE64.ElencoCentrali.GetCentrale(CShort(docs(1).frmKey)).Modificato = False
+            Main.mnuChiudi.PerformClick()
+            Application.DoEvents()
+            Dim Altro As CCentrale = modCE64.ElencoCentrali.GetCentrale(CShort(docs(0).frmKey))
+            Assert.Equal(Altro.Descrizione, Main.sbStatusBar.Items(0).Text)
+            Popup(docs(0), Nodo(docs(0), "LA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Main.mnuPopUpTree.HideDropDown()
+            Assert.Equal(2, Altro.Linee.Cast(Of CLinea).Count(Function(l) l.Assegnata))
         Finally
             CloseDocuments(Main)
         End Try
