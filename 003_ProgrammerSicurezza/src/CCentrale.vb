@@ -443,10 +443,11 @@ Friend Class CCentrale
         CreaElementi(NMAX_AREE, NMAX_PARTIZIONI, NMAX_LINEE + 1, NMAX_USCITE + NMAX_TASTIERE * 4, NMAX_UTENTI + 10, NMAX_TASTIERE, _
                      NMAX_MODULI_INPUT, NMAX_MODULI_OUTPUT, NMAX_INSERITORI, NMAX_AUDIO, NMAX_MPE, NMAX_FESTE, _
                      NMAX_AZIONI, NMAX_CANALI, NMAX_CONN, NMAX_CHIAVI_EL, NMAX_SERIALS)
-        ' A hybrid's wireless receiver is inside the panel, at its own module address (the areas' tree shows it).
+        ' A hybrid's wireless receiver is inside the panel, so present, at its own module address (the areas' tree shows it).
         If Pelromex.Utils.Is_DEFENDER_HYBRID(mModello) Then
             ChangeMPEType(INTERNAL_WL_MODULE_ADDRESS, 2, 2)
             CType(GetMPE(INTERNAL_WL_MODULE_ADDRESS), CModuloWL).InternalModule = True
+            GetMPE(INTERNAL_WL_MODULE_ADDRESS).Presente = True
         End If
     End Sub
 
@@ -1293,7 +1294,9 @@ Friend Class CCentrale
                             Sostituisci(mModuliEsterni, Chiave("W", Base.Numero), Base)
                     End Select
                 Case ID_MOD_WL
-                    WL = New CModuloWL(Base, Me, 255)
+                    ' Built with its virtual modules' slots, which a model other than 2 or 255 gives
+                    ' (Base is of type 2 already); its own model is read by Carica.
+                    WL = New CModuloWL(Base, Me, 0)
                     pos += WL.Carica(fn, pos)
                     Sostituisci(mModuliEsterni, Chiave("W", WL.Numero), WL)
                 Case ID_MOD_VIRT

@@ -3012,7 +3012,7 @@ Friend Class CModuloWL
 
     ''' <summary>
     ''' Returns the first undefined device of the family named by the first letter. For sensors,
-    ''' none is returned once the panel has NMAX_LINEE lines.
+    ''' none is returned once no line of the panel is left undefined (createModule's test).
     ''' </summary>
     Public Function PrimoDeviceLibero(ByVal famiglia As String, ByVal Centrale As CCentrale) As CWLDevice
         Dim d As CWLDevice
@@ -3034,7 +3034,7 @@ Friend Class CModuloWL
         For Each d In whichCol
             If Not d.Definito Then
                 If Left(famiglia, 1) = "s" Then
-                    If Centrale.Linee.Count < NMAX_LINEE Then
+                    If Not Centrale.PrimaLineaNonDefinita Is Nothing Then
                         Return d
                     Else
                         Return Nothing

@@ -201,6 +201,13 @@ Partial Friend Class frmDocument
                     RiempiCampiModuloLAN()
                 Case "w"
                     RiempiCampiModuloWireless()
+                Case "s"
+                    ' A wireless folder (pages 23 to 25) lists its devices; a device shows its own page.
+                    If Pagina = 23 Then RiempiCampiRiepilogoSensoriWireless() Else RiempiCampiSensoreWireless()
+                Case "u"
+                    If Pagina = 24 Then RiempiCampiRiepilogoUsciteWireless() Else RiempiCampiUscitaWireless()
+                Case "t"
+                    If Pagina = 25 Then RiempiCampiRiepilogoTelecomandiWireless() Else RiempiCampiTelecomandoWireless()
             End Select
         Finally
             mInitialized = True
@@ -619,6 +626,8 @@ Partial Friend Class frmDocument
         Dim Uscita As CUscita
         Dim Utente As CUtente
         Dim Modulo As CModuloInOut
+        Dim ModuloWL As CModuloWL
+        Dim Dispositivo As CWLDevice
         Dim NumArea As Short
 
         If CentraleCorrente Is Nothing Or Nodo Is Nothing Then Exit Sub
@@ -669,6 +678,18 @@ Partial Friend Class frmDocument
                 Modulo = CentraleCorrente.PrimoModuloOutLibero
                 If Modulo Is Nothing Then Exit Sub
                 Aggiungi_MOD_OUT(Modulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+            Case "sA", "uA", "tA", "kA"
+                ' A device of the wireless module whose number ends the folder's key, placed and
+                ' shown as the list's double-click places one; its line or output follows it.
+                ModuloWL = CentraleCorrente.GetMPE(CInt(Strings.Right(Nodo.Name, 1)))
+                Dispositivo = ModuloWL.PrimoDeviceLibero(Nodo.Name, CentraleCorrente)
+                If Dispositivo Is Nothing Then Exit Sub
+                ModuloWL.AddDevice(Dispositivo)
+                If Not Dispositivo.Definito Then Exit Sub
+                Dispositivo.SetDefault()
+                Dispositivo.AggiungiNodo(tvwCorr, Nodo)
+                If Dispositivo.Famiglia = ModWLDevFamilies.Sensor Then AggiornaNodoLinea(Dispositivo.LineaAssociata)
+                If Dispositivo.Famiglia = ModWLDevFamilies.Siren Then AggiornaNodoUscita(Dispositivo.UscitaAssociata)
             Case Else
                 If Strings.Left(Nodo.Name, 1) = "P" Then
                     ' A line of the partition's area joins the partition.
@@ -683,7 +704,7 @@ Partial Friend Class frmDocument
         End Select
         CentraleCorrente.Modificato = True
         Nodo.Expand()
-        InitListaSottoNodi()
+        SetCurrentTreeNode(Nodo)    ' its page, as a wireless folder's list, shows the element added
     End Sub
 
     ''' <summary>

@@ -329,6 +329,23 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01").Nodes(0)
         Assert.Equal(3, Doc.trvwCentrale.SelectedNode.Nodes.Count)  ' sensors, outputs, remotes
         Assert.Equal("60 min", Doc.IFR_Supervisione.Text)
+        ' Each folder's popup adds a device, which its tree, its folder's list and its page show;
+        ' saved and opened again, the folders list them.
+        Dim Nomi As New List(Of String)
+        Dim Riga As Func(Of TreeNode, String) = Function(c) CStr({Doc.ListaSensoriWL, Doc.ListaUsciteWL, Doc.ListaTelecomandiWL}(c.Index).Rows(0).Cells(0).Value)
+        For Each Cartella As TreeNode In Doc.trvwCentrale.SelectedNode.Nodes
+            Popup(Doc, Cartella)
+            Main.mnuAddElement(0).PerformClick()
+            Main.mnuPopUpTree.HideDropDown()
+            Nomi.Add(Riga(Cartella))
+            Doc.trvwCentrale.SelectedNode = Cartella.Nodes(0)
+        Next
+        Assert.Equal(Nomi, {Doc.IFR_sen_Nome.Text, Doc.IFR_Usc_nome.Text, Doc.IFR_TC_Nome.Text})
+        Doc = SalvaERiapri(Doc)
+        For Each Cartella As TreeNode In Nodo(Doc, "A01").Nodes(0).Nodes
+            Doc.trvwCentrale.SelectedNode = Cartella
+            Assert.Equal(Nomi(Cartella.Index), Riga(Cartella))
+        Next
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
