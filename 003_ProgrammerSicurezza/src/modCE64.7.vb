@@ -114,7 +114,7 @@ Partial Module modCE64
 
         ListStep = Nothing
         ' After clearing, this creates a fresh 2 x 1 table whose first entry is the fixed 85.
-        ReDim Preserve ListStep(1, 0)
+        ReDim Preserve ListStep(3, 0)
 
         ListStep(0, 0) = 85
         If (Not IsSameCRC(crc, CentraleXScarico.CodiceCRC, 105)) Then
