@@ -12,7 +12,7 @@ Partial Class frmMonitor
         Me._shpStato6_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_57, CType(57, Short))
         Me._shpStato6_57.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_57.Name = "_shpStato6_57"
@@ -20,7 +20,7 @@ Partial Class frmMonitor
         Me._shpStato7_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_57, CType(57, Short))
         Me._shpStato7_57.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_57.Name = "_shpStato7_57"
@@ -28,7 +28,7 @@ Partial Class frmMonitor
         Me._shpStato8_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_57, CType(57, Short))
         Me._shpStato8_57.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_57.Name = "_shpStato8_57"
@@ -36,7 +36,7 @@ Partial Class frmMonitor
         Me._shpStato9_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_57, CType(57, Short))
         Me._shpStato9_57.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_57.Name = "_shpStato9_57"
@@ -44,7 +44,7 @@ Partial Class frmMonitor
         Me._shpStato10_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_57, CType(57, Short))
         Me._shpStato10_57.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_57.Name = "_shpStato10_57"
@@ -52,7 +52,7 @@ Partial Class frmMonitor
         Me._shpStato5_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_57, CType(57, Short))
         Me._shpStato5_57.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_57.Name = "_shpStato5_57"
@@ -60,7 +60,7 @@ Partial Class frmMonitor
         Me._shpStato4_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_57, CType(57, Short))
         Me._shpStato4_57.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_57.Name = "_shpStato4_57"
@@ -68,7 +68,7 @@ Partial Class frmMonitor
         Me._shpStato3_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_57, CType(57, Short))
         Me._shpStato3_57.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_57.Name = "_shpStato3_57"
@@ -76,7 +76,7 @@ Partial Class frmMonitor
         Me._shpStato2_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_57, CType(57, Short))
         Me._shpStato2_57.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_57.Name = "_shpStato2_57"
@@ -84,7 +84,7 @@ Partial Class frmMonitor
         Me._shpStato1_57.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_57.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_57.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_57.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_57, CType(57, Short))
         Me._shpStato1_57.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_57.Name = "_shpStato1_57"
@@ -99,7 +99,7 @@ Partial Class frmMonitor
         Me._shpStato6_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_58, CType(58, Short))
         Me._shpStato6_58.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_58.Name = "_shpStato6_58"
@@ -107,7 +107,7 @@ Partial Class frmMonitor
         Me._shpStato7_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_58, CType(58, Short))
         Me._shpStato7_58.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_58.Name = "_shpStato7_58"
@@ -115,7 +115,7 @@ Partial Class frmMonitor
         Me._shpStato8_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_58, CType(58, Short))
         Me._shpStato8_58.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_58.Name = "_shpStato8_58"
@@ -123,7 +123,7 @@ Partial Class frmMonitor
         Me._shpStato9_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_58, CType(58, Short))
         Me._shpStato9_58.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_58.Name = "_shpStato9_58"
@@ -131,7 +131,7 @@ Partial Class frmMonitor
         Me._shpStato10_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_58, CType(58, Short))
         Me._shpStato10_58.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_58.Name = "_shpStato10_58"
@@ -139,7 +139,7 @@ Partial Class frmMonitor
         Me._shpStato5_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_58, CType(58, Short))
         Me._shpStato5_58.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_58.Name = "_shpStato5_58"
@@ -147,7 +147,7 @@ Partial Class frmMonitor
         Me._shpStato4_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_58, CType(58, Short))
         Me._shpStato4_58.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_58.Name = "_shpStato4_58"
@@ -155,7 +155,7 @@ Partial Class frmMonitor
         Me._shpStato3_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_58, CType(58, Short))
         Me._shpStato3_58.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_58.Name = "_shpStato3_58"
@@ -163,7 +163,7 @@ Partial Class frmMonitor
         Me._shpStato2_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_58, CType(58, Short))
         Me._shpStato2_58.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_58.Name = "_shpStato2_58"
@@ -171,7 +171,7 @@ Partial Class frmMonitor
         Me._shpStato1_58.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_58.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_58.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_58.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_58, CType(58, Short))
         Me._shpStato1_58.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_58.Name = "_shpStato1_58"
@@ -186,7 +186,7 @@ Partial Class frmMonitor
         Me._shpStato6_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_59, CType(59, Short))
         Me._shpStato6_59.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_59.Name = "_shpStato6_59"
@@ -194,7 +194,7 @@ Partial Class frmMonitor
         Me._shpStato7_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_59, CType(59, Short))
         Me._shpStato7_59.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_59.Name = "_shpStato7_59"
@@ -202,7 +202,7 @@ Partial Class frmMonitor
         Me._shpStato8_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_59, CType(59, Short))
         Me._shpStato8_59.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_59.Name = "_shpStato8_59"
@@ -210,7 +210,7 @@ Partial Class frmMonitor
         Me._shpStato9_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_59, CType(59, Short))
         Me._shpStato9_59.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_59.Name = "_shpStato9_59"
@@ -218,7 +218,7 @@ Partial Class frmMonitor
         Me._shpStato10_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_59, CType(59, Short))
         Me._shpStato10_59.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_59.Name = "_shpStato10_59"
@@ -226,7 +226,7 @@ Partial Class frmMonitor
         Me._shpStato5_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_59, CType(59, Short))
         Me._shpStato5_59.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_59.Name = "_shpStato5_59"
@@ -234,7 +234,7 @@ Partial Class frmMonitor
         Me._shpStato4_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_59, CType(59, Short))
         Me._shpStato4_59.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_59.Name = "_shpStato4_59"
@@ -242,7 +242,7 @@ Partial Class frmMonitor
         Me._shpStato3_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_59, CType(59, Short))
         Me._shpStato3_59.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_59.Name = "_shpStato3_59"
@@ -250,7 +250,7 @@ Partial Class frmMonitor
         Me._shpStato2_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_59, CType(59, Short))
         Me._shpStato2_59.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_59.Name = "_shpStato2_59"
@@ -258,7 +258,7 @@ Partial Class frmMonitor
         Me._shpStato1_59.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_59.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_59.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_59.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_59, CType(59, Short))
         Me._shpStato1_59.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_59.Name = "_shpStato1_59"
@@ -273,7 +273,7 @@ Partial Class frmMonitor
         Me._shpStato6_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_60, CType(60, Short))
         Me._shpStato6_60.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_60.Name = "_shpStato6_60"
@@ -281,7 +281,7 @@ Partial Class frmMonitor
         Me._shpStato7_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_60, CType(60, Short))
         Me._shpStato7_60.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_60.Name = "_shpStato7_60"
@@ -289,7 +289,7 @@ Partial Class frmMonitor
         Me._shpStato8_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_60, CType(60, Short))
         Me._shpStato8_60.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_60.Name = "_shpStato8_60"
@@ -297,7 +297,7 @@ Partial Class frmMonitor
         Me._shpStato9_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_60, CType(60, Short))
         Me._shpStato9_60.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_60.Name = "_shpStato9_60"
@@ -305,7 +305,7 @@ Partial Class frmMonitor
         Me._shpStato10_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_60, CType(60, Short))
         Me._shpStato10_60.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_60.Name = "_shpStato10_60"
@@ -313,7 +313,7 @@ Partial Class frmMonitor
         Me._shpStato5_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_60, CType(60, Short))
         Me._shpStato5_60.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_60.Name = "_shpStato5_60"
@@ -321,7 +321,7 @@ Partial Class frmMonitor
         Me._shpStato4_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_60, CType(60, Short))
         Me._shpStato4_60.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_60.Name = "_shpStato4_60"
@@ -329,7 +329,7 @@ Partial Class frmMonitor
         Me._shpStato3_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_60, CType(60, Short))
         Me._shpStato3_60.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_60.Name = "_shpStato3_60"
@@ -337,7 +337,7 @@ Partial Class frmMonitor
         Me._shpStato2_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_60, CType(60, Short))
         Me._shpStato2_60.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_60.Name = "_shpStato2_60"
@@ -345,7 +345,7 @@ Partial Class frmMonitor
         Me._shpStato1_60.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_60.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_60.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_60.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_60, CType(60, Short))
         Me._shpStato1_60.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_60.Name = "_shpStato1_60"
@@ -360,7 +360,7 @@ Partial Class frmMonitor
         Me._shpStato6_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_61, CType(61, Short))
         Me._shpStato6_61.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_61.Name = "_shpStato6_61"
@@ -368,7 +368,7 @@ Partial Class frmMonitor
         Me._shpStato7_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_61, CType(61, Short))
         Me._shpStato7_61.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_61.Name = "_shpStato7_61"
@@ -376,7 +376,7 @@ Partial Class frmMonitor
         Me._shpStato8_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_61, CType(61, Short))
         Me._shpStato8_61.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_61.Name = "_shpStato8_61"
@@ -384,7 +384,7 @@ Partial Class frmMonitor
         Me._shpStato9_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_61, CType(61, Short))
         Me._shpStato9_61.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_61.Name = "_shpStato9_61"
@@ -392,7 +392,7 @@ Partial Class frmMonitor
         Me._shpStato10_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_61, CType(61, Short))
         Me._shpStato10_61.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_61.Name = "_shpStato10_61"
@@ -400,7 +400,7 @@ Partial Class frmMonitor
         Me._shpStato5_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_61, CType(61, Short))
         Me._shpStato5_61.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_61.Name = "_shpStato5_61"
@@ -408,7 +408,7 @@ Partial Class frmMonitor
         Me._shpStato4_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_61, CType(61, Short))
         Me._shpStato4_61.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_61.Name = "_shpStato4_61"

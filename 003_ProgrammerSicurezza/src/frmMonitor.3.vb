@@ -13,7 +13,7 @@ Partial Class frmMonitor
         Me._shpStato3_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_61, CType(61, Short))
         Me._shpStato3_61.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_61.Name = "_shpStato3_61"
@@ -24,7 +24,7 @@ Partial Class frmMonitor
         Me._shpStato2_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_61, CType(61, Short))
         Me._shpStato2_61.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_61.Name = "_shpStato2_61"
@@ -35,7 +35,7 @@ Partial Class frmMonitor
         Me._shpStato1_61.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_61.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_61.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_61.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_61, CType(61, Short))
         Me._shpStato1_61.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_61.Name = "_shpStato1_61"
@@ -56,7 +56,7 @@ Partial Class frmMonitor
         Me._shpStato6_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_62, CType(62, Short))
         Me._shpStato6_62.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_62.Name = "_shpStato6_62"
@@ -67,7 +67,7 @@ Partial Class frmMonitor
         Me._shpStato7_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_62, CType(62, Short))
         Me._shpStato7_62.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_62.Name = "_shpStato7_62"
@@ -78,7 +78,7 @@ Partial Class frmMonitor
         Me._shpStato8_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_62, CType(62, Short))
         Me._shpStato8_62.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_62.Name = "_shpStato8_62"
@@ -89,7 +89,7 @@ Partial Class frmMonitor
         Me._shpStato9_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_62, CType(62, Short))
         Me._shpStato9_62.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_62.Name = "_shpStato9_62"
@@ -100,7 +100,7 @@ Partial Class frmMonitor
         Me._shpStato10_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_62, CType(62, Short))
         Me._shpStato10_62.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_62.Name = "_shpStato10_62"
@@ -111,7 +111,7 @@ Partial Class frmMonitor
         Me._shpStato5_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_62, CType(62, Short))
         Me._shpStato5_62.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_62.Name = "_shpStato5_62"
@@ -122,7 +122,7 @@ Partial Class frmMonitor
         Me._shpStato4_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_62, CType(62, Short))
         Me._shpStato4_62.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_62.Name = "_shpStato4_62"
@@ -133,7 +133,7 @@ Partial Class frmMonitor
         Me._shpStato3_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_62, CType(62, Short))
         Me._shpStato3_62.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_62.Name = "_shpStato3_62"
@@ -144,7 +144,7 @@ Partial Class frmMonitor
         Me._shpStato2_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_62, CType(62, Short))
         Me._shpStato2_62.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_62.Name = "_shpStato2_62"
@@ -155,7 +155,7 @@ Partial Class frmMonitor
         Me._shpStato1_62.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_62.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_62.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_62.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_62, CType(62, Short))
         Me._shpStato1_62.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_62.Name = "_shpStato1_62"
@@ -176,7 +176,7 @@ Partial Class frmMonitor
         Me._shpStato1_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato1_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato1_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato1_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato1_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato1.SetIndex(Me._shpStato1_63, CType(63, Short))
         Me._shpStato1_63.Location = New System.Drawing.Point(10, 2)
         Me._shpStato1_63.Name = "_shpStato1_63"
@@ -187,7 +187,7 @@ Partial Class frmMonitor
         Me._shpStato2_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato2_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato2_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato2_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato2_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato2.SetIndex(Me._shpStato2_63, CType(63, Short))
         Me._shpStato2_63.Location = New System.Drawing.Point(20, 2)
         Me._shpStato2_63.Name = "_shpStato2_63"
@@ -198,7 +198,7 @@ Partial Class frmMonitor
         Me._shpStato3_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato3_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato3_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato3_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato3_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato3.SetIndex(Me._shpStato3_63, CType(63, Short))
         Me._shpStato3_63.Location = New System.Drawing.Point(30, 2)
         Me._shpStato3_63.Name = "_shpStato3_63"
@@ -209,7 +209,7 @@ Partial Class frmMonitor
         Me._shpStato4_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato4_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato4_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato4_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato4_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato4.SetIndex(Me._shpStato4_63, CType(63, Short))
         Me._shpStato4_63.Location = New System.Drawing.Point(40, 2)
         Me._shpStato4_63.Name = "_shpStato4_63"
@@ -220,7 +220,7 @@ Partial Class frmMonitor
         Me._shpStato5_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato5_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato5_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato5_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato5_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato5.SetIndex(Me._shpStato5_63, CType(63, Short))
         Me._shpStato5_63.Location = New System.Drawing.Point(50, 2)
         Me._shpStato5_63.Name = "_shpStato5_63"
@@ -231,7 +231,7 @@ Partial Class frmMonitor
         Me._shpStato10_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato10_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato10_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato10_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato10_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato10.SetIndex(Me._shpStato10_63, CType(63, Short))
         Me._shpStato10_63.Location = New System.Drawing.Point(50, 12)
         Me._shpStato10_63.Name = "_shpStato10_63"
@@ -242,7 +242,7 @@ Partial Class frmMonitor
         Me._shpStato9_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato9_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato9_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato9_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato9_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato9.SetIndex(Me._shpStato9_63, CType(63, Short))
         Me._shpStato9_63.Location = New System.Drawing.Point(40, 12)
         Me._shpStato9_63.Name = "_shpStato9_63"
@@ -253,7 +253,7 @@ Partial Class frmMonitor
         Me._shpStato8_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato8_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato8_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato8_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato8_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato8.SetIndex(Me._shpStato8_63, CType(63, Short))
         Me._shpStato8_63.Location = New System.Drawing.Point(30, 12)
         Me._shpStato8_63.Name = "_shpStato8_63"
@@ -264,7 +264,7 @@ Partial Class frmMonitor
         Me._shpStato7_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato7_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato7_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato7_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato7_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato7.SetIndex(Me._shpStato7_63, CType(63, Short))
         Me._shpStato7_63.Location = New System.Drawing.Point(20, 12)
         Me._shpStato7_63.Name = "_shpStato7_63"
@@ -275,7 +275,7 @@ Partial Class frmMonitor
         Me._shpStato6_63.BackColor = System.Drawing.SystemColors.Window
         Me._shpStato6_63.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpStato6_63.FillColor = System.Drawing.SystemColors.Control
-        Me._shpStato6_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpStato6_63.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpStato6.SetIndex(Me._shpStato6_63, CType(63, Short))
         Me._shpStato6_63.Location = New System.Drawing.Point(10, 12)
         Me._shpStato6_63.Name = "_shpStato6_63"
