@@ -296,7 +296,7 @@ Partial Class frmMonitor
         Me._shpLegend_7.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_7.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_7.FillColor = System.Drawing.Color.FromArgb(0, 128, 0)
-        Me._shpLegend_7.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_7.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_7, CType(7, Short))
         Me._shpLegend_7.Location = New System.Drawing.Point(520, 34)
         Me._shpLegend_7.Name = "_shpLegend_7"
@@ -307,7 +307,7 @@ Partial Class frmMonitor
         Me._shpLegend_6.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_6.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_6.FillColor = System.Drawing.Color.FromArgb(0, 128, 0)
-        Me._shpLegend_6.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_6.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_6, CType(6, Short))
         Me._shpLegend_6.Location = New System.Drawing.Point(354, 34)
         Me._shpLegend_6.Name = "_shpLegend_6"
@@ -318,7 +318,7 @@ Partial Class frmMonitor
         Me._shpLegend_5.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_5.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_5.FillColor = System.Drawing.Color.FromArgb(0, 128, 0)
-        Me._shpLegend_5.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_5.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_5, CType(5, Short))
         Me._shpLegend_5.Location = New System.Drawing.Point(174, 34)
         Me._shpLegend_5.Name = "_shpLegend_5"
@@ -329,7 +329,7 @@ Partial Class frmMonitor
         Me._shpLegend_4.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_4.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_4.FillColor = System.Drawing.Color.FromArgb(0, 128, 0)
-        Me._shpLegend_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_4, CType(4, Short))
         Me._shpLegend_4.Location = New System.Drawing.Point(7, 34)
         Me._shpLegend_4.Name = "_shpLegend_4"
@@ -340,7 +340,7 @@ Partial Class frmMonitor
         Me._shpLegend_3.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_3.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_3.FillColor = System.Drawing.Color.FromArgb(255, 128, 0)
-        Me._shpLegend_3.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_3.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_3, CType(3, Short))
         Me._shpLegend_3.Location = New System.Drawing.Point(520, 7)
         Me._shpLegend_3.Name = "_shpLegend_3"
@@ -351,7 +351,7 @@ Partial Class frmMonitor
         Me._shpLegend_2.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_2.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_2.FillColor = System.Drawing.Color.Yellow
-        Me._shpLegend_2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_2, CType(2, Short))
         Me._shpLegend_2.Location = New System.Drawing.Point(354, 7)
         Me._shpLegend_2.Name = "_shpLegend_2"
@@ -362,7 +362,7 @@ Partial Class frmMonitor
         Me._shpLegend_1.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_1.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_1.FillColor = System.Drawing.Color.FromArgb(128, 255, 128)
-        Me._shpLegend_1.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_1.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_1, CType(1, Short))
         Me._shpLegend_1.Location = New System.Drawing.Point(174, 7)
         Me._shpLegend_1.Name = "_shpLegend_1"
@@ -373,7 +373,7 @@ Partial Class frmMonitor
         Me._shpLegend_0.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegend_0.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegend_0.FillColor = System.Drawing.Color.Green
-        Me._shpLegend_0.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegend_0.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegend.SetIndex(Me._shpLegend_0, CType(0, Short))
         Me._shpLegend_0.Location = New System.Drawing.Point(7, 7)
         Me._shpLegend_0.Name = "_shpLegend_0"
@@ -562,7 +562,7 @@ Partial Class frmMonitor
         Me._shpLegendA_4.BackColor = System.Drawing.SystemColors.Window
         Me._shpLegendA_4.BorderColor = System.Drawing.SystemColors.WindowText
         Me._shpLegendA_4.FillColor = System.Drawing.Color.FromArgb(0, 128, 0)
-        Me._shpLegendA_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Transparent
+        Me._shpLegendA_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpLegendA.SetIndex(Me._shpLegendA_4, CType(4, Short))
         Me._shpLegendA_4.Location = New System.Drawing.Point(463, 7)
         Me._shpLegendA_4.Name = "_shpLegendA_4"
