@@ -347,8 +347,8 @@ Partial Friend Class frmMonitor
                         CType(Me.shpStatoA.Item(IndiceMaschera), Microsoft.VisualBasic.PowerPacks.SimpleShape).BorderWidth = 2
                     End If
 
-                Case Pelromex.Utils.PanelModel.CE64ST
-                    ' CE64ST keeps only the first two area frames. Frames 2 to 7 are hidden and
+                Case Pelromex.Utils.PanelModel.CE64T
+                    ' CE64T keeps only the first two area frames. Frames 2 to 7 are hidden and
                     ' disabled on every pass, overriding the user check above.
                     If IndiceMaschera <= 1 Then
                         ' The frame's left edge is in twips: 1000 for frame 0 and 1000 + 4010 =
