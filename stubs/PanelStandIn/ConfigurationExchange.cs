@@ -164,7 +164,9 @@ namespace PanelStandIn
                     data = m_State.Crc(PanelState.L_CRC_REQ);
                     break;
                 case PanelState.O_CRC_REQ_B:
-                    data = m_State.Crc(PanelState.L_CRC_REQ_B, module);
+                    // A CE64 fills no section of the new protocol's: 003's monitor compares this
+                    // answer with the CRC its read of a CE64 kept (O_CRC_REQ), so that is the answer.
+                    data = m_State.Crc(m_State.OldProtocol ? PanelState.L_CRC_REQ : PanelState.L_CRC_REQ_B, module);
                     break;
                 case PanelState.O_SW_VERSION:
                     data = m_State.Version(2);

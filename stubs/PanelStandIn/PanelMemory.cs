@@ -256,6 +256,9 @@ namespace PanelStandIn
 
         /// <summary>The panel's model (003's PanelModel; 0 is CE64T), told when a session opens.</summary>
         public byte Model;
+
+        /// <summary>A CE64's models (012's Utils.GetFamigliaCentrale), which speak the old protocol.</summary>
+        public bool OldProtocol { get { return Model == 0 || Model == 1 || Model == 2 || Model == 8; } }
         /// <summary>The firmware version, major and minor, read with O_SW_VERSION.</summary>
         public byte FirmwareMajor = 1;
         public byte FirmwareMinor = 0;
@@ -521,8 +524,41 @@ namespace PanelStandIn
         };
 
         /// <summary>
-        /// O_CRC_REQ: two bytes for each written block kind, in the order of BlockKinds: the CRC-16
-        /// (CCITT) of all its records in key order, 0 for a kind never written. O_CRC_REQ_B: the
+        /// The pairs of O_CRC_REQ (the old protocol's blocks), as 003 reads them (modCE64.VerificaCRC,
+        /// Costanti CRC_*): the opcode and the first and last item (first key byte) of pair k's
+        /// records; null for a pair 003 reads nothing from.
+        /// </summary>
+        private static int[] crcPair(int k)
+        {
+            if (k < 8) return new[] { O_AREA_STRUCT, k, k };
+            if (k >= 12 && k < 17) return new[] { O_USER_STRUCT, 16 * (k - 12), 16 * (k - 12) + 15 };
+            if (k >= 17 && k < 25) return new[] { 27, k - 17, k - 17 };
+            if (k >= 43 && k < 47) return new[] { 16, 16 * (k - 43), 16 * (k - 43) + 15 };
+            int[] names = { 0, 1, -1, -1, 2, -1, 6, 3, -1, 4, 5 };
+            if (k >= 27 && k < 38 && names[k - 27] >= 0) return new[] { O_NOMI, names[k - 27], names[k - 27] };
+            switch (k)
+            {
+                case 8: return new[] { O_LINEA_STRUCT, 0, 255 };
+                case 9: return new[] { O_USCITA_STRUCT, 0, 19 };
+                case 10: return new[] { O_USCITA_STRUCT, 20, 39 };
+                case 11: return new[] { O_PART_STRUCT, 0, 255 };
+                case 25: return new[] { 8, 0, 255 };
+                case 26: return new[] { O_KEYB_STRUCT, 0, 255 };
+                case 39: return new[] { O_MODULI, 0, 255 };
+                case 40: return new[] { O_MOD_IN_OUT, 0, 255 };
+                case 47: return new[] { 17, 0, 3 };
+                case 48: return new[] { 17, 4, 7 };
+                case 49: return new[] { 17, 8, 19 };
+                case 50: return new[] { 17, 20, 31 };
+                case 51: return new[] { 31, 0, 255 };
+                case 52: return new[] { 112, 0, 255 };
+            }
+            return null;
+        }
+
+        /// <summary>
+        /// O_CRC_REQ: two bytes for each pair of crcPair: the CRC-16 (CCITT) of its records in key
+        /// order, 0 for a pair never written. O_CRC_REQ_B: the
         /// same for each section of CrcSectionsB, with what the installed modules add to it; at
         /// an external module's address, section 0 for all of that module's blocks.
         /// </summary>
@@ -532,15 +568,20 @@ namespace PanelStandIn
             {
                 byte[] crc = new byte[length];
                 string w = modulePrefix(O_CRC_REQ_B, module);
-                for (int k = 0; k < BlockKinds.Length && 2 * k + 1 < length; k++)
+                for (int k = 0; 2 * k + 1 < length; k++)
                 {
-                    byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : new[] { BlockKinds[k].Opcode };
+                    int[] pair = length == L_CRC_REQ ? crcPair(k) : null;
+                    byte[] opcodes = length == L_CRC_REQ_B ? (k < CrcSectionsB.Length ? CrcSectionsB[k] : null) ?? new byte[0] : pair == null ? new byte[0] : new[] { (byte)pair[0] };
                     string[] prefixes = opcodes.Select(o => o.ToString(CultureInfo.InvariantCulture)).ToArray();
                     ushort c = 0xFFFF;
                     bool any = false;
-                    IEnumerable<byte[]> records = m_Blocks.Where(kv => w.Length > 0 ? k == 0 && kv.Key.StartsWith(w) : prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " ")))
+                    IEnumerable<byte[]> records = m_Blocks.Where(kv => w.Length > 0 ? k == 0 && kv.Key.StartsWith(w) : prefixes.Any(prefix => kv.Key == prefix || kv.Key.StartsWith(prefix + " "))
+                        && (pair == null || inPair(kv.Key, pair)))
                         .OrderBy(kv => kv.Key, StringComparer.Ordinal).Select(kv => kv.Value);
-                    byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k) : null;
+                    // A CE64's input modules (pair 40) have records whether installed or not, as a panel's
+                    // do: 003 reads them, and with them defines the board's lines, before the lines.
+                    byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k)
+                        : pair != null && pair[0] == O_MOD_IN_OUT ? moduleRecord(FindBlock(O_MODULI), new[] { PanelModule.INPUTS }, PANEL_ADDRESS) : null;
                     foreach (byte[] record in modules == null ? records : records.Concat(new[] { modules }))
                     {
                         any = true;
@@ -557,6 +598,13 @@ namespace PanelStandIn
                 Info = O_CRC_REQ;
                 return crc;
             }
+        }
+
+        private static bool inPair(string key, int[] pair)
+        {
+            string[] k = key.Split(' ');
+            int item = k.Length > 1 ? int.Parse(k[1], CultureInfo.InvariantCulture) : 0;
+            return item >= pair[1] && item <= pair[2];
         }
 
         /// <summary>O_SW_VERSION (2 bytes: major, minor) or O_SW_VERSION_B (8 bytes: major, minor, model, zeros).</summary>

@@ -111,20 +111,30 @@ Public Class MonitorAndEventsTests
     End Sub
 
     ''' <summary>
-    ''' The monitor session chosen at login on a CE64 panel: frmMonitor opens on the stand-in's
-    ''' areas; its arm key (the second command key) arms area 1 on the stand-in, the area's lamp
+    ''' A program just started (a new driver) reads a CE64 panel (line 1 in area 1 in its memory), then
+    ''' the monitor session chosen at login: frmMonitor opens on the stand-in's areas and takes the plant
+    ''' read for its lines; its arm key (the second command key) arms area 1 on the stand-in, the area's lamp
     ''' turns green (and is drawn green), and a line opened in the armed area turns it orange (alarm).
-    ''' Change session to the keypad (chosen in the login's list) closes the monitor and keeps the link:
-    ''' the keypad shows the panel's display.
+    ''' The lines page draws the line's open lamp green until it closes, every line's lamp and the legend
+    ''' in their colours; the areas page keeps both areas after it. Change session to the keypad (chosen
+    ''' in the login's list) closes the monitor and keeps the link: the keypad shows the panel's display.
     ''' </summary>
     <Fact>
     Public Sub MonitorShowsThePanelsAreasAndItsArmKeyArmsAnArea()
-        Using panel As New StandInPanel(PanelCode, "--model", "0")
+        Dim memory As String = Path.GetTempFileName()
+        File.WriteAllText(memory, "2 0 : 0001000100000000" & vbLf)
+        Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", memory)
+            Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
+            Main.cmbPort.SelectedIndex = -1
             PointAt(Main, panel)
-            Session = "2"
             ' A master's login (the operator a calling program gives) offers the monitor session.
             Assert.True(SignIn("MASTER"))
             Try
+                CloseDocuments(Main)
+                Connect()
+                Disconnect(Main)
+                Session = "2"
                 Connect()
                 Dim mon As frmMonitor = ProgrammerSicurezza.My.MyProject.Forms.frmMonitor
                 Assert.True(PumpUntil(Function() mon.Visible AndAlso modCE64.AzioneSelezionata = 0, 30000))
@@ -132,14 +142,18 @@ Public Class MonitorAndEventsTests
                 mon.CmdPerPagina(1).PerformClick()
                 Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 65280, 10000), mon.shpStatoA(0).FillColor.ToString())
                 ' As drawn: the lamp's middle is green, not only its FillColor.
-                Dim lamp As PowerPacks.SimpleShape = mon.shpStatoA(0)
-                Using bmp As New Drawing.Bitmap(mon.ShapeContainer3.Width, mon.ShapeContainer3.Height)
-                    mon.ShapeContainer3.DrawToBitmap(bmp, New Drawing.Rectangle(Drawing.Point.Empty, bmp.Size))
-                    Assert.Equal(Drawing.Color.Lime.ToArgb(), bmp.GetPixel(lamp.Left + lamp.Width \ 2, lamp.Top + lamp.Height \ 2).ToArgb())
-                End Using
+                Assert.Equal(Drawing.Color.Lime.ToArgb(), Drawn(mon.shpStatoA(0)))
                 Assert.StartsWith("Area 1 TOTAL ARMED", panel.Command("status"))
                 panel.Command("open Line 1")
                 Assert.True(PumpUntil(Function() Drawing.ColorTranslator.ToOle(mon.shpStatoA(0).FillColor) = 33023, 10000), mon.shpStatoA(0).FillColor.ToString())
+                mon.SSCmdPagine(2).PerformClick()
+                Assert.True(PumpUntil(Function() mon.ObjFrame(0).Enabled AndAlso Drawn(mon.shpStato4(0)) = Drawing.Color.Lime.ToArgb(), 10000))
+                panel.Command("close Line 1")
+                Assert.True(PumpUntil(Function() mon.shpStato4(0).FillColor = Drawing.SystemColors.Control, 10000))
+                Assert.Equal(mon.shpStato1(63).FillColor.ToArgb(), Drawn(mon.shpStato1(63)))
+                Assert.Equal(Drawing.Color.Lime.ToArgb(), Drawn(mon.shpLegend(3)))   ' the legend's colour of an open line
+                mon.SSCmdPagine(0).PerformClick()
+                Assert.True(mon.ObjFrameA(1).Visible And mon.ObjFrameA(0).Text = "A. 01")
                 Session = "1"
                 WithDialogs(Sub() Main.cmdChSessione.PerformClick())
                 Dim keypad As frmTastiera = ProgrammerSicurezza.My.MyProject.Forms.frmTastiera
@@ -150,9 +164,19 @@ Public Class MonitorAndEventsTests
                 Session = "0"
                 SignIn("INST")
                 If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
+                Main.LclCE64DRv = drv
+                File.Delete(memory)
             End Try
         End Using
     End Sub
+
+    ''' <summary>The colour a lamp is drawn in at its middle, as its container paints it.</summary>
+    Private Shared Function Drawn(ByVal lamp As PowerPacks.SimpleShape) As Integer
+        Using bmp As New Drawing.Bitmap(lamp.Parent.Width, lamp.Parent.Height)
+            lamp.Parent.DrawToBitmap(bmp, New Drawing.Rectangle(Drawing.Point.Empty, bmp.Size))
+            Return bmp.GetPixel(lamp.Left + lamp.Width \ 2, lamp.Top + lamp.Height \ 2).ToArgb()
+        End Using
+    End Function
 
     ''' <summary>
     ''' The monitor's names step (ScaricaDatiXMonitor, O_NOMI) asks next for the family after the
