@@ -329,7 +329,7 @@ Partial Friend Class frmDocument
     ''' (a DEFENDER's: the code's character and Chr(0));
     ''' tree 1 lists the defined lines, keyed "Ev" plus the two-digit line number (a DEFENDER's: the
     ''' code EAU_LINEE_ALLARME_ON and the line's number as the item, which tree 0 leaves at Chr(0)),
-    ''' and the armed event "Ev3513" that both trees share.
+    ''' and the armed event "Ev3513" that both trees share (a DEFENDER's: EAU_LINEE_ALLARME_TUTTE_ON, Chr(0)).
     ''' </summary>
     Private Sub InitTreeEventiUscita()
         Dim Gruppo As TreeNode
@@ -356,7 +356,7 @@ Partial Friend Class frmDocument
                 End If
             Next
         End If
-        Gruppo.Nodes.Add("Ev" & 3513, GetLocaleString(IDLingua, "str" & 3513)).ImageIndex = -1
+        Gruppo.Nodes.Add(If(Defender, Chr(EAU_LINEE_ALLARME_TUTTE_ON) & Chr(0), "Ev" & 3513), GetLocaleString(IDLingua, "str" & 3513)).ImageIndex = -1
     End Sub
 
     ''' <summary>

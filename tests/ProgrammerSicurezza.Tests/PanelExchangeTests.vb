@@ -118,7 +118,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' In the plant's window: area 2 added from the plant's node, two areas named, three lines added
     ''' to the second one from its popup, each named and typed, a user added to the first one, named
-    ''' and typed, two events and the first line's ticked on output 1's page. Returns the lines' keys.
+    ''' and typed, two events, the first line's and all lines' alarm ticked on output 1's page.
+    ''' Returns the lines' keys.
     ''' </summary>
     Private Function FillPlant() As String()
         Dim c As CCentrale = modCE64.CentraleCorrente
@@ -143,12 +144,17 @@ Public Class PanelExchangeTests
         TickOutputEvents(doc, 5, 7)
         Dim linee As String() = Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
         ClickNode(doc.trvwEvUscita(1), EventoLinea(doc, linee(0)), MouseButtons.Left)
+        ClickNode(doc.trvwEvUscita(1), EventoTutteLeLinee(doc), MouseButtons.Left)
         Return linee
     End Function
 
     ''' <summary>The line's node in the line events of the output's page (its text starts with the line's key).</summary>
     Private Shared Function EventoLinea(ByVal doc As frmDocument, ByVal linea As String) As TreeNode
         Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith(linea & " "))
+    End Function
+
+    Private Shared Function EventoTutteLeLinee(ByVal doc As frmDocument) As TreeNode
+        Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Allarme (tutte le linee)")
     End Function
 
     ''' <summary>
@@ -194,10 +200,11 @@ Public Class PanelExchangeTests
             Assert.Equal("Mario", c.Utenti("XU01").Nome)
             Assert.Equal(CByte(2), c.Utenti("XU01").Tipo)
             Assert.Equal(CByte(1), c.Utenti("XU01").Area)
-            Assert.Equal(CShort(3), c.Uscite("U01")(0))
+            Assert.Equal(CShort(4), c.Uscite("U01")(0))
             Assert.Equal({Chr(5) & Chr(0), Chr(7) & Chr(0)}, {c.Uscite("U01").GetEventiUscita(0), c.Uscite("U01").GetEventiUscita(1)})
             doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
             Assert.Equal(1, EventoLinea(doc, linee(0)).ImageIndex)
+            Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
         End Using
     End Sub
 
