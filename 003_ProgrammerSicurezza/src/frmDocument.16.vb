@@ -319,7 +319,7 @@ Partial Friend Class frmDocument
                 InitTreeEventiUscita()
                 ImpostaEventiUscita()
 
-            Case PanelFamily.CE64
+            Case PanelFamily.CE64, PanelFamily.DEFENDER
                 If optStatoUscita(Index).Checked Then
                     LclUscita.Stato = Index
                     InitTreeEventiUscita()

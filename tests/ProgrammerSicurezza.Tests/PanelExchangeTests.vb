@@ -118,8 +118,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' In the plant's window: area 2 added from the plant's node, two areas named, three lines added
     ''' to the second one from its popup, each named and typed, a user added to the first one, named
-    ''' and typed, two events, the first line's and all lines' alarm ticked on output 1's page.
-    ''' Returns the lines' keys.
+    ''' and typed, two events, the first line's and all lines' alarm ticked on output 1's page and its
+    ''' Stato chosen. Returns the lines' keys.
     ''' </summary>
     Private Function FillPlant() As String()
         Dim c As CCentrale = modCE64.CentraleCorrente
@@ -145,6 +145,7 @@ Public Class PanelExchangeTests
         Dim linee As String() = Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
         ClickNode(doc.trvwEvUscita(1), EventoLinea(doc, linee(0)), MouseButtons.Left)
         ClickNode(doc.trvwEvUscita(1), EventoTutteLeLinee(doc), MouseButtons.Left)
+        doc.optStatoUscita(1).PerformClick()
         Return linee
     End Function
 
@@ -205,6 +206,7 @@ Public Class PanelExchangeTests
             doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
             Assert.Equal(1, EventoLinea(doc, linee(0)).ImageIndex)
             Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
+            Assert.True(doc.optStatoUscita(1).Checked)
         End Using
     End Sub
 
