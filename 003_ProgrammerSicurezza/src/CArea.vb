@@ -429,8 +429,8 @@ Friend Class CArea
 
             ' The comparison trims and is case-sensitive. A change of surrounding spaces alone
             ' raises no flag, but a change of case does. Flags and CRC resets need a parent in
-            ' edit mode, and the name is stored in every case. A name change does not call
-            ' SetToBeSent, so the area's own ToBeSend is untouched.
+            ' edit mode, and the name is stored in every case. The area record carries the name
+            ' (the read takes it from there), so the area itself is marked to be sent.
             If StrComp(Trim(mArea.Nome), Trim(Value), CompareMethod.Binary) <> 0 Then
                 'nome cambiato
                 If mParent IsNot Nothing Then
@@ -442,6 +442,7 @@ Friend Class CArea
                             Case Pelromex.Utils.PanelFamily.Defender
                                 mParent.AzzeraCRC(47)
                         End Select
+                        Call SetToBeSent()
 
                     End If
                 End If

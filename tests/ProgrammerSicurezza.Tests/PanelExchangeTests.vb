@@ -53,13 +53,13 @@ Public Class PanelExchangeTests
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
     ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
-    ''' again: the line shows in its folder.
+    ''' again: the line shows in its folder. The area renamed on that plant is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(Main, panel)
-            For i As Integer = 1 To 2
+            For i As Integer = 1 To 3
                 CloseDocuments(Main)
                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                 Connect(PanelCode)
@@ -67,17 +67,24 @@ Public Class PanelExchangeTests
                 Dim c As CCentrale = modCE64.CentraleCorrente
                 Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
-                Assert.Equal(i - 1, Nodo(doc, "LA01").Nodes.Count)
+                Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "LA01").Nodes.Count)
                 Popup(doc, Nodo(doc, "LA01"))
                 Assert.True(Main.mnuAddElement(0).Enabled)
                 If i = 1 Then
                     Main.mnuAddElement(0).PerformClick()
-                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
-                    RunAction(Main.mnuDownLoad)
                 Else
                     Main.mnuPopUpTree.HideDropDown()
                 End If
+                If i = 2 Then
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
+                    doc.txtArea(1).Text = "Ingresso"
+                End If
+                If i < 3 Then
+                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+                    RunAction(Main.mnuDownLoad)
+                End If
             Next
+            Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
         End Using
     End Sub
 
@@ -207,6 +214,13 @@ Public Class PanelExchangeTests
             Assert.Equal(1, EventoLinea(doc, linee(0)).ImageIndex)
             Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
             Assert.True(doc.optStatoUscita(1).Checked)
+
+            ' An area renamed on the plant read is sent and read back.
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "A02")
+            doc.txtArea(1).Text = "Cantina"
+            RunAction(Main.mnuDownLoad)
+            ReadIntoNewPlant()
+            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
         End Using
     End Sub
 
