@@ -53,13 +53,13 @@ Public Class PanelExchangeTests
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
     ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
-    ''' again: the line shows in its folder.
+    ''' again: the line shows in its folder. The area renamed on that plant is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(Main, panel)
-            For i As Integer = 1 To 2
+            For i As Integer = 1 To 3
                 CloseDocuments(Main)
                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                 Connect(PanelCode)
@@ -67,17 +67,24 @@ Public Class PanelExchangeTests
                 Dim c As CCentrale = modCE64.CentraleCorrente
                 Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
-                Assert.Equal(i - 1, Nodo(doc, "LA01").Nodes.Count)
+                Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "LA01").Nodes.Count)
                 Popup(doc, Nodo(doc, "LA01"))
                 Assert.True(Main.mnuAddElement(0).Enabled)
                 If i = 1 Then
                     Main.mnuAddElement(0).PerformClick()
-                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
-                    RunAction(Main.mnuDownLoad)
                 Else
                     Main.mnuPopUpTree.HideDropDown()
                 End If
+                If i = 2 Then
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
+                    doc.txtArea(1).Text = "Ingresso"
+                End If
+                If i < 3 Then
+                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+                    RunAction(Main.mnuDownLoad)
+                End If
             Next
+            Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
         End Using
     End Sub
 
@@ -118,7 +125,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' In the plant's window: area 2 added from the plant's node, two areas named, three lines added
     ''' to the second one from its popup, each named and typed, a user added to the first one, named
-    ''' and typed, two events and the first line's ticked on output 1's page. Returns the lines' keys.
+    ''' and typed, two events, the first line's and all lines' alarm ticked on output 1's page and its
+    ''' Stato chosen. Returns the lines' keys.
     ''' </summary>
     Private Function FillPlant() As String()
         Dim c As CCentrale = modCE64.CentraleCorrente
@@ -143,12 +151,18 @@ Public Class PanelExchangeTests
         TickOutputEvents(doc, 5, 7)
         Dim linee As String() = Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
         ClickNode(doc.trvwEvUscita(1), EventoLinea(doc, linee(0)), MouseButtons.Left)
+        ClickNode(doc.trvwEvUscita(1), EventoTutteLeLinee(doc), MouseButtons.Left)
+        doc.optStatoUscita(1).PerformClick()
         Return linee
     End Function
 
     ''' <summary>The line's node in the line events of the output's page (its text starts with the line's key).</summary>
     Private Shared Function EventoLinea(ByVal doc As frmDocument, ByVal linea As String) As TreeNode
         Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith(linea & " "))
+    End Function
+
+    Private Shared Function EventoTutteLeLinee(ByVal doc As frmDocument) As TreeNode
+        Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Allarme (tutte le linee)")
     End Function
 
     ''' <summary>
@@ -194,10 +208,19 @@ Public Class PanelExchangeTests
             Assert.Equal("Mario", c.Utenti("XU01").Nome)
             Assert.Equal(CByte(2), c.Utenti("XU01").Tipo)
             Assert.Equal(CByte(1), c.Utenti("XU01").Area)
-            Assert.Equal(CShort(3), c.Uscite("U01")(0))
+            Assert.Equal(CShort(4), c.Uscite("U01")(0))
             Assert.Equal({Chr(5) & Chr(0), Chr(7) & Chr(0)}, {c.Uscite("U01").GetEventiUscita(0), c.Uscite("U01").GetEventiUscita(1)})
             doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
             Assert.Equal(1, EventoLinea(doc, linee(0)).ImageIndex)
+            Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
+            Assert.True(doc.optStatoUscita(1).Checked)
+
+            ' An area renamed on the plant read is sent and read back.
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "A02")
+            doc.txtArea(1).Text = "Cantina"
+            RunAction(Main.mnuDownLoad)
+            ReadIntoNewPlant()
+            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
         End Using
     End Sub
 
