@@ -1098,7 +1098,7 @@ Friend Class CWLDevice
                 Catch ex As Exception
                     Return False
                 End Try
-            Case 1, 4
+            Case 1, 2, 4
                 If stringa.Length <> 9 Then
                     Return False
                 End If

@@ -340,12 +340,17 @@ Public Class DocumentWindowTests
             Nomi.Add(Riga(Cartella))
             Doc.trvwCentrale.SelectedNode = Cartella.Nodes(0)
         Next
+        ' A house address typed on the sensor's page (left as the Tab key leaves it) is kept.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01").Nodes(0).Nodes(0).Nodes(0)
+        Doc.IFR_Sen_HA.Text = "12AB34-64"
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.IFR_Sen_HA, {EventArgs.Empty})
         Assert.Equal(Nomi, {Doc.IFR_sen_Nome.Text, Doc.IFR_Usc_nome.Text, Doc.IFR_TC_Nome.Text})
         Doc = SalvaERiapri(Doc)
         For Each Cartella As TreeNode In Nodo(Doc, "A01").Nodes(0).Nodes
             Doc.trvwCentrale.SelectedNode = Cartella
             Assert.Equal(Nomi(Cartella.Index), Riga(Cartella))
         Next
+        Assert.Equal("12AB34-64", Doc.ListaSensoriWL.Rows(0).Cells(1).Value)
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
