@@ -9,8 +9,8 @@ namespace PanelStandIn
     /// A module installed on the panel's bus, as 003 reads it (SM_Scarico, CCentrale): its family
     /// in the module info record (O_MODULI, 12): 0 keypads, 2 input modules, 3 output modules, 10
     /// external modules; its address (0 to 3, the four addresses a module info record holds); for
-    /// an external module its type (0, 1 or 4 a CT-BUS dialler, 3 a LAN module); for an input or
-    /// output module its terminals.
+    /// an external module its type (0, 1 or 4 a CT-BUS dialler, 2 a wireless receiver, 3 a LAN
+    /// module); for an input or output module its terminals.
     /// </summary>
     public class PanelModule
     {
@@ -18,6 +18,7 @@ namespace PanelStandIn
         public const byte INPUTS = 2;
         public const byte OUTPUTS = 3;
         public const byte EXTERNAL = 10;
+        public const byte WIRELESS = 2;
 
         public byte Family;
         public byte Address;
@@ -43,6 +44,7 @@ namespace PanelStandIn
         public const byte O_USCITA_B = 118;
         public const byte O_KEYB_B = 124;
         public const byte O_MPE = 126;
+        public const byte O_IFR_COMMON_CFG = 144;
 
         /// <summary>The board's own lines and outputs, which come before those of the modules (003's N_LINEE_ONBOARD, N_USCITE_ONBOARD).</summary>
         public const int BOARD_LINES = 8;
@@ -79,6 +81,8 @@ namespace PanelStandIn
                 });
                 Log.Write("module: " + text);
             }
+            // A DEFENDER HYBRID (003's PanelModel 7 and 11) has its own wireless receiver at module address 0.
+            if (Model == 7 || Model == 11) Modules.Add(new PanelModule { Family = PanelModule.EXTERNAL, Address = 0, Type = PanelModule.WIRELESS });
         }
 
         private PanelModule findModule(byte family, int address)
@@ -97,7 +101,10 @@ namespace PanelStandIn
         /// of a family (the family, then type and version at each of the four addresses, 255 for
         /// none), an input or output module (its address + 2, as CCentrale.ScriviModuliIO writes it,
         /// present, excluded, terminals), a keypad (number, present), an external module (type,
-        /// version), and the lines and outputs on the modules' terminals: after the board's, module
+        /// version), a hybrid's wireless receiver (its general configuration as
+        /// CModuloWL.leggiCommonConf reads the panel's own: model 2, then as many sensors as the
+        /// lines after the board's, which it reads neither as 16 nor as 40, 4 outputs, 16 remotes),
+        /// and the lines and outputs on the modules' terminals: after the board's, module
         /// by module in address order, as CCentrale.AssociaMorsetto ties them (index, defined, type,
         /// area, module, terminal). Null for any other.
         /// </summary>
@@ -129,6 +136,14 @@ namespace PanelStandIn
                 case O_MPE:
                     PanelModule w = findModule(PanelModule.EXTERNAL, module);
                     return w == null ? new byte[] { 255, 0 } : new[] { w.Type, w.Version };
+                case O_IFR_COMMON_CFG:
+                    PanelModule wl = findModule(PanelModule.EXTERNAL, module);
+                    if (wl == null || wl.Type != PanelModule.WIRELESS) return null;
+                    r[1] = 2;
+                    r[2] = MAX_LINES - BOARD_LINES;
+                    r[3] = 4;
+                    r[4] = 16;
+                    return r;
                 case O_LINEA_B:
                 case O_USCITA_B:
                     bool lines = kind.Opcode == O_LINEA_B;

@@ -53,7 +53,8 @@ Public Class PanelExchangeTests
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
     ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
-    ''' again: the line shows in its folder.
+    ''' again: the line shows in its folder. A DEFENDER HYBRID's (model 7) read the same way has its own
+    ''' wireless receiver: a sensor added from its folder's popup is listed.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
@@ -78,6 +79,16 @@ Public Class PanelExchangeTests
                     Main.mnuPopUpTree.HideDropDown()
                 End If
             Next
+        End Using
+        Using panel As New StandInPanel(PanelCode, "--model", "7")
+            PointAt(Main, panel)
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
+            Dim doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Popup(doc, Nodo(doc, "A01").Nodes(0).Nodes(0))
+            Main.mnuAddElement(0).PerformClick()
+            Assert.Equal(1, doc.ListaSensoriWL.RowCount)
         End Using
     End Sub
 
