@@ -54,6 +54,8 @@ Public Class PanelExchangeTests
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
     ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
     ''' again: the line shows in its folder. The area renamed on that plant is sent and read back.
+    ''' A DEFENDER HYBRID's (model 7) read the same way has its own
+    ''' wireless receiver: a sensor added from its folder's popup is listed.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
@@ -85,6 +87,16 @@ Public Class PanelExchangeTests
                 End If
             Next
             Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
+        End Using
+        Using panel As New StandInPanel(PanelCode, "--model", "7")
+            PointAt(Main, panel)
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
+            Dim doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Popup(doc, Nodo(doc, "A01").Nodes(0).Nodes(0))
+            Main.mnuAddElement(0).PerformClick()
+            Assert.Equal(1, doc.ListaSensoriWL.RowCount)
         End Using
     End Sub
 
