@@ -40,7 +40,7 @@ Partial Friend Class frmDocument
         Dim ModuloInput As CModuloInOut = Nothing
         Dim k As Short
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.P500
+            Case PanelFamily.CE64
                 If optSensibilità(Index).Checked Then lclOptSens = Index
                 LclLinea.OptSens = lclOptSens
                 Select Case Index
@@ -77,7 +77,7 @@ Partial Friend Class frmDocument
                         UpDownLinea(5).Visible = False
                         UpDownLinea(1).Visible = False
                     Case 1
-                        ' On P500 the sensitivity control steps by 4 once this mode has been
+                        ' On a CE64 the sensitivity control steps by 4 once this mode has been
                         ' chosen.
                         UpDownLinea(5).Increment = 4
                         ResetToDefaultLinee.Visible = True
@@ -130,7 +130,7 @@ Partial Friend Class frmDocument
                         If LclLinea.TipoRFL > 1 Then LclLinea.TipoRFL = 1
                         optBilanciamento(LclLinea.TipoRFL).Checked = True
                 End Select
-            Case PanelFamily.CE64
+            Case PanelFamily.DEFENDER
                 If optSensibilità(index).Checked Then lclOptSens = index
                 LclLinea.OptSens = lclOptSens
                 Select Case index
@@ -296,7 +296,7 @@ Partial Friend Class frmDocument
 
         'Aggiorna le variabili di memoria
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.P500
+            Case PanelFamily.CE64
                 If optStatoUscita(Index).Checked Then LclUscita.Stato = Index
                 'condizione == 1 ->l'uscita è sotto il controllo della SCS ->disabilito i controlli
                 If LclUscita.Stato = 1 Then
@@ -319,7 +319,7 @@ Partial Friend Class frmDocument
                 InitTreeEventiUscita()
                 ImpostaEventiUscita()
 
-            Case PanelFamily.CE64, PanelFamily.DEFENDER
+            Case PanelFamily.DEFENDER
                 If optStatoUscita(Index).Checked Then
                     LclUscita.Stato = Index
                     InitTreeEventiUscita()
@@ -498,8 +498,8 @@ Partial Friend Class frmDocument
 
     Private Sub ResetToDefaultLinee_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ResetToDefaultLinee.Click
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.P500
-                ' The P500 defaults are sensitivity 40, integration time 30, and 5 or 8 pulses
+            Case PanelFamily.CE64
+                ' The CE64 defaults are sensitivity 40, integration time 30, and 5 or 8 pulses
                 ' depending on the sensitivity mode. In mode 0 the pulse count is left unchanged.
                 ' Each value is stored on the line before its control is set.
                 LclLinea.Sensibilità = 40
@@ -512,8 +512,8 @@ Partial Friend Class frmDocument
                 UpDownLinea(0).Value = LclLinea.Impulsi
                 LclLinea.TempoIntegrazione = 30
                 UpDownLinea(1).Value = LclLinea.TempoIntegrazione
-            Case PanelFamily.CE64
-                ' The CE64 defaults are sensitivity 10, 5 pulses and integration time 10, whatever
+            Case PanelFamily.DEFENDER
+                ' The DEFENDER defaults are sensitivity 10, 5 pulses and integration time 10, whatever
                 ' the mode.
                 LclLinea.Sensibilità = 10
                 UpDownLinea(5).Value = LclLinea.Sensibilità

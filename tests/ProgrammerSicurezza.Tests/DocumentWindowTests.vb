@@ -75,6 +75,9 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Assert.Equal(1, modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True).ImageIndex)
+        ' Stabile hides its delay and duration (frames 3, 4), and shows no DEFENDER frame over them.
+        Doc.optStatoUscita(1).PerformClick()
+        Assert.Equal({False, False, False}, {Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible, Doc.fraUscita(9).Visible})
         modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
