@@ -114,11 +114,14 @@ Partial Friend Class frmDocument
                 Case "U"
                     LclUscita = CentraleCorrente.Uscite("U" & Strings.Right(NodoCorrente.Text, 2))
                     If Not LclUscita Is Nothing Then
-                        If Pelromex.Utils.Is_DEFENDER64T(fmainform.Modello) Or Pelromex.Utils.Is_DEFENDER_HYBRID(fmainform.Modello) Then
+                        If fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER Then
                             RiempiCampiUscitaDEFENDER()
                         Else
                             RiempiCampiUscitaCE64()
                         End If
+                        ' The frames laid out for the Stato shown, as choosing the Stato lays them out.
+                        mInitialized = True
+                        optStatoUscita_CheckedChanged(optStatoUscita(LclUscita.Stato), EventArgs.Empty)
                     End If
                 Case "I"
                     RiempiCampiModuloIN(Pagina)
@@ -337,6 +340,7 @@ Partial Friend Class frmDocument
     ''' tree 1 lists the defined lines, keyed "Ev" plus the two-digit line number (a DEFENDER's: the
     ''' code EAU_LINEE_ALLARME_ON and the line's number as the item, which tree 0 leaves at Chr(0)),
     ''' and the armed event "Ev3513" that both trees share (a DEFENDER's: EAU_LINEE_ALLARME_TUTTE_ON, Chr(0)).
+    ''' A DEFENDER's output page shows tree 0 alone (RiempiCampiUscitaDEFENDER): its lines are listed there.
     ''' </summary>
     Private Sub InitTreeEventiUscita()
         Dim Gruppo As TreeNode
@@ -355,7 +359,7 @@ Partial Friend Class frmDocument
             Testo = GetLocaleString(IDLingua, "str" & (3000 + Codice))
             If Testo <> "" Then Gruppo.Nodes.Add(If(Defender, Chr(Codice) & Chr(0), "Ev" & (3000 + Codice)), Testo).ImageIndex = -1
         Next
-        Gruppo = trvwEvUscita(1).Nodes.Add("EAU_LINEE", GetLocaleString(IDLingua, "str" & 1847))
+        Gruppo = trvwEvUscita(If(Defender, 0, 1)).Nodes.Add("EAU_LINEE", GetLocaleString(IDLingua, "str" & 1847))
         If Not CentraleCorrente Is Nothing Then
             For Each Linea In CentraleCorrente.Linee
                 If Linea.Definita And Linea.Numero <= NMAX_LINEE Then

@@ -159,6 +159,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Doc.txtUscita(0).Text = "Sirena"
         Assert.Equal(Uscita & ": Sirena - " & Uscita, Nodo(Doc, Uscita).Text)
+        Doc.optStatoUscita(1).PerformClick()
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Doc.txtArea(1).Text = "Cantina"
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
@@ -224,6 +225,10 @@ Public Class DocumentWindowTests
         Assert.Equal("A02: Cantina", Nodo(Doc, "A02").Text)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Assert.Equal("02", Doc.txtArea(0).Text)
+        ' The DEFENDER's Stabile output shows its delay in h/m/s (frame 9) alone.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        Assert.True(Doc.optStatoUscita(1).Checked)
+        Assert.Equal({True, False, False, False}, {Doc.fraUscita(9).Visible, Doc.fraUscita(10).Visible, Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible})
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Linea)
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)
         Assert.Equal(CheckState.Checked, Doc.chkOpzioniLinea(5).CheckState)

@@ -150,19 +150,19 @@ Public Class PanelExchangeTests
         doc.optTipoUtente(2).Checked = True
         TickOutputEvents(doc, 5, 7)
         Dim linee As String() = Nodo(doc, "LA02").Nodes.Cast(Of TreeNode)().Select(Function(l) "L" & Strings.Right(l.Text, 2)).ToArray()
-        ClickNode(doc.trvwEvUscita(1), EventoLinea(doc, linee(0)), MouseButtons.Left)
-        ClickNode(doc.trvwEvUscita(1), EventoTutteLeLinee(doc), MouseButtons.Left)
+        ClickNode(doc.trvwEvUscita(0), EventoLinea(doc, linee(0)), MouseButtons.Left)
+        ClickNode(doc.trvwEvUscita(0), EventoTutteLeLinee(doc), MouseButtons.Left)
         doc.optStatoUscita(1).PerformClick()
         Return linee
     End Function
 
     ''' <summary>The line's node in the line events of the output's page (its text starts with the line's key).</summary>
     Private Shared Function EventoLinea(ByVal doc As frmDocument, ByVal linea As String) As TreeNode
-        Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith(linea & " "))
+        Return doc.trvwEvUscita(0).Nodes("EAU_LINEE").Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith(linea & " "))
     End Function
 
     Private Shared Function EventoTutteLeLinee(ByVal doc As frmDocument) As TreeNode
-        Return doc.trvwEvUscita(1).Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Allarme (tutte le linee)")
+        Return doc.trvwEvUscita(0).Nodes("EAU_LINEE").Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Allarme (tutte le linee)")
     End Function
 
     ''' <summary>
