@@ -75,6 +75,9 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Assert.Equal(1, modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, "Ev3005", True).ImageIndex)
+        ' Stabile hides its delay and duration (frames 3, 4), and shows no DEFENDER frame over them.
+        Doc.optStatoUscita(1).PerformClick()
+        Assert.Equal({False, False, False}, {Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible, Doc.fraUscita(9).Visible})
         modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
@@ -156,6 +159,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Doc.txtUscita(0).Text = "Sirena"
         Assert.Equal(Uscita & ": Sirena - " & Uscita, Nodo(Doc, Uscita).Text)
+        Doc.optStatoUscita(1).PerformClick()
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Doc.txtArea(1).Text = "Cantina"
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA02")
@@ -221,6 +225,10 @@ Public Class DocumentWindowTests
         Assert.Equal("A02: Cantina", Nodo(Doc, "A02").Text)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Assert.Equal("02", Doc.txtArea(0).Text)
+        ' The DEFENDER's Stabile output shows its delay in h/m/s (frame 9) alone.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
+        Assert.True(Doc.optStatoUscita(1).Checked)
+        Assert.Equal({True, False, False, False}, {Doc.fraUscita(9).Visible, Doc.fraUscita(10).Visible, Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible})
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Linea)
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)
         Assert.Equal(CheckState.Checked, Doc.chkOpzioniLinea(5).CheckState)
