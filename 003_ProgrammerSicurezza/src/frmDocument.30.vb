@@ -159,9 +159,9 @@ Partial Friend Class frmDocument
         Select Case Index
             Case 0 'impulsi
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEXT
+                    Case PanelFamily.CE64
                         If LclLinea.Tipo = 9 Then 'tipo technical
-                            ' On NEXT technical lines (Tipo 9) pulses are kept between 1 and 4. A
+                            ' On CE64 technical lines (Tipo 9) pulses are kept between 1 and 4. A
                             ' 0 becomes 1 and anything above 4 becomes 4. Writing Value back
                             ' raises ValueChanged again with the clamped value.
                             If UpDownLinea(Index).Value >= UpDownLinea(0).Minimum And UpDownLinea(Index).Value <= 4 Then
@@ -178,7 +178,7 @@ Partial Friend Class frmDocument
                                 LclLinea.Impulsi = CShort(UpDownLinea(Index).Value)
                             End If
                         Else
-                            ' On all other NEXT lines and on SHADOW, 0 pulses becomes 1 with no
+                            ' On all other CE64 lines and on a DEFENDER, 0 pulses becomes 1 with no
                             ' upper cap.
                             If UpDownLinea(Index).Value = 0 Then
                                 LclLinea.Impulsi = 1
@@ -187,7 +187,7 @@ Partial Friend Class frmDocument
                                 LclLinea.Impulsi = CShort(UpDownLinea(Index).Value)
                             End If
                         End If
-                    Case PanelFamily.SHADOW
+                    Case PanelFamily.DEFENDER
                         If UpDownLinea(Index).Value = 0 Then
                             LclLinea.Impulsi = 1
                             UpDownLinea(Index).Value = LclLinea.Impulsi
@@ -199,9 +199,9 @@ Partial Friend Class frmDocument
                 End Select
             Case 1 'tempo integrazione
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEXT
+                    Case PanelFamily.CE64
                         ' Integration time is capped at 60 for technical lines, otherwise at the
-                        ' control's maximum. Families other than NEXT and SHADOW do not store it.
+                        ' control's maximum.
                         If LclLinea.Tipo = 9 Then
                             Temp = 60
                         Else
@@ -213,7 +213,7 @@ Partial Friend Class frmDocument
                             LclLinea.TempoIntegrazione = Temp
                             UpDownLinea(Index).Value = LclLinea.TempoIntegrazione
                         End If
-                    Case PanelFamily.SHADOW
+                    Case PanelFamily.DEFENDER
                         LclLinea.TempoIntegrazione = CShort(UpDownLinea(Index).Value)
                 End Select
             Case 2 'tempo ingresso
@@ -226,8 +226,8 @@ Partial Friend Class frmDocument
                 LclLinea.TRitardo = CByte(UpDownLinea(Index).Value)
             Case 5 'sensibilità
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEXT
-                        ' For NEXT panels the sensitivity is at least 4 and is rounded down to a
+                    Case PanelFamily.CE64
+                        ' For CE64 panels the sensitivity is at least 4 and is rounded down to a
                         ' multiple of 4: 11 becomes 8 and 2 becomes 4. Writing Value back
                         ' re-enters this handler with the adjusted value.
                         If UpDownLinea(Index).Value >= UpDownLinea(5).Minimum And UpDownLinea(Index).Value <= UpDownLinea(5).Maximum Then
@@ -239,10 +239,8 @@ Partial Friend Class frmDocument
                                 LclLinea.Sensibilità = CShort(UpDownLinea(Index).Value)
                             End If
                         End If
-                    Case PanelFamily.SHADOW
-                        ' SHADOW reads the displayed Text rather than Value. Families other than
-                        ' NEXT and SHADOW do not store sensitivity.
-                        LclLinea.Sensibilità = CShort(UpDownLinea(Index).Text)
+                    Case PanelFamily.DEFENDER
+                        LclLinea.Sensibilità = CShort(UpDownLinea(Index).Value)
                 End Select
         End Select
     End Sub

@@ -106,7 +106,10 @@ Partial Friend Class frmDocument
                     End If
                 Case "L"
                     RiempiCampiLinea()
-                    ' The option panel laid out for the type shown, as choosing the type lays it out.
+                    ' The sensitivity laid out for the line shown, as choosing it lays it out; then the
+                    ' option panel for the type shown, as choosing the type lays it out.
+                    mInitialized = True
+                    If Not LclLinea Is Nothing Then optSensibilità_CheckedChanged(optSensibilità(LclLinea.OptSens), EventArgs.Empty)
                     If Not LclLinea Is Nothing AndAlso TypeOf cmbTipoLinea.SelectedItem Is keyItem AndAlso CType(cmbTipoLinea.SelectedItem, keyItem).k = CStr(LclLinea.Tipo) Then
                         mInitialized = True
                         cmbTipoLinea_SelectedIndexChanged(cmbTipoLinea, EventArgs.Empty)

@@ -40,6 +40,19 @@ Public Class DocumentWindowTests
         Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True)
     End Sub
 
+    ''' <summary>
+    ''' On the line page, sensitivity mode 1 chosen; the pulses typed (and the box left), the
+    ''' sensitivity raised with its arrow. Returns the two values shown.
+    ''' </summary>
+    Private Shared Function Sensibilità(ByVal Doc As frmDocument) As Decimal()
+        Doc.optSensibilità(1).PerformClick()
+        Doc.UpDownLinea(0).Text = "3"
+        GetType(NumericUpDown).GetMethod("ValidateEditText", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.UpDownLinea(0), Nothing)
+        Doc.UpDownLinea(5).UpButton()
+        Assert.Equal(3D, Doc.UpDownLinea(0).Value)
+        Return {Doc.UpDownLinea(0).Value, Doc.UpDownLinea(5).Value}
+    End Function
+
     Private Shared Sub Tasto(ByVal Doc As frmDocument, ByVal Key As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New KeyEventArgs(Key)})
     End Sub
@@ -62,6 +75,8 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01").Nodes(0)
         Assert.True(Doc.picDocument(3).Visible)
         Assert.Equal(0, Doc.cmbTipoLinea.SelectedIndex)
+        Dim Linea As String = "L" & Strings.Right(Nodo(Doc, "LA01").Nodes(0).Text, 2)
+        Dim Valori As Decimal() = Sensibilità(Doc)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
         Assert.True(Doc.picDocument(11).Visible)
         Assert.Equal(Nodo(Doc, "PA01").Nodes.Count, Doc.lstPartArea.Items.Count)
@@ -78,6 +93,10 @@ Public Class DocumentWindowTests
         ' Stabile hides its delay and duration (frames 3, 4), and shows no DEFENDER frame over them.
         Doc.optStatoUscita(1).PerformClick()
         Assert.Equal({False, False, False}, {Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible, Doc.fraUscita(9).Visible})
+        ' The line shown again (File, Open takes no CE64 plant) shows the values it keeps.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Linea)
+        Assert.Equal({True, True}, {Doc.UpDownLinea(0).Visible, Doc.UpDownLinea(5).Visible})
+        Assert.Equal(Valori, {Doc.UpDownLinea(0).Value, Doc.UpDownLinea(5).Value})
         modCE64.CentraleCorrente.Modificato = False   ' the name set above: no save prompt on Close
         Doc.Close()
     End Sub
@@ -169,6 +188,7 @@ Public Class DocumentWindowTests
         Assert.True(Doc.picDocument(3).Visible)
         Doc.cmbTipoLinea.SelectedIndex = 2
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)    ' one of a DEFENDER monostable line's options
+        Dim Valori As Decimal() = Sensibilità(Doc)
         Doc.chkOpzioniLinea(5).CheckState = CheckState.Checked
         ' Two partitions of area 2, the first described on its page.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA02")
@@ -231,6 +251,8 @@ Public Class DocumentWindowTests
         Assert.Equal({True, False, False, False}, {Doc.fraUscita(9).Visible, Doc.fraUscita(10).Visible, Doc.fraUscita(3).Visible, Doc.fraUscita(4).Visible})
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Linea)
         Assert.True(Doc.chkOpzioniLinea(1).Enabled)
+        Assert.Equal({True, True}, {Doc.UpDownLinea(0).Visible, Doc.UpDownLinea(5).Visible})
+        Assert.Equal(Valori, {Doc.UpDownLinea(0).Value, Doc.UpDownLinea(5).Value})
         Assert.Equal(CheckState.Checked, Doc.chkOpzioniLinea(5).CheckState)
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Partizioni(0))
         Assert.Equal("Piano terra", Doc.txtPartizione(2).Text)
