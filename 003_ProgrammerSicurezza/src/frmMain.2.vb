@@ -302,6 +302,9 @@ Partial Friend Class frmMain
             End If
         End If
 
+        ' The panel's info from the session before is dropped before the session opens: what the
+        ' new one tells when it opens (the send waits for 3 or 114) is kept.
+        fmainform.InfoDaCentrale = 0
         ' A session is activated only when an operator code is active, either from before or from
         ' this login.
         If CodiceOperatoreAttivo Then
@@ -315,7 +318,6 @@ Partial Friend Class frmMain
         If RichiestaDiVerifica Then
             RichiestaDiVerifica = False
         End If
-        fmainform.InfoDaCentrale = 0
     End Sub
 
     Private Sub cmdOption_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOption.Click

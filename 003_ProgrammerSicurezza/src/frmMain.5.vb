@@ -169,7 +169,7 @@ Partial Friend Class frmMain
         LclCE64DRv.CE64TDrvStatoTastiera(NumKeyb)
     End Sub
     '-----------------------------------------------------
-    Public Sub InviaInfoModuli(ByRef NomeFile As String, ByVal NFamily As Integer, ByVal StrStato As Integer)
+    Public Sub InviaInfoModuli(ByVal NFamily As Integer, ByRef NomeFile As String, ByRef StrStato As String)
 
         LclCE64DRv.CE64TDrvNomeFile = NomeFile
         LclCE64DRv.CE64TDrvInviaModuli(NFamily)

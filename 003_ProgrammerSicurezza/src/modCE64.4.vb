@@ -67,6 +67,9 @@ Partial Module modCE64
 
             Case OpCodeConst.cnsInvioCompletoCE
 
+            Case OpCodeConst.O_SERIALS_MOD
+                ' The serials went first (IniziaInvioCompleto): the complete send follows.
+                fmainform.ReqDaEvadereDn = OpCodeConst.TEL_X_COMPLETA
 
             Case OpCodeConst.cnsInvioMODinamico
             
@@ -1366,18 +1369,17 @@ Partial Module modCE64
                     ' Every index the loop can reach falls into one of these groups.
                     NumeroDaScaricare = NumeroDaScaricare + 1
                     If NumeroDaScaricare <= Costanti.NMAX_UTENTI - 1 Then
-                        ' Users in this loop come from CentraleXScarico, while ScriviUtente is
-                        ' called on CentraleCorrente and user 0 came from CentraleCorrente.
-                        ' ToBeSend is cleared on the CentraleXScarico object.
-                        Utente = CentraleXScarico.Utenti.Item("XU" & VB6.Format(NumeroDaScaricare + 1, "00"))
+                        ' Users come from CentraleCorrente, whose ScriviUtente writes them, as
+                        ' user 0 did (the read's CentraleXScarico is gone once disconnected).
+                        Utente = CentraleCorrente.Utenti.Item("XU" & VB6.Format(NumeroDaScaricare + 1, "00"))
 
                     ElseIf NumeroDaScaricare > Costanti.NMAX_UTENTI - 1 And NumeroDaScaricare <= Costanti.NMAX_UTENTI + 7 Then
-                        Utente = CentraleXScarico.Utenti.Item("XM" & VB6.Format(NumeroDaScaricare + 1 - Costanti.NMAX_UTENTI, "0"))
+                        Utente = CentraleCorrente.Utenti.Item("XM" & VB6.Format(NumeroDaScaricare + 1 - Costanti.NMAX_UTENTI, "0"))
 
                     ElseIf NumeroDaScaricare = Costanti.NMAX_UTENTI + 8 Then
-                        Utente = CentraleXScarico.Utenti.Item("XTI")
+                        Utente = CentraleCorrente.Utenti.Item("XTI")
                     ElseIf NumeroDaScaricare = Costanti.NMAX_UTENTI + 9 Then
-                        Utente = CentraleXScarico.Utenti.Item("XTA")
+                        Utente = CentraleCorrente.Utenti.Item("XTA")
                     End If
 
                     If Utente.ToBeSend Then
@@ -2198,8 +2200,7 @@ Partial Module modCE64
 
                                 AzioneSelezionata = 1
                                 ' CentraleXScarico now refers to the same object as
-                                ' CentraleCorrente, and the user loop of a later send reads from
-                                ' it.
+                                ' CentraleCorrente, which the CRC read back fills.
                                 CentraleXScarico = CentraleCorrente
                                 'Setta Flag per inizio gestione scarico in centrale           
                                 PrimoAccesso = True
