@@ -211,7 +211,8 @@ Module SM_Scarico
             New ScaricoStepStruct(1, 146, ModWLDevFamilies.RemoteControl, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
             New ScaricoStepStruct(1, 146, ModWLDevFamilies.Keypad, 0, NMAXs.ModWLDevices, AddressOf ScaricaDevStructIFR, AddressOf LeggiDevStructIFR, DRV_MOD_EST_FILE, 1631),
             New ScaricoStepStruct(1, 147, 0, NMAXs.ModWLRCKeys, NMAXs.ModWLDevices, AddressOf ScaricaKeyStructIFR, AddressOf LeggiKeyStructIFR, DRV_MOD_EST_FILE, 1631),
-            New ScaricoStepStruct(1, 148, 0, 0, NMAXs.ModWLModules, AddressOf ScaricamodVirtStructIFR, AddressOf LeggiModVirtStructIFR, DRV_MOD_EST_FILE, 1631)
+            New ScaricoStepStruct(1, 148, 0, 0, NMAXs.ModWLModules, AddressOf ScaricamodVirtStructIFR, AddressOf LeggiModVirtStructIFR, DRV_MOD_EST_FILE, 1631),
+            New ScaricoStepStruct(1, 148, 1, 0, NMAXs.ModWLModules, AddressOf ScaricamodVirtStructIFR, AddressOf LeggiModVirtStructIFR, DRV_MOD_EST_FILE, 1631)
         }
     End Function
 

@@ -68,6 +68,7 @@ Module SM_invio
             AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
             AddTastiere(c)
             AddCanali(c)
+            AddWireless(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -170,6 +171,44 @@ Module SM_invio
                             Accoda(Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi), AddressOf InviaCanaleAD, Costanti.DRV_CANALE_FILE, n.Numero - 1, n, 1697, m, Secondo)
                         Next
                     End If
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A wireless receiver present and changed (CModuloWL), to its address, in the records its read
+    ''' takes (SM_Scarico's O_IFR_* steps): its configuration (144), the map of its devices (145),
+    ''' its input and output virtual modules (148), each device defined of sensors, outputs and
+    ''' remotes (146, family and index) and each key of a remote defined (147, as many as ScriviKey
+    ''' takes for its type).
+    ''' </summary>
+    Private Sub AddWireless(ByVal c As CCentrale)
+        Dim f As String = NEW_DRV_PATH & Costanti.DRV_MOD_EST_FILE
+        For Each m As CModuloEsterno In c.ModuliEsterni
+            If m.Presente AndAlso TypeOf m Is CModuloWL AndAlso m.ToBeSent Then
+                Dim w As CModuloWL = CType(m, CModuloWL)
+                Accoda(Sub(i) w.ScriviCommonConf(f, w.Numero, 0), AddressOf CModuloWL.InviaCommonConf, Costanti.DRV_MOD_EST_FILE, 0, Nothing, 1631, m)
+                Accoda(Sub(i) w.ScriviDevNum(f, w.Numero, 0), AddressOf CModuloWL.InviaDevNum, Costanti.DRV_MOD_EST_FILE, 0, Nothing, 1631, m)
+                For Each Famiglia As Byte In {ModWLDevFamilies.Sensor, ModWLDevFamilies.Siren}
+                    Dim fm As Byte = Famiglia
+                    For Each v As CModuloVirtuale In w.GetVirtModules(fm)
+                        Accoda(Sub(i) w.ScriviModVirt(f, w.Numero, fm, CByte(i)), AddressOf CModuloWL.InviaVirtMod, Costanti.DRV_MOD_EST_FILE, v.Index, Nothing, 1631, m)
+                    Next
+                Next
+                For Each Famiglia As Byte In {ModWLDevFamilies.Sensor, ModWLDevFamilies.Siren, ModWLDevFamilies.RemoteControl}
+                    Dim fm As Byte = Famiglia
+                    For Each d As CWLDevice In w.GetDevices({"s", "u", "t"}(fm))
+                        If d.Definito Then
+                            Accoda(Sub(i) w.ScriviDevice(f, w.Numero, fm, CByte(i)), AddressOf CModuloWL.InviaDevStruct, Costanti.DRV_MOD_EST_FILE, d.Numero - 1, Nothing, 1631, m)
+                            Dim t As Byte = 0
+                            While fm = ModWLDevFamilies.RemoteControl AndAlso w.ScriviKey(f, w.Numero, CByte(d.Numero - 1), t)
+                                Dim Tasto As Byte = t
+                                Accoda(Sub(i) w.ScriviKey(f, w.Numero, CByte(i), Tasto), AddressOf CModuloWL.InviaKeyStruct, Costanti.DRV_MOD_EST_FILE, d.Numero - 1, Nothing, 1631, m)
+                                t += CByte(1)
+                            End While
+                        End If
+                    Next
                 Next
             End If
         Next

@@ -55,7 +55,8 @@ Public Class PanelExchangeTests
     ''' added and sent. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank,
     ''' again: the line shows in its folder. The area renamed on that plant is sent and read back.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
-    ''' wireless receiver: a sensor added from its folder's popup is listed.
+    ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
+    ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
@@ -97,6 +98,16 @@ Public Class PanelExchangeTests
             Popup(doc, Nodo(doc, "A01").Nodes(0).Nodes(0))
             Main.mnuAddElement(0).PerformClick()
             Assert.Equal(1, doc.ListaSensoriWL.RowCount)
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "A01").Nodes(0).Nodes(0).Nodes(0)
+            doc.IFR_Sen_HA.Text = "12AB34-64"
+            GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(doc.IFR_Sen_HA, {EventArgs.Empty})
+            RunAction(Main.mnuDownLoad)
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
+            doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            doc.trvwCentrale.SelectedNode = Nodo(doc, "A01").Nodes(0).Nodes(0)
+            Assert.Equal("12AB34-64", doc.ListaSensoriWL.Rows(0).Cells(1).Value)
         End Using
     End Sub
 
