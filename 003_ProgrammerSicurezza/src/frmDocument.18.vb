@@ -199,7 +199,8 @@ Partial Friend Class frmDocument
 
             ' The module key is "O" plus the two-digit module number, for example "O03". If no
             ' module is found, the Enabled state of the check box stays as it was.
-            LclModulo = If(CentraleCorrente.ModuliOutput.Contains("O" & VB6.Format(LclUscita.ModuloUscite, "00")), CentraleCorrente.ModuliOutput.Item(("O" & VB6.Format(LclUscita.ModuloUscite, "00"))), Nothing)
+            Dim ChiaveModulo As String = "O" & VB6.Format(LclUscita.ModuloUscite, "00")
+            LclModulo = If(CentraleCorrente.ModuliOutput.Contains(ChiaveModulo), CentraleCorrente.ModuliOutput.Item(ChiaveModulo), Nothing)
             If Not LclModulo Is Nothing Then
                 If LclModulo.Escluso Then
                     chkEscluso(5).Enabled = False

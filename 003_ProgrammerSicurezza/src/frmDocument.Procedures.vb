@@ -111,7 +111,6 @@ Partial Friend Class frmDocument
                     mInitialized = True
                     If Not LclLinea Is Nothing Then optSensibilità_CheckedChanged(optSensibilità(LclLinea.OptSens), EventArgs.Empty)
                     If Not LclLinea Is Nothing AndAlso TypeOf cmbTipoLinea.SelectedItem Is keyItem AndAlso CType(cmbTipoLinea.SelectedItem, keyItem).k = CStr(LclLinea.Tipo) Then
-                        mInitialized = True
                         cmbTipoLinea_SelectedIndexChanged(cmbTipoLinea, EventArgs.Empty)
                     End If
                 Case "U"
