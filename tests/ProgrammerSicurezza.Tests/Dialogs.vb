@@ -163,6 +163,21 @@ Friend Module Dialogs
         ProgrammerSicurezza.modCE64.fmainform.mnuAddElement(0).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Ticks events (code, no item) on output 1's page. The output is first taken into area 1 with
+    ''' the area's outputs folder's "Aggiungi Uscita" (a DEFENDER's output page offers no area).
+    ''' </summary>
+    Friend Sub TickOutputEvents(ByVal Doc As ProgrammerSicurezza.frmDocument, ParamArray codici() As Integer)
+        If Nodo(Doc, "U01") Is Nothing Then
+            Popup(Doc, Nodo(Doc, "OA01"))
+            ProgrammerSicurezza.modCE64.fmainform.mnuAddElement(0).PerformClick()
+        End If
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "U01")
+        For Each codice As Integer In codici
+            ClickNode(Doc.trvwEvUscita(0), ProgrammerSicurezza.modCE64.FindNode(Doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
+        Next
+    End Sub
+
     ''' <summary>Closes every plant window with File, Chiudi; their changes are thrown away (no save question).</summary>
     Friend Sub CloseDocuments(ByVal main As ProgrammerSicurezza.frmMain)
         For Each plant As ProgrammerSicurezza.CCentrale In ProgrammerSicurezza.modCE64.ElencoCentrali.Elenco

@@ -199,21 +199,6 @@ Public Class PanelExchangeTests
         Return doc.trvwEvUscita(0).Nodes("EAU_LINEE").Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Allarme (tutte le linee)")
     End Function
 
-    ''' <summary>
-    ''' Ticks events (code, no item) on output 1's page. The output is first taken into area 1 with
-    ''' the area's outputs folder's "Aggiungi Uscita" (a DEFENDER's output page offers no area).
-    ''' </summary>
-    Private Sub TickOutputEvents(ByVal doc As frmDocument, ParamArray codici() As Integer)
-        If Nodo(doc, "U01") Is Nothing Then
-            Popup(doc, Nodo(doc, "OA01"))
-            Main.mnuAddElement(0).PerformClick()
-        End If
-        doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
-        For Each codice As Integer In codici
-            ClickNode(doc.trvwEvUscita(0), modCE64.FindNode(doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
-        Next
-    End Sub
-
     <Fact>
     Public Sub SentPlantReadsBackIntoANewPlant()
         Using panel As New StandInPanel(PanelCode, "--model", "3")

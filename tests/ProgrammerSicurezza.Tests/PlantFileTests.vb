@@ -119,13 +119,8 @@ Public Class PlantFileTests
         doc.trvwCentrale.SelectedNode = Nodo(doc, utente)
         doc.txtUtenti(1).Text = "Luca"
         doc.optTipoUtente(2).Checked = True
-        Popup(doc, Nodo(doc, "OA01"))
-        Main.mnuAddElement(0).PerformClick()
-        doc.trvwCentrale.SelectedNode = Nodo(doc, "U01")
+        TickOutputEvents(doc, 5, 7)
         doc.txtUscita(0).Text = "Sirena"
-        For Each codice As Integer In {5, 7}
-            ClickNode(doc.trvwEvUscita(0), modCE64.FindNode(doc.trvwEvUscita(0).Nodes, Chr(codice) & Chr(0), True), MouseButtons.Left)
-        Next
         Dialogs.AnswerFileDialog(file)
         Main.mnuEsporta.PerformClick()
         Dialogs.AnswerFileDialog(file)
