@@ -153,8 +153,9 @@ Public Class CE64Repository
                 If cartella = "" Then newfol = IO.Path.Combine(newfol, sPlantFolderPrefix & listOfPlants.Values(pl).Key)
 
                 If listOfPlants.Values(pl).Removed Then
-                    ' A plant flagged Removed has its folder deleted with all contents only here,
-                    ' on Save.
+                    ' A plant flagged Removed has its own repository folder deleted with all
+                    ' contents only here, on Save; never a folder the caller gives.
+                    newfol = IO.Path.Combine(GetRepositoryFolder(), sPlantFolderPrefix & listOfPlants.Values(pl).Key)
                     If IO.Directory.Exists(newfol) Then IO.Directory.Delete(newfol, True)
                     listOfPlants.RemoveAt(pl)
                     ' Step back so the plant that shifted into this slot is visited next.

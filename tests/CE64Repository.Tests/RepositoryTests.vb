@@ -174,6 +174,10 @@ Public Class RepositoryTests
         SaveAs003(repository, "A1", "Magazzino Nord", AddressOf FillFirst)
         SaveAs003(repository, "B2", "Villa Rossi", AddressOf FillSecond)
         Assert.True(repository.Remove("A1"))
+        ' A save into a folder of the caller's (003's XML export) leaves it: a removed plant's folder is its own.
+        Dim export As String = Directory.CreateDirectory(Path.Combine(Folder, "export")).FullName
+        repository.Save(export, "b.xml")
+        Assert.True(Directory.Exists(export))
         Assert.True(repository.Save())
         Assert.False(Directory.Exists(Path.Combine(Folder, "PSPLANT_A1")))
 

@@ -162,6 +162,22 @@ Public Class PlantFileTests
         AssertChanged(ExportThenImportFromTheMenus(Path.Combine(Folder, "impianto.txt")))
     End Sub
 
+    ''' <summary>XML exports into two folders, then a second into the same one: each leaves every file there.</summary>
+    <Fact>
+    Public Sub XmlExportsLeaveWhatTheirFoldersHold()
+        NewPlant()
+        Dim altra As String = Directory.CreateDirectory(Path.Combine(Folder, "altra", "sotto")).Parent.FullName
+        File.WriteAllText(Path.Combine(altra, "nota.txt"), "")
+        For Each f As String In {Path.Combine(Folder, "a.xml"), Path.Combine(altra, "b.xml"), Path.Combine(altra, "c.xml")}
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(f)
+                Main.mnuEsporta.PerformClick()
+            End Using
+        Next
+        Assert.Superset(New HashSet(Of String)({"a.dat", "a.xml"}), New HashSet(Of String)(Directory.GetFiles(Folder).Select(AddressOf Path.GetFileName)))
+        Assert.Superset(New HashSet(Of String)({"b.dat", "b.xml", "c.dat", "c.xml", "nota.txt"}), New HashSet(Of String)(Directory.GetFiles(altra).Select(AddressOf Path.GetFileName)))
+        Assert.True(Directory.Exists(Path.Combine(altra, "sotto")))
+    End Sub
+
     <Fact>
     Public Sub AnAreaAndAUserAreWrittenForThePanelAtTheLengthsTheSenderChecks()
         NewPlant()
