@@ -207,16 +207,20 @@ Partial Friend Class frmMain
                     New_Central.NomeFile = .FileName
                 End With
             End If
+            Dim Attiva As CCentrale = CentraleCorrente
             CentraleCorrente = ElencoCentrali.Aggiungi(New_Central)
             VisualizzaGaugeBar(True)
             If Not CentraleCorrente Is Nothing Then
                 CentraleCorrente.Carica(m_ProgressMonitor)
                 CentraleCorrente.VerificaDatiCaricati()
                 ' Only DEFENDER family panels are accepted. Any other loaded file is removed from the
-                ' panel list again after the message.
+                ' panel list again after the message; the plant current before it, and its model, are
+                ' then current again.
                 If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.DEFENDER Then
                     MsgBox(GetLocaleString(IDLingua, "str" & 1611), MsgBoxStyle.OkOnly, My.Application.Info.Title)
                     ElencoCentrali.Elimina(CentraleCorrente.Numero)
+                    CentraleCorrente = Attiva
+                    If Not Attiva Is Nothing Then AggiornaModello(Attiva.ModelloCentrale, Attiva.FirmWare)
                     VisualizzaGaugeBar(False)
                     Exit Sub
                 End If
@@ -424,7 +428,9 @@ Partial Friend Class frmMain
             New_Central.NomeExpFile = .FileName
         End With
         ' The panel is added to the list before import so that Importa works on the list entry,
-        ' which is removed again if the family check fails.
+        ' which is removed again if the family check fails; the plant current before it, and its
+        ' model, are then current again.
+        Dim Attiva As CCentrale = CentraleCorrente
         CentraleCorrente = ElencoCentrali.Aggiungi(New_Central)
         setSemTmr(2)
         setSemAgg(2)
@@ -436,6 +442,8 @@ Partial Friend Class frmMain
             If Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> Utils.PanelFamily.DEFENDER Then
                 MsgBox(GetLocaleString(IDLingua, "str" & 1611), MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 ElencoCentrali.Elimina(CentraleCorrente.Numero)
+                CentraleCorrente = Attiva
+                If Not Attiva Is Nothing Then AggiornaModello(Attiva.ModelloCentrale, Attiva.FirmWare)
                 fmainform.VisualizzaGaugeBar(False)
                 BkgrndActivity = False
                 Exit Sub

@@ -178,6 +178,45 @@ Public Class PlantFileTests
         Assert.True(Directory.Exists(Path.Combine(altra, "sotto")))
     End Sub
 
+    ''' <summary>
+    ''' A CE64 plant (as the command line's -OPN0 opens one) saved and exported, then closed; File, Apri
+    ''' of its .dat, then File, Importa of its .xml: each refused by its message. Returns the messages.
+    ''' </summary>
+    Private Function RefuseCE64Files() As List(Of String)
+        Main.CaricaImpianto(True, Pelromex.Utils.PanelModel.CE64T)
+        For Each m As ToolStripMenuItem In {Main.mnuSalva, Main.mnuEsporta}
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "ce64." & If(m Is Main.mnuSalva, "dat", "xml")))
+                m.PerformClick()
+            End Using
+        Next
+        Main.mnuChiudi.PerformClick()
+        Dim messaggi As New List(Of String)
+        For Each m As ToolStripMenuItem In {Main.mnuApri, Main.mnuImporta}
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "ce64." & If(m Is Main.mnuApri, "dat", "xml")))
+                WithDialogs(Nothing, Nothing, messaggi, Nothing, AddressOf m.PerformClick)
+            End Using
+        Next
+        Return messaggi
+    End Function
+
+    ''' <summary>With a DEFENDER plant open, after the refusals its pages and Salva are its own.</summary>
+    <Fact>
+    Public Sub RefusedFilesLeaveTheOpenPlantCurrent()
+        NewPlant()
+        Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
+        doc.txtArea(1).Text = "Garage"
+        Assert.Equal(Enumerable.Repeat("Il file non è di un modello supportato", 2), RefuseCE64Files())
+        doc.trvwCentrale.SelectedNode = doc.trvwCentrale.Nodes(0)
+        doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
+        Assert.Equal("Garage", doc.txtArea(1).Text)
+        Assert.Equal(Pelromex.Utils.PanelFamily.DEFENDER, Main.FamigliaCentrale)
+        Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "defender.dat"))
+            Main.mnuSalva.PerformClick()
+        End Using
+        Assert.True(File.Exists(Path.Combine(Folder, "defender.dat")))
+    End Sub
+
     <Fact>
     Public Sub AnAreaAndAUserAreWrittenForThePanelAtTheLengthsTheSenderChecks()
         NewPlant()
