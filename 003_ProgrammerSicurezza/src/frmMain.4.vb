@@ -446,6 +446,8 @@ Partial Friend Class frmMain
                 If Not Attiva Is Nothing Then AggiornaModello(Attiva.ModelloCentrale, Attiva.FirmWare)
                 fmainform.VisualizzaGaugeBar(False)
                 BkgrndActivity = False
+                setSemTmr(1)
+                setSemAgg(1)
                 Exit Sub
             End If
         End If

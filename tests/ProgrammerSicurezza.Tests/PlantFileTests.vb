@@ -217,6 +217,20 @@ Public Class PlantFileTests
         Assert.True(File.Exists(Path.Combine(Folder, "defender.dat")))
     End Sub
 
+    ''' <summary>With no plant open, after the refusals Connetti reads the panel; Disconnetti leaves File, Esci enabled.</summary>
+    <Fact>
+    Public Sub AfterTheRefusalsConnettiReadsThePanel()
+        CloseDocuments(Main)
+        RefuseCE64Files()
+        Using panel As New StandInPanel("123456", "--model", "3")
+            PointAt(Main, panel)
+            Connect(Main, "123456", Nothing, Nothing, Nothing, 30000)
+            Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Disconnect(Main)
+            Assert.True(Main.mnuEsci.Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnAreaAndAUserAreWrittenForThePanelAtTheLengthsTheSenderChecks()
         NewPlant()
