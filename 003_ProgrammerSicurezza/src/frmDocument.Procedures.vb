@@ -132,7 +132,22 @@ Partial Friend Class frmDocument
                 Case "T"
                     LclTastiera = CentraleCorrente.Tastiere(Chiave)
                     If Not LclTastiera Is Nothing Then
+                        ' Its number and address, as the modules' pages show theirs; the rest as
+                        ' the page's handlers store it (a bit a box, the button's index the value).
+                        txtTastiera(0).Text = LclTastiera.Numero.ToString("00")
+                        DipSwitch(Pagina).Indirizzo = LclTastiera.Numero
                         txtTastiera(1).Text = Trim(LclTastiera.Nome)
+                        chkEscluso(6).CheckState = IIf(LclTastiera.Escluso, CheckState.Checked, CheckState.Unchecked)
+                        For Each Casella As CheckBox In chkAreeTastiera
+                            Casella.Checked = (LclTastiera.AreeTastiera And 2 ^ chkAreeTastiera.GetIndex(Casella)) <> 0
+                        Next
+                        For Each Casella As CheckBox In chkBZTastiera
+                            Casella.Checked = (LclTastiera.Buzzer And 2 ^ chkBZTastiera.GetIndex(Casella)) <> 0
+                        Next
+                        optRLTastiera(LclTastiera.IlluminazioneTasti).Checked = True
+                        optRLLCD(LclTastiera.IlluminazioneLCD).Checked = True
+                        optRLLED(LclTastiera.LED).Checked = True
+                        optRLTime(LclTastiera.TempoIlluminazione).Checked = True
                         InitCmbSupertasto()
                     End If
                 Case "C"
@@ -292,6 +307,9 @@ Partial Friend Class frmDocument
 
     Private Sub AggiornaCheckBoxUscite(ByVal LclModulo As CModuloInOut)
         If LclModulo.Numero = NMAX_MODULI_OUTPUT Then LclModulo.NUscite = N_USCITE_ONBOARD
+        ' Its terminals ticked, as optNUscite_CheckedChanged stores them.
+        optNUscite(0).Checked = LclModulo.NUscite = 4
+        optNUscite(1).Checked = LclModulo.NUscite = 8
     End Sub
 
     ''' <summary>

@@ -152,6 +152,11 @@ Public Class DocumentWindowTests
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
+        ' Keypad 1 (found by a read from the panel) of area 2 as well, ticked on its page.
+        C.Tastiere("T01").Presente = True
+        NodoHW(Doc, "T01")
+        Doc.chkAreeTastiera(1).CheckState = CheckState.Checked
+        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
         ' Module 1 (found by a read from the panel) made a combiner on its page; its first
         ' channel in area 1, as a read sets it.
         C.GetMPE(1).Presente = True
@@ -267,6 +272,10 @@ Public Class DocumentWindowTests
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
         Assert.False(modCE64.CentraleCorrente.Modificato)
+        ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
+        NodoHW(Doc, "T01")
+        Assert.Equal({"01", "1", "True", "True", "False", "True", "True"}, {Doc.txtTastiera(0).Text, CStr(Doc.DipSwitch(6).Indirizzo), CStr(Doc.chkAreeTastiera(0).Checked), CStr(Doc.chkAreeTastiera(1).Checked), CStr(Doc.chkAreeTastiera(2).Checked), CStr(Doc.optRLLED(1).Checked), CStr(Doc.chkBZTastiera(4).Checked)})
+        modCE64.CentraleCorrente.Modificato = False   ' the hardware tree shown sets the combiner's receivers anew
         Doc.Close()
     End Sub
 

@@ -344,7 +344,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A panel with a keypad, an input module of 8 terminals, an output module and a LAN module read
     ''' into a new plant: the hardware tree shows them; the input module's page its address on the
-    ''' DIP switches and the lines the read tied to its terminals, after the board's 8.
+    ''' DIP switches and the lines the read tied to its terminals, after the board's 8; the output
+    ''' module's its terminals.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -365,6 +366,8 @@ Public Class PanelExchangeTests
                                 Next
                                 Assert.True(modCE64.CentraleCorrente.Uscite("U08").Definita)
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
+                                Assert.True(Doc.optNUscite(0).Checked)
                             End Sub)
         End Using
     End Sub
