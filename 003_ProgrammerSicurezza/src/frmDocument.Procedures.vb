@@ -195,7 +195,12 @@ Partial Friend Class frmDocument
                         optTipoAzione(LclAzione.Tipo).Checked = True
                     End If
                 Case "R"
-                    LclConnessione = CentraleCorrente.Connessioni(Chiave)
+                    ' A combiner module's connection ("R01-1") is its module's, as CArea hangs it.
+                    If Len(Chiave) > 3 Then
+                        LclConnessione = CType(CentraleCorrente.GetMPE(CInt(Strings.Right(Chiave, 1))), CCTBUS).Connessioni(Strings.Left(Chiave, 3))
+                    Else
+                        LclConnessione = CentraleCorrente.Connessioni(Chiave)
+                    End If
                     If Not LclConnessione Is Nothing Then
                         txtConnessione(1).Text = Trim(LclConnessione.Nome)
                         AssociaCanaliConn(-1)

@@ -342,14 +342,14 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A panel with a keypad, an input module of 8 terminals, an output module and a LAN module read
-    ''' into a new plant: the hardware tree shows them; the input module's page its address on the
-    ''' DIP switches and the lines the read tied to its terminals, after the board's 8; the output
-    ''' module's its terminals.
+    ''' A panel with a keypad, an input module of 8 terminals, an output module, a LAN module and a
+    ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
+    ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
+    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
-        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1")
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1", "--module", "dialler:2")
             AsAdministrator(Sub()
                                 Dim Doc As frmDocument = ReadPanel(panel)
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
@@ -368,6 +368,11 @@ Public Class PanelExchangeTests
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Assert.True(Doc.optNUscite(0).Checked)
+                                ' The dialler's receivers (defined once its module shows) in the plant's tree show their page.
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
+                                Dim Connessione As TreeNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
+                                Doc.trvwCentrale.SelectedNode = Connessione
+                                Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                             End Sub)
         End Using
     End Sub
