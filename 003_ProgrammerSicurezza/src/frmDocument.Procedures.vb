@@ -655,6 +655,7 @@ Partial Friend Class frmDocument
         Dim Partizione As CPartizione
         Dim Uscita As CUscita
         Dim Utente As CUtente
+        Dim Azione As CAzione
         Dim Modulo As CModuloInOut
         Dim ModuloWL As CModuloWL
         Dim Dispositivo As CWLDevice
@@ -708,6 +709,11 @@ Partial Friend Class frmDocument
                 Modulo = CentraleCorrente.PrimoModuloOutLibero
                 If Modulo Is Nothing Then Exit Sub
                 Aggiungi_MOD_OUT(Modulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+            Case "GA"
+                Azione = CentraleCorrente.PrimaAzioneNonDefinita(NumArea)
+                If Azione Is Nothing Then Exit Sub
+                Azione.Definita = True
+                Azione.AggiungiNodo(tvwCorr, Nodo)
             Case "sA", "uA", "tA", "kA"
                 ' A device of the wireless module whose number ends the folder's key, placed and
                 ' shown as the list's double-click places one; its line or output follows it.

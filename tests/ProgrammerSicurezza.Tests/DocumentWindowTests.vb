@@ -480,6 +480,25 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    ''' <summary>An administrator's CE64 tree: the area's actions folder adds an action from its popup, which shows its page.</summary>
+    <Fact>
+    Public Sub ACE64ActionIsAddedFromItsAreaFolder()
+        SignIn("ADMIN")
+        Try
+            Main.CaricaImpianto(True, Pelromex.Utils.PanelModel.CE64T)
+            Application.DoEvents()
+            Dim Doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
+            Popup(Doc, Nodo(Doc, "GA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Doc.trvwCentrale.SelectedNode = Assert.Single(Nodo(Doc, "GA01").Nodes)
+            Assert.True(Doc.picDocument(14).Visible)
+            modCE64.CentraleCorrente.Modificato = False
+            Doc.Close()
+        Finally
+            SignIn("INST")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AUserCodeAnotherUserHasIsRefused()
         Dim Doc As frmDocument = NuovoImpianto()
