@@ -132,7 +132,22 @@ Partial Friend Class frmDocument
                 Case "T"
                     LclTastiera = CentraleCorrente.Tastiere(Chiave)
                     If Not LclTastiera Is Nothing Then
+                        ' Its number and address, as the modules' pages show theirs; the rest as
+                        ' the page's handlers store it (a bit a box, the button's index the value).
+                        txtTastiera(0).Text = LclTastiera.Numero.ToString("00")
+                        DipSwitch(Pagina).Indirizzo = LclTastiera.Numero
                         txtTastiera(1).Text = Trim(LclTastiera.Nome)
+                        chkEscluso(6).CheckState = IIf(LclTastiera.Escluso, CheckState.Checked, CheckState.Unchecked)
+                        For Each Casella As CheckBox In chkAreeTastiera
+                            Casella.Checked = (LclTastiera.AreeTastiera And 2 ^ chkAreeTastiera.GetIndex(Casella)) <> 0
+                        Next
+                        For Each Casella As CheckBox In chkBZTastiera
+                            Casella.Checked = (LclTastiera.Buzzer And 2 ^ chkBZTastiera.GetIndex(Casella)) <> 0
+                        Next
+                        optRLTastiera(LclTastiera.IlluminazioneTasti).Checked = True
+                        optRLLCD(LclTastiera.IlluminazioneLCD).Checked = True
+                        optRLLED(LclTastiera.LED).Checked = True
+                        optRLTime(LclTastiera.TempoIlluminazione).Checked = True
                         InitCmbSupertasto()
                     End If
                 Case "C"
@@ -180,7 +195,12 @@ Partial Friend Class frmDocument
                         optTipoAzione(LclAzione.Tipo).Checked = True
                     End If
                 Case "R"
-                    LclConnessione = CentraleCorrente.Connessioni(Chiave)
+                    ' A combiner module's connection ("R01-1") is its module's, as CArea hangs it.
+                    If Len(Chiave) > 3 Then
+                        LclConnessione = CType(CentraleCorrente.GetMPE(CInt(Strings.Right(Chiave, 1))), CCTBUS).Connessioni(Strings.Left(Chiave, 3))
+                    Else
+                        LclConnessione = CentraleCorrente.Connessioni(Chiave)
+                    End If
                     If Not LclConnessione Is Nothing Then
                         txtConnessione(1).Text = Trim(LclConnessione.Nome)
                         AssociaCanaliConn(-1)
@@ -292,6 +312,9 @@ Partial Friend Class frmDocument
 
     Private Sub AggiornaCheckBoxUscite(ByVal LclModulo As CModuloInOut)
         If LclModulo.Numero = NMAX_MODULI_OUTPUT Then LclModulo.NUscite = N_USCITE_ONBOARD
+        ' Its terminals ticked, as optNUscite_CheckedChanged stores them.
+        optNUscite(0).Checked = LclModulo.NUscite = 4
+        optNUscite(1).Checked = LclModulo.NUscite = 8
     End Sub
 
     ''' <summary>
@@ -632,6 +655,7 @@ Partial Friend Class frmDocument
         Dim Partizione As CPartizione
         Dim Uscita As CUscita
         Dim Utente As CUtente
+        Dim Azione As CAzione
         Dim Modulo As CModuloInOut
         Dim ModuloWL As CModuloWL
         Dim Dispositivo As CWLDevice
@@ -685,6 +709,11 @@ Partial Friend Class frmDocument
                 Modulo = CentraleCorrente.PrimoModuloOutLibero
                 If Modulo Is Nothing Then Exit Sub
                 Aggiungi_MOD_OUT(Modulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+            Case "GA"
+                Azione = CentraleCorrente.PrimaAzioneNonDefinita(NumArea)
+                If Azione Is Nothing Then Exit Sub
+                Azione.Definita = True
+                Azione.AggiungiNodo(tvwCorr, Nodo)
             Case "sA", "uA", "tA", "kA"
                 ' A device of the wireless module whose number ends the folder's key, placed and
                 ' shown as the list's double-click places one; its line or output follows it.
