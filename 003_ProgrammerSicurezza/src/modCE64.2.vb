@@ -923,7 +923,9 @@ Partial Module modCE64
 
                         obj3 = CentraleXScarico.Partizioni("P" & Format(ListStep(1, Contatore) + 1, "00"))
 
-                        If obj3.Assegnata = True Then
+                        ' Every partition is asked, as the users are: only its own record tells
+                        ' whether it is assigned, and the read's new plant has none assigned.
+                        If obj3 IsNot Nothing Then
 
                             fmainform.ScaricaPartizione(ListStep(1, Contatore), NEW_DRV_PATH & "Partizione.dat", strMsg)
 
@@ -970,7 +972,7 @@ Partial Module modCE64
 
                                 obj3 = CentraleXScarico.Partizioni("P" & Format(ListStep(1, Contatore) + 1, "00"))
 
-                                If obj3.Assegnata = True Then
+                                If obj3 IsNot Nothing Then
 
                                     fmainform.ScaricaPartizione(ListStep(1, Contatore), NNomeFile, strMsg)
 

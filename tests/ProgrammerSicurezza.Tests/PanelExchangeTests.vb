@@ -52,10 +52,11 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
-    ''' added and sent. Disconnetti and Connetti again with the plant open: an output added to area
-    ''' 1 from its folder's popup is sent and stays in the tree. Once File, Chiudi has closed it,
-    ''' Connetti reads the panel, no longer blank, again: the line and the output show in their
-    ''' folders. The area renamed on that plant is sent and read back.
+    ''' added and sent, with a partition added to area 1. Disconnetti and Connetti again with the
+    ''' plant open: an output added to area 1 from its folder's popup is sent and stays in the tree.
+    ''' Once File, Chiudi has closed it, Connetti reads the panel, no longer blank, again: the line,
+    ''' the partition and the output show in their folders. The area renamed on that plant is sent
+    ''' and read back.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
     ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
     ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
@@ -74,9 +75,12 @@ Public Class PanelExchangeTests
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
                 Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "LA01").Nodes.Count)
                 Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "OA01").Nodes.Count)
+                Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "PA01").Nodes.Count)
                 Popup(doc, Nodo(doc, "LA01"))
                 Assert.True(Main.mnuAddElement(0).Enabled)
                 If i = 1 Then
+                    Main.mnuAddElement(0).PerformClick()
+                    Popup(doc, Nodo(doc, "PA01"))
                     Main.mnuAddElement(0).PerformClick()
                 Else
                     Main.mnuPopUpTree.HideDropDown()
