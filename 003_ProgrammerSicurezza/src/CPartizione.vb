@@ -334,8 +334,9 @@ Friend Class CPartizione
         Set(ByVal Value As Byte)
             ' The old value in mPartizione.Area must still be in place here: both the old and the
             ' new area get their CRC cleared and are marked for sending. It is only overwritten at
-            ' the end. The partition's own ToBeSend is not set.
+            ' the end. The partition's own record carries its area, so the partition is marked too.
             If mPartizione.Area <> Value Then
+                mPartizione.ToBeSend = True
                 If Not (mParent Is Nothing) AndAlso (mParent.EditEnabled) Then
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
                         Case PanelFamily.CE64

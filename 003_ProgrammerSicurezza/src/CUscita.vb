@@ -293,8 +293,10 @@ Partial Friend Class CUscita
         End Get
         Set(ByVal Value As Byte)
             ' Everything in this branch reads mUscita.Area before it is overwritten below, which
-            ' is how both the old and the new area get flagged.
+            ' is how both the old and the new area get flagged; the output's own record carries
+            ' its area, so the output is flagged too.
             If mUscita.Area <> Value AndAlso mParent IsNot Nothing Then
+                mUscita.ToBeSend = True
                 If mParent.EditEnabled Then
                     Dim tmpArea As CArea
                     Select Case GetFamigliaCentrale(mParent.ModelloCentrale)

@@ -52,11 +52,12 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' With no plant open, Connetti reads the panel into a new plant: a CE64's (model 0) has its
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
-    ''' added and sent, with a partition added to area 1. Disconnetti and Connetti again with the
-    ''' plant open: an output added to area 1 from its folder's popup is sent and stays in the tree.
-    ''' Once File, Chiudi has closed it, Connetti reads the panel, no longer blank, again: the line,
-    ''' the partition and the output show in their folders. The area renamed on that plant is sent
-    ''' and read back.
+    ''' added and sent, with area 2 and a partition added to area 1. Disconnetti and Connetti again
+    ''' with the plant open: an output added to area 1 from its folder's popup is sent and stays in
+    ''' the tree. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank, again:
+    ''' the line, the partition and the output show in their folders. The area renamed on that
+    ''' plant, the partition moved to area 2 on its page and a second output added from the popup
+    ''' alone are sent and read back.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
     ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
     ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
@@ -74,12 +75,13 @@ Public Class PanelExchangeTests
                 Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
                 Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "LA01").Nodes.Count)
-                Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "OA01").Nodes.Count)
-                Assert.Equal(Math.Min(i - 1, 1), Nodo(doc, "PA01").Nodes.Count)
+                Assert.Equal(i - 1, Nodo(doc, "OA01").Nodes.Count)
+                Assert.Equal(If(i = 2, 1, 0), Nodo(doc, "PA01").Nodes.Count)
                 Popup(doc, Nodo(doc, "LA01"))
                 Assert.True(Main.mnuAddElement(0).Enabled)
                 If i = 1 Then
                     Main.mnuAddElement(0).PerformClick()
+                    AggiungiArea(doc)
                     Popup(doc, Nodo(doc, "PA01"))
                     Main.mnuAddElement(0).PerformClick()
                 Else
@@ -88,6 +90,10 @@ Public Class PanelExchangeTests
                 If i = 2 Then
                     doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
                     doc.txtArea(1).Text = "Ingresso"
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "P01")
+                    doc.cmbPartArea.SelectedIndex = doc.cmbPartArea.FindString("A02")
+                    Popup(doc, Nodo(doc, "OA01"))
+                    Main.mnuAddElement(0).PerformClick()
                 End If
                 If i < 3 Then
                     Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -101,6 +107,7 @@ Public Class PanelExchangeTests
                     RunAction(Main.mnuDownLoad)
                     Assert.Equal(1, Nodo(doc, "OA01").Nodes.Count)
                 End If
+                If i = 3 Then Assert.Equal("P01", Nodo(doc, "PA02").Nodes(0).Name)
             Next
             Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
         End Using
