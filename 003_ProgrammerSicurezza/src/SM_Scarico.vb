@@ -177,6 +177,8 @@ Module SM_Scarico
             New ScaricoStepStruct(0, 12, 10, 0, NMAXs.None, AddressOf f.ScaricaInfoModuli, AddressOf LeggiInfoModuliNP, DRV_MOD_PRES_FILE, 1631),
             New ScaricoStepStruct(0, 137, 0, NMAXs.TagsGroups, NMAXs.None, AddressOf f.ScaricaChiaviElNP, AddressOf LeggiTagsNP, DRV_TAGS_FILE, 1649),
             New ScaricoStepStruct(0, 11, Tipi_nomi.Linee, NMAXs.NomiLinee, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Uscite, NMAXs.NomiUscite, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Partizioni, NMAXs.NomiPartizioni, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 11, Tipi_nomi.Utenti, NMAXs.NomiUtenti, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 116, 0, 0, NMAXs.Areas, AddressOf f.ScaricaAreaNP, AddressOf AggiornaAreaDaCentraleNP, DRV_AREA_FILE, 1650),
             New ScaricoStepStruct(0, 120, 0, 0, NMAXs.Partizioni, AddressOf f.ScaricaPartizioneNP, AddressOf AggiornaPartizioneDaCentraleNP, DRV_PART_FILE, 1651),

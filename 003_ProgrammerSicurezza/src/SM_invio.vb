@@ -47,7 +47,8 @@ Module SM_invio
 
     ''' <summary>
     ''' Queues the changed areas, partitions, lines, outputs and their events, users, then the names
-    ''' of lines and users, in that order. With nothing marked, Start goes straight to Fine.
+    ''' of lines, outputs, partitions and users, in that order. With nothing marked, Start goes
+    ''' straight to Fine.
     ''' </summary>
     Public Sub IniziaInvioCompletoSM()
         If ListStep Is Nothing Then
@@ -65,6 +66,8 @@ Module SM_invio
             AddEventiUscite(c)
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
             AddNomi(c, Tipi_nomi.Linee, SM_Scarico.NMAXs.NomiLinee)
+            AddNomi(c, Tipi_nomi.Uscite, SM_Scarico.NMAXs.NomiUscite)
+            AddNomi(c, Tipi_nomi.Partizioni, SM_Scarico.NMAXs.NomiPartizioni)
             AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
             AddTastiere(c)
             AddCanali(c)

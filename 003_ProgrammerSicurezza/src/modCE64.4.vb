@@ -395,10 +395,9 @@ Partial Module modCE64
                 End If
 
             Case OpCodeConst.O_NOMI
-                ' Count is a Byte, as in the input-module step. Stages 1 and 2 test and clear the
-                ' same flags, 2 and 4, so a send at Count 1 leaves nothing for stage 2.
-                ' NomiParca.dat goes out only when the step is entered at Count 2 with one of
-                ' those flags still set.
+                ' Count is a Byte, as in the input-module step. Each stage tests the flag its
+                ' table's setters raise: 1 the outputs' (NomiUAT.dat), 2 the partitions'
+                ' (NomiParca.dat).
                 Count = fmainform.Parametro1 + 1
 
                 'MODULI OUTPUT!!!!!
@@ -406,11 +405,10 @@ Partial Module modCE64
                 '////////////////////////////
                 'Invio Nomi Uscite Esistenti//
                 '///////////////////////////
-                If Count = 1 And (CentraleCorrente.ToBeSent_Nomi(2) Or CentraleCorrente.ToBeSent_Nomi(4)) Then
-                    ' The flags are cleared here, before ScriviNomi writes the file and before its
+                If Count = 1 And CentraleCorrente.ToBeSent_Nomi(1) Then
+                    ' The flag is cleared here, before ScriviNomi writes the file and before its
                     ' size is checked.
-                    CentraleCorrente.ToBeSent_Nomi(2) = False
-                    CentraleCorrente.ToBeSent_Nomi(4) = False
+                    CentraleCorrente.ToBeSent_Nomi(1) = False
 
                 ElseIf Count = 1 Then
                     Count = 2
@@ -419,9 +417,8 @@ Partial Module modCE64
                 '///////////////////////////
                 'Invio Nomi Uscite Da Nome//
                 '///////////////////////////
-                If Count = 2 And (CentraleCorrente.ToBeSent_Nomi(2) Or CentraleCorrente.ToBeSent_Nomi(4)) Then
+                If Count = 2 And CentraleCorrente.ToBeSent_Nomi(2) Then
                     CentraleCorrente.ToBeSent_Nomi(2) = False
-                    CentraleCorrente.ToBeSent_Nomi(4) = False
                 ElseIf Count = 2 Then
                     Count = 3
                 End If

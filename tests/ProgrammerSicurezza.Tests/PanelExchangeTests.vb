@@ -55,7 +55,8 @@ Public Class PanelExchangeTests
     ''' added and sent. Disconnetti and Connetti again with the plant open: an output added to area
     ''' 1 from its folder's popup is sent and stays in the tree. Once File, Chiudi has closed it,
     ''' Connetti reads the panel, no longer blank, again: the line and the output show in their
-    ''' folders. The area renamed on that plant is sent and read back.
+    ''' folders. The area and the output renamed on that plant, and a partition added and named
+    ''' before, are sent and read back with their names.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
     ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
     ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
@@ -84,6 +85,8 @@ Public Class PanelExchangeTests
                 If i = 2 Then
                     doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
                     doc.txtArea(1).Text = "Ingresso"
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "OA01").Nodes(0)
+                    doc.txtUscita(0).Text = "Sirena"
                 End If
                 If i < 3 Then
                     Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -94,11 +97,16 @@ Public Class PanelExchangeTests
                     Connect(PanelCode)
                     Popup(doc, Nodo(doc, "OA01"))
                     Main.mnuAddElement(0).PerformClick()
+                    Popup(doc, Nodo(doc, "PA01"))
+                    Main.mnuAddElement(0).PerformClick()
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "PA01").Nodes(0)
+                    doc.txtPartizione(1).Text = "Notte"
                     RunAction(Main.mnuDownLoad)
                     Assert.Equal(1, Nodo(doc, "OA01").Nodes.Count)
                 End If
             Next
-            Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
+            Dim c3 As CCentrale = modCE64.CentraleCorrente
+            Assert.Equal({"Ingresso", "Sirena", "Notte"}, {c3.Aree("A01").Nome, c3.Uscite("U01").Nome, c3.Partizioni("P01").Nome})
         End Using
         Using panel As New StandInPanel(PanelCode, "--model", "7")
             PointAt(Main, panel)
@@ -234,12 +242,20 @@ Public Class PanelExchangeTests
             Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
             Assert.True(doc.optStatoUscita(1).Checked)
 
-            ' An area renamed on the plant read is sent and read back.
+            ' An area and output 1 renamed on the plant read, and a partition added and named, are
+            ' sent and read back.
+            doc.txtUscita(0).Text = "Sirena"
             doc.trvwCentrale.SelectedNode = Nodo(doc, "A02")
             doc.txtArea(1).Text = "Cantina"
+            Popup(doc, Nodo(doc, "PA02"))
+            Main.mnuAddElement(0).PerformClick()
+            Dim partizione As String = Nodo(doc, "PA02").Nodes(0).Name
+            doc.trvwCentrale.SelectedNode = Nodo(doc, partizione)
+            doc.txtPartizione(1).Text = "Notte"
             RunAction(Main.mnuDownLoad)
             ReadIntoNewPlant()
-            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
+            c = modCE64.CentraleCorrente
+            Assert.Equal({"Cantina", "Sirena", "Notte"}, {c.Aree("A02").Nome, c.Uscite("U01").Nome, c.Partizioni(partizione).Nome})
         End Using
     End Sub
 
