@@ -54,10 +54,10 @@ Public Class PanelExchangeTests
     ''' model's areas, partitions, lines and users, and its line folder offers to add a line: one is
     ''' added and sent, with area 2 and a partition added to area 1. Disconnetti and Connetti again
     ''' with the plant open: an output added to area 1 from its folder's popup is sent and stays in
-    ''' the tree. Once File, Chiudi has closed it, Connetti reads the panel, no longer blank, again:
-    ''' the line, the partition and the output show in their folders. The area renamed on that
-    ''' plant, the partition moved to area 2 on its page and a second output added from the popup
-    ''' alone are sent and read back.
+    ''' the tree, and the partition is named. Once File, Chiudi has closed it, Connetti reads the
+    ''' panel, no longer blank, again: the line, the partition and the output show in their folders.
+    ''' The area and the output renamed on that plant, the partition moved to area 2 on its page and
+    ''' a second output added from the popup alone are sent and read back, with their names.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
     ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
     ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
@@ -92,6 +92,8 @@ Public Class PanelExchangeTests
                     doc.txtArea(1).Text = "Ingresso"
                     doc.trvwCentrale.SelectedNode = Nodo(doc, "P01")
                     doc.cmbPartArea.SelectedIndex = doc.cmbPartArea.FindString("A02")
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "OA01").Nodes(0)
+                    doc.txtUscita(0).Text = "Sirena"
                     Popup(doc, Nodo(doc, "OA01"))
                     Main.mnuAddElement(0).PerformClick()
                 End If
@@ -104,12 +106,15 @@ Public Class PanelExchangeTests
                     Connect(PanelCode)
                     Popup(doc, Nodo(doc, "OA01"))
                     Main.mnuAddElement(0).PerformClick()
+                    doc.trvwCentrale.SelectedNode = Nodo(doc, "PA01").Nodes(0)
+                    doc.txtPartizione(1).Text = "Notte"
                     RunAction(Main.mnuDownLoad)
                     Assert.Equal(1, Nodo(doc, "OA01").Nodes.Count)
                 End If
                 If i = 3 Then Assert.Equal("P01", Nodo(doc, "PA02").Nodes(0).Name)
             Next
-            Assert.Equal("Ingresso", modCE64.CentraleCorrente.Aree("A01").Nome)
+            Dim c3 As CCentrale = modCE64.CentraleCorrente
+            Assert.Equal({"Ingresso", "Sirena", "Notte"}, {c3.Aree("A01").Nome, c3.Uscite("U01").Nome, c3.Partizioni("P01").Nome})
         End Using
         Using panel As New StandInPanel(PanelCode, "--model", "7")
             PointAt(Main, panel)
@@ -245,12 +250,20 @@ Public Class PanelExchangeTests
             Assert.Equal(1, EventoTutteLeLinee(doc).ImageIndex)
             Assert.True(doc.optStatoUscita(1).Checked)
 
-            ' An area renamed on the plant read is sent and read back.
+            ' An area and output 1 renamed on the plant read, and a partition added and named, are
+            ' sent and read back.
+            doc.txtUscita(0).Text = "Sirena"
             doc.trvwCentrale.SelectedNode = Nodo(doc, "A02")
             doc.txtArea(1).Text = "Cantina"
+            Popup(doc, Nodo(doc, "PA02"))
+            Main.mnuAddElement(0).PerformClick()
+            Dim partizione As String = Nodo(doc, "PA02").Nodes(0).Name
+            doc.trvwCentrale.SelectedNode = Nodo(doc, partizione)
+            doc.txtPartizione(1).Text = "Notte"
             RunAction(Main.mnuDownLoad)
             ReadIntoNewPlant()
-            Assert.Equal("Cantina", modCE64.CentraleCorrente.Aree("A02").Nome)
+            c = modCE64.CentraleCorrente
+            Assert.Equal({"Cantina", "Sirena", "Notte"}, {c.Aree("A02").Nome, c.Uscite("U01").Nome, c.Partizioni(partizione).Nome})
         End Using
     End Sub
 
