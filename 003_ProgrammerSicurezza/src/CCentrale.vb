@@ -399,6 +399,14 @@ Friend Class CCentrale
         End Get
     End Property
 
+    ''' <summary>The connections of the external module at this address (a CT-BUS dialler), or the panel's own.</summary>
+    Private ReadOnly Property ConnessioniModulo(ByVal Indirizzo As Integer) As Collection
+        Get
+            Dim m As CModuloEsterno = GetMPE(Indirizzo)
+            Return If(TypeOf m Is CCTBUS, CType(m, CCTBUS).Connessioni, mConnessioni)
+        End Get
+    End Property
+
     Private Shared Function Chiave(ByVal Prefisso As String, ByVal n As Integer) As String
         Return Prefisso & Format(n, "00")
     End Function
@@ -2286,46 +2294,51 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Connection record (35 bytes): index, defined, area, phone number 3 (30).
+    ''' Connection record (35 bytes; a DEFENDER's O_RUBRICA_STRUCT_B, 36): index, defined, area,
+    ''' phone number 3 (30), as AggiornaRubricaDaCentraleNP reads it; of the CT-BUS module at
+    ''' Indirizzo, the panel's own for any other.
     ''' </summary>
-    Public Sub ScriviConnessione(ByVal Indice As Integer)
+    Public Sub ScriviConnessione(ByVal Indice As Integer, Optional ByVal Indirizzo As Integer = -1)
         Dim b(34) As Byte
-        Dim r As CConnessione = mConnessioni(Chiave("R", Indice + 1))
+        Dim r As CConnessione = ConnessioniModulo(Indirizzo)(Chiave("R", Indice + 1))
         b(0) = Indice
         b(1) = IIf(r.Definita, 1, 0)
         b(2) = r.Area
         PutTesto(b, 3, r.NumeroTelefonico, 30)
-        ScriviRichiesta(DRV_CONN_FILE, 16, b)
+        ScriviRecord(DRV_CONN_FILE, 16, 127, 36, b)
     End Sub
 
     Public Sub AggiornaRubricaDaCentrale()
         AggiornaRubricaDaCentraleNP()
     End Sub
 
-    Public Sub AggiornaRubricaDaCentraleNP()
+    ''' <summary>A connection from the panel, of the CT-BUS module at Indirizzo (the panel's own for any other).</summary>
+    Public Sub AggiornaRubricaDaCentraleNP(Optional ByVal Indirizzo As Integer = -1)
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_CONN_FILE)
         If b Is Nothing OrElse b.Length < 33 Then Exit Sub
-        If Not mConnessioni.Contains(Chiave("R", b(0) + 1)) Then Exit Sub
-        Dim r As CConnessione = mConnessioni(Chiave("R", b(0) + 1))
+        If Not ConnessioniModulo(Indirizzo).Contains(Chiave("R", b(0) + 1)) Then Exit Sub
+        Dim r As CConnessione = ConnessioniModulo(Indirizzo)(Chiave("R", b(0) + 1))
         r.Definita = b(1) <> 0
         r.Area = b(2)
         r.NumeroTelefonico = Trim(GetTesto(b, 3, 30))
     End Sub
 
     ''' <summary>
-    ''' Dialler options (68 bytes): prefix, receiving centre, the eight connection bytes, area
-    ''' options.
+    ''' Dialler options (68 bytes; a DEFENDER's O_COMB_OPT_STRUCT_B, 58): prefix, receiving
+    ''' centre, the eight connection bytes, the area options' low byte, as AggiornaDialler reads
+    ''' them; of the CT-BUS module at Indirizzo, the panel's own for any other.
     ''' </summary>
-    Public Sub ScriviDialler()
+    Public Sub ScriviDialler(Optional ByVal Indirizzo As Integer = -1)
+        Dim d As CDialler = If(TypeOf GetMPE(Indirizzo) Is CCTBUS, CType(GetMPE(Indirizzo), CCTBUS).Dialler, mDialler)
         Dim b(67) As Byte
         Dim i As Integer
-        b(0) = mDialler.Prefisso
-        b(1) = mDialler.IndCentrale
+        b(0) = d.Prefisso
+        b(1) = d.IndCentrale
         For i = 1 To 8
-            b(1 + i) = mDialler.Connessioni(i)
+            b(1 + i) = d.Connessioni(i)
         Next i
-        b(10) = mDialler.OpzioniArea
-        ScriviRichiesta(DRV_DIALLER_FILE, 19, b)
+        b(10) = d.OpzioniArea And &HFF
+        ScriviRecord(DRV_DIALLER_FILE, 19, 133, 58, b)
     End Sub
 
     Private Sub AggiornaDialler(ByVal d As CDialler, ByVal NomeFileCompleto As String)

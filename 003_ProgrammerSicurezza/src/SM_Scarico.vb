@@ -1460,7 +1460,7 @@ Module SM_Scarico
     End Function
 
     Public Function AggiornaRubricaDaCentraleNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
-        CentraleXScarico.AggiornaRubricaDaCentraleNP()
+        CentraleXScarico.AggiornaRubricaDaCentraleNP(SCSM.CurrentStep.ModuleAddress)
         Return True
     End Function
 

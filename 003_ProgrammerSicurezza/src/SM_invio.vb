@@ -157,16 +157,22 @@ Module SM_invio
     End Sub
 
     ''' <summary>
-    ''' The changed AD channels (type 0) of each CT-BUS module present, in their two records (Par 0
-    ''' and 1), to the module's address.
+    ''' Of each CT-BUS module present, to its address: its dialler (O_COMB_OPT_STRUCT_B) and each
+    ''' phone book connection (O_RUBRICA_STRUCT_B) changed, as SM_Scarico's dialler steps read
+    ''' them, and the changed AD channels (type 0) in their two records (Par 0 and 1).
     ''' </summary>
     Private Sub AddCanali(ByVal c As CCentrale)
         For Each m As CModuloEsterno In c.ModuliEsterni
             If m.Presente AndAlso TypeOf m Is CCTBUS Then
+                Dim Indirizzo As Integer = m.Numero
+                Dim d As CDialler = CType(m, CCTBUS).Dialler
+                If d.ToBeSend Then Accoda(Sub(i) c.ScriviDialler(Indirizzo), AddressOf fmainform.InviaDiallerNP, Costanti.DRV_DIALLER_FILE, 0, d, 1696, m)
+                For Each r As CConnessione In CType(m, CCTBUS).Connessioni
+                    If r.ToBeSend Then Accoda(Sub(i) c.ScriviConnessione(i, Indirizzo), AddressOf fmainform.InviaRubricaNP, Costanti.DRV_CONN_FILE, r.Numero - 1, r, 1698, m)
+                Next
                 For Each n As CCanale In CType(m, CCTBUS).Canali
                     If n.ToBeSend And n.Tipo = 0 Then
                         For Secondo As Integer = 0 To 1
-                            Dim Indirizzo As Integer = m.Numero
                             Dim Eventi As Boolean = Secondo = 1
                             Accoda(Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi), AddressOf InviaCanaleAD, Costanti.DRV_CANALE_FILE, n.Numero - 1, n, 1697, m, Secondo)
                         Next

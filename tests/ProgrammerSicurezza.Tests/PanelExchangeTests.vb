@@ -393,8 +393,9 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A CT-BUS dialler read from the panel, whose memory holds its first channel in area 1: an event
     ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
-    ''' login) is sent to the module and read back into a new plant (a read asks the module's 32
-    ''' channels and 64 receivers: about 25 seconds).
+    ''' login) and a prefix typed on the dialler's page are sent to the module and read back once
+    ''' File, Chiudi and Connetti have read the panel again (a read asks the module's 32 channels
+    ''' and 64 receivers: about 25 seconds).
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelEventSurvivesSendAndReadBack()
@@ -409,10 +410,18 @@ Public Class PanelExchangeTests
             ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
             Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
             ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
+            Dim Dialler As String = "D" & Doc.trvwCentrale.Nodes(0).Name & "2"
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
+            Doc.txtDialler(1).Text = "7"
             RunAction(Main.mnuDownLoad)
 
-            ReadIntoNewPlant()
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
             Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(2)("N01").GetEventiCanale(0))
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
+            Assert.Equal("7", Doc.txtDialler(1).Text)
         End Using
         File.Delete(Memoria)
     End Sub
