@@ -49,6 +49,8 @@ namespace PanelStandIn
         /// <summary>The board's own lines and outputs, which come before those of the modules (003's N_LINEE_ONBOARD, N_USCITE_ONBOARD).</summary>
         public const int BOARD_LINES = 8;
         public const int BOARD_OUTPUTS = 4;
+        /// <summary>The module number 003 gives the board's outputs (NMAX_MODULI_OUTPUT).</summary>
+        public const byte BOARD_OUTPUT_MODULE = 8;
 
         /// <summary>
         /// The blocks that 003 reads and writes at an external module's address (SM_Scarico's steps
@@ -104,7 +106,9 @@ namespace PanelStandIn
         /// version), a hybrid's wireless receiver (its general configuration as
         /// CModuloWL.leggiCommonConf reads the panel's own: model 2, then as many sensors as the
         /// lines after the board's, which it reads neither as 16 nor as 40, 4 outputs, 16 remotes),
-        /// and the lines and outputs on the modules' terminals: after the board's, module
+        /// the board's outputs (module BOARD_OUTPUT_MODULE, terminals 1 to 4, as
+        /// CCentrale.ImpostaUsciteOnBoard ties them; a CE64's O_USCITA_STRUCT starts alike), and
+        /// the lines and outputs on the modules' terminals: after the board's, module
         /// by module in address order, as CCentrale.AssociaMorsetto ties them (index, defined, type,
         /// area, module, terminal). Null for any other.
         /// </summary>
@@ -144,10 +148,20 @@ namespace PanelStandIn
                     r[3] = 4;
                     r[4] = 16;
                     return r;
+                case O_USCITA_STRUCT:
                 case O_LINEA_B:
                 case O_USCITA_B:
                     bool lines = kind.Opcode == O_LINEA_B;
                     int n = p[0] - (lines ? BOARD_LINES : BOARD_OUTPUTS);
+                    if (!lines && n < 0)
+                    {
+                        r[0] = p[0];
+                        r[1] = 1;
+                        r[3] = BOARD_OUTPUT_MODULE;
+                        r[4] = (byte)(p[0] + 1);
+                        return r;
+                    }
+                    if (kind.Opcode == O_USCITA_STRUCT) return null;
                     foreach (PanelModule m in Modules.Where(m => m.Family == (lines ? PanelModule.INPUTS : PanelModule.OUTPUTS)).OrderBy(m => m.Address))
                     {
                         if (n >= 0 && n < m.Terminals)

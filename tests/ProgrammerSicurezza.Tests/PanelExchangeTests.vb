@@ -395,7 +395,8 @@ Public Class PanelExchangeTests
     ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
     ''' login) and a prefix typed on the dialler's page are sent to the module and read back once
     ''' File, Chiudi and Connetti have read the panel again (a read asks the module's 32 channels
-    ''' and 64 receivers: about 25 seconds).
+    ''' and 64 receivers: about 25 seconds). Output 1, taken into area 1, is sent with them; the
+    ''' board's output 2, never sent, is still on the panel: the area's outputs folder adds it.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelEventSurvivesSendAndReadBack()
@@ -410,6 +411,7 @@ Public Class PanelExchangeTests
             ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
             Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
             ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
+            TickOutputEvents(Doc, 5)
             Dim Dialler As String = "D" & Doc.trvwCentrale.Nodes(0).Name & "2"
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
             Doc.txtDialler(1).Text = "7"
@@ -422,6 +424,9 @@ Public Class PanelExchangeTests
             Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
             Assert.Equal("7", Doc.txtDialler(1).Text)
+            Popup(Doc, Nodo(Doc, "OA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Assert.NotNull(Nodo(Doc, "U02"))
         End Using
         File.Delete(Memoria)
     End Sub
