@@ -579,9 +579,13 @@ namespace PanelStandIn
                         && (pair == null || inPair(kv.Key, pair)))
                         .OrderBy(kv => kv.Key, StringComparer.Ordinal).Select(kv => kv.Value);
                     // A CE64's input modules (pair 40) have records whether installed or not, as a panel's
-                    // do: 003 reads them, and with them defines the board's lines, before the lines.
+                    // do: 003 reads them, and with them defines the board's lines, before the lines. The
+                    // module info (pair 39), which 003 reads only when the pair differs, has the installed
+                    // modules' families.
                     byte[] modules = w.Length == 0 && length == L_CRC_REQ_B ? moduleSection(k)
-                        : pair != null && pair[0] == O_MOD_IN_OUT ? moduleRecord(FindBlock(O_MODULI), new[] { PanelModule.INPUTS }, PANEL_ADDRESS) : null;
+                        : pair != null && pair[0] == O_MOD_IN_OUT ? moduleRecord(FindBlock(O_MODULI), new[] { PanelModule.INPUTS }, PANEL_ADDRESS)
+                        : pair != null && pair[0] == O_MODULI && Modules.Count > 0 ? Modules.Select(m => m.Family).Distinct()
+                            .SelectMany(f => moduleRecord(FindBlock(O_MODULI), new[] { f }, PANEL_ADDRESS)).ToArray() : null;
                     foreach (byte[] record in modules == null ? records : records.Concat(new[] { modules }))
                     {
                         any = true;

@@ -118,6 +118,12 @@ namespace PanelStandIn
             switch (kind.Opcode)
             {
                 case O_MODULI:
+                    // A CE64's is a bitmap, a bit a module at its address, as CCentrale.LeggiInfoModuli reads it.
+                    if (OldProtocol)
+                    {
+                        foreach (PanelModule m in Modules.Where(m => m.Family == p[0])) r[m.Address / 8] |= (byte)(1 << (m.Address % 8));
+                        return r;
+                    }
                     r[0] = p[0];
                     for (int a = 0; 2 * a + 2 < r.Length; a++)
                     {

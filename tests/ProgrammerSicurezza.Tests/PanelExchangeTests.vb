@@ -344,7 +344,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A panel with a keypad, an input module of 8 terminals, an output module and a LAN module read
     ''' into a new plant: the hardware tree shows them; the input module's page its address on the
-    ''' DIP switches and the lines the read tied to its terminals, after the board's 8.
+    ''' DIP switches and the lines the read tied to its terminals, after the board's 8. A CE64's input
+    ''' module at address 2, read by Connetti with no plant open, shows the same way.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -365,6 +366,19 @@ Public Class PanelExchangeTests
                                 Next
                                 Assert.True(modCE64.CentraleCorrente.Uscite("U08").Definita)
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
+                            End Sub)
+        End Using
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
+            PointAt(Main, panel)
+            AsAdministrator(Sub()
+                                CloseDocuments(Main)
+                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                                Connect(PanelCode)
+                                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.True(Doc.picDocument(4).Visible)
+                                Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
                             End Sub)
         End Using
     End Sub
