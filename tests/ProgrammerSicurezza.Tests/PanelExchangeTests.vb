@@ -369,7 +369,8 @@ Public Class PanelExchangeTests
     ''' A panel with a keypad, an input module of 8 terminals, an output module, a LAN module and a
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
-    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page.
+    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page. A
+    ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -399,6 +400,19 @@ Public Class PanelExchangeTests
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                             End Sub)
         End Using
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
+            PointAt(Main, panel)
+            AsAdministrator(Sub()
+                                CloseDocuments(Main)
+                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                                Connect(PanelCode)
+                                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.True(Doc.picDocument(4).Visible)
+                                Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
+                            End Sub)
+        End Using
     End Sub
 
     ''' <summary>
@@ -425,8 +439,10 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A CT-BUS dialler read from the panel, whose memory holds its first channel in area 1: an event
     ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
-    ''' login) is sent to the module and read back into a new plant (a read asks the module's 32
-    ''' channels and 64 receivers: about 25 seconds).
+    ''' login) and a prefix typed on the dialler's page are sent to the module and read back once
+    ''' File, Chiudi and Connetti have read the panel again (a read asks the module's 32 channels
+    ''' and 64 receivers: about 25 seconds). Output 1, taken into area 1, is sent with them; the
+    ''' board's output 2, never sent, is still on the panel: the area's outputs folder adds it.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelEventSurvivesSendAndReadBack()
@@ -441,10 +457,22 @@ Public Class PanelExchangeTests
             ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
             Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
             ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
+            TickOutputEvents(Doc, 5)
+            Dim Dialler As String = "D" & Doc.trvwCentrale.Nodes(0).Name & "2"
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
+            Doc.txtDialler(1).Text = "7"
             RunAction(Main.mnuDownLoad)
 
-            ReadIntoNewPlant()
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
             Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(2)("N01").GetEventiCanale(0))
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
+            Assert.Equal("7", Doc.txtDialler(1).Text)
+            Popup(Doc, Nodo(Doc, "OA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Assert.NotNull(Nodo(Doc, "U02"))
         End Using
         File.Delete(Memoria)
     End Sub
