@@ -1541,22 +1541,28 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' The hardware tree: the root, then every input and output module, keypad, inserter, audio
-    ''' module and external module (each adds itself only when present).
+    ''' The hardware tree: the root, then the folders of the input modules, output modules and
+    ''' keypads (the kind's letter and the root's key, "IY01", "OY01", "TY01": the folders that the
+    ''' popup, the list view and a drop add them to), each holding those present and named as the
+    ''' report section that lists them; then every inserter, audio module and external module (each
+    ''' adds itself only when present).
     ''' </summary>
     Public Sub AggiungiNodoHW(ByVal frmKey As Short, ByRef tvwCorr As System.Windows.Forms.TreeView)
-        Dim Radice As System.Windows.Forms.TreeNode
+        Dim Radice, Ingressi, Uscite, Tastiere As System.Windows.Forms.TreeNode
         Radice = tvwCorr.Nodes.Add(ID_CENTRALE & Format(frmKey, "00"), Pelromex.Utils.GetModelloCentraleString(mModello) & " : " & mNome, 0)
-        For Each m As CModuloInOut In mModuliInput : m.AggiungiNodo(tvwCorr, Radice) : Next
-        For Each m As CModuloInOut In mModuliOutput : m.AggiungiNodo(tvwCorr, Radice) : Next
+        Ingressi = Radice.Nodes.Add("I" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1923)), 3)    'Moduli linee (RPT_MOD_IN_PRESENTI)
+        Uscite = Radice.Nodes.Add("O" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1924)), 3)      'Moduli uscite (RPT_MOD_OUT_PRESENTI)
+        Tastiere = Radice.Nodes.Add("T" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1921)), 14)   'Tastiere (RPT_TASTIERE_PRESENTI)
+        For Each m As CModuloInOut In mModuliInput : m.AggiungiNodo(tvwCorr, Ingressi) : Next
+        For Each m As CModuloInOut In mModuliOutput : m.AggiungiNodo(tvwCorr, Uscite) : Next
         ' Under a module's node, the lines or outputs tied to its terminals, as its page ties them.
         For Each l As CLinea In mLinee
-            If l.Ingresso > 0 Then l.AggiungiNodo(tvwCorr, modCE64.FindNode(Radice.Nodes, Chiave("I", l.ModuloIngressi), False))
+            If l.Ingresso > 0 Then l.AggiungiNodo(tvwCorr, modCE64.FindNode(Ingressi.Nodes, Chiave("I", l.ModuloIngressi), False))
         Next
         For Each u As CUscita In mUscite
-            If u.Morsetto > 0 Then u.AggiungiNodo(tvwCorr, modCE64.FindNode(Radice.Nodes, Chiave("O", u.ModuloUscite), False))
+            If u.Morsetto > 0 Then u.AggiungiNodo(tvwCorr, modCE64.FindNode(Uscite.Nodes, Chiave("O", u.ModuloUscite), False))
         Next
-        For Each t As CTastiera In mTastiere : t.AggiungiNodo(tvwCorr, Radice) : Next
+        For Each t As CTastiera In mTastiere : t.AggiungiNodo(tvwCorr, Tastiere) : Next
         For Each c As CInseritore In mInseritori : c.AggiungiNodo(tvwCorr, Radice) : Next
         For Each h As CMicrofono In mModuliAudio : h.AggiungiNodo(tvwCorr, Radice) : Next
         For Each w As CModuloEsterno In mModuliEsterni : w.AggiungiNodo(tvwCorr, Radice) : Next

@@ -361,17 +361,18 @@ Partial Friend Class frmDocument
                 If Mid(NodoCorrente.Name, 2, 1) <> "Y" Then
                     IndexTemp = 6
                 Else
-                    ' The CE64T is a model of the CE64 family (GetFamigliaCentrale): its folder shows
-                    ' the list page, as the other folders do.
+                    ' The keypads' folder shows the list page, as the other folders do, on both
+                    ' families (the CE64T is a model of the CE64 family, GetFamigliaCentrale): a
+                    ' DEFENDER's fell to page 0 and looked its key up as a keypad's.
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.CE64
+                        Case Pelromex.Utils.PanelFamily.CE64, Pelromex.Utils.PanelFamily.DEFENDER
                             IndexTemp = 10
                             picDocument(IndexTemp).Visible = True
                             TabControlDocuments.SelectedIndex = IndexTemp
                             Exit Sub
                         Case Pelromex.Utils.PanelFamily.InteliWeb
-                            ' InteliWeb uses page 20 and continues. A family that is neither CE64
-                            ' nor InteliWeb leaves IndexTemp at 0.
+                            ' InteliWeb uses page 20 and continues. Any other family leaves
+                            ' IndexTemp at 0.
                             IndexTemp = 20
                     End Select
                 End If

@@ -632,7 +632,7 @@ Partial Friend Class frmDocument
         Dim Partizione As CPartizione
         Dim Uscita As CUscita
         Dim Utente As CUtente
-        Dim Modulo As CModuloInOut
+        Dim Tastiera As CTastiera
         Dim ModuloWL As CModuloWL
         Dim Dispositivo As CWLDevice
         Dim NumArea As Short
@@ -678,13 +678,23 @@ Partial Friend Class frmDocument
                 Utente.Area = NumArea
                 Utente.AggiungiNodo(tvwCorr, Nodo)
             Case "IY"
-                Modulo = CentraleCorrente.PrimoModuloINLibero
-                If Modulo Is Nothing Then Exit Sub
-                Aggiungi_MOD_IN(Modulo, Nodo, tvwCorr, IIf(Index = 0, 2, 8))
+                ' The window's module, as the list view's double-click sets it: the grid and the
+                ' terminals' ties that Aggiungi_MOD_IN and _OUT fill are of LclModulo.
+                LclModulo = CentraleCorrente.PrimoModuloINLibero
+                If LclModulo Is Nothing Then Exit Sub
+                Aggiungi_MOD_IN(LclModulo, Nodo, tvwCorr, IIf(Index = 0, 2, 8))
             Case "OY"
-                Modulo = CentraleCorrente.PrimoModuloOutLibero
-                If Modulo Is Nothing Then Exit Sub
-                Aggiungi_MOD_OUT(Modulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+                LclModulo = CentraleCorrente.PrimoModuloOutLibero
+                If LclModulo Is Nothing Then Exit Sub
+                Aggiungi_MOD_OUT(LclModulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+            Case "TY"
+                ' Present, of two lines, as the list view's double-click and a drop add one.
+                Tastiera = CentraleCorrente.PrimaTastieraLibera
+                If Tastiera Is Nothing Then Exit Sub
+                Tastiera.Presente = True
+                Tastiera.Escluso = False
+                Tastiera.NLinee = 2
+                Tastiera.AggiungiNodo(tvwCorr, Nodo)
             Case "sA", "uA", "tA", "kA"
                 ' A device of the wireless module whose number ends the folder's key, placed and
                 ' shown as the list's double-click places one; its line or output follows it.

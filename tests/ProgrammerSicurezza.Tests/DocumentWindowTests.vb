@@ -219,6 +219,13 @@ Public Class DocumentWindowTests
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
+        ' Two input modules and two keypads added from their folders' popups in the hardware tree.
+        For Each Cartella As String In {"I", "I", "T", "T"}
+            NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
+            ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+            Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
+        Next
+        Main.mnuPopUpTree.HideDropDown()
         Doc = SalvaERiapri(Doc)
         Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER64), modCE64.CentraleCorrente.ModelloCentrale)
         Assert.Equal(65, modCE64.CentraleCorrente.Linee.Count)   ' the model's lines and the one after them
@@ -267,6 +274,11 @@ Public Class DocumentWindowTests
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
         Assert.False(modCE64.CentraleCorrente.Modificato)
+        NodoHW(Doc, "I00")
+        For Each Cartella As String In {"I", "T"}
+            Assert.Equal({Cartella & "00", Cartella & "01"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+        Next
+        modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
 
