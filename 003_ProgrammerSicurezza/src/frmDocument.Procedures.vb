@@ -799,7 +799,8 @@ Partial Friend Class frmDocument
     ''' <summary>
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
     ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
-    ''' of an area.
+    ''' of an area, a module or keypad of the hardware tree is no longer present. The parent's
+    ''' node is then selected in the node's tree.
     ''' </summary>
     Public Sub EliminaElemento()
         Dim Nodo As TreeNode = NodoCorrente
@@ -810,9 +811,12 @@ Partial Friend Class frmDocument
         Dim Uscita As CUscita
         Dim Utente As CUtente
         Dim Partizione As CPartizione
+        Dim Modulo As CModuloInOut
+        Dim Tastiera As CTastiera
         Dim Padre As String
 
         If CentraleCorrente Is Nothing Or Nodo Is Nothing Or Nodo.TreeView Is Nothing Then Exit Sub
+        Dim Albero As TreeView = Nodo.TreeView
         ImpostaAddDelete(Nodo.TreeView, AddFlag, DeleteFlag, pspace)
         If Not DeleteFlag Then Exit Sub
         Padre = Nodo.Parent.Name
@@ -854,13 +858,25 @@ Partial Friend Class frmDocument
                 Partizione = CentraleCorrente.Partizioni(Nodo.Name)
                 Partizione.Assegnata = False
                 Partizione.EliminaNodo(Nodo.TreeView, Nodo)
+            Case "I"
+                Modulo = CentraleCorrente.ModuliInput(Nodo.Name)
+                Modulo.EliminaNodo(Nodo.TreeView, Nodo)
+                Modulo.Presente = False
+            Case "O"
+                Modulo = CentraleCorrente.ModuliOutput(Nodo.Name)
+                Modulo.EliminaNodo(Nodo.TreeView, Nodo)
+                Modulo.Presente = False
+            Case "T"
+                Tastiera = CentraleCorrente.Tastiere(Nodo.Name)
+                Tastiera.EliminaNodo(Nodo.TreeView, Nodo)
+                Tastiera.Presente = False
             Case Else
                 Exit Sub
         End Select
         CentraleCorrente.Modificato = True
         If Not Nodo.TreeView Is Nothing Then Nodo.Remove()
-        Nodo = FindNode(trvwCentrale.Nodes, Padre, True)
-        If Not Nodo Is Nothing Then trvwCentrale.SelectedNode = Nodo
+        Nodo = FindNode(Albero.Nodes, Padre, True)
+        If Not Nodo Is Nothing Then Albero.SelectedNode = Nodo
     End Sub
 #End Region
 

@@ -157,6 +157,18 @@ Friend Module Dialogs
         ClickNode(Doc.trvwCentrale, n, MouseButtons.Right)
     End Sub
 
+    ''' <summary>
+    ''' Closes the tree's popup and leaves its items as a fresh start leaves them, enabled: the other
+    ''' tests click them without a popup.
+    ''' </summary>
+    Friend Sub ChiudiPopup()
+        Dim Main As ProgrammerSicurezza.frmMain = ProgrammerSicurezza.modCE64.fmainform
+        Main.mnuPopUpTree.HideDropDown()
+        For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
+            Voce.Enabled = True
+        Next
+    End Sub
+
     ''' <summary>Adds the plant's next area from its node, as a user adds area 2 to a new plant.</summary>
     Friend Sub AggiungiArea(ByVal Doc As ProgrammerSicurezza.frmDocument)
         Doc.trvwCentrale.SelectedNode = Doc.trvwCentrale.Nodes(0)

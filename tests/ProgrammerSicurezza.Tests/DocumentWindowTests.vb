@@ -219,13 +219,19 @@ Public Class DocumentWindowTests
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
-        ' Two input modules and two keypads added from their folders' popups in the hardware tree.
+        ' Two input modules and two keypads added from their folders' popups in the hardware tree;
+        ' the second of each deleted with its popup's Elimina.
         For Each Cartella As String In {"I", "I", "T", "T"}
             NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
             Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
         Next
-        Main.mnuPopUpTree.HideDropDown()
+        For Each Chiave As String In {"I01", "T01"}
+            NodoHW(Doc, Chiave)
+            ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+            Main.mnuDelElement.PerformClick()
+        Next
+        ChiudiPopup()
         Doc = SalvaERiapri(Doc)
         Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER64), modCE64.CentraleCorrente.ModelloCentrale)
         Assert.Equal(65, modCE64.CentraleCorrente.Linee.Count)   ' the model's lines and the one after them
@@ -276,7 +282,7 @@ Public Class DocumentWindowTests
         Assert.False(modCE64.CentraleCorrente.Modificato)
         NodoHW(Doc, "I00")
         For Each Cartella As String In {"I", "T"}
-            Assert.Equal({Cartella & "00", Cartella & "01"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+            Assert.Equal({Cartella & "00"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         Next
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
@@ -429,11 +435,7 @@ Public Class DocumentWindowTests
         Tasto(Doc, Keys.Delete)
         Assert.Equal(0, Nodo(Doc, "PA01").Nodes(0).Nodes.Count)
         Assert.Equal(0, CInt(modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA01").Nodes(0).Name).Partizione))
-        Main.mnuPopUpTree.HideDropDown()
-        ' The other tests click these items as a fresh start leaves them: enabled.
-        For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
-            Voce.Enabled = True
-        Next
+        ChiudiPopup()
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
