@@ -656,7 +656,7 @@ Partial Friend Class frmDocument
         Dim Uscita As CUscita
         Dim Utente As CUtente
         Dim Azione As CAzione
-        Dim Modulo As CModuloInOut
+        Dim Tastiera As CTastiera
         Dim ModuloWL As CModuloWL
         Dim Dispositivo As CWLDevice
         Dim NumArea As Short
@@ -702,18 +702,28 @@ Partial Friend Class frmDocument
                 Utente.Area = NumArea
                 Utente.AggiungiNodo(tvwCorr, Nodo)
             Case "IY"
-                Modulo = CentraleCorrente.PrimoModuloINLibero
-                If Modulo Is Nothing Then Exit Sub
-                Aggiungi_MOD_IN(Modulo, Nodo, tvwCorr, IIf(Index = 0, 2, 8))
+                ' The window's module, as the list view's double-click sets it: the grid and the
+                ' terminals' ties that Aggiungi_MOD_IN and _OUT fill are of LclModulo.
+                LclModulo = CentraleCorrente.PrimoModuloINLibero
+                If LclModulo Is Nothing Then Exit Sub
+                Aggiungi_MOD_IN(LclModulo, Nodo, tvwCorr, IIf(Index = 0, 2, 8))
             Case "OY"
-                Modulo = CentraleCorrente.PrimoModuloOutLibero
-                If Modulo Is Nothing Then Exit Sub
-                Aggiungi_MOD_OUT(Modulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+                LclModulo = CentraleCorrente.PrimoModuloOutLibero
+                If LclModulo Is Nothing Then Exit Sub
+                Aggiungi_MOD_OUT(LclModulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
             Case "GA"
                 Azione = CentraleCorrente.PrimaAzioneNonDefinita(NumArea)
                 If Azione Is Nothing Then Exit Sub
                 Azione.Definita = True
                 Azione.AggiungiNodo(tvwCorr, Nodo)
+            Case "TY"
+                ' Present, of two lines, as the list view's double-click and a drop add one.
+                Tastiera = CentraleCorrente.PrimaTastieraLibera
+                If Tastiera Is Nothing Then Exit Sub
+                Tastiera.Presente = True
+                Tastiera.Escluso = False
+                Tastiera.NLinee = 2
+                Tastiera.AggiungiNodo(tvwCorr, Nodo)
             Case "sA", "uA", "tA", "kA"
                 ' A device of the wireless module whose number ends the folder's key, placed and
                 ' shown as the list's double-click places one; its line or output follows it.
@@ -818,7 +828,8 @@ Partial Friend Class frmDocument
     ''' <summary>
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
     ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
-    ''' of an area.
+    ''' of an area, a module or keypad of the hardware tree is no longer present. The parent's
+    ''' node is then selected in the node's tree.
     ''' </summary>
     Public Sub EliminaElemento()
         Dim Nodo As TreeNode = NodoCorrente
@@ -829,9 +840,12 @@ Partial Friend Class frmDocument
         Dim Uscita As CUscita
         Dim Utente As CUtente
         Dim Partizione As CPartizione
+        Dim Modulo As CModuloInOut
+        Dim Tastiera As CTastiera
         Dim Padre As String
 
         If CentraleCorrente Is Nothing Or Nodo Is Nothing Or Nodo.TreeView Is Nothing Then Exit Sub
+        Dim Albero As TreeView = Nodo.TreeView
         ImpostaAddDelete(Nodo.TreeView, AddFlag, DeleteFlag, pspace)
         If Not DeleteFlag Then Exit Sub
         Padre = Nodo.Parent.Name
@@ -873,13 +887,25 @@ Partial Friend Class frmDocument
                 Partizione = CentraleCorrente.Partizioni(Nodo.Name)
                 Partizione.Assegnata = False
                 Partizione.EliminaNodo(Nodo.TreeView, Nodo)
+            Case "I"
+                Modulo = CentraleCorrente.ModuliInput(Nodo.Name)
+                Modulo.EliminaNodo(Nodo.TreeView, Nodo)
+                Modulo.Presente = False
+            Case "O"
+                Modulo = CentraleCorrente.ModuliOutput(Nodo.Name)
+                Modulo.EliminaNodo(Nodo.TreeView, Nodo)
+                Modulo.Presente = False
+            Case "T"
+                Tastiera = CentraleCorrente.Tastiere(Nodo.Name)
+                Tastiera.EliminaNodo(Nodo.TreeView, Nodo)
+                Tastiera.Presente = False
             Case Else
                 Exit Sub
         End Select
         CentraleCorrente.Modificato = True
         If Not Nodo.TreeView Is Nothing Then Nodo.Remove()
-        Nodo = FindNode(trvwCentrale.Nodes, Padre, True)
-        If Not Nodo Is Nothing Then trvwCentrale.SelectedNode = Nodo
+        Nodo = FindNode(Albero.Nodes, Padre, True)
+        If Not Nodo Is Nothing Then Albero.SelectedNode = Nodo
     End Sub
 #End Region
 

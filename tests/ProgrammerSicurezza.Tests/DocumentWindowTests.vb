@@ -152,11 +152,6 @@ Public Class DocumentWindowTests
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
-        ' Keypad 1 (found by a read from the panel) of area 2 as well, ticked on its page.
-        C.Tastiere("T01").Presente = True
-        NodoHW(Doc, "T01")
-        Doc.chkAreeTastiera(1).CheckState = CheckState.Checked
-        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
         ' Module 1 (found by a read from the panel) made a combiner on its page; its first
         ' channel in area 1, as a read sets it.
         C.GetMPE(1).Presente = True
@@ -224,6 +219,22 @@ Public Class DocumentWindowTests
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
+        ' Two input modules and two keypads added from their folders' popups in the hardware tree;
+        ' the second module and the first keypad deleted with their popup's Elimina; the other
+        ' keypad of area 2 as well, ticked on its page.
+        For Each Cartella As String In {"I", "I", "T", "T"}
+            NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
+            ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+            Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
+        Next
+        For Each Chiave As String In {"I01", "T00"}
+            NodoHW(Doc, Chiave)
+            ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+            Main.mnuDelElement.PerformClick()
+        Next
+        ChiudiPopup()
+        NodoHW(Doc, "T01")
+        Doc.chkAreeTastiera(1).CheckState = CheckState.Checked
         Doc = SalvaERiapri(Doc)
         Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER64), modCE64.CentraleCorrente.ModelloCentrale)
         Assert.Equal(65, modCE64.CentraleCorrente.Linee.Count)   ' the model's lines and the one after them
@@ -272,6 +283,10 @@ Public Class DocumentWindowTests
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
         Assert.False(modCE64.CentraleCorrente.Modificato)
+        NodoHW(Doc, "I00")
+        For Each Cartella As String In {"I", "T"}
+            Assert.Equal({Cartella & If(Cartella = "I", "00", "01")}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+        Next
         ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
         NodoHW(Doc, "T01")
         Assert.Equal({"01", "1", "True", "True", "False", "True", "True"}, {Doc.txtTastiera(0).Text, CStr(Doc.DipSwitch(6).Indirizzo), CStr(Doc.chkAreeTastiera(0).Checked), CStr(Doc.chkAreeTastiera(1).Checked), CStr(Doc.chkAreeTastiera(2).Checked), CStr(Doc.optRLLED(1).Checked), CStr(Doc.chkBZTastiera(4).Checked)})
@@ -426,11 +441,7 @@ Public Class DocumentWindowTests
         Tasto(Doc, Keys.Delete)
         Assert.Equal(0, Nodo(Doc, "PA01").Nodes(0).Nodes.Count)
         Assert.Equal(0, CInt(modCE64.CentraleCorrente.Linee(Nodo(Doc, "LA01").Nodes(0).Name).Partizione))
-        Main.mnuPopUpTree.HideDropDown()
-        ' The other tests click these items as a fresh start leaves them: enabled.
-        For Each Voce As ToolStripMenuItem In {Main.mnuAddElement(0), Main.mnuCopia, Main.mnuIncolla, Main.mnuDelElement}
-            Voce.Enabled = True
-        Next
+        ChiudiPopup()
         modCE64.CentraleCorrente.Modificato = False
         Doc.Close()
     End Sub
