@@ -518,7 +518,7 @@ Partial Friend Class frmDocument
                     End If
                     ImpostaOpzioniArea()
                 End If
-            Case Pelromex.Utils.PanelFamily.CTBUS
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 If Not First Then
                     If Index = 15 Then
                         bit = 32768

@@ -85,6 +85,11 @@ Partial Friend Class frmDocument
                         txtArea(1).Text = Trim(LclArea.Nome)
                         txtArea(2).Text = Trim(LclArea.Descrizione)
                         ImpostaOpzioniArea()
+                        ' The area's own numbers (tab Centrale), each in the box UpDownArea_Change stores it from.
+                        Dim Valori As Short() = {LclArea.MaxAllarmiLinea, LclArea.RitMancRete, LclArea.TempoAttivazione, LclArea.MassimoStraordinario, LclArea.KeyNumTentativi, LclArea.KeyLockTime, LclArea.RemNumTentativi, LclArea.RemLockTime}
+                        For Each Casella As NumericUpDown In UpDownArea
+                            Casella.Value = Valori(UpDownArea.GetIndex(Casella))
+                        Next
                     End If
                 Case "P"
                     If Pagina = 11 Then

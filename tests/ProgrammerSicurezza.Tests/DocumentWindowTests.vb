@@ -169,6 +169,11 @@ Public Class DocumentWindowTests
         C.Modificato = False
         ClickNode(Doc.trvwEvCanale, Evento, MouseButtons.Left)
         Assert.True(C.Modificato)
+        ' Area 1's keypad attempts and lock time (tab Centrale) and an option ticked.
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.UpDownArea(4).Value = 3
+        Doc.UpDownArea(5).Value = 60
+        Doc.chkOptArea(11).CheckState = CheckState.Checked
         AggiungiArea(Doc)
         ' An output added from area 2's outputs folder: its name renames its node.
         Assert.Equal("Uscite", Nodo(Doc, "OA02").Text)
@@ -243,8 +248,11 @@ Public Class DocumentWindowTests
         ' The opened plant's tree and pages show what was stored.
         Assert.Equal({"A01", "A02"}, Doc.trvwCentrale.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         Assert.Equal("A02: Cantina", Nodo(Doc, "A02").Text)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Assert.Equal({3D, 60D, CheckState.Checked}, {Doc.UpDownArea(4).Value, Doc.UpDownArea(5).Value, Doc.chkOptArea(11).CheckState})
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A02")
         Assert.Equal("02", Doc.txtArea(0).Text)
+        Assert.Equal({0D, 1D, CheckState.Unchecked}, {Doc.UpDownArea(4).Value, Doc.UpDownArea(5).Value, Doc.chkOptArea(11).CheckState})   ' a new DEFENDER area's
         ' The DEFENDER's Stabile output shows its delay in h/m/s (frame 9) alone.
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Uscita)
         Assert.True(Doc.optStatoUscita(1).Checked)
