@@ -358,14 +358,15 @@ AltraUscita:
                 'modifica del 26/5/2005
 
                 Select Case LclModuloEsterno.Tipo
-                    ' For Tipo 2 the button depends on Modello: 1 picks button 4, 4 picks button
+                    ' For Tipo 2 the button depends on Modello: 1, and 2 (a hybrid's receiver,
+                    ' inside the panel), pick button 4, the page's wireless button; 4 picks button
                     ' 7, any other model leaves the buttons as they are. Tipo 4 picks button 5,
                     ' Tipo 3 button 3, and any other Tipo the button with its own index.
                     Case 2
                         Dim LclMod As CModuloWL
                         LclMod = CType(LclModuloEsterno, CModuloWL)
                         Select Case LclMod.Modello
-                            Case 1
+                            Case 1, 2
                                 Me.optMPE(4).Checked = True
                             Case 4
                                 Me.optMPE(7).Checked = True

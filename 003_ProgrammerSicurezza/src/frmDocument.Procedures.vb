@@ -134,6 +134,8 @@ Partial Friend Class frmDocument
                     RiempiCampiModuloIN(Pagina)
                 Case "O"
                     RiempiCampiModuloOUT(Pagina)
+                Case "W"
+                    RiempiCampiModuloAusiliario()
                 Case "T"
                     LclTastiera = CentraleCorrente.Tastiere(Chiave)
                     If Not LclTastiera Is Nothing Then

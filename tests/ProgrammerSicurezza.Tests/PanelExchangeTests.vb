@@ -370,6 +370,29 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
+    ''' A DEFENDER HYBRID read for an administrator (started with -u ADMIN): its wireless receiver, W00
+    ''' in the hardware tree, shows on its page its own number, name, version, serial and type.
+    ''' </summary>
+    <Fact>
+    Public Sub TheHybridsReceiverShowsItsOwnPage()
+        Using panel As New StandInPanel(PanelCode, "--model", "7")
+            FromCommandLine(Main, panel, PanelCode, "ADMIN",
+                            Sub()
+                                CloseDocuments(Main)
+                                Connect(Nothing)
+                                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W00", True)
+                                Dim Ricevitore As CModuloEsterno = modCE64.CentraleCorrente.GetMPE(0)
+                                Assert.True(Doc.picDocument(19).Visible)
+                                Assert.Equal({"00", Ricevitore.Nome, Ricevitore.VersioneString, Ricevitore.SerialString}, {Doc.txtMPE(2).Text, Doc.txtMPE(0).Text, Doc.Versione_MPE.Text, Doc.Serial_MPE.Text})
+                                Assert.True(Doc.optMPE(4).Checked)
+                                CloseDocuments(Main)
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A keypad read from the panel: the action chosen for one of its super keys on its page (in the
     ''' hardware tree, an administrator's) is sent and read back into a new plant.
     ''' </summary>
