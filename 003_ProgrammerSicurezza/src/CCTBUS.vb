@@ -553,9 +553,6 @@ Friend Class CCTBUS
             End If
 
             LclNonNode = Radice.Nodes.Add(Key, txt, mImgIndex)
-            ' Adding the node also marks channels present and receivers defined according to Tipo.
-            ImpostaCanali()
-            ImpostaConnessioni()
         End If
 
     End Sub

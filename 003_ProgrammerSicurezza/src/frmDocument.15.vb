@@ -255,6 +255,8 @@ Partial Friend Class frmDocument
                         lMPE = CentraleCorrente.GetMPE(lNMPE)
                         CType(lMPE, CModuloWL).Modello = 4
                 End Select
+                ' A module made a CT-BUS dialler takes its defaults once: its channels present, its receivers defined in area 1.
+                If lMPE.IsCombinatore Then CType(lMPE, CCTBUS).ImpostaCanali() : CType(lMPE, CCTBUS).ImpostaConnessioni()
                 ' The default name is followed by the module number, e.g. "<default name> 3".
                 lMPE.Nome = lMPE.GetDafaultModuleName & " " & VB6.Format(lMPE.Numero, "0")
                 txtMPE(0).Text = lMPE.Nome

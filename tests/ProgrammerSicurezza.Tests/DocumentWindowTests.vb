@@ -152,14 +152,12 @@ Public Class DocumentWindowTests
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
-        ' Module 1 (found by a read from the panel) made a combiner on its page; its first
-        ' channel in area 1, as a read sets it.
+        ' Module 1 (found by a read from the panel) made a combiner on its page: its channels
+        ' present, in area 1.
         C.GetMPE(1).Presente = True
         NodoHW(Doc, "W01")
         Doc.optMPE(1).Checked = True
         Assert.IsType(Of CCTBUS)(C.GetMPE(1))
-        C(1)("N01").Presente = 1
-        C(1)("N01").Area = 1
         Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
         Assert.True(Doc.picDocument(17).Visible)
@@ -290,15 +288,14 @@ Public Class DocumentWindowTests
         Assert.True(Doc.optAttUser(2).Checked)
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
-        Assert.False(modCE64.CentraleCorrente.Modificato)
         NodoHW(Doc, "I00")
+        Assert.False(modCE64.CentraleCorrente.Modificato)   ' the pages shown, then the hardware tree, change nothing
         For Each Cartella As String In {"I", "T"}
             Assert.Equal({Cartella & If(Cartella = "I", "00", "01")}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         Next
         ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
         NodoHW(Doc, "T01")
         Assert.Equal({"01", "1", "True", "True", "False", "True", "True"}, {Doc.txtTastiera(0).Text, CStr(Doc.DipSwitch(6).Indirizzo), CStr(Doc.chkAreeTastiera(0).Checked), CStr(Doc.chkAreeTastiera(1).Checked), CStr(Doc.chkAreeTastiera(2).Checked), CStr(Doc.optRLLED(1).Checked), CStr(Doc.chkBZTastiera(4).Checked)})
-        modCE64.CentraleCorrente.Modificato = False   ' the hardware tree shown sets the combiner's receivers anew
         Doc.Close()
     End Sub
 

@@ -369,12 +369,15 @@ Public Class PanelExchangeTests
     ''' A panel with a keypad, an input module of 8 terminals, an output module, a LAN module and a
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
-    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page. A
-    ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way.
+    ''' output module's its terminals; the plant's tree the dialler's receivers as the read gave them,
+    ''' with their page. A CE64's input module at address 2, read by Connetti with no plant open,
+    ''' shows the same way.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
-        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1", "--module", "dialler:2")
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllText(Memoria, "W2 127 0 : 000101" & New String("0"c, 66))
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "keypad:1", "--module", "input:2:8", "--module", "output:0:4", "--module", "lan:1", "--module", "dialler:2", "--memory", Memoria)
             AsAdministrator(Sub()
                                 Dim Doc As frmDocument = ReadPanel(panel)
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
@@ -393,13 +396,15 @@ Public Class PanelExchangeTests
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Assert.True(Doc.optNUscite(0).Checked)
-                                ' The dialler's receivers (defined once its module shows) in the plant's tree show their page.
+                                ' The dialler's receivers in the plant's tree, the hardware tree shown: R01 alone, defined in area 1 in the panel's memory; its page shows.
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
+                                Assert.Equal({"R01-2"}, modCE64.FindNode(Doc.trvwCentrale.Nodes, "RA012", True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
                                 Dim Connessione As TreeNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
                                 Doc.trvwCentrale.SelectedNode = Connessione
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                             End Sub)
         End Using
+        File.Delete(Memoria)
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
             PointAt(Main, panel)
             AsAdministrator(Sub()
