@@ -23,6 +23,7 @@ Partial Friend Class frmDocument
         'Riempie il griglia
         RiempigrdModulo(grdModuloOUT, CentraleCorrente.Uscite, NodoCorrente)
         'Riempie la lista delle uscite assocaibili preselezionando quelle gia nel modulo
+        InitLUAssociabili(0, lstUsciteAssociabili, CentraleCorrente.Uscite)
         AutoAssociaLU(grdModuloOUT, lstUsciteAssociabili, CentraleCorrente.Uscite)
         '*******************************************************
     End Sub
@@ -42,6 +43,7 @@ Partial Friend Class frmDocument
         'Riempie il griglia
         RiempigrdModulo(grdModuloIN, CentraleCorrente.Linee, NodoCorrente)
         'Riempie la lista delle linee assocaibili preselezionando quelle gia nel modulo
+        InitLUAssociabili(0, lstLineeAssociabili, CentraleCorrente.Linee)
         AutoAssociaLU(grdModuloIN, lstLineeAssociabili, CentraleCorrente.Linee)
         '*******************************************************
     End Sub

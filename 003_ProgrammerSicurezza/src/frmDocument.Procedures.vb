@@ -717,7 +717,7 @@ Partial Friend Class frmDocument
             Case "OY"
                 LclModulo = CentraleCorrente.PrimoModuloOutLibero
                 If LclModulo Is Nothing Then Exit Sub
-                Aggiungi_MOD_OUT(LclModulo, Nodo, tvwCorr, IIf(Index = 0, NMAX_USCITE, 1))
+                Aggiungi_MOD_OUT(LclModulo, Nodo, tvwCorr)
             Case "GA"
                 Azione = CentraleCorrente.PrimaAzioneNonDefinita(NumArea)
                 If Azione Is Nothing Then Exit Sub
@@ -835,8 +835,8 @@ Partial Friend Class frmDocument
     ''' <summary>
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
     ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
-    ''' of an area, a module or keypad of the hardware tree is no longer present. The parent's
-    ''' node is then selected in the node's tree.
+    ''' of an area, a module or keypad of the hardware tree is no longer present (a module's lines
+    ''' or outputs freed for the next module). The parent's node is then selected in the node's tree.
     ''' </summary>
     Public Sub EliminaElemento()
         Dim Nodo As TreeNode = NodoCorrente
@@ -896,10 +896,17 @@ Partial Friend Class frmDocument
                 Partizione.EliminaNodo(Nodo.TreeView, Nodo)
             Case "I"
                 Modulo = CentraleCorrente.ModuliInput(Nodo.Name)
+                ' Its lines leave its terminals (the nodes under it) as the page's "<-" takes one.
+                For Each Morsetto As TreeNode In Nodo.Nodes.Cast(Of TreeNode).ToArray()
+                    RimuoviLUModulo(New CLinUsc(CentraleCorrente.Linee(Strings.Right(Morsetto.Text, 3))), grdModuloIN)
+                Next
                 Modulo.EliminaNodo(Nodo.TreeView, Nodo)
                 Modulo.Presente = False
             Case "O"
                 Modulo = CentraleCorrente.ModuliOutput(Nodo.Name)
+                For Each Morsetto As TreeNode In Nodo.Nodes.Cast(Of TreeNode).ToArray()
+                    RimuoviLUModulo(New CLinUsc(CentraleCorrente.Uscite(Strings.Right(Morsetto.Text, 3))), grdModuloOUT)
+                Next
                 Modulo.EliminaNodo(Nodo.TreeView, Nodo)
                 Modulo.Presente = False
             Case "T"

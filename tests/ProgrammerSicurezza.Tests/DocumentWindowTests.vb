@@ -224,10 +224,10 @@ Public Class DocumentWindowTests
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
-        ' Two input modules and two keypads added from their folders' popups in the hardware tree;
-        ' the second module and the first keypad deleted with their popup's Elimina; the other
-        ' keypad of area 2 as well, ticked on its page.
-        For Each Cartella As String In {"I", "I", "T", "T"}
+        ' Two input modules, two keypads and an output module added from their folders' popups in
+        ' the hardware tree; the second module and the first keypad deleted with their popup's
+        ' Elimina; the other keypad of area 2 as well, ticked on its page.
+        For Each Cartella As String In {"I", "I", "T", "T", "O"}
             NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
             Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
@@ -237,7 +237,16 @@ Public Class DocumentWindowTests
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
             Main.mnuDelElement.PerformClick()
         Next
+        ' The deleted module's lines (L11 to L18, after I00's) go to the next module added; the
+        ' output module shows its 8 terminals.
+        NodoHW(Doc, "I" & Doc.trvwHardWare.Nodes(0).Name)
+        ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+        Main.mnuAddElement(1).PerformClick()
         ChiudiPopup()
+        NodoHW(Doc, "I01")
+        Assert.StartsWith("L11", Doc.grdModuloIN(0))
+        NodoHW(Doc, "O00")
+        Assert.True(Doc.optNUscite(1).Checked)
         NodoHW(Doc, "T01")
         Doc.chkAreeTastiera(1).CheckState = CheckState.Checked
         Doc = SalvaERiapri(Doc)
@@ -293,7 +302,7 @@ Public Class DocumentWindowTests
         Assert.False(modCE64.CentraleCorrente.Modificato)
         NodoHW(Doc, "I00")
         For Each Cartella As String In {"I", "T"}
-            Assert.Equal({Cartella & If(Cartella = "I", "00", "01")}, modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+            Assert.Equal(If(Cartella = "I", {"I00", "I01"}, {"T01"}), modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         Next
         ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
         NodoHW(Doc, "T01")
