@@ -400,7 +400,7 @@ Public Class PanelExchangeTests
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                             End Sub)
         End Using
-        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2", "--module", "output:3")
             PointAt(Main, panel)
             AsAdministrator(Sub()
                                 CloseDocuments(Main)
@@ -411,6 +411,9 @@ Public Class PanelExchangeTests
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
                                 Assert.True(Doc.picDocument(4).Visible)
                                 Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
+                                ' The output module at 3 is in its own folder alone.
+                                Assert.Equal({"I02"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, "I" & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+                                Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, "O03", True))
                             End Sub)
         End Using
     End Sub
