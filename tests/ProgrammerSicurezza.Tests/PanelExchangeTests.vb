@@ -405,7 +405,7 @@ Public Class PanelExchangeTests
                             End Sub)
         End Using
         File.Delete(Memoria)
-        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2", "--module", "output:3")
             PointAt(Main, panel)
             AsAdministrator(Sub()
                                 CloseDocuments(Main)
@@ -416,6 +416,9 @@ Public Class PanelExchangeTests
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
                                 Assert.True(Doc.picDocument(4).Visible)
                                 Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
+                                ' The output module at 3 is in its own folder alone.
+                                Assert.Equal({"I02"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, "I" & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+                                Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, "O03", True))
                             End Sub)
         End Using
     End Sub
