@@ -523,7 +523,7 @@ Partial Friend Class frmDocument
                             End If
                         End If
                 End Select
-            Case PanelFamily.F208
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 1   ' nome
                         ' aggiorna il nome della connessione

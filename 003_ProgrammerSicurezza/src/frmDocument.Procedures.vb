@@ -210,6 +210,7 @@ Partial Friend Class frmDocument
                     End If
                     If Not LclConnessione Is Nothing Then
                         txtConnessione(1).Text = Trim(LclConnessione.Nome)
+                        txtConnessione(3).Text = LclConnessione.NumeroTelefonico
                         AssociaCanaliConn(-1)
                     End If
                 Case "N"

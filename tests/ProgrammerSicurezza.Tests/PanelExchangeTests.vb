@@ -369,7 +369,8 @@ Public Class PanelExchangeTests
     ''' A panel with a keypad, an input module of 8 terminals, an output module, a LAN module and a
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
-    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page. A
+    ''' output module's its terminals; the plant's tree the dialler's receivers, with their page, where
+    ''' a phone number typed is sent and read back. A
     ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way.
     ''' </summary>
     <Fact>
@@ -398,6 +399,13 @@ Public Class PanelExchangeTests
                                 Dim Connessione As TreeNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
                                 Doc.trvwCentrale.SelectedNode = Connessione
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
+                                ' Its phone number typed there is sent and read back.
+                                Doc.txtConnessione(3).Text = "0551234"
+                                RunAction(Main.mnuDownLoad)
+                                ReadIntoNewPlant()
+                                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
+                                Assert.Equal("0551234", Doc.txtConnessione(3).Text)
                             End Sub)
         End Using
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
