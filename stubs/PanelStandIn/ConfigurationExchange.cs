@@ -87,7 +87,7 @@ namespace PanelStandIn
         /// <summary>
         /// [user type][session type][code]: 0 when the code is one of the panel's, 1 when it is
         /// not, 2 for a session type other than 0 to 2, 3 when another connection holds a session.
-        /// The reply adds the panel's model and what it has to tell.
+        /// The reply adds the panel's model and what it has to tell (O_CRC_REQ once opened).
         /// </summary>
         private byte[] OpenSession(byte[] request, ConfigurationConnection connection)
         {
@@ -121,6 +121,10 @@ namespace PanelStandIn
                 m_User = user;
                 m_SessionType = request[1];
                 m_State.AddEvent(PanelEvent.SYSTEM_AREA, PanelEvent.EV_SESSION_OPENED, (byte)m_State.Users.IndexOf(user), request[0]);
+                // The CRC is ready when a session opens (after a start, or a send whose link dropped
+                // before its end): 003 drops the info of the session before (Login) and a CE64 send
+                // with the plant open waits for this one (IniziaInvioCompleto, 3 or 114).
+                m_State.Info = PanelState.O_CRC_REQ;
             }
             Log.Write("config: " + connection.Description + ": session " + (new[] { "programming", "keypad", "monitor" }.ElementAtOrDefault(request[1]) ?? request[1].ToString())
                 + (answer == 0 ? " opened" : " refused (" + answer + ")"));
