@@ -1249,7 +1249,7 @@ Partial Module modCE64
 
                             'Ok. Siamo riusciti.
 
-                            Call CentraleXScarico.AggiornaModIODaCentrale()
+                            Call CentraleXScarico.AggiornaModIODaCentrale(2 + TipoDaScaricare)
 
                             Dim j As Byte = 0
 

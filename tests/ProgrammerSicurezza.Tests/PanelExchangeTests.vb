@@ -400,7 +400,8 @@ Public Class PanelExchangeTests
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
     ''' output module's its terminals; the plant's tree the dialler's receivers, with their page. A
-    ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way.
+    ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way;
+    ''' its output module at address 3 is read as an output module, not as I03.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -430,7 +431,7 @@ Public Class PanelExchangeTests
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                             End Sub)
         End Using
-        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2")
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2", "--module", "output:3")
             PointAt(Main, panel)
             AsAdministrator(Sub()
                                 CloseDocuments(Main)
@@ -438,6 +439,7 @@ Public Class PanelExchangeTests
                                 Connect(PanelCode)
                                 Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Assert.Null(modCE64.FindNode(Doc.trvwHardWare.Nodes, "I03", True))
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
                                 Assert.True(Doc.picDocument(4).Visible)
                                 Assert.Equal(2, CInt(Doc.DipSwitch(4).Indirizzo))
