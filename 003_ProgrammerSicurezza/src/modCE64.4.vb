@@ -443,7 +443,8 @@ Partial Module modCE64
                 '////////////////////////////'
                 'Invio nomi Asterisco Tasti //
                 '///////////////////////////'
-                If Count = 5 And (CentraleCorrente.ToBeSent_Nomi(8) Or CentraleCorrente.ToBeSent_Nomi(10) Or CentraleCorrente.ToBeSent_Nomi(18)) Then
+                If Count = 5 And (CentraleCorrente.ToBeSent_Nomi(7) Or CentraleCorrente.ToBeSent_Nomi(8) Or CentraleCorrente.ToBeSent_Nomi(10) Or CentraleCorrente.ToBeSent_Nomi(18)) Then
+                    CentraleCorrente.ToBeSent_Nomi(7) = False
                     CentraleCorrente.ToBeSent_Nomi(18) = False
                     CentraleCorrente.ToBeSent_Nomi(10) = False
                     CentraleCorrente.ToBeSent_Nomi(8) = False

@@ -402,7 +402,7 @@ Public Class PanelExchangeTests
     ''' output module's its terminals; the plant's tree the dialler's receivers as the read gave them,
     ''' with their page, where a phone number typed is sent and read back. A CE64's input module at
     ''' address 2, read by Connetti with no plant open, shows the same way; its output module at
-    ''' address 3 is read as an output module, not as I03.
+    ''' address 3 is read as an output module, not as I03; its keypad's name typed is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -443,7 +443,7 @@ Public Class PanelExchangeTests
                             End Sub)
         End Using
         File.Delete(Memoria)
-        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "input:2", "--module", "output:3")
+        Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "keypad:1", "--module", "input:2", "--module", "output:3")
             PointAt(Main, panel)
             AsAdministrator(Sub()
                                 CloseDocuments(Main)
@@ -457,6 +457,15 @@ Public Class PanelExchangeTests
                                 ' The output module at 3 is in its own folder alone.
                                 Assert.Equal({"I02"}, modCE64.FindNode(Doc.trvwHardWare.Nodes, "I" & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
                                 Assert.NotNull(modCE64.FindNode(Doc.trvwHardWare.Nodes, "O03", True))
+                                ' The keypad's name typed on its page alone is sent and read back.
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
+                                Doc.txtTastiera(1).Text = "Ingresso"
+                                Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+                                RunAction(Main.mnuDownLoad)
+                                Disconnect(Main)
+                                CloseDocuments(Main)
+                                Connect(PanelCode)
+                                Assert.Equal("Ingresso", modCE64.CentraleCorrente.Tastiere("T01").Nome)
                             End Sub)
         End Using
     End Sub
