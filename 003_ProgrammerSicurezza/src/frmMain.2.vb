@@ -300,6 +300,10 @@ Partial Friend Class frmMain
                 Exit Sub
 
             End If
+        Else
+            ' No box for a code already active (the command line's): the session takes the
+            ' operator's level, as the box's user type.
+            TipoUtenteSessione = OperatoreCorrente.Livello
         End If
 
         ' The panel's info from the session before is dropped before the session opens: what the

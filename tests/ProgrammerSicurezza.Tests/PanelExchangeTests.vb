@@ -485,6 +485,24 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
+    ''' Started with -u ADMIN and the panel's code, the first Connetti opens the session without the
+    ''' login box: the status bar tells the administrator's level, as after the box, not the installer's.
+    ''' </summary>
+    <Fact>
+    Public Sub TheCommandLinesAdministratorIsTheSessionsUser()
+        Using panel As New StandInPanel(PanelCode, "--model", "0")
+            FromCommandLine(Main, panel, PanelCode, "ADMIN",
+                            Sub()
+                                Main.TipoUtenteSessione = 0     ' as a new start's driver
+                                CloseDocuments(Main)
+                                Connect(Nothing)
+                                Assert.Equal("Tecnico in configurazione", Main.sbStatusBar.Items(1).Text)
+                                CloseDocuments(Main)
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A keypad read from the panel: the action chosen for one of its super keys on its page (in the
     ''' hardware tree, an administrator's) is sent and read back into a new plant.
     ''' </summary>
