@@ -159,7 +159,10 @@ Partial Friend Class frmDocument
                     End If
                 Case "C"
                     LclInseritore = CentraleCorrente.Inseritori(Chiave)
-                    If Not LclInseritore Is Nothing Then txtInseritore(1).Text = Trim(LclInseritore.Nome)
+                    If Not LclInseritore Is Nothing Then
+                        txtInseritore(0).Text = LclInseritore.Numero.ToString("00")
+                        txtInseritore(1).Text = Trim(LclInseritore.Nome)
+                    End If
                 Case "X"
                     LclUtente = CentraleCorrente.Utenti(Chiave)
                     If Not LclUtente Is Nothing Then
@@ -198,6 +201,7 @@ Partial Friend Class frmDocument
                 Case "Z"
                     LclAzione = CentraleCorrente.Azioni(Chiave)
                     If Not LclAzione Is Nothing Then
+                        lblAzione(0).Text = LclAzione.Numero.ToString("00")
                         txtAzione(1).Text = Trim(LclAzione.Nome)
                         optTipoAzione(LclAzione.Tipo).Checked = True
                     End If
@@ -209,6 +213,7 @@ Partial Friend Class frmDocument
                         LclConnessione = CentraleCorrente.Connessioni(Chiave)
                     End If
                     If Not LclConnessione Is Nothing Then
+                        lblConnessione(0).Text = LclConnessione.Numero.ToString("00")
                         txtConnessione(1).Text = Trim(LclConnessione.Nome)
                         txtConnessione(3).Text = LclConnessione.NumeroTelefonico
                         AssociaCanaliConn(-1)
@@ -221,6 +226,7 @@ Partial Friend Class frmDocument
                         LclCanale = CentraleCorrente.Canali(Chiave)
                     End If
                     If Not LclCanale Is Nothing Then
+                        lblcanale(0).Text = LclCanale.Numero.ToString("00")
                         txtCanale(1).Text = Trim(LclCanale.Nome)
                         InitComboCanaleVocabolario()
                         InitTreeEventiCanale()

@@ -162,6 +162,7 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
         Assert.True(Doc.picDocument(17).Visible)
         Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
+        Assert.Equal("01", Doc.lblcanale(0).Text)
         ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
         Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
         C.Modificato = False
@@ -517,6 +518,7 @@ Public Class DocumentWindowTests
             Main.mnuAddElement(0).PerformClick()
             Doc.trvwCentrale.SelectedNode = Assert.Single(Nodo(Doc, "GA01").Nodes)
             Assert.True(Doc.picDocument(14).Visible)
+            Assert.Equal("01", Doc.lblAzione(0).Text)
             modCE64.CentraleCorrente.Modificato = False
             Doc.Close()
         Finally

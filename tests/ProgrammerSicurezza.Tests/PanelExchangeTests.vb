@@ -433,6 +433,7 @@ Public Class PanelExchangeTests
                                 Dim Connessione As TreeNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
                                 Doc.trvwCentrale.SelectedNode = Connessione
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
+                                Assert.Equal("01", Doc.lblConnessione(0).Text)
                                 ' Its phone number typed there is sent and read back.
                                 Doc.txtConnessione(3).Text = "0551234"
                                 RunAction(Main.mnuDownLoad)
