@@ -286,7 +286,7 @@ Partial Friend Class frmDocument
     ''' one bit per channel in the connection's bytes 1 to 4, then lists both groups again.
     ''' </summary>
     Private Sub AssociaCanaliConn(ByVal Index As Short)
-        Dim Canale As Object
+        Dim Canale As CCanale
         Dim Numero As Short
         Dim Bit As Byte
 
@@ -303,7 +303,8 @@ Partial Friend Class frmDocument
         End If
         lstCanaliConn(0).Items.Clear()
         lstCanaliConn(1).Items.Clear()
-        For Each Canale In CentraleCorrente.Canali
+        ' A combiner module's connection ("R01-1") lists its module's channels, as RiempiCampi takes them.
+        For Each Canale In IIf(Len(NodoCorrente.Name) > 3, CentraleCorrente(CInt(Strings.Right(NodoCorrente.Name, 1))), CentraleCorrente.Canali)
             Numero = Canale.Numero - 1
             If Numero < 32 Then
                 Index = IIf((LclConnessione(1 + Numero \ 8) And (2 ^ (Numero Mod 8))) <> 0, 1, 0)

@@ -434,6 +434,7 @@ Public Class PanelExchangeTests
                                 Doc.trvwCentrale.SelectedNode = Connessione
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                                 Assert.Equal("01", Doc.lblConnessione(0).Text)
+                                Assert.Equal("N01 - " & Trim(CType(modCE64.CentraleCorrente.GetMPE(2), CCTBUS).Canali("N01").Nome), Doc.lstCanaliConn(0).Items(0).ToString())
                                 ' Its phone number typed there is sent and read back.
                                 Doc.txtConnessione(3).Text = "0551234"
                                 RunAction(Main.mnuDownLoad)
