@@ -1549,18 +1549,21 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' The hardware tree: the root, then the folders of the input modules, output modules and
-    ''' keypads (the kind's letter and the root's key, "IY01", "OY01", "TY01": the folders that the
-    ''' popup, the list view and a drop add them to), each holding those present and named as the
-    ''' report section that lists them; then every inserter, audio module and external module (each
-    ''' adds itself only when present).
+    ''' The hardware tree: the root, then the folders of the input modules, output modules,
+    ''' keypads, inserters, audio modules and external modules (the kind's letter and the root's
+    ''' key, "IY01", "OY01", "TY01", "CY01", "HY01", "WY01": the folders that the popup, the list
+    ''' view and a drop add them to), each holding those present and named as the report section
+    ''' that lists them (the external modules as an area's folder of them, str9021).
     ''' </summary>
     Public Sub AggiungiNodoHW(ByVal frmKey As Short, ByRef tvwCorr As System.Windows.Forms.TreeView)
-        Dim Radice, Ingressi, Uscite, Tastiere As System.Windows.Forms.TreeNode
+        Dim Radice, Ingressi, Uscite, Tastiere, Inseritori, Audio, Esterni As System.Windows.Forms.TreeNode
         Radice = tvwCorr.Nodes.Add(ID_CENTRALE & Format(frmKey, "00"), Pelromex.Utils.GetModelloCentraleString(mModello) & " : " & mNome, 0)
         Ingressi = Radice.Nodes.Add("I" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1923)), 3)    'Moduli linee (RPT_MOD_IN_PRESENTI)
         Uscite = Radice.Nodes.Add("O" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1924)), 3)      'Moduli uscite (RPT_MOD_OUT_PRESENTI)
         Tastiere = Radice.Nodes.Add("T" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1921)), 14)   'Tastiere (RPT_TASTIERE_PRESENTI)
+        Inseritori = Radice.Nodes.Add("C" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1922)), 15) 'Inseritori (RPT_INSERITORI_PRESENTI)
+        Audio = Radice.Nodes.Add("H" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(1925)), 19)      'Moduli audio (RPT_MOD_AUDIO_PRESENTI)
+        Esterni = Radice.Nodes.Add("W" & Radice.Name, GetLocaleString(IDLingua, "str" & CStr(9021)), 36)    'Moduli Espansione
         For Each m As CModuloInOut In mModuliInput : m.AggiungiNodo(tvwCorr, Ingressi) : Next
         For Each m As CModuloInOut In mModuliOutput : m.AggiungiNodo(tvwCorr, Uscite) : Next
         ' Under a module's node, the lines or outputs tied to its terminals, as its page ties them.
@@ -1571,9 +1574,9 @@ Friend Class CCentrale
             If u.Morsetto > 0 Then u.AggiungiNodo(tvwCorr, modCE64.FindNode(Uscite.Nodes, Chiave("O", u.ModuloUscite), False))
         Next
         For Each t As CTastiera In mTastiere : t.AggiungiNodo(tvwCorr, Tastiere) : Next
-        For Each c As CInseritore In mInseritori : c.AggiungiNodo(tvwCorr, Radice) : Next
-        For Each h As CMicrofono In mModuliAudio : h.AggiungiNodo(tvwCorr, Radice) : Next
-        For Each w As CModuloEsterno In mModuliEsterni : w.AggiungiNodo(tvwCorr, Radice) : Next
+        For Each c As CInseritore In mInseritori : c.AggiungiNodo(tvwCorr, Inseritori) : Next
+        For Each h As CMicrofono In mModuliAudio : h.AggiungiNodo(tvwCorr, Audio) : Next
+        For Each w As CModuloEsterno In mModuliEsterni : w.AggiungiNodo(tvwCorr, Esterni) : Next
     End Sub
 
     ''' <summary>

@@ -672,6 +672,9 @@ Partial Friend Class frmDocument
         Dim Utente As CUtente
         Dim Azione As CAzione
         Dim Tastiera As CTastiera
+        Dim Inseritore As CInseritore
+        Dim ModuloAudio As CMicrofono
+        Dim ModuloEsterno As CModuloEsterno
         Dim ModuloWL As CModuloWL
         Dim Dispositivo As CWLDevice
         Dim NumArea As Short
@@ -739,6 +742,25 @@ Partial Friend Class frmDocument
                 Tastiera.Escluso = False
                 Tastiera.NLinee = 2
                 Tastiera.AggiungiNodo(tvwCorr, Nodo)
+            Case "CY"
+                ' Present and not excluded, as a drop adds an inserter, an audio or external module.
+                Inseritore = CentraleCorrente.PrimoInseritoreLibero
+                If Inseritore Is Nothing Then Exit Sub
+                Inseritore.Presente = True
+                Inseritore.Escluso = False
+                Inseritore.AggiungiNodo(tvwCorr, Nodo)
+            Case "HY"
+                ModuloAudio = CentraleCorrente.PrimoModuloAudioLibero
+                If ModuloAudio Is Nothing Then Exit Sub
+                ModuloAudio.Presente = True
+                ModuloAudio.Escluso = False
+                ModuloAudio.AggiungiNodo(tvwCorr, Nodo)
+            Case "WY"
+                ModuloEsterno = CentraleCorrente.PrimoModuloEsternoLibero
+                If ModuloEsterno Is Nothing Then Exit Sub
+                ModuloEsterno.Presente = True
+                ModuloEsterno.Escluso = False
+                ModuloEsterno.AggiungiNodo(tvwCorr, Nodo)
             Case "sA", "uA", "tA", "kA"
                 ' A device of the wireless module whose number ends the folder's key, placed and
                 ' shown as the list's double-click places one; its line or output follows it.
@@ -843,8 +865,9 @@ Partial Friend Class frmDocument
     ''' <summary>
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
     ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
-    ''' of an area, a module or keypad of the hardware tree is no longer present (a module's lines
-    ''' or outputs freed for the next module). The parent's node is then selected in the node's tree.
+    ''' of an area, a module, keypad, inserter or audio module of the hardware tree is no longer
+    ''' present (a module's lines or outputs freed for the next module), an action no longer defined.
+    ''' The parent's node is then selected in the node's tree.
     ''' </summary>
     Public Sub EliminaElemento()
         Dim Nodo As TreeNode = NodoCorrente
@@ -857,6 +880,10 @@ Partial Friend Class frmDocument
         Dim Partizione As CPartizione
         Dim Modulo As CModuloInOut
         Dim Tastiera As CTastiera
+        Dim Inseritore As CInseritore
+        Dim ModuloAudio As CMicrofono
+        Dim ModuloEsterno As CModuloEsterno
+        Dim Azione As CAzione
         Dim Padre As String
 
         If CentraleCorrente Is Nothing Or Nodo Is Nothing Or Nodo.TreeView Is Nothing Then Exit Sub
@@ -921,6 +948,22 @@ Partial Friend Class frmDocument
                 Tastiera = CentraleCorrente.Tastiere(Nodo.Name)
                 Tastiera.EliminaNodo(Nodo.TreeView, Nodo)
                 Tastiera.Presente = False
+            Case "C"
+                Inseritore = CentraleCorrente.Inseritori(Nodo.Name)
+                Inseritore.EliminaNodo(Nodo.TreeView, Nodo)
+                Inseritore.Presente = False
+            Case "H"
+                ModuloAudio = CentraleCorrente.ModuliAudio(Nodo.Name)
+                ModuloAudio.EliminaNodo(Nodo.TreeView, Nodo)
+                ModuloAudio.Presente = False
+            Case "W"
+                ModuloEsterno = CentraleCorrente.ModuliEsterni(Nodo.Name)
+                ModuloEsterno.EliminaNodo(Nodo.TreeView, Nodo)
+                ModuloEsterno.Presente = False
+            Case "Z"
+                Azione = CentraleCorrente.Azioni(Nodo.Name)
+                Azione.EliminaNodo(Nodo.TreeView, Nodo)
+                Azione.Definita = False
             Case Else
                 Exit Sub
         End Select

@@ -40,6 +40,11 @@ Public Class DocumentWindowTests
         Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True)
     End Sub
 
+    ''' <summary>The keys of the nodes in the hardware tree's folder of a kind (its letter and the root's key).</summary>
+    Private Shared Function CartellaHW(ByVal Doc As frmDocument, ByVal Lettera As String) As IEnumerable(Of String)
+        Return modCE64.FindNode(Doc.trvwHardWare.Nodes, Lettera & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name)
+    End Function
+
     ''' <summary>
     ''' On the line page, sensitivity mode 1 chosen; the pulses typed (and the box left), the
     ''' sensitivity raised with its arrow. Returns the two values shown.
@@ -223,15 +228,20 @@ Public Class DocumentWindowTests
         Doc.chkoptUtente(2).CheckState = CheckState.Checked
         Assert.True(Doc.dtpValidita(2).Enabled)
         Doc.dtpValidita(2).Value = New Date(2030, 2, 28)
-        ' Two input modules, two keypads and an output module added from their folders' popups in
-        ' the hardware tree; the second module and the first keypad deleted with their popup's
-        ' Elimina; the other keypad of area 2 as well, ticked on its page.
-        For Each Cartella As String In {"I", "I", "T", "T", "O"}
+        ' Two input modules, two keypads, an output module, two inserters, an audio module and two
+        ' external modules (W00 and W02, beside module 1) added from their folders' popups in the
+        ' hardware tree; the second module, the first keypad, the second inserter, the audio
+        ' module and W00 deleted with their popup's Elimina; the other keypad of area 2 as well,
+        ' ticked on its page.
+        For Each Cartella As String In {"I", "I", "T", "T", "O", "C", "C", "H", "W", "W"}
             NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
             Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
         Next
-        For Each Chiave As String In {"I01", "T00"}
+        For Each Atteso As String() In {"C C00 C01", "H H00", "W W00 W01 W02"}.Select(Function(a) a.Split(" "c))
+            Assert.Equal(Atteso.Skip(1), CartellaHW(Doc, Atteso(0)).OrderBy(Function(n) n))
+        Next
+        For Each Chiave As String In {"I01", "T00", "C01", "H00", "W00"}
             NodoHW(Doc, Chiave)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
             Main.mnuDelElement.PerformClick()
@@ -300,8 +310,8 @@ Public Class DocumentWindowTests
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
         NodoHW(Doc, "I00")
         Assert.False(modCE64.CentraleCorrente.Modificato)   ' the pages shown, then the hardware tree, change nothing
-        For Each Cartella As String In {"I", "T"}
-            Assert.Equal(If(Cartella = "I", {"I00", "I01"}, {"T01"}), modCE64.FindNode(Doc.trvwHardWare.Nodes, Cartella & Doc.trvwHardWare.Nodes(0).Name, True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+        For Each Atteso As String() In {"I I00 I01", "T T01", "C C00", "H", "W W01 W02"}.Select(Function(a) a.Split(" "c))
+            Assert.Equal(Atteso.Skip(1), CartellaHW(Doc, Atteso(0)))
         Next
         ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
         NodoHW(Doc, "T01")
@@ -506,7 +516,7 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
-    ''' <summary>An administrator's CE64 tree: the area's actions folder adds an action from its popup, which shows its page.</summary>
+    ''' <summary>An administrator's CE64 tree: the area's actions folder adds an action from its popup, which shows its page; the action's Elimina takes it out.</summary>
     <Fact>
     Public Sub ACE64ActionIsAddedFromItsAreaFolder()
         SignIn("ADMIN")
@@ -519,6 +529,12 @@ Public Class DocumentWindowTests
             Doc.trvwCentrale.SelectedNode = Assert.Single(Nodo(Doc, "GA01").Nodes)
             Assert.True(Doc.picDocument(14).Visible)
             Assert.Equal("01", Doc.lblAzione(0).Text)
+            ' Its popup's Elimina takes it out: no longer defined, gone from the folder.
+            Popup(Doc, Nodo(Doc, "Z101"))
+            Main.mnuDelElement.PerformClick()
+            ChiudiPopup()
+            Assert.Empty(Nodo(Doc, "GA01").Nodes)
+            Assert.False(modCE64.CentraleCorrente.Azioni("Z101").Definita)
             modCE64.CentraleCorrente.Modificato = False
             Doc.Close()
         Finally
