@@ -204,6 +204,26 @@ Partial Friend Class frmDocument
                         lblAzione(0).Text = LclAzione.Numero.ToString("00")
                         txtAzione(1).Text = Trim(LclAzione.Nome)
                         optTipoAzione(LclAzione.Tipo).Checked = True
+                        optAzioni(LclAzione.TipoProg).Checked = True
+                        For Each Casella As CheckBox In chkAzioneWeek
+                            Casella.Checked = (LclAzione.Settimana And 2 ^ chkAzioneWeek.GetIndex(Casella)) <> 0
+                        Next
+                        ' The pickers' handler writes to LclAzione: it is set again once they show its dates and time.
+                        Dim Azione As CAzione = LclAzione
+                        LclAzione = Nothing
+                        dtpDataAzione(0).Value = Azione.DataInizio
+                        dtpDataAzione(1).Value = Azione.DataFine
+                        dtpDataAzione(2).Value = Today.Add(Azione.ActionTime.TimeOfDay)
+                        LclAzione = Azione
+                        ' Type 0 has no user or output (choosing it deletes the node): its list emptied and off.
+                        If LclAzione.Tipo = 0 Then cmbAzioneCMD.Items.Clear()
+                        lblAzione(5).Enabled = LclAzione.Tipo <> 0
+                        cmbAzioneCMD.Enabled = False
+                        ' The boxes laid out for the programme, and another type's users or outputs listed
+                        ' with ParAzione chosen, as choosing each does.
+                        mInitialized = True
+                        optAzioni_CheckedChanged(optAzioni(LclAzione.TipoProg), EventArgs.Empty)
+                        If LclAzione.Tipo <> 0 Then opttipoAzione_CheckedChanged(optTipoAzione(LclAzione.Tipo), EventArgs.Empty)
                     End If
                 Case "R"
                     ' A combiner module's connection ("R01-1") is its module's, as CArea hangs it.

@@ -519,6 +519,28 @@ Public Class DocumentWindowTests
             Doc.trvwCentrale.SelectedNode = Assert.Single(Nodo(Doc, "GA01").Nodes)
             Assert.True(Doc.picDocument(14).Visible)
             Assert.Equal("01", Doc.lblAzione(0).Text)
+            ' A second action; the first made Settimanale on days 1 and 3 at 07:30, the second
+            ' Periodo from 1/3 to 15/4/2027: each page shows its own after the other's.
+            Popup(Doc, Nodo(Doc, "GA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Dim Azioni As TreeNodeCollection = Nodo(Doc, "GA01").Nodes
+            Doc.trvwCentrale.SelectedNode = Azioni(0)
+            Doc.optAzioni(0).PerformClick()
+            Doc.chkAzioneWeek(0).CheckState = CheckState.Checked
+            Doc.chkAzioneWeek(2).CheckState = CheckState.Checked
+            Doc.dtpDataAzione(2).Value = Today.AddHours(7.5)
+            Doc.trvwCentrale.SelectedNode = Azioni(1)
+            Doc.optAzioni(1).PerformClick()
+            Doc.dtpDataAzione(0).Value = New Date(2027, 3, 1)
+            Doc.dtpDataAzione(1).Value = New Date(2027, 4, 15)
+            Doc.trvwCentrale.SelectedNode = Azioni(0)
+            Assert.True(Doc.optAzioni(0).Checked)
+            Assert.Equal({True, False, True, False, False, False, False, False}, Enumerable.Range(0, 8).Select(Function(i) Doc.chkAzioneWeek(i).Checked))
+            Assert.Equal("07:30", Doc.dtpDataAzione(2).Value.ToString("HH:mm"))
+            Doc.trvwCentrale.SelectedNode = Azioni(1)
+            Assert.True(Doc.optAzioni(1).Checked)
+            Assert.DoesNotContain(True, Enumerable.Range(0, 8).Select(Function(i) Doc.chkAzioneWeek(i).Checked))
+            Assert.Equal({New Date(2027, 3, 1), New Date(2027, 4, 15)}, {Doc.dtpDataAzione(0).Value.Date, Doc.dtpDataAzione(1).Value.Date})
             modCE64.CentraleCorrente.Modificato = False
             Doc.Close()
         Finally
