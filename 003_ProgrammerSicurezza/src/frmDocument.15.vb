@@ -135,8 +135,9 @@ Partial Friend Class frmDocument
         If Not mInitialized Then Exit Sub
         Index = optAzioni.GetIndex(eventSender)
         ' There is no Checked test here, so this runs for both buttons of a change. It is harmless
-        ' because the enabled states are recomputed from optAzioni(0) and (1). CR40 never writes
-        ' TipoProg and leaves every control enabled.
+        ' because the enabled states are recomputed from optAzioni(0) and (1). CR40 and the DEFENDER
+        ' (whose actions have days, dates and time at once, as CreaDBReport lists them) never write
+        ' TipoProg and leave every control enabled.
         Select Case fmainform.FamigliaCentrale
             Case PanelFamily.CE64
                 If optAzioni(Index).Checked Then LclAzione.TipoProg = Index
@@ -148,7 +149,7 @@ Partial Friend Class frmDocument
                 lblAzione(3).Enabled = optAzioni(1).Checked
                 dtpDataAzione(1).Enabled = optAzioni(1).Checked
 
-            Case PanelFamily.CR40
+            Case PanelFamily.CR40, PanelFamily.DEFENDER
                 For iSetUsc = 0 To 7
                     chkAzioneWeek(iSetUsc).Enabled = True
                 Next

@@ -149,6 +149,16 @@ Public Class DocumentWindowTests
             GetType(MyCalendar).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.mvwProgOr, {New MouseEventArgs(MouseButtons.Left, 1, -5, -5, 0)})
         Next
         Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
+        ' An action of area 1 (the clock board's folder shows it): a DEFENDER's has days, dates and
+        ' time at once, its days ticked and its time set on its page.
+        Popup(Doc, Nodo(Doc, "GA01"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim Azione As String = Assert.Single(Nodo(Doc, "GA01").Nodes).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
+        Assert.True(Doc.chkAzioneWeek(0).Enabled)
+        Doc.chkAzioneWeek(0).CheckState = CheckState.Checked
+        Doc.chkAzioneWeek(2).CheckState = CheckState.Checked
+        Doc.dtpDataAzione(2).Value = Today.AddHours(7.5)
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
@@ -298,6 +308,9 @@ Public Class DocumentWindowTests
         Assert.True(Doc.optAttUser(2).Checked)
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
+        Assert.Equal({True, False, True}, {Doc.chkAzioneWeek(0).Checked, Doc.chkAzioneWeek(1).Checked, Doc.chkAzioneWeek(2).Checked})
+        Assert.Equal("07:30", Doc.dtpDataAzione(2).Value.ToString("HH:mm"))
         NodoHW(Doc, "I00")
         Assert.False(modCE64.CentraleCorrente.Modificato)   ' the pages shown, then the hardware tree, change nothing
         For Each Cartella As String In {"I", "T"}
