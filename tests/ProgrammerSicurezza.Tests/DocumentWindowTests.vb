@@ -154,6 +154,16 @@ Public Class DocumentWindowTests
             GetType(MyCalendar).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.mvwProgOr, {New MouseEventArgs(MouseButtons.Left, 1, -5, -5, 0)})
         Next
         Assert.Equal("25", Doc.grdFeste.Rows(2).Cells(0).Value)
+        ' An action of area 1 (the clock board's folder shows it): a DEFENDER's has days, dates and
+        ' time at once, its days ticked and its time set on its page.
+        Popup(Doc, Nodo(Doc, "GA01"))
+        Main.mnuAddElement(0).PerformClick()
+        Dim Azione As String = Assert.Single(Nodo(Doc, "GA01").Nodes).Name
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
+        Assert.True(Doc.chkAzioneWeek(0).Enabled)
+        Doc.chkAzioneWeek(0).CheckState = CheckState.Checked
+        Doc.chkAzioneWeek(2).CheckState = CheckState.Checked
+        Doc.dtpDataAzione(2).Value = Today.AddHours(7.5)
         Dim C As CCentrale = modCE64.CentraleCorrente
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
         Main.mnuAddElement(0).PerformClick()
@@ -308,6 +318,9 @@ Public Class DocumentWindowTests
         Assert.True(Doc.optAttUser(2).Checked)
         Assert.Equal(CheckState.Checked, Doc.chkoptUtente(2).CheckState)
         Assert.Equal(Partizioni(1), Strings.Left(Doc.lstUtentePartizioni(1).Items(0), 3))
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
+        Assert.Equal({True, False, True}, {Doc.chkAzioneWeek(0).Checked, Doc.chkAzioneWeek(1).Checked, Doc.chkAzioneWeek(2).Checked})
+        Assert.Equal("07:30", Doc.dtpDataAzione(2).Value.ToString("HH:mm"))
         NodoHW(Doc, "I00")
         Assert.False(modCE64.CentraleCorrente.Modificato)   ' the pages shown, then the hardware tree, change nothing
         For Each Atteso As String() In {"I I00 I01", "T T01", "C C00", "H", "W W01 W02"}.Select(Function(a) a.Split(" "c))
@@ -529,11 +542,33 @@ Public Class DocumentWindowTests
             Doc.trvwCentrale.SelectedNode = Assert.Single(Nodo(Doc, "GA01").Nodes)
             Assert.True(Doc.picDocument(14).Visible)
             Assert.Equal("01", Doc.lblAzione(0).Text)
-            ' Its popup's Elimina takes it out: no longer defined, gone from the folder.
+            ' A second action; the first made Settimanale on days 1 and 3 at 07:30, the second
+            ' Periodo from 1/3 to 15/4/2027: each page shows its own after the other's.
+            Popup(Doc, Nodo(Doc, "GA01"))
+            Main.mnuAddElement(0).PerformClick()
+            Dim Azioni As TreeNodeCollection = Nodo(Doc, "GA01").Nodes
+            Doc.trvwCentrale.SelectedNode = Azioni(0)
+            Doc.optAzioni(0).PerformClick()
+            Doc.chkAzioneWeek(0).CheckState = CheckState.Checked
+            Doc.chkAzioneWeek(2).CheckState = CheckState.Checked
+            Doc.dtpDataAzione(2).Value = Today.AddHours(7.5)
+            Doc.trvwCentrale.SelectedNode = Azioni(1)
+            Doc.optAzioni(1).PerformClick()
+            Doc.dtpDataAzione(0).Value = New Date(2027, 3, 1)
+            Doc.dtpDataAzione(1).Value = New Date(2027, 4, 15)
+            Doc.trvwCentrale.SelectedNode = Azioni(0)
+            Assert.True(Doc.optAzioni(0).Checked)
+            Assert.Equal({True, False, True, False, False, False, False, False}, Enumerable.Range(0, 8).Select(Function(i) Doc.chkAzioneWeek(i).Checked))
+            Assert.Equal("07:30", Doc.dtpDataAzione(2).Value.ToString("HH:mm"))
+            Doc.trvwCentrale.SelectedNode = Azioni(1)
+            Assert.True(Doc.optAzioni(1).Checked)
+            Assert.DoesNotContain(True, Enumerable.Range(0, 8).Select(Function(i) Doc.chkAzioneWeek(i).Checked))
+            Assert.Equal({New Date(2027, 3, 1), New Date(2027, 4, 15)}, {Doc.dtpDataAzione(0).Value.Date, Doc.dtpDataAzione(1).Value.Date})
+            ' The first's popup Elimina takes it out: no longer defined, gone from the folder.
             Popup(Doc, Nodo(Doc, "Z101"))
             Main.mnuDelElement.PerformClick()
             ChiudiPopup()
-            Assert.Empty(Nodo(Doc, "GA01").Nodes)
+            Assert.Equal("Z102", Assert.Single(Nodo(Doc, "GA01").Nodes).Name)
             Assert.False(modCE64.CentraleCorrente.Azioni("Z101").Definita)
             modCE64.CentraleCorrente.Modificato = False
             Doc.Close()
