@@ -232,7 +232,11 @@ Friend Class CCanale
             Nome = Trim(mCanale.Nome)
         End Get
         Set(ByVal Value As String)
-            If StrComp(Trim(mCanale.Nome), Trim(Value)) <> 0 Then SetToBeSent()
+            If StrComp(Trim(mCanale.Nome), Trim(Value)) <> 0 Then
+                SetToBeSent()
+                ' A CT-BUS module's channel names are its own names table (4), as its receivers' (5).
+                If mParent IsNot Nothing AndAlso mParent.EditEnabled AndAlso TypeOf mParent.GetMPE(mCanale.ModuloEsterno) Is CCTBUS Then CType(mParent.GetMPE(mCanale.ModuloEsterno), CCTBUS).TobeSent_Nomi(Tipi_nomi.Canali) = True
+            End If
             mCanale.Nome = Value
         End Set
     End Property

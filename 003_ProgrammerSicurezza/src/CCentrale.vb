@@ -2555,6 +2555,22 @@ Friend Class CCentrale
         End Select
     End Function
 
+    ''' <summary>
+    ''' The elements of a short name table (Tipi_nomi): keypads, input and output modules, external
+    ''' modules, the channels and connections of the CT-BUS module at Indirizzo; the rest as TabellaNomi.
+    ''' </summary>
+    Private Function TabellaNomiShort(ByVal Tabella As Integer, ByVal Indirizzo As Integer) As Collection
+        Select Case Tabella
+            Case Tipi_nomi.Canali : Return CanaliModulo(Indirizzo)
+            Case Tipi_nomi.Connessioni : Return ConnessioniModulo(Indirizzo)
+            Case Tipi_nomi.Tastiere : Return mTastiere
+            Case Tipi_nomi.Mod_Ingresso : Return mModuliInput
+            Case Tipi_nomi.Mod_Uscita : Return mModuliOutput
+            Case Tipi_nomi.MPE : Return mModuliEsterni
+            Case Else : Return TabellaNomi(Tabella)
+        End Select
+    End Function
+
     Private Shared Function FileNomi(ByVal Tabella As Integer) As String
         Select Case Tabella
             Case 0 : Return DRV_NOMI_LINEE_FILE
@@ -2593,13 +2609,13 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' A short name table of the new protocol (130 bytes): the table number, the group, then the
-    ''' 8 names from group * 8.
+    ''' 8 names from group * 8; of the CT-BUS module at Indirizzo for its channels and connections.
     ''' </summary>
-    Public Function LeggiNomiShort(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
+    Public Function LeggiNomiShort(ByRef filename As String, ByVal Indice As Integer, ByVal Family As Integer, ByVal Group As Integer, Optional ByVal Indirizzo As Integer = -1) As Boolean
         Dim b() As Byte = LeggiRisposta(filename)
         If b Is Nothing OrElse b.Length < 2 Then Return False
         Dim i As Integer = 0
-        For Each o As Object In TabellaNomi(b(0))
+        For Each o As Object In TabellaNomiShort(b(0), Indirizzo)
             Dim off As Integer = 2 + (i - b(1) * 8) * LEN_NOME
             If i >= b(1) * 8 AndAlso off + LEN_NOME <= b.Length Then o.Nome = Trim(GetTesto(b, off, LEN_NOME))
             i += 1
@@ -2611,12 +2627,12 @@ Friend Class CCentrale
     ''' The short name table that LeggiNomiShort reads, for the send: the table number, the group,
     ''' then the 8 names from group * 8.
     ''' </summary>
-    Public Sub ScriviNomiShort(ByVal Tabella As Integer, ByVal Gruppo As Integer)
+    Public Sub ScriviNomiShort(ByVal Tabella As Integer, ByVal Gruppo As Integer, Optional ByVal Indirizzo As Integer = -1)
         Dim b(129) As Byte
         Dim i As Integer = 0
         b(0) = Tabella
         b(1) = Gruppo
-        For Each o As Object In TabellaNomi(Tabella)
+        For Each o As Object In TabellaNomiShort(Tabella, Indirizzo)
             If i >= Gruppo * 8 And i < Gruppo * 8 + 8 Then PutTesto(b, 2 + (i - Gruppo * 8) * LEN_NOME, o.Nome, LEN_NOME)
             i += 1
         Next

@@ -180,6 +180,12 @@ Module SM_Scarico
             New ScaricoStepStruct(0, 11, Tipi_nomi.Uscite, NMAXs.NomiUscite, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 11, Tipi_nomi.Partizioni, NMAXs.NomiPartizioni, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 11, Tipi_nomi.Utenti, NMAXs.NomiUtenti, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Tastiere, NMAXs.NomiTastiere, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Mod_Ingresso, NMAXs.NomiModuliInput, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Mod_Uscita, NMAXs.NomiModuliOutput, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.MPE, NMAXs.NomiMPE, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(1, 11, Tipi_nomi.Canali, NMAXs.NomiCanali, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(1, 11, Tipi_nomi.Connessioni, NMAXs.NomiConnessioni, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 116, 0, 0, NMAXs.Areas, AddressOf f.ScaricaAreaNP, AddressOf AggiornaAreaDaCentraleNP, DRV_AREA_FILE, 1650),
             New ScaricoStepStruct(0, 120, 0, 0, NMAXs.Partizioni, AddressOf f.ScaricaPartizioneNP, AddressOf AggiornaPartizioneDaCentraleNP, DRV_PART_FILE, 1651),
             New ScaricoStepStruct(0, 124, 0, 0, NMAXs.Tastiere, AddressOf ScaricaTastieraNP, AddressOf AggiornaTastieraDaCentraleNP, DRV_KEYB_FILE_ALL, 1652),
@@ -978,13 +984,13 @@ Module SM_Scarico
     Public Function LeggiNomiShort(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         Select Case AzioneSelezionata
             Case Azioni.Upload
-                Return CentraleXScarico.LeggiNomiShort(filename, index, Family, Group)
+                Return CentraleXScarico.LeggiNomiShort(filename, index, Family, Group, SCSM.CurrentStep.ModuleAddress)
 
             Case Azioni.Monitoraggio
-                Return CentraleXMonitor.LeggiNomiShort(filename, index, Family, Group)
+                Return CentraleXMonitor.LeggiNomiShort(filename, index, Family, Group, SCSM.CurrentStep.ModuleAddress)
 
             Case Azioni.ScaricoEventi
-                Return CentraleXEventi.LeggiNomiShort(filename, index, Family, Group)
+                Return CentraleXEventi.LeggiNomiShort(filename, index, Family, Group, SCSM.CurrentStep.ModuleAddress)
         End Select
 
         Return False

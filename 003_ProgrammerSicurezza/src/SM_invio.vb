@@ -69,6 +69,10 @@ Module SM_invio
             AddNomi(c, Tipi_nomi.Uscite, SM_Scarico.NMAXs.NomiUscite)
             AddNomi(c, Tipi_nomi.Partizioni, SM_Scarico.NMAXs.NomiPartizioni)
             AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
+            AddNomi(c, Tipi_nomi.Tastiere, SM_Scarico.NMAXs.NomiTastiere)
+            AddNomi(c, Tipi_nomi.Mod_Ingresso, SM_Scarico.NMAXs.NomiModuliInput)
+            AddNomi(c, Tipi_nomi.Mod_Uscita, SM_Scarico.NMAXs.NomiModuliOutput)
+            AddNomi(c, Tipi_nomi.MPE, SM_Scarico.NMAXs.NomiMPE)
             AddTastiere(c)
             AddCanali(c)
             AddWireless(c)
@@ -147,15 +151,22 @@ Module SM_invio
 
     ''' <summary>
     ''' The short names of a table whose names changed, in the groups of 8 the read takes
-    ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does.
+    ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does. A CT-BUS
+    ''' module's own tables (its flags) go to its address.
     ''' </summary>
-    Private Sub AddNomi(ByVal c As CCentrale, ByVal tabella As Integer, ByVal gruppi As Integer)
-        If Not c.ToBeSent_Nomi(tabella) Then Exit Sub
-        c.ToBeSent_Nomi(tabella) = False
+    Private Sub AddNomi(ByVal c As CCentrale, ByVal tabella As Integer, ByVal gruppi As Integer, Optional ByVal modulo As CCTBUS = Nothing)
+        If modulo Is Nothing Then
+            If Not c.ToBeSent_Nomi(tabella) Then Exit Sub
+            c.ToBeSent_Nomi(tabella) = False
+        Else
+            If Not modulo.TobeSent_Nomi(tabella) Then Exit Sub
+            modulo.TobeSent_Nomi(tabella) = False
+        End If
+        Dim Indirizzo As Integer = If(modulo Is Nothing, -1, modulo.Numero)
         For g As Integer = 0 To SM_Scarico.GetNMAXValue(gruppi) - 1
-            Accoda(Sub(n) c.ScriviNomiShort(tabella, n),
+            Accoda(Sub(n) c.ScriviNomiShort(tabella, n, Indirizzo),
                    Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaNomiShort(CByte(tabella), CByte(n), f, modMain.GetLocaleString(IDLingua, "str1677")),
-                   Costanti.DRV_NOMI_LINEE_FILE, g, Nothing, 1677)
+                   Costanti.DRV_NOMI_LINEE_FILE, g, Nothing, 1677, modulo)
         Next
     End Sub
 
@@ -173,6 +184,9 @@ Module SM_invio
                 For Each r As CConnessione In CType(m, CCTBUS).Connessioni
                     If r.ToBeSend Then Accoda(Sub(i) c.ScriviConnessione(i, Indirizzo), AddressOf fmainform.InviaRubricaNP, Costanti.DRV_CONN_FILE, r.Numero - 1, r, 1698, m)
                 Next
+                ' The names of its channels and connections, the module's own tables, as the read asks them there.
+                AddNomi(c, Tipi_nomi.Canali, SM_Scarico.NMAXs.NomiCanali, CType(m, CCTBUS))
+                AddNomi(c, Tipi_nomi.Connessioni, SM_Scarico.NMAXs.NomiConnessioni, CType(m, CCTBUS))
                 For Each n As CCanale In CType(m, CCTBUS).Canali
                     If n.ToBeSend And n.Tipo = 0 Then
                         For Secondo As Integer = 0 To 1

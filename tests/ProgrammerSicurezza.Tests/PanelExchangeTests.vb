@@ -400,7 +400,8 @@ Public Class PanelExchangeTests
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
     ''' output module's its terminals; the plant's tree the dialler's receivers as the read gave them,
-    ''' with their page, where a phone number typed is sent and read back. A CE64's input module at
+    ''' with their page, where a phone number and a name typed are sent and read back, as the names
+    ''' typed on the pages of the keypad, the modules and the dialler. A CE64's input module at
     ''' address 2, read by Connetti with no plant open, shows the same way; its output module at
     ''' address 3 is read as an output module, not as I03; its keypad's name typed is sent and read back.
     ''' </summary>
@@ -427,6 +428,14 @@ Public Class PanelExchangeTests
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Assert.True(Doc.optNUscite(0).Checked)
+                                ' Names typed on the pages of output module O00, keypad T01, input module I02 and the dialler W02.
+                                Doc.txtModuloOUT.Text = "ModOUT"
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
+                                Doc.txtTastiera(1).Text = "Ingresso"
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Doc.txtModuloIN.Text = "ModIN"
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W02", True)
+                                Doc.txtMPE(0).Text = "Comb1"
                                 ' The dialler's receivers in the plant's tree, the hardware tree shown: R01 alone, defined in area 1 in the panel's memory; its page shows.
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
                                 Assert.Equal({"R01-2"}, modCE64.FindNode(Doc.trvwCentrale.Nodes, "RA012", True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
@@ -435,13 +444,23 @@ Public Class PanelExchangeTests
                                 Assert.Equal(Connessione.Text, "R01-2: " & Doc.txtConnessione(1).Text)
                                 Assert.Equal("01", Doc.lblConnessione(0).Text)
                                 Assert.Equal("N01 - " & Trim(CType(modCE64.CentraleCorrente.GetMPE(2), CCTBUS).Canali("N01").Nome), Doc.lstCanaliConn(0).Items(0).ToString())
-                                ' Its phone number typed there is sent and read back.
+                                ' Its phone number and name typed there are sent and read back, with the names above.
                                 Doc.txtConnessione(3).Text = "0551234"
+                                Doc.txtConnessione(1).Text = "Vigilanza"
                                 RunAction(Main.mnuDownLoad)
                                 ReadIntoNewPlant()
                                 Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
                                 Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
-                                Assert.Equal("0551234", Doc.txtConnessione(3).Text)
+                                Assert.Equal({"0551234", "Vigilanza"}, {Doc.txtConnessione(3).Text, Doc.txtConnessione(1).Text})
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
+                                Assert.Equal("Ingresso", Doc.txtTastiera(1).Text)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.Equal("ModIN", Doc.txtModuloIN.Text)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W02", True)
+                                Assert.Equal("Comb1", Doc.txtMPE(0).Text)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
+                                Assert.Equal("ModOUT", Doc.txtModuloOUT.Text)
                             End Sub)
         End Using
         File.Delete(Memoria)
