@@ -163,6 +163,13 @@ Partial Friend Class frmDocument
                         txtInseritore(0).Text = LclInseritore.Numero.ToString("00")
                         txtInseritore(1).Text = Trim(LclInseritore.Nome)
                     End If
+                Case "H"
+                    LclModuloAudio = CentraleCorrente.ModuliAudio(Chiave)
+                    If Not LclModuloAudio Is Nothing Then
+                        txtModAscolto(0).Text = LclModuloAudio.Numero.ToString("00")
+                        txtModAscolto(1).Text = Trim(LclModuloAudio.Nome)
+                        optAreeModAudio(LclModuloAudio.Area).Checked = True
+                    End If
                 Case "X"
                     LclUtente = CentraleCorrente.Utenti(Chiave)
                     If Not LclUtente Is Nothing Then

@@ -251,6 +251,11 @@ Public Class DocumentWindowTests
         For Each Atteso As String() In {"C C00 C01", "H H00", "W W00 W01 W02"}.Select(Function(a) a.Split(" "c))
             Assert.Equal(Atteso.Skip(1), CartellaHW(Doc, Atteso(0)).OrderBy(Function(n) n))
         Next
+        ' The audio module's page shows its number; its name typed there names its node.
+        NodoHW(Doc, "H00")
+        Assert.Equal("00", Doc.txtModAscolto(0).Text)
+        Doc.txtModAscolto(1).Text = "Ascolto"
+        Assert.Equal("H00: Ascolto", Doc.trvwHardWare.SelectedNode.Text)
         For Each Chiave As String In {"I01", "T00", "C01", "H00", "W00"}
             NodoHW(Doc, Chiave)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
