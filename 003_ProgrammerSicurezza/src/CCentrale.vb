@@ -2194,6 +2194,9 @@ Friend Class CCentrale
                 f.Giorno = b(o)
                 f.Mese = b(o + 1)
                 f.Presente = b(o + 2)
+                ' The record has no year: a holiday of a plant that gave it none (a new plant's 0)
+                ' is every year's, the page's 9999.
+                If f.Anno = 0 Then f.Anno = 9999
             End If
         Next
     End Sub

@@ -46,9 +46,9 @@ Module SM_invio
     End Function
 
     ''' <summary>
-    ''' Queues the changed areas, partitions, lines, outputs and their events, users, then the names
-    ''' of lines, outputs, partitions and users, in that order. With nothing marked, Start goes
-    ''' straight to Fine.
+    ''' Queues the changed areas, partitions, lines, outputs and their events, users, the time
+    ''' programme and holidays, then the names of lines, outputs, partitions and users, in that
+    ''' order. With nothing marked, Start goes straight to Fine.
     ''' </summary>
     Public Sub IniziaInvioCompletoSM()
         If ListStep Is Nothing Then
@@ -65,6 +65,8 @@ Module SM_invio
             AddBlocchi(c.Uscite, "U", Costanti.NMAX_USCITE, AddressOf c.ScriviUscita, AddressOf fmainform.InviaUscitaNP, Costanti.DRV_USCITA_FILE, 1691)
             AddEventiUscite(c)
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
+            If c.ProgrammatoreOrario.ToBeSend Then Accoda(Sub(i) c.ScriviProgrammatoreOrario("", 0, 0), AddressOf fmainform.InviaProgOrario, Costanti.DRV_PROG_OR_FILE, 0, c.ProgrammatoreOrario, 1693)
+            AddFeste(c)
             AddNomi(c, Tipi_nomi.Linee, SM_Scarico.NMAXs.NomiLinee)
             AddNomi(c, Tipi_nomi.Uscite, SM_Scarico.NMAXs.NomiUscite)
             AddNomi(c, Tipi_nomi.Partizioni, SM_Scarico.NMAXs.NomiPartizioni)
@@ -125,6 +127,13 @@ Module SM_invio
                 Next
             End If
         Next
+    End Sub
+
+    ''' <summary>The holidays (O_FEST_STRUCT) when one changed; the flag is cleared once queued, as the CE64's send does.</summary>
+    Private Sub AddFeste(ByVal c As CCentrale)
+        If Not c.ToBeSent_Festivita Then Exit Sub
+        c.ToBeSent_Festivita = False
+        Accoda(Sub(i) c.ScriviFeste("", 0, 0), AddressOf fmainform.InviaFeste, Costanti.DRV_FESTA_FILE, 0, Nothing, 1694)
     End Sub
 
     ''' <summary>

@@ -637,4 +637,33 @@ Public Class PanelExchangeTests
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
     End Sub
 
+    ''' <summary>
+    ''' A DEFENDER whose panel record tells an RTC board (122 in the stand-in's memory): on the area's
+    ''' "Utente standard di Area" page (the installer's) the summer time's date is set and 25 December
+    ''' added to the holidays; sent, both are there once File, Chiudi and Connetti have read the panel.
+    ''' </summary>
+    <Fact>
+    Public Sub TimeProgrammeAndHolidaysSurviveSendAndReadBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllText(Memoria, "122 : 03010000000000")
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--memory", Memoria)
+            Dim Doc As frmDocument = ReadPanel(panel)
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
+            Doc.dtpProgOr(1).Value = New Date(Now.Year, 12, 16)
+            Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(0).Cells(0)
+            Doc.mvwProgOr.SetDate(New Date(Now.Year, 12, 25))
+            Doc.cmdAddFesta(0).PerformClick()
+            RunAction(Main.mnuDownLoad)
+
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
+            Assert.Equal({16, 12}, {Doc.dtpProgOr(1).Value.Day, Doc.dtpProgOr(1).Value.Month})
+            Assert.Equal("25", Doc.grdFeste.Rows(0).Cells(0).Value)
+        End Using
+        File.Delete(Memoria)
+    End Sub
+
 End Class
