@@ -2232,8 +2232,56 @@ Friend Class CCentrale
         Next
     End Sub
 
+    ''' <summary>
+    ''' The actions of one area in the new protocol (O_ACTION_STRUCT_AREA_B, 202 bytes): the area
+    ''' index and the group, then the group's 20 actions (from group * 20 + 1) of ten bytes: defined,
+    ''' type, week days, start and end month, start and end day, hour, minute, the type's parameter.
+    ''' </summary>
+    Public Sub ScriviAzioniAreaNP(ByVal Indice As Integer, ByVal Gruppo As Integer)
+        Dim b(201) As Byte
+        b(0) = Indice
+        b(1) = Gruppo
+        For Each z As CAzione In mAzioni
+            Dim o As Integer = 2 + (z.Numero - 1 - Gruppo * 20) * 10
+            If z.Area = Indice + 1 And o >= 2 And o + 9 <= 201 Then
+                b(o) = IIf(z.Definita, 1, 0)
+                b(o + 1) = z.Tipo
+                b(o + 2) = z.Settimana
+                b(o + 3) = z.MeseInizio
+                b(o + 4) = z.MeseFine
+                b(o + 5) = z.GiornoInizio
+                b(o + 6) = z.GiornoFine
+                b(o + 7) = z.OraAzione
+                b(o + 8) = z.MinAzione
+                b(o + 9) = z.ParAzione
+            End If
+        Next
+        ScriviRichiesta(DRV_AZIONI_AREA_FILE, 139, b)
+    End Sub
+
+    ''' <summary>The actions of one area and group as ScriviAzioniAreaNP writes them; a date that the record leaves 0 is kept.</summary>
     Public Sub AggiornaAzioneDaCentraleNP()
-        AggiornaAzioniAreaDaCentrale()
+        Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_AZIONI_AREA_FILE)
+        If b Is Nothing OrElse b.Length < 202 Then Exit Sub
+        For Each z As CAzione In mAzioni
+            Dim o As Integer = 2 + (z.Numero - 1 - b(1) * 20) * 10
+            If z.Area = b(0) + 1 And o >= 2 And o + 9 <= 201 Then
+                z.Definita = b(o) <> 0
+                z.Tipo = b(o + 1)
+                z.Settimana = b(o + 2)
+                If b(o + 3) > 0 And b(o + 5) > 0 Then
+                    z.MeseInizio = b(o + 3)
+                    z.GiornoInizio = b(o + 5)
+                End If
+                If b(o + 4) > 0 And b(o + 6) > 0 Then
+                    z.MeseFine = b(o + 4)
+                    z.GiornoFine = b(o + 6)
+                End If
+                z.OraAzione = b(o + 7)
+                z.MinAzione = b(o + 8)
+                z.ParAzione = b(o + 9)
+            End If
+        Next
     End Sub
 
     ''' <summary>

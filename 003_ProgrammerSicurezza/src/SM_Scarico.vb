@@ -193,7 +193,7 @@ Module SM_Scarico
             New ScaricoStepStruct(0, 121, 4, 0, NMAXs.None, AddressOf ScaricaUtenteNP, AddressOf AggiornaUtenteDaCentraleNP, DRV_USER_FILE, 1657),
             New ScaricoStepStruct(0, 121, 0, 0, NMAXs.None, AddressOf ScaricaUtenteNP, AddressOf AggiornaUtenteDaCentraleNP, DRV_USER_FILE, 1657),
             New ScaricoStepStruct(0, 8, 0, 0, NMAXs.None, AddressOf ScaricaFeste, AddressOf AggiornaFesteDaCentrale, DRV_FESTA_FILE, 1660),
-            New ScaricoStepStruct(0, 139, 0, NMAXs.GruppiAzioni, NMAXs.Areas, AddressOf f.ScaricaAzioniNP, AddressOf AggiornaAzioneDaCentraleNP, DRV_AZIONI_AREA_FILE, 1662),
+            New ScaricoStepStruct(0, 139, 0, NMAXs.GruppiAzioni, NMAXs.Areas, AddressOf ScaricaAzioniNP, AddressOf AggiornaAzioneDaCentraleNP, DRV_AZIONI_AREA_FILE, 1662),
             New ScaricoStepStruct(0, 119, 0, NMAXs.GruppiEventiUscite, NMAXs.Uscite, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
             New ScaricoStepStruct(0, 119, 1, NMAXs.GruppiEventiUscite, NMAXs.Led, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
             New ScaricoStepStruct(1, 119, 2, NMAXs.GruppiEventiUscite, NMAXs.Canali, AddressOf ScaricaEventiNP, AddressOf LeggiEventiNP, DRV_AZIONE_FILE, 1663),
@@ -1295,6 +1295,14 @@ Module SM_Scarico
     Public Function AggiornaFesteDaCentrale(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
         CentraleXScarico.AggiornaFesteDaCentrale()
         Return True
+    End Function
+
+    ''' <summary>
+    ''' The step's area (index) and group of actions: the driver's request takes the area, then the
+    ''' group, which frmMain's ScaricaAzioniNP takes as its nArea, then its index.
+    ''' </summary>
+    Public Function ScaricaAzioniNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean
+        Return fmainform.ScaricaAzioniNP(filename, Group, index, 0)
     End Function
 
     Public Function AggiornaAzioneDaCentraleNP(ByRef filename As String, ByVal index As Integer, ByVal Family As Integer, ByVal Group As Integer) As Boolean

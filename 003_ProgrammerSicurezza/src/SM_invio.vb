@@ -47,8 +47,8 @@ Module SM_invio
 
     ''' <summary>
     ''' Queues the changed areas, partitions, lines, outputs and their events, users, the time
-    ''' programme and holidays, then the names of lines, outputs, partitions and users, in that
-    ''' order. With nothing marked, Start goes straight to Fine.
+    ''' programme, holidays and actions, then the names of lines, outputs, partitions and users, in
+    ''' that order. With nothing marked, Start goes straight to Fine.
     ''' </summary>
     Public Sub IniziaInvioCompletoSM()
         If ListStep Is Nothing Then
@@ -67,6 +67,7 @@ Module SM_invio
             AddBlocchi(c.Utenti, "XU", Costanti.NMAX_UTENTI, AddressOf c.ScriviUtente, AddressOf fmainform.InviaUtenteNP, Costanti.DRV_USER_FILE, 1692)
             If c.ProgrammatoreOrario.ToBeSend Then Accoda(Sub(i) c.ScriviProgrammatoreOrario("", 0, 0), AddressOf fmainform.InviaProgOrario, Costanti.DRV_PROG_OR_FILE, 0, c.ProgrammatoreOrario, 1693)
             AddFeste(c)
+            AddAzioni(c)
             AddNomi(c, Tipi_nomi.Linee, SM_Scarico.NMAXs.NomiLinee)
             AddNomi(c, Tipi_nomi.Uscite, SM_Scarico.NMAXs.NomiUscite)
             AddNomi(c, Tipi_nomi.Partizioni, SM_Scarico.NMAXs.NomiPartizioni)
@@ -134,6 +135,31 @@ Module SM_invio
         If Not c.ToBeSent_Festivita Then Exit Sub
         c.ToBeSent_Festivita = False
         Accoda(Sub(i) c.ScriviFeste("", 0, 0), AddressOf fmainform.InviaFeste, Costanti.DRV_FESTA_FILE, 0, Nothing, 1694)
+    End Sub
+
+    ''' <summary>
+    ''' The actions of each area in the groups the read takes (O_ACTION_STRUCT_AREA_B: Index the
+    ''' area, Par the group of 20): a group with an action changed, whose flags are cleared once
+    ''' it is queued, as the CE64's send does.
+    ''' </summary>
+    Private Sub AddAzioni(ByVal c As CCentrale)
+        For Area As Integer = 0 To Costanti.NMAX_AREE - 1
+            For Gruppo As Integer = 0 To SM_Scarico.GetNMAXValue(SM_Scarico.NMAXs.GruppiAzioni) - 1
+                Dim g As Integer = Gruppo
+                Dim Cambiata As Boolean = False
+                For Each z As CAzione In c.Azioni
+                    If z.Area = Area + 1 And (z.Numero - 1) \ 20 = g And z.ToBeSend Then
+                        z.ToBeSend = False
+                        Cambiata = True
+                    End If
+                Next
+                If Cambiata Then Accoda(Sub(i) c.ScriviAzioniAreaNP(i, g), AddressOf InviaAzioni, Costanti.DRV_AZIONI_AREA_FILE, Area, Nothing, 1695, Nothing, g)
+            Next
+        Next
+    End Sub
+
+    Private Sub InviaAzioni(ByRef NomeFile As String, ByVal Area As Integer, ByVal Gruppo As Integer)
+        fmainform.InviaAzioniNP(CByte(Area), CByte(Gruppo), NomeFile, "")
     End Sub
 
     ''' <summary>

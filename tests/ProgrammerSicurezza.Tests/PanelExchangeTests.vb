@@ -666,4 +666,32 @@ Public Class PanelExchangeTests
         File.Delete(Memoria)
     End Sub
 
+    ''' <summary>
+    ''' The same panel read for an administrator: an action added from the area's "Admin di
+    ''' area(Senza Chiave)" popup and made Inserimento on its page is sent and read back.
+    ''' </summary>
+    <Fact>
+    Public Sub AreaActionSurvivesSendAndReadBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllText(Memoria, "122 : 03010000000000")
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--memory", Memoria)
+            AsAdministrator(Sub()
+                                Dim Doc As frmDocument = ReadPanel(panel)
+                                Popup(Doc, Nodo(Doc, "GA01"))
+                                Main.mnuAddElement(0).PerformClick()
+                                Doc.trvwCentrale.SelectedNode = Nodo(Doc, "Z101")
+                                Doc.optTipoAzione(1).Checked = True
+                                RunAction(Main.mnuDownLoad)
+
+                                ReadIntoNewPlant()
+                                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                                Dim Azione As TreeNode = Nodo(Doc, "Z101")
+                                Assert.NotNull(Azione)
+                                Doc.trvwCentrale.SelectedNode = Azione
+                                Assert.True(Doc.optTipoAzione(1).Checked)
+                            End Sub)
+        End Using
+        File.Delete(Memoria)
+    End Sub
+
 End Class
