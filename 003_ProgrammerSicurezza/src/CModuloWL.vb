@@ -1661,7 +1661,7 @@ Friend Class CModuloWL
             FileGet(fn, b, &H2A + index)
             For indexBit = 0 To 7
                 If (b And (1 << indexBit)) Then
-                    SM_Scarico.AddScaricoStep(146, 0, index * 8 + indexBit, 0, Numero)
+                    SM_Scarico.AddScaricoStep(146, ModWLDevFamilies.Keypad, index * 8 + indexBit, 0, Numero)
 
                 End If
             Next indexBit
@@ -2163,16 +2163,17 @@ Friend Class CModuloWL
         Next Dev
         FilePut(fn, default_byte, &H1F) '  write RK_PARAM_WL_RC_DOUBLE
         default_byte = 0
-        ' set keypad scarico (ignorato per ora)
+        ' set keypad scarico
         If NumeroTastiere Then
             For i = 0 To NumeroTastiere - 1
+                Dev = GetDevice(ModWLDevFamilies.Keypad, i)
                 If Not Dev Is Nothing Then
                     If Dev.Definito Then
                         default_byte = CByte(default_byte Or CByte((1 << ((Dev.Numero - 1) Mod 8))))
                     End If
 
                     If (Dev.Numero Mod 8 = 0) Or (Dev.Numero = NumeroTastiere) Then
-                        FilePut(fn, default_byte, &H28 + (Dev.Numero) \ 8)
+                        FilePut(fn, default_byte, &H28 + (Dev.Numero - 1) \ 8)
                         default_byte = 0
                     End If
                 End If
@@ -2224,9 +2225,6 @@ Friend Class CModuloWL
                 Devs = mTelecomandi
             Case 3
                 Devs = mTastiere
-                ' The keypad list is emptied here, so the search below finds nothing and family 3
-                ' always returns False.
-                Devs.Clear()
         End Select
        
         For Each Dev In Devs

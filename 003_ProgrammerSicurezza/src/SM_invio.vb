@@ -188,9 +188,9 @@ Module SM_invio
     ''' <summary>
     ''' A wireless receiver present and changed (CModuloWL), to its address, in the records its read
     ''' takes (SM_Scarico's O_IFR_* steps): its configuration (144), the map of its devices (145),
-    ''' its input and output virtual modules (148), each device defined of sensors, outputs and
-    ''' remotes (146, family and index) and each key of a remote defined (147, as many as ScriviKey
-    ''' takes for its type).
+    ''' its input and output virtual modules (148), each device defined of sensors, outputs,
+    ''' remotes and keypads (146, family and index; a keypad has no virtual module) and each key of a
+    ''' remote defined (147, as many as ScriviKey takes for its type).
     ''' </summary>
     Private Sub AddWireless(ByVal c As CCentrale)
         Dim f As String = NEW_DRV_PATH & Costanti.DRV_MOD_EST_FILE
@@ -205,9 +205,9 @@ Module SM_invio
                         Accoda(Sub(i) w.ScriviModVirt(f, w.Numero, fm, CByte(i)), AddressOf CModuloWL.InviaVirtMod, Costanti.DRV_MOD_EST_FILE, v.Index, Nothing, 1631, m)
                     Next
                 Next
-                For Each Famiglia As Byte In {ModWLDevFamilies.Sensor, ModWLDevFamilies.Siren, ModWLDevFamilies.RemoteControl}
+                For Each Famiglia As Byte In {ModWLDevFamilies.Sensor, ModWLDevFamilies.Siren, ModWLDevFamilies.RemoteControl, ModWLDevFamilies.Keypad}
                     Dim fm As Byte = Famiglia
-                    For Each d As CWLDevice In w.GetDevices({"s", "u", "t"}(fm))
+                    For Each d As CWLDevice In w.GetDevices({"s", "u", "t", "k"}(fm))
                         If d.Definito Then
                             Accoda(Sub(i) w.ScriviDevice(f, w.Numero, fm, CByte(i)), AddressOf CModuloWL.InviaDevStruct, Costanti.DRV_MOD_EST_FILE, d.Numero - 1, Nothing, 1631, m)
                             Dim t As Byte = 0

@@ -627,6 +627,35 @@ Public Class PanelExchangeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A DEFENDER HYBRID whose receiver has 4 wireless keypads, the first defined with its address
+    ''' (the stand-in's memory: configuration 144, map of devices 145, keypad 146 3 0): read by the
+    ''' installer, the keypad is listed in the receiver's "Tastiere" folder; the receiver, sent with
+    ''' Invia, still lists it once File, Chiudi and Connetti have read the panel again.
+    ''' </summary>
+    <Fact>
+    Public Sub AHybridsWirelessKeypadIsReadAndSentBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllLines(Memoria, {"W0 144 : 000238041004" & New String("0"c, 98),
+                                     "W0 145 : " & New String("0"c, 76) & "01" & New String("0"c, 62),
+                                     "W0 146 3 0 : 03000A0012AB34FFFF0003" & New String("0"c, 12)})
+        Using panel As New StandInPanel(PanelCode, "--model", "7", "--memory", Memoria)
+            PointAt(Main, panel)
+            For Lettura As Integer = 1 To 2
+                CloseDocuments(Main)
+                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+                Connect(PanelCode)
+                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                Assert.Equal("k01w0", Assert.Single(Nodo(Doc, "kA01w0").Nodes.Cast(Of TreeNode)()).Name)
+                If Lettura = 1 Then
+                    Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+                    RunAction(Main.mnuDownLoad)
+                End If
+            Next
+        End Using
+        File.Delete(Memoria)
+    End Sub
+
     ''' <summary>A left click on the button, whose handler is its MouseClick.</summary>
     Private Shared Sub Clic(ByVal Pulsante As Control)
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
