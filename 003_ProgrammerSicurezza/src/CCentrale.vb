@@ -1885,13 +1885,16 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Input or output module record (10 bytes): address, present, excluded, terminals.
+    ''' Input or output module record (10 bytes): address, present, excluded, terminals, then the
+    ''' kind (Tipo: 0 input, 1 output, as the read asks for it), which tells the panel which of the
+    ''' two modules at an address the record is.
     ''' </summary>
     Public Sub ScriviModuliIO(ByVal Indirizzo As Integer, ByVal Tipo As Integer)
         Dim b(9) As Byte
         Dim col As Collection = IIf(Tipo = 0, mModuliInput, mModuliOutput)
         Dim k As String = Chiave(IIf(Tipo = 0, "I", "O"), Indirizzo - 2)
         b(0) = Indirizzo
+        b(4) = Tipo
         ' An address past the modules held here (the output pass runs to the protocol's limit)
         ' goes out as a module not present.
         If col.Contains(k) Then
@@ -2423,6 +2426,20 @@ Friend Class CCentrale
             If i < 72 Then o.Presente = (b(i \ 8) And CByte(2 ^ (i Mod 8))) <> 0
             i += 1
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Modules present of a family (9 bytes), as LeggiInfoModuliNP reads them: the family, then
+    ''' type and version at each of the four addresses, 255 for none.
+    ''' </summary>
+    Public Sub ScriviInfoModuliNP(ByVal Family As Integer)
+        Dim b(8) As Byte
+        Dim Elenco As Collection = Choose(Family + 1, mTastiere, mInseritori, mModuliInput, mModuliOutput)
+        b(0) = Family
+        For i As Integer = 0 To 3
+            b(1 + 2 * i) = IIf(i < Elenco.Count AndAlso Elenco(i + 1).Presente, 0, 255)
+        Next i
+        ScriviRichiesta(DRV_MOD_PRES_FILE, 12, b)
     End Sub
 
     Public Sub LeggiInfoModuli()

@@ -436,11 +436,12 @@ Friend Class CModuloInOut
 
             If (mMod.Escluso <> Value) Then
                 Dim fc As Pelromex.Utils.PanelFamily
+                ' The module is marked, as Presente marks it, and so are the panel's flags.
+                mMod.ToBeSend = True
                 If mParent IsNot Nothing Then
                     If mParent.EditEnabled Then
                         ' The module-list slot is indexed by Type, so for inputs this is the same
-                        ' slot 2 that Presente uses. Only panel-level flags are marked here, and
-                        ' mMod.ToBeSend stays as it is.
+                        ' slot 2 that Presente uses.
                         mParent.ToBeSent_Modules(mMod.Type) = True
                         fc = Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
                         Select Case fc

@@ -70,6 +70,7 @@ Module SM_invio
             AddNomi(c, Tipi_nomi.Partizioni, SM_Scarico.NMAXs.NomiPartizioni)
             AddNomi(c, Tipi_nomi.Utenti, SM_Scarico.NMAXs.NomiUtenti)
             AddTastiere(c)
+            AddModuli(c)
             AddCanali(c)
             AddWireless(c)
         End If
@@ -142,6 +143,27 @@ Module SM_invio
                     End If
                 Next
             End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The input and output modules, as SM_Scarico's module steps read them: of a family whose
+    ''' modules were added, deleted or excluded, the modules present (O_MODULI_STRUCT), then each
+    ''' module changed (O_MOD_IN_OUT_STRUCT; Par 2 or 3, the family, as the CE64's send gives
+    ''' InviaModuliIO).
+    ''' </summary>
+    Private Sub AddModuli(ByVal c As CCentrale)
+        For Tipo As Integer = 0 To 1
+            Dim Famiglia As Integer = 2 + Tipo
+            Dim t As Integer = Tipo
+            If c.ToBeSent_Modules(Famiglia) Then
+                c.ToBeSent_Modules(Famiglia) = False
+                Accoda(Sub(i) c.ScriviInfoModuliNP(Famiglia), Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaInfoModuli(Famiglia, f, ""),
+                       Costanti.DRV_MOD_PRES_FILE, 0, Nothing, 1666)
+            End If
+            For Each m As CModuloInOut In If(Tipo = 0, c.ModuliInput, c.ModuliOutput)
+                If m.ToBeSend Then Accoda(Sub(i) c.ScriviModuliIO(2 + i, t), AddressOf fmainform.InviaModuliIO, Costanti.DRV_MOD_IO_FILE, m.Numero, m, 1688 + Tipo, Nothing, Famiglia)
+            Next
         Next
     End Sub
 

@@ -379,7 +379,8 @@ namespace PanelStandIn
                     return page;
                 }
                 byte[] stored;
-                if (kind.Opcode != O_MODULI && kind.Opcode != O_MOD_IN_OUT && kind.Opcode != O_MPE
+                // A CE64's module info (its bitmaps) is written without the family: it reads as the modules give it.
+                if ((kind.Opcode != O_MODULI || !OldProtocol) && kind.Opcode != O_MPE
                     && m_Blocks.TryGetValue(modulePrefix(kind.Opcode, module) + key(kind, parameters), out stored))
                 {
                     return (byte[])stored.Clone();
@@ -428,7 +429,7 @@ namespace PanelStandIn
                 }
                 else
                 {
-                    m_Blocks[modulePrefix(kind.Opcode, module) + key(kind, record)] = (byte[])record.Clone();
+                    m_Blocks[modulePrefix(kind.Opcode, module) + recordKey(kind, record)] = (byte[])record.Clone();
                     m_Eeprom = null;
                 }
                 m_ConfigurationWritten = true;
@@ -492,7 +493,7 @@ namespace PanelStandIn
             {
                 byte[] record = new byte[kind.Length];
                 Array.Copy(m_Eeprom, p + 1, record, 0, kind.Length);
-                m_Blocks[key(kind, record)] = record;
+                m_Blocks[recordKey(kind, record)] = record;
                 p += 1 + kind.Length;
             }
         }

@@ -92,6 +92,16 @@ namespace PanelStandIn
             return Modules.FirstOrDefault(m => m.Family == family && m.Address == address);
         }
 
+        /// <summary>
+        /// The key of a written record, its first key bytes; an input or output module's (13) its
+        /// kind (byte 4, as CCentrale.ScriviModuliIO writes it) and its address (byte 0, less 2),
+        /// as a read asks for it: an input and an output module at one address are two records.
+        /// </summary>
+        private static string recordKey(BlockKind kind, byte[] record)
+        {
+            return kind.Opcode == O_MOD_IN_OUT ? key(kind, new[] { record[4], (byte)(record[0] - 2) }) : key(kind, record);
+        }
+
         /// <summary>The key prefix of a block at a module's address: "W" and the address for an installed external module's own blocks, else none.</summary>
         private string modulePrefix(byte opcode, byte module)
         {
@@ -102,11 +112,11 @@ namespace PanelStandIn
         /// The records that the installed modules give, where no block was written: the module info
         /// of a family (the family, then type and version at each of the four addresses, 255 for
         /// none), an input or output module (its address + 2, as CCentrale.ScriviModuliIO writes it,
-        /// present, excluded, terminals), a keypad (number, present), an external module (type,
-        /// version), a hybrid's wireless receiver (its general configuration as
-        /// CModuloWL.leggiCommonConf reads the panel's own: model 2, then as many sensors as the
-        /// lines after the board's, which it reads neither as 16 nor as 40, 4 outputs, 16 remotes),
-        /// the board's outputs (module BOARD_OUTPUT_MODULE, terminals 1 to 4, as
+        /// present, excluded, terminals, kind), a keypad (number, present), an external module (type,
+        /// version), a hybrid's wireless receiver (its general
+        /// configuration as CModuloWL.leggiCommonConf reads the panel's own: model 2, then as many
+        /// sensors as the lines after the board's, which it reads neither as 16 nor as 40, 4
+        /// outputs, 16 remotes), the board's outputs (module BOARD_OUTPUT_MODULE, terminals 1 to 4, as
         /// CCentrale.ImpostaUsciteOnBoard ties them; a CE64's O_USCITA_STRUCT starts alike), and
         /// the lines and outputs on the modules' terminals: after the board's, module
         /// by module in address order, as CCentrale.AssociaMorsetto ties them (index, defined, type,
@@ -137,6 +147,7 @@ namespace PanelStandIn
                     r[0] = (byte)(p[1] + 2);
                     r[1] = (byte)(io == null ? 0 : 1);
                     r[3] = io == null ? (byte)0 : io.Terminals;
+                    r[4] = p[0];
                     return r;
                 case O_KEYB_B:
                     if (findModule(PanelModule.KEYPADS, p[0]) == null) return null;
@@ -188,13 +199,21 @@ namespace PanelStandIn
         /// <summary>
         /// What the modules add to a section of O_CRC_REQ_B (two bytes each, as 003's VerificaCRCNP
         /// reads them): 9 and 10 the keypads, 13 and 14 the input modules, 15 and 16 the output
-        /// modules, their module info record.
+        /// modules, their module info record (the one written, else the installed modules') and the
+        /// input or output module records written.
         /// </summary>
         private byte[] moduleSection(int section)
         {
             int family = section == 9 || section == 10 ? PanelModule.KEYPADS : section >= 13 && section <= 16 ? (section + 1) / 2 - 5 : -1;
-            if (family < 0 || !Modules.Any(m => m.Family == family)) return null;
-            return moduleRecord(FindBlock(O_MODULI), new[] { (byte)family }, PANEL_ADDRESS);
+            if (family < 0) return null;
+            byte[] info;
+            if (!m_Blocks.TryGetValue(key(FindBlock(O_MODULI), new[] { (byte)family }), out info) && Modules.Any(m => m.Family == family))
+            {
+                info = moduleRecord(FindBlock(O_MODULI), new[] { (byte)family }, PANEL_ADDRESS);
+            }
+            byte[] written = m_Blocks.Where(kv => kv.Key.StartsWith(O_MOD_IN_OUT + " " + (family - PanelModule.INPUTS) + " "))
+                .OrderBy(kv => kv.Key, StringComparer.Ordinal).SelectMany(kv => kv.Value).ToArray();
+            return info == null && written.Length == 0 ? null : (info ?? new byte[0]).Concat(written).ToArray();
         }
     }
 }

@@ -400,9 +400,11 @@ Public Class PanelExchangeTests
     ''' dialler read into a new plant: the hardware tree shows them; the input module's page its address
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
     ''' output module's its terminals; the plant's tree the dialler's receivers as the read gave them,
-    ''' with their page, where a phone number typed is sent and read back. A CE64's input module at
-    ''' address 2, read by Connetti with no plant open, shows the same way; its output module at
-    ''' address 3 is read as an output module, not as I03; its keypad's name typed is sent and read back.
+    ''' with their page, where a phone number typed is sent and read back with the modules' edits
+    ''' (an output module excluded, an input module added at its address, another deleted). A
+    ''' CE64's input module at address 2, read by Connetti with no plant open, shows the same way;
+    ''' its output module at address 3 is read as an output module, not as I03; its keypad's name
+    ''' typed is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -427,6 +429,15 @@ Public Class PanelExchangeTests
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Assert.True(Doc.optNUscite(0).Checked)
+                                ' Sent with the phone number below: O00 ticked excluded on its page, I00 added from
+                                ' the "Moduli linee" folder's popup (at O00's address), I02 deleted with its popup's Elimina.
+                                Doc.chkEscluso(8).CheckState = CheckState.Checked
+                                For Each Chiave As String In {"I" & Doc.trvwHardWare.Nodes(0).Name, "I02"}
+                                    Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True)
+                                    ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+                                    If Chiave = "I02" Then Main.mnuDelElement.PerformClick() Else Main.mnuAddElement(1).PerformClick()
+                                Next
+                                ChiudiPopup()
                                 ' The dialler's receivers in the plant's tree, the hardware tree shown: R01 alone, defined in area 1 in the panel's memory; its page shows.
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
                                 Assert.Equal({"R01-2"}, modCE64.FindNode(Doc.trvwCentrale.Nodes, "RA012", True).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
@@ -442,6 +453,13 @@ Public Class PanelExchangeTests
                                 Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
                                 Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "R01-2", True)
                                 Assert.Equal("0551234", Doc.txtConnessione(3).Text)
+                                Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
+                                Assert.Null(modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True))
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I00", True)
+                                Assert.Equal(CheckState.Unchecked, Doc.chkEscluso(4).CheckState)
+                                Assert.Equal(8, Doc.grdModuloIN.RowCount)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
+                                Assert.Equal(CheckState.Checked, Doc.chkEscluso(8).CheckState)
                             End Sub)
         End Using
         File.Delete(Memoria)
