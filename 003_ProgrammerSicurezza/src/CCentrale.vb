@@ -2487,9 +2487,37 @@ Friend Class CCentrale
         Return b(0)
     End Function
 
+    ''' <summary>
+    ''' The network settings of the LAN module at Indirizzo (21 bytes): its number, DHCP (2 bytes),
+    ''' address, net mask, gateway and DNS (4 bytes each), port (2 bytes, low byte first).
+    ''' </summary>
+    Public Sub ScriviConfModLAN(ByVal Indirizzo As Integer)
+        Dim m As CModuloLAN = GetMPE(Indirizzo)
+        Dim b(20) As Byte
+        b(0) = m.Numero
+        b(1) = IIf(m.DHCPEnabled, 1, 0)
+        m.IPaddress.CopyTo(b, 3)
+        m.netMask.CopyTo(b, 7)
+        m.gateWay.CopyTo(b, 11)
+        m.dns.CopyTo(b, 15)
+        BitConverter.GetBytes(m.appPort).CopyTo(b, 19)
+        ScriviRichiesta(DRV_MOD_EST_FILE, 143, b)
+    End Sub
+
+    ''' <summary>The network settings of the LAN module at Indirizzo from the reply, as ScriviConfModLAN writes them.</summary>
     Public Sub LeggiConfModLAN(ByVal Indirizzo As Integer)
+        Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_MOD_EST_FILE)
         Dim m As CModuloEsterno = GetMPE(Indirizzo)
-        If TypeOf m Is CModuloLAN Then CType(m, CModuloLAN).loadIP()
+        If b Is Nothing OrElse b.Length < 21 OrElse Not TypeOf m Is CModuloLAN Then Exit Sub
+        With CType(m, CModuloLAN)
+            .DHCPEnabled = Short_(b, 1) <> 0
+            Array.Copy(b, 3, .IPaddress, 0, 4)
+            Array.Copy(b, 7, .netMask, 0, 4)
+            Array.Copy(b, 11, .gateWay, 0, 4)
+            Array.Copy(b, 15, .dns, 0, 4)
+            .appPort = BitConverter.ToUInt16(b, 19)
+            .updateIP()
+        End With
     End Sub
 
     ''' <summary>

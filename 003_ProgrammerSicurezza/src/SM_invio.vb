@@ -73,6 +73,7 @@ Module SM_invio
             AddModuli(c)
             AddCanali(c)
             AddWireless(c)
+            AddModuloLAN(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -241,6 +242,16 @@ Module SM_invio
                         End If
                     Next
                 Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A LAN module present and changed (CModuloLAN): its network settings (O_ML_NETWORK_STRUCT), to its address, as LeggiConfModLAN reads them.</summary>
+    Private Sub AddModuloLAN(ByVal c As CCentrale)
+        For Each m As CModuloEsterno In c.ModuliEsterni
+            If m.Presente AndAlso TypeOf m Is CModuloLAN AndAlso m.ToBeSent Then
+                Dim Indirizzo As Integer = m.Numero
+                Accoda(Sub(i) c.ScriviConfModLAN(Indirizzo), AddressOf fmainform.InviaConfLAN, Costanti.DRV_MOD_EST_FILE, 0, Nothing, 1666, m)
             End If
         Next
     End Sub

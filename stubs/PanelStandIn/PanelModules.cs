@@ -19,6 +19,7 @@ namespace PanelStandIn
         public const byte OUTPUTS = 3;
         public const byte EXTERNAL = 10;
         public const byte WIRELESS = 2;
+        public const byte LAN = 3;
 
         public byte Family;
         public byte Address;
@@ -44,6 +45,7 @@ namespace PanelStandIn
         public const byte O_USCITA_B = 118;
         public const byte O_KEYB_B = 124;
         public const byte O_MPE = 126;
+        public const byte O_ML_NETWORK = 143;
         public const byte O_IFR_COMMON_CFG = 144;
 
         /// <summary>The board's own lines and outputs, which come before those of the modules (003's N_LINEE_ONBOARD, N_USCITE_ONBOARD).</summary>
@@ -113,7 +115,7 @@ namespace PanelStandIn
         /// of a family (the family, then type and version at each of the four addresses, 255 for
         /// none), an input or output module (its address + 2, as CCentrale.ScriviModuliIO writes it,
         /// present, excluded, terminals, kind), a keypad (number, present), an external module (type,
-        /// version), a hybrid's wireless receiver (its general
+        /// version), a LAN module's network settings, a hybrid's wireless receiver (its general
         /// configuration as CModuloWL.leggiCommonConf reads the panel's own: model 2, then as many
         /// sensors as the lines after the board's, which it reads neither as 16 nor as 40, 4
         /// outputs, 16 remotes), the board's outputs (module BOARD_OUTPUT_MODULE, terminals 1 to 4, as
@@ -157,6 +159,15 @@ namespace PanelStandIn
                 case O_MPE:
                     PanelModule w = findModule(PanelModule.EXTERNAL, module);
                     return w == null ? new byte[] { 255, 0 } : new[] { w.Type, w.Version };
+                case O_ML_NETWORK:
+                    // A LAN module's network settings as CModuloLAN starts them: DHCP on, port 50080 (low byte first).
+                    PanelModule lan = findModule(PanelModule.EXTERNAL, module);
+                    if (lan == null || lan.Type != PanelModule.LAN) return null;
+                    r[0] = module;
+                    r[1] = 1;
+                    r[19] = 50080 & 0xFF;
+                    r[20] = 50080 >> 8;
+                    return r;
                 case O_IFR_COMMON_CFG:
                     PanelModule wl = findModule(PanelModule.EXTERNAL, module);
                     if (wl == null || wl.Type != PanelModule.WIRELESS) return null;

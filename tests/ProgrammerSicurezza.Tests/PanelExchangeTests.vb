@@ -594,7 +594,8 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A LAN module read from the panel: its page, under an area of the plant, offers the upload
+    ''' A LAN module read from the panel: its page, under an area of the plant, keeps its address,
+    ''' DHCP and port through Invia and a read into a new plant, and offers the upload
     ''' once the link is up, and a file chosen with its button goes to the driver's host (the
     ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module. Sent before the
     ''' server is started, the upload says it failed.
@@ -609,7 +610,17 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
             Try
                 Doc = ReadPanel(panel)
-                Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Dim Pagina As Action = Sub() Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Pagina()
+                ' Its network settings edited there are sent and read back into a new plant.
+                Doc.chkDMCD.Checked = False
+                Doc.txtIP.Text = "192.168.1.50"
+                Doc.txtApp.Text = "50100"
+                RunAction(Main.mnuDownLoad)
+                ReadIntoNewPlant()
+                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                Pagina()
+                Assert.Equal({"192.168.1.50", "False", "50100"}, {Doc.txtIP.Text, CStr(Doc.chkDMCD.Checked), Doc.txtApp.Text})
                 Assert.True(Doc.picDocument(21).Visible)
                 Assert.True(Doc.cmdUp.Visible)
                 Using Risposta As Timer = Dialogs.AnswerFileDialog(Sorgente)
