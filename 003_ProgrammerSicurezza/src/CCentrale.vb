@@ -1888,13 +1888,16 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' Input or output module record (10 bytes): address, present, excluded, terminals.
+    ''' Input or output module record (10 bytes): address, present, excluded, terminals, then the
+    ''' kind (Tipo: 0 input, 1 output, as the read asks for it), which tells the panel which of the
+    ''' two modules at an address the record is.
     ''' </summary>
     Public Sub ScriviModuliIO(ByVal Indirizzo As Integer, ByVal Tipo As Integer)
         Dim b(9) As Byte
         Dim col As Collection = IIf(Tipo = 0, mModuliInput, mModuliOutput)
         Dim k As String = Chiave(IIf(Tipo = 0, "I", "O"), Indirizzo - 2)
         b(0) = Indirizzo
+        b(4) = Tipo
         ' An address past the modules held here (the output pass runs to the protocol's limit)
         ' goes out as a module not present.
         If col.Contains(k) Then
@@ -2479,6 +2482,20 @@ Friend Class CCentrale
         Next
     End Sub
 
+    ''' <summary>
+    ''' Modules present of a family (9 bytes), as LeggiInfoModuliNP reads them: the family, then
+    ''' type and version at each of the four addresses, 255 for none.
+    ''' </summary>
+    Public Sub ScriviInfoModuliNP(ByVal Family As Integer)
+        Dim b(8) As Byte
+        Dim Elenco As Collection = Choose(Family + 1, mTastiere, mInseritori, mModuliInput, mModuliOutput)
+        b(0) = Family
+        For i As Integer = 0 To 3
+            b(1 + 2 * i) = IIf(i < Elenco.Count AndAlso Elenco(i + 1).Presente, 0, 255)
+        Next i
+        ScriviRichiesta(DRV_MOD_PRES_FILE, 12, b)
+    End Sub
+
     Public Sub LeggiInfoModuli()
         LeggiPresenti(mTastiere, NEW_DRV_PATH & DRV_KEYB_PRES_FILE)
         LeggiPresenti(mInseritori, NEW_DRV_PATH & DRV_INS_PRES_FILE)
@@ -2524,9 +2541,37 @@ Friend Class CCentrale
         Return b(0)
     End Function
 
+    ''' <summary>
+    ''' The network settings of the LAN module at Indirizzo (21 bytes): its number, DHCP (2 bytes),
+    ''' address, net mask, gateway and DNS (4 bytes each), port (2 bytes, low byte first).
+    ''' </summary>
+    Public Sub ScriviConfModLAN(ByVal Indirizzo As Integer)
+        Dim m As CModuloLAN = GetMPE(Indirizzo)
+        Dim b(20) As Byte
+        b(0) = m.Numero
+        b(1) = IIf(m.DHCPEnabled, 1, 0)
+        m.IPaddress.CopyTo(b, 3)
+        m.netMask.CopyTo(b, 7)
+        m.gateWay.CopyTo(b, 11)
+        m.dns.CopyTo(b, 15)
+        BitConverter.GetBytes(m.appPort).CopyTo(b, 19)
+        ScriviRichiesta(DRV_MOD_EST_FILE, 143, b)
+    End Sub
+
+    ''' <summary>The network settings of the LAN module at Indirizzo from the reply, as ScriviConfModLAN writes them.</summary>
     Public Sub LeggiConfModLAN(ByVal Indirizzo As Integer)
+        Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_MOD_EST_FILE)
         Dim m As CModuloEsterno = GetMPE(Indirizzo)
-        If TypeOf m Is CModuloLAN Then CType(m, CModuloLAN).loadIP()
+        If b Is Nothing OrElse b.Length < 21 OrElse Not TypeOf m Is CModuloLAN Then Exit Sub
+        With CType(m, CModuloLAN)
+            .DHCPEnabled = Short_(b, 1) <> 0
+            Array.Copy(b, 3, .IPaddress, 0, 4)
+            Array.Copy(b, 7, .netMask, 0, 4)
+            Array.Copy(b, 11, .gateWay, 0, 4)
+            Array.Copy(b, 15, .dns, 0, 4)
+            .appPort = BitConverter.ToUInt16(b, 19)
+            .updateIP()
+        End With
     End Sub
 
     ''' <summary>

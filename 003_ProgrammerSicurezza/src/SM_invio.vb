@@ -77,8 +77,10 @@ Module SM_invio
             AddNomi(c, Tipi_nomi.Mod_Uscita, SM_Scarico.NMAXs.NomiModuliOutput)
             AddNomi(c, Tipi_nomi.MPE, SM_Scarico.NMAXs.NomiMPE)
             AddTastiere(c)
+            AddModuli(c)
             AddCanali(c)
             AddWireless(c)
+            AddModuloLAN(c)
         End If
 
         SISM.Totale = ListStep.Count
@@ -185,6 +187,27 @@ Module SM_invio
     End Sub
 
     ''' <summary>
+    ''' The input and output modules, as SM_Scarico's module steps read them: of a family whose
+    ''' modules were added, deleted or excluded, the modules present (O_MODULI_STRUCT), then each
+    ''' module changed (O_MOD_IN_OUT_STRUCT; Par 2 or 3, the family, as the CE64's send gives
+    ''' InviaModuliIO).
+    ''' </summary>
+    Private Sub AddModuli(ByVal c As CCentrale)
+        For Tipo As Integer = 0 To 1
+            Dim Famiglia As Integer = 2 + Tipo
+            Dim t As Integer = Tipo
+            If c.ToBeSent_Modules(Famiglia) Then
+                c.ToBeSent_Modules(Famiglia) = False
+                Accoda(Sub(i) c.ScriviInfoModuliNP(Famiglia), Sub(ByRef f As String, n As Integer, p As Integer) fmainform.InviaInfoModuli(Famiglia, f, ""),
+                       Costanti.DRV_MOD_PRES_FILE, 0, Nothing, 1666)
+            End If
+            For Each m As CModuloInOut In If(Tipo = 0, c.ModuliInput, c.ModuliOutput)
+                If m.ToBeSend Then Accoda(Sub(i) c.ScriviModuliIO(2 + i, t), AddressOf fmainform.InviaModuliIO, Costanti.DRV_MOD_IO_FILE, m.Numero, m, 1688 + Tipo, Nothing, Famiglia)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The short names of a table whose names changed, in the groups of 8 the read takes
     ''' (O_NOMI_SHORT); its flag is cleared once they are queued, as the CE64's send does. A CT-BUS
     ''' module's own tables (its flags) go to its address.
@@ -268,6 +291,16 @@ Module SM_invio
                         End If
                     Next
                 Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A LAN module present and changed (CModuloLAN): its network settings (O_ML_NETWORK_STRUCT), to its address, as LeggiConfModLAN reads them.</summary>
+    Private Sub AddModuloLAN(ByVal c As CCentrale)
+        For Each m As CModuloEsterno In c.ModuliEsterni
+            If m.Presente AndAlso TypeOf m Is CModuloLAN AndAlso m.ToBeSent Then
+                Dim Indirizzo As Integer = m.Numero
+                Accoda(Sub(i) c.ScriviConfModLAN(Indirizzo), AddressOf fmainform.InviaConfLAN, Costanti.DRV_MOD_EST_FILE, 0, Nothing, 1666, m)
             End If
         Next
     End Sub

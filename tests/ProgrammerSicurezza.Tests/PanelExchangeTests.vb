@@ -401,9 +401,11 @@ Public Class PanelExchangeTests
     ''' on the DIP switches and the lines the read tied to its terminals, after the board's 8; the
     ''' output module's its terminals; the plant's tree the dialler's receivers as the read gave them,
     ''' with their page, where a phone number and a name typed are sent and read back, as the names
-    ''' typed on the pages of the keypad, the modules and the dialler. A CE64's input module at
-    ''' address 2, read by Connetti with no plant open, shows the same way; its output module at
-    ''' address 3 is read as an output module, not as I03; its keypad's name typed is sent and read back.
+    ''' typed on the pages of the keypad, the modules and the dialler, with the modules' edits (an
+    ''' output module excluded, an input module added at its address, another deleted). A CE64's
+    ''' input module at address 2, read by Connetti with no plant open, shows the same way; its
+    ''' output module at address 3 is read as an output module, not as I03; its keypad's name typed
+    ''' is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub ReadShowsTheInstalledModulesAndTheirLines()
@@ -428,11 +430,21 @@ Public Class PanelExchangeTests
                                 Assert.False(modCE64.CentraleCorrente.Uscite("U09").Definita)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Assert.True(Doc.optNUscite(0).Checked)
-                                ' Names typed on the pages of output module O00, keypad T01, input module I02 and the dialler W02.
+                                ' Sent with the phone number below: O00 ticked excluded on its page, I00 added from
+                                ' the "Moduli linee" folder's popup (at O00's address), I02 deleted with its popup's Elimina.
+                                Doc.chkEscluso(8).CheckState = CheckState.Checked
+                                For Each Chiave As String In {"I" & Doc.trvwHardWare.Nodes(0).Name, "I02"}
+                                    Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, Chiave, True)
+                                    ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+                                    If Chiave = "I02" Then Main.mnuDelElement.PerformClick() Else Main.mnuAddElement(1).PerformClick()
+                                Next
+                                ChiudiPopup()
+                                ' Names typed on the pages of output module O00, keypad T01, input module I00 and the dialler W02.
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
                                 Doc.txtModuloOUT.Text = "ModOUT"
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
                                 Doc.txtTastiera(1).Text = "Ingresso"
-                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I00", True)
                                 Doc.txtModuloIN.Text = "ModIN"
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W02", True)
                                 Doc.txtMPE(0).Text = "Comb1"
@@ -455,11 +467,15 @@ Public Class PanelExchangeTests
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "T01", True)
                                 Assert.Equal("Ingresso", Doc.txtTastiera(1).Text)
-                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
+                                Assert.Null(modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True))
+                                Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I00", True)
+                                Assert.Equal(CheckState.Unchecked, Doc.chkEscluso(4).CheckState)
+                                Assert.Equal(8, Doc.grdModuloIN.RowCount)
                                 Assert.Equal("ModIN", Doc.txtModuloIN.Text)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W02", True)
                                 Assert.Equal("Comb1", Doc.txtMPE(0).Text)
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "O00", True)
+                                Assert.Equal(CheckState.Checked, Doc.chkEscluso(8).CheckState)
                                 Assert.Equal("ModOUT", Doc.txtModuloOUT.Text)
                             End Sub)
         End Using
@@ -595,7 +611,8 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A LAN module read from the panel: its page, under an area of the plant, offers the upload
+    ''' A LAN module read from the panel: its page, under an area of the plant, keeps its address,
+    ''' DHCP and port through Invia and a read into a new plant, and offers the upload
     ''' once the link is up, and a file chosen with its button goes to the driver's host (the
     ''' stand-in's, 127.0.0.1) on the FTP port, where pyftpdlib plays the module. Sent before the
     ''' server is started, the upload says it failed.
@@ -610,7 +627,17 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "lan:1")
             Try
                 Doc = ReadPanel(panel)
-                Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Dim Pagina As Action = Sub() Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "1", True)
+                Pagina()
+                ' Its network settings edited there are sent and read back into a new plant.
+                Doc.chkDMCD.Checked = False
+                Doc.txtIP.Text = "192.168.1.50"
+                Doc.txtApp.Text = "50100"
+                RunAction(Main.mnuDownLoad)
+                ReadIntoNewPlant()
+                Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+                Pagina()
+                Assert.Equal({"192.168.1.50", "False", "50100"}, {Doc.txtIP.Text, CStr(Doc.chkDMCD.Checked), Doc.txtApp.Text})
                 Assert.True(Doc.picDocument(21).Visible)
                 Assert.True(Doc.cmdUp.Visible)
                 Using Risposta As Timer = Dialogs.AnswerFileDialog(Sorgente)
