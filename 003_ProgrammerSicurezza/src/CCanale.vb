@@ -271,7 +271,8 @@ Friend Class CCanale
     End Property
 
     ''' <summary>
-    ''' 0 for a channel sent with the long (AD) record, any other value for the short one.
+    ''' 0 for a channel sent with the long (AD) record, any other value for the short one (a CE64's)
+    ''' or its type's record (a DEFENDER's: 1 voice, 2 SMS, 3 remote control).
     ''' </summary>
     Property Tipo() As Byte
         Get

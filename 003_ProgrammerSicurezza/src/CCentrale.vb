@@ -2254,13 +2254,14 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' A channel from the panel, of the CT-BUS module at Indirizzo (the panel's own for any
-    ''' other): as ScriviCanale writes it, or an AD channel's two records as ScriviCanaleAD writes
-    ''' them, whose second one brings its events. True when its events are still to be read.
+    ''' other): as ScriviCanale writes it, an AD channel's two records as ScriviCanaleAD writes
+    ''' them, whose second one brings its events, or another type's record as ScriviCanaleNP writes
+    ''' it. True when its events are still to be read.
     ''' </summary>
     Public Function AggiornaCanaleDaCentraleNP(Optional ByVal Indirizzo As Integer = -1) As Boolean
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_CANALE_FILE)
         Dim i As Integer
-        If b Is Nothing OrElse b.Length < 20 Then Return False
+        If b Is Nothing OrElse b.Length < 4 Then Return False
         If Not CanaliModulo(Indirizzo).Contains(Chiave("N", b(0) + 1)) Then Return False
         Dim n As CCanale = CanaliModulo(Indirizzo)(Chiave("N", b(0) + 1))
         If b.Length = 85 Then
@@ -2272,7 +2273,11 @@ Friend Class CCentrale
         n.Tipo = b(1)
         n.Area = b(2)
         n.Presente = b(3)
-        n.Nome = Trim(GetTesto(b, 4, LEN_NOME))
+        If b.Length = 164 Then
+            n.SMS = GetTesto(b, 4, 160)
+        ElseIf b.Length >= 20 Then
+            n.Nome = Trim(GetTesto(b, 4, LEN_NOME))
+        End If
         Return b.Length <> 103
     End Function
 
@@ -2297,6 +2302,23 @@ Friend Class CCentrale
             PutTesto(b, 4, n.Nome, LEN_NOME)
         End If
         ScriviRichiesta(DRV_CANALE_FILE, IIf(Secondo, 130, 129), b)
+    End Sub
+
+    ''' <summary>
+    ''' A channel of type 1 to 3 of the CT-BUS module at Indirizzo in its type's record of the new
+    ''' protocol: index, type, area, present, and then a voice channel's (O_CANALE_STRUCT_B, 10
+    ''' bytes) nothing, an SMS channel's (O_CANALE_SMS_STRUCT, 164) its text (160), a remote control
+    ''' channel's (O_CANALE_TELE_STRUCT, 4) nothing.
+    ''' </summary>
+    Public Sub ScriviCanaleNP(ByVal Indirizzo As Integer, ByVal Indice As Integer)
+        Dim n As CCanale = CanaliModulo(Indirizzo)(Chiave("N", Indice + 1))
+        Dim b(Choose(n.Tipo, 9, 163, 3)) As Byte
+        b(0) = Indice
+        b(1) = n.Tipo
+        b(2) = n.Area
+        b(3) = n.Presente
+        If n.Tipo = 2 Then PutTesto(b, 4, n.SMS, 160)
+        ScriviRichiesta(DRV_CANALE_FILE, Choose(n.Tipo, 128, 131, 132), b)
     End Sub
 
     ''' <summary>
@@ -2372,13 +2394,32 @@ Friend Class CCentrale
     End Sub
 
     ''' <summary>
-    ''' The area options of a dialler (one byte, at the area's index) from the dialler reply.
+    ''' The area options of the dialler of the CT-BUS module at Indirizzo (the panel's own for any
+    ''' other) in O_COMB_OPT_STRUCT_AREA (7 bytes): the area's index (0, the one the read asks),
+    ''' then as 16-bit values the area options, the block time and the DTMF code, as
+    ''' AggiornaDiallerAreaDaCentrale reads them.
+    ''' </summary>
+    Public Sub ScriviDiallerArea(ByVal Indirizzo As Integer)
+        Dim d As CDialler = If(TypeOf GetMPE(Indirizzo) Is CCTBUS, CType(GetMPE(Indirizzo), CCTBUS).Dialler, mDialler)
+        Dim b(6) As Byte
+        PutShort(b, 1, d.OpzioniArea)
+        PutShort(b, 3, d.TempoBlocco)
+        PutShort(b, 5, d.CodiceDTMF)
+        ScriviRichiesta(DRV_DIALLER_FILE, 134, b)
+    End Sub
+
+    ''' <summary>
+    ''' The area options, block time and DTMF code of a dialler from its O_COMB_OPT_STRUCT_AREA
+    ''' reply, as ScriviDiallerArea writes them.
     ''' </summary>
     Public Sub AggiornaDiallerAreaDaCentrale(ByVal Indirizzo As Integer)
         Dim b() As Byte = LeggiRisposta(NEW_DRV_PATH & DRV_DIALLER_FILE)
-        If b Is Nothing OrElse b.Length < 11 Then Exit Sub
+        If b Is Nothing OrElse b.Length < 7 Then Exit Sub
         Dim m As CModuloEsterno = GetMPE(Indirizzo)
-        If TypeOf m Is CCTBUS Then CType(m, CCTBUS).Dialler.OpzioniArea = b(10) Else mDialler.OpzioniArea = b(10)
+        Dim d As CDialler = If(TypeOf m Is CCTBUS, CType(m, CCTBUS).Dialler, mDialler)
+        d.OpzioniArea = Short_(b, 1)
+        d.TempoBlocco = Short_(b, 3)
+        d.CodiceDTMF = Short_(b, 5)
     End Sub
 
     ''' <summary>

@@ -1440,6 +1440,9 @@ Module SM_Scarico
         If CentraleXScarico.AggiornaCanaleDaCentraleNP(SCSM.CurrentStep.ModuleAddress) Then
             ' A changed channel queues its event step (family 2), all groups, on this module.
             AddScaricoStep(119, 2, index, SCSM_ALL, SCSM.CurrentStep.ModuleAddress)
+        ElseIf SCSM.CurrentStep.Opcode = 129 AndAlso CentraleXScarico(SCSM.CurrentStep.ModuleAddress)("N" & (index + 1).ToString("00")).Tipo <> 0 Then
+            ' The AD record told another type: the channel is read again in its type's record.
+            AddScaricoStep(128, 0, index, 0, SCSM.CurrentStep.ModuleAddress)
         End If
         Return True
     End Function

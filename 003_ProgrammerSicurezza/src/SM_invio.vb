@@ -160,9 +160,10 @@ Module SM_invio
     End Sub
 
     ''' <summary>
-    ''' Of each CT-BUS module present, to its address: its dialler (O_COMB_OPT_STRUCT_B) and each
-    ''' phone book connection (O_RUBRICA_STRUCT_B) changed, as SM_Scarico's dialler steps read
-    ''' them, and the changed AD channels (type 0) in their two records (Par 0 and 1).
+    ''' Of each CT-BUS module present, to its address: its dialler (O_COMB_OPT_STRUCT_B and its area
+    ''' options, O_COMB_OPT_STRUCT_AREA) and each phone book connection (O_RUBRICA_STRUCT_B) changed,
+    ''' as SM_Scarico's dialler steps read them, the changed AD channels (type 0) in their two
+    ''' records (Par 0 and 1) and the other changed channels in their type's record (Par the type).
     ''' </summary>
     Private Sub AddCanali(ByVal c As CCentrale)
         For Each m As CModuloEsterno In c.ModuliEsterni
@@ -170,6 +171,7 @@ Module SM_invio
                 Dim Indirizzo As Integer = m.Numero
                 Dim d As CDialler = CType(m, CCTBUS).Dialler
                 If d.ToBeSend Then Accoda(Sub(i) c.ScriviDialler(Indirizzo), AddressOf fmainform.InviaDiallerNP, Costanti.DRV_DIALLER_FILE, 0, d, 1696, m)
+                If d.ToBeSend Then Accoda(Sub(i) c.ScriviDiallerArea(Indirizzo), AddressOf fmainform.InviaDiallerArea, Costanti.DRV_DIALLER_FILE, 0, d, 1696, m)
                 For Each r As CConnessione In CType(m, CCTBUS).Connessioni
                     If r.ToBeSend Then Accoda(Sub(i) c.ScriviConnessione(i, Indirizzo), AddressOf fmainform.InviaRubricaNP, Costanti.DRV_CONN_FILE, r.Numero - 1, r, 1698, m)
                 Next
@@ -179,6 +181,8 @@ Module SM_invio
                             Dim Eventi As Boolean = Secondo = 1
                             Accoda(Sub(i) c.ScriviCanaleAD(Indirizzo, i, Eventi), AddressOf InviaCanaleAD, Costanti.DRV_CANALE_FILE, n.Numero - 1, n, 1697, m, Secondo)
                         Next
+                    ElseIf n.ToBeSend Then
+                        Accoda(Sub(i) c.ScriviCanaleNP(Indirizzo, i), AddressOf InviaCanaleNP, Costanti.DRV_CANALE_FILE, n.Numero - 1, n, 1697, m, n.Tipo)
                     End If
                 Next
             End If
@@ -225,6 +229,14 @@ Module SM_invio
 
     Private Sub InviaCanaleAD(ByRef NomeFile As String, ByVal Numero As Integer, ByVal Secondo As Integer)
         If Secondo = 0 Then fmainform.InviaCanaleAD1(Numero, NomeFile) Else fmainform.InviaCanaleAD2(Numero, NomeFile)
+    End Sub
+
+    Private Sub InviaCanaleNP(ByRef NomeFile As String, ByVal Numero As Integer, ByVal Tipo As Integer)
+        Select Case Tipo
+            Case 1 : fmainform.InviaCanaleNP(Numero, NomeFile)
+            Case 2 : fmainform.InviaCanaleSMS(Numero, NomeFile)
+            Case 3 : fmainform.InviaCanaleTELE(Numero, NomeFile)
+        End Select
     End Sub
 
     Private Sub InviaSupertasto(ByRef NomeFile As String, ByVal Numero As Integer, ByVal par As Integer)

@@ -425,7 +425,7 @@ Partial Friend Class frmDocument
                         End If
                     End If
                     RiempiCampi(Strings.Left(NodoCorrente.Name, 1), FunzioneProgrammazione.EVENTI)
-                Case PanelFamily.CE64
+                Case PanelFamily.CE64, PanelFamily.DEFENDER
 
                     ' CE64 refills the fields only when the type actually changes. P500 refills on
                     ' every checked event.

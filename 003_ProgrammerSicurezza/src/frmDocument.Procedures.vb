@@ -228,6 +228,10 @@ Partial Friend Class frmDocument
                     If Not LclCanale Is Nothing Then
                         lblcanale(0).Text = LclCanale.Numero.ToString("00")
                         txtCanale(1).Text = Trim(LclCanale.Nome)
+                        optTipoCanale(LclCanale.Tipo).Checked = True
+                        TabControlChannelType.SelectedIndex = LclCanale.Tipo
+                        txtSMS.Text = LclCanale.SMS
+                        txtSMSCONT.Text = Format(160 - Len(txtSMS.Text), "000") & "/160"
                         InitComboCanaleVocabolario()
                         InitTreeEventiCanale()
                         ImpostaEventiCanale()

@@ -384,6 +384,8 @@ namespace PanelStandIn
                 {
                     return (byte[])stored.Clone();
                 }
+                byte[] header = channelOfOtherType(kind, parameters, module);
+                if (header != null) return header;
                 byte[] blank = moduleRecord(kind, parameters, module);
                 if (blank != null) return blank;
                 blank = new byte[kind.Length];
@@ -428,6 +430,7 @@ namespace PanelStandIn
                 }
                 else
                 {
+                    dropOtherChannelTypes(kind, record, module);
                     m_Blocks[modulePrefix(kind.Opcode, module) + key(kind, record)] = (byte[])record.Clone();
                     m_Eeprom = null;
                 }

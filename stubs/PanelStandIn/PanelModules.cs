@@ -57,7 +57,7 @@ namespace PanelStandIn
         /// of DestModule 1, its CRC and names): at the address of an installed external module
         /// they are that module's own, kept apart from the panel's.
         /// </summary>
-        private static readonly byte[] s_ModuleOpcodes = { 11, 119, 126, 127, 128, 129, 130, 133, 134, 140, 143, 144, 145, 146, 147, 148 };
+        private static readonly byte[] s_ModuleOpcodes = { 11, 119, 126, 127, 128, 129, 130, 131, 132, 133, 134, 140, 143, 144, 145, 146, 147, 148 };
 
         public readonly List<PanelModule> Modules = new List<PanelModule>();
 
@@ -195,6 +195,39 @@ namespace PanelStandIn
             int family = section == 9 || section == 10 ? PanelModule.KEYPADS : section >= 13 && section <= 16 ? (section + 1) / 2 - 5 : -1;
             if (family < 0 || !Modules.Any(m => m.Family == family)) return null;
             return moduleRecord(FindBlock(O_MODULI), new[] { (byte)family }, PANEL_ADDRESS);
+        }
+
+        /// <summary>
+        /// A dialler channel's records by its type, as 003's CCentrale.AggiornaCanaleDaCentraleNP
+        /// reads them: 128 voice, 129 AD (the first of its two), 131 SMS, 132 remote control; each
+        /// starts with the channel's index, type, area and present.
+        /// </summary>
+        private static readonly byte[] s_ChannelOpcodes = { 128, 129, 131, 132 };
+
+        /// <summary>A channel is of one type at a time: its record of one type written, those of the other types go.</summary>
+        private void dropOtherChannelTypes(BlockKind kind, byte[] record, byte module)
+        {
+            if (!s_ChannelOpcodes.Contains(kind.Opcode)) return;
+            foreach (byte o in s_ChannelOpcodes.Where(o => o != kind.Opcode)) m_Blocks.Remove(modulePrefix(o, module) + o + " " + record[0]);
+        }
+
+        /// <summary>
+        /// A channel's record of a type it is not of (003 asks the AD record of a channel it reads
+        /// anew): blank but for the header of the record of its own type, which tells that type;
+        /// null when none was written.
+        /// </summary>
+        private byte[] channelOfOtherType(BlockKind kind, byte[] p, byte module)
+        {
+            if (!s_ChannelOpcodes.Contains(kind.Opcode)) return null;
+            byte[] own = null;
+            foreach (byte o in s_ChannelOpcodes.Where(o => o != kind.Opcode))
+            {
+                if (m_Blocks.TryGetValue(modulePrefix(o, module) + o + " " + p[0], out own)) break;
+            }
+            if (own == null) return null;
+            byte[] r = new byte[kind.Length];
+            Array.Copy(own, r, 4);
+            return r;
         }
     }
 }

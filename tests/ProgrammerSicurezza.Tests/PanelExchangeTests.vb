@@ -537,7 +537,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' A CT-BUS dialler read from the panel, whose memory holds its first channel in area 1: an event
     ''' chosen for the channel on its page (in the plant tree, the installer's: the program's start
-    ''' login) and a prefix typed on the dialler's page are sent to the module and read back once
+    ''' login) and a prefix typed on the dialler's page, with its area options Blocco Accesso and
+    ''' Numero tentativi (past the options' low byte), are sent to the module and read back once
     ''' File, Chiudi and Connetti have read the panel again (a read asks the module's 32 channels
     ''' and 64 receivers: about 25 seconds). Output 1, taken into area 1, is sent with them; the
     ''' board's output 2, never sent, is still on the panel: the area's outputs folder adds it.
@@ -559,6 +560,9 @@ Public Class PanelExchangeTests
             Dim Dialler As String = "D" & Doc.trvwCentrale.Nodes(0).Name & "2"
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
             Doc.txtDialler(1).Text = "7"
+            Doc.chkOptTelegest(1).CheckState = CheckState.Checked
+            Doc.chkOptTelegest(2).CheckState = CheckState.Checked
+            Doc.txtOptTelegest(0).Text = "3"
             RunAction(Main.mnuDownLoad)
 
             CloseDocuments(Main)
@@ -568,6 +572,8 @@ Public Class PanelExchangeTests
             Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
             Assert.Equal("7", Doc.txtDialler(1).Text)
+            Assert.Equal(CheckState.Checked, Doc.chkOptTelegest(2).CheckState)
+            Assert.Equal("3", Doc.txtOptTelegest(0).Text)
             Popup(Doc, Nodo(Doc, "OA01"))
             Main.mnuAddElement(0).PerformClick()
             Assert.NotNull(Nodo(Doc, "U02"))
@@ -635,6 +641,40 @@ Public Class PanelExchangeTests
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
+    End Sub
+
+    ''' <summary>
+    ''' A CT-BUS dialler read from the panel, whose memory holds its first three channels in area 1:
+    ''' on their pages they are made Vocale, SMS (with its text) and Telecomando, sent and read back
+    ''' once File, Chiudi and Connetti have read the panel again: each page shows its type, the SMS
+    ''' channel's its text.
+    ''' </summary>
+    <Fact>
+    Public Sub DiallerChannelTypesSurviveSendAndReadBack()
+        Dim Memoria As String = Path.GetTempFileName()
+        File.WriteAllLines(Memoria, {0, 1, 2}.Select(Function(i) "W1 129 " & i & " : 0" & i & "000101" & New String("0"c, 198)))
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:1", "--memory", Memoria)
+            Dim Doc As frmDocument = ReadPanel(panel)
+            For Tipo As Integer = 1 To 3
+                Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N0" & Tipo & "-1")
+                Doc.optTipoCanale(Tipo).PerformClick()
+            Next
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
+            Doc.txtSMS.Text = "Allarme ingresso"
+            RunAction(Main.mnuDownLoad)
+
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+            Connect(PanelCode)
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            For Tipo As Integer = 1 To 3
+                Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N0" & Tipo & "-1")
+                Assert.True(Doc.optTipoCanale(Tipo).Checked, "N0" & Tipo & "-1")
+            Next
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
+            Assert.Equal("Allarme ingresso", Doc.txtSMS.Text)
+        End Using
+        File.Delete(Memoria)
     End Sub
 
 End Class
