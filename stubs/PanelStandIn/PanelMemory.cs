@@ -385,6 +385,8 @@ namespace PanelStandIn
                 {
                     return (byte[])stored.Clone();
                 }
+                byte[] header = channelOfOtherType(kind, parameters, module);
+                if (header != null) return header;
                 byte[] blank = moduleRecord(kind, parameters, module);
                 if (blank != null) return blank;
                 blank = new byte[kind.Length];
@@ -429,6 +431,7 @@ namespace PanelStandIn
                 }
                 else
                 {
+                    dropOtherChannelTypes(kind, record, module);
                     m_Blocks[modulePrefix(kind.Opcode, module) + recordKey(kind, record)] = (byte[])record.Clone();
                     m_Eeprom = null;
                 }
