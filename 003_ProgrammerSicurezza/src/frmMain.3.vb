@@ -791,17 +791,19 @@ Partial Friend Class frmMain
             GestioneRichieste()
             setSemTmr(1)
 
-            ' The send counts as finished once cmdChSessione is enabled again. The document is
-            ' marked unmodified only if an upload was actually carried out.
+            ' The send counts as finished once cmdChSessione is enabled again. A send started
+            ' neither by Salva nor by Invia marks the document unmodified only if the upload was
+            ' carried out; the save's own send (an operator with the panel's link) and Invia leave
+            ' it as they found it.
             If SendingConfigurationToDevice And Me.cmdChSessione.Enabled = True Then
                 Dim blUpDownConUpload As Boolean
                 blUpDownConUpload = (LclOptions.FromSaveBtn = False) And (LclOptions.FromDownloadBtn = False)
 
                 EndSendingConfigurationToDevice()
 
-                If LclOptions.UploadExecuted Then
+                If blUpDownConUpload And LclOptions.UploadExecuted Then
                     CentraleCorrente.Modificato = False
-                Else
+                ElseIf blUpDownConUpload Then
                     CentraleCorrente.Modificato = True
                 End If
 

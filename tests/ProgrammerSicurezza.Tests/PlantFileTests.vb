@@ -253,4 +253,29 @@ Public Class PlantFileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' For an administrator started with the panel's link, a save also sends the plant: once that send
+    ''' is over, the plant read and saved with Salva con nome is not modified, so after Disconnetti
+    ''' File, Chiudi asks nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub APlantSavedAsWithThePanelsLinkClosesWithoutAsking()
+        Dim Messaggi As New List(Of String)
+        Using panel As New StandInPanel("123456", "--model", "3")
+            FromCommandLine(Main, panel, "123456", "ADMIN",
+                            Sub()
+                                CloseDocuments(Main)
+                                Connect(Main, Nothing, Nothing, Nothing, Nothing, 30000)
+                                Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "letto.dat"))
+                                    Main.mnuSaveAs.PerformClick()
+                                End Using
+                                Assert.True(PumpUntil(Function() modCE64.AzioneSelezionata = 0 And Not modCE64.LclOptions.UploadInProgress, 30000))
+                                Disconnect(Main)
+                                WithDialogs(Nothing, Nothing, Messaggi, Nothing, AddressOf Main.mnuChiudi.PerformClick)
+                                Assert.Empty(Messaggi)
+                                Assert.Empty(Main.MdiChildren.OfType(Of frmDocument)())
+                            End Sub)
+        End Using
+    End Sub
+
 End Class
