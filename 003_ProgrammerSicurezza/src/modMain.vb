@@ -720,6 +720,8 @@ Module modMain
             End Select
         Else
             frmMain.ResetComunicazione()
+            ' A read or send whose link dropped leaves the plant's window as its end does: usable.
+            If UpDownActivity Then BloccaChildForm(True)
             If CentraleCorrente IsNot Nothing Then CentraleCorrente.Connessa = False
 
             fmainform.cmdMainConnect.Enabled = True

@@ -139,19 +139,20 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A CE64's send (an area renamed on the plant read) loses its link: the stand-in stops once
-    ''' the send has written its first block. Started again on the same memory, Connetti takes up
-    ''' the open plant and Invia ends, its menus back.
+    ''' A CE64's send (an area renamed on the plant read) loses its link (the stand-in stops once
+    ''' the send has written its first block): the plant's window is usable again. Started again on
+    ''' the same memory, Connetti takes up the open plant and Invia ends, its menus back.
     ''' </summary>
     <Fact>
     Public Sub ACE64SendEndsAfterADroppedLink()
         Dim Memoria As String = Path.GetTempFileName()
+        Dim Doc As frmDocument
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", Memoria)
             PointAt(Main, panel)
             CloseDocuments(Main)
             PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
             Connect(PanelCode)
-            Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
             Doc.txtArea(1).Text = "Casa"
             Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -159,6 +160,7 @@ Public Class PanelExchangeTests
             Assert.True(PumpUntil(Function() New FileInfo(Memoria).Length > 0, 30000))
         End Using
         Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
+        Assert.True(PumpUntil(Function() Doc.Enabled, 5000))
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", Memoria)
             PointAt(Main, panel)
             Connect(PanelCode)
