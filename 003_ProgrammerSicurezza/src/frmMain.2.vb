@@ -471,8 +471,9 @@ Partial Friend Class frmMain
 
 
             ' Disconnetti only sets Disconnect_needed. The driver is actually closed here, once
-            ' the driver reports no active session.
-            If Disconnect_needed And Sessione = CE64TDriver.CE64TDrv.CE64TDrvTipoSessione.S_NessunaSessione Then ReallyDisconnect()
+            ' the driver reports no active session, or at once when the link is already off (a
+            ' Connetti that failed): left pending, it would close the next link as it opens.
+            If Disconnect_needed And (Sessione = CE64TDriver.CE64TDrv.CE64TDrvTipoSessione.S_NessunaSessione Or Not ConnessioneAbilitata) Then ReallyDisconnect()
             If Sessione <> oldsess Then
                 oldsess = Sessione
             End If

@@ -653,6 +653,30 @@ Public Class PanelExchangeTests
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
 
+    ''' <summary>
+    ''' Started for an administrator with the panel's link while the panel is down, Connetti fails. Once
+    ''' the panel is up on its ports, Connetti's login box takes the code and the panel is read: the
+    ''' failed Connetti leaves nothing that closes the new link.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAdministratorsConnettiAfterAFailedOneReadsThePanel()
+        Dim Spenta As New StandInPanel(PanelCode, "--model", "0")
+        Spenta.Dispose()
+        FromCommandLine(Main, Spenta, PanelCode, "ADMIN",
+                        Sub()
+                            CloseDocuments(Main)
+                            Connect(Nothing)
+                            Assert.Contains(Messages, Function(m) m.StartsWith("Connessione alla centrale non riuscita"))
+                            ' The program idle a moment, as a user is before Connetti again: nothing left pending.
+                            Assert.True(PumpUntil(Function() Not Main.Disconnect_needed, 2000))
+                            Using panel As New StandInPanel(PanelCode, "--model", "0", "--auth-port", CStr(Spenta.AuthPort), "--config-port", CStr(Spenta.ConfigPort), "--command-port", "0", "--monitor-port", "0")
+                                Connect(PanelCode)
+                                Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                CloseDocuments(Main)
+                            End Using
+                        End Sub)
+    End Sub
+
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main.LclCE64DRv.CE64TDrvConnessioneAbilitata Then Disconnect(Main)
