@@ -139,19 +139,20 @@ Public Class PanelExchangeTests
     End Sub
 
     ''' <summary>
-    ''' A CE64's send (an area renamed on the plant read) loses its link: the stand-in stops once
-    ''' the send has written its first block. Started again on the same memory, Connetti takes up
-    ''' the open plant and Invia ends, its menus back.
+    ''' A CE64's send (an area renamed on the plant read) loses its link (the stand-in stops once
+    ''' the send has written its first block): the plant's window is usable again. Started again on
+    ''' the same memory, Connetti takes up the open plant and Invia ends, its menus back.
     ''' </summary>
     <Fact>
     Public Sub ACE64SendEndsAfterADroppedLink()
         Dim Memoria As String = Path.GetTempFileName()
+        Dim Doc As frmDocument
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", Memoria)
             PointAt(Main, panel)
             CloseDocuments(Main)
             PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
             Connect(PanelCode)
-            Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
             Doc.txtArea(1).Text = "Casa"
             Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -159,6 +160,7 @@ Public Class PanelExchangeTests
             Assert.True(PumpUntil(Function() New FileInfo(Memoria).Length > 0, 30000))
         End Using
         Assert.True(PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000))
+        Assert.True(PumpUntil(Function() Doc.Enabled, 5000))
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", Memoria)
             PointAt(Main, panel)
             Connect(PanelCode)
@@ -711,6 +713,30 @@ Public Class PanelExchangeTests
     ''' <summary>A left click on the button, whose handler is its MouseClick.</summary>
     Private Shared Sub Clic(ByVal Pulsante As Control)
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Started for an administrator with the panel's link while the panel is down, Connetti fails. Once
+    ''' the panel is up on its ports, Connetti's login box takes the code and the panel is read: the
+    ''' failed Connetti leaves nothing that closes the new link.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAdministratorsConnettiAfterAFailedOneReadsThePanel()
+        Dim Spenta As New StandInPanel(PanelCode, "--model", "0")
+        Spenta.Dispose()
+        FromCommandLine(Main, Spenta, PanelCode, "ADMIN",
+                        Sub()
+                            CloseDocuments(Main)
+                            Connect(Nothing)
+                            Assert.Contains(Messages, Function(m) m.StartsWith("Connessione alla centrale non riuscita"))
+                            ' The program idle a moment, as a user is before Connetti again: nothing left pending.
+                            Assert.True(PumpUntil(Function() Not Main.Disconnect_needed, 2000))
+                            Using panel As New StandInPanel(PanelCode, "--model", "0", "--auth-port", CStr(Spenta.AuthPort), "--config-port", CStr(Spenta.ConfigPort), "--command-port", "0", "--monitor-port", "0")
+                                Connect(PanelCode)
+                                Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                CloseDocuments(Main)
+                            End Using
+                        End Sub)
     End Sub
 
     ''' <summary>Each test leaves the program as a user would: the link closed.</summary>
