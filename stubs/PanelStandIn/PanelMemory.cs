@@ -392,6 +392,8 @@ namespace PanelStandIn
                 blank = new byte[kind.Length];
                 // The panel's record (CENTRALE) starts with its model, the one told when a session opens.
                 if (kind.Opcode == 122) blank[0] = Model;
+                // Area 1's record (O_AREA_STRUCT, AREA_B) reads defined: 003 never deletes area 1, so a panel always has it.
+                if ((kind.Opcode == O_AREA_STRUCT || kind.Opcode == 116) && parameters[0] == 0) blank[17] = 1;
                 // The line names (O_NOMI_SHORT, table 0): eight of 16 characters from line group * 8 + 1.
                 if (kind.Opcode == 11 && parameters[0] == 0)
                 {

@@ -60,7 +60,8 @@ Public Class PanelExchangeTests
     ''' a second output added from the popup alone are sent and read back, with their names.
     ''' A DEFENDER HYBRID's (model 7) read the same way has its own
     ''' wireless receiver: a sensor added from its folder's popup is listed; given an address on its
-    ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again.
+    ''' page and sent, it is listed with it once File, Chiudi and Connetti have read the panel again,
+    ''' and area 2, added from the plant's node and sent with it, is shown with area 1.
     ''' </summary>
     <Fact>
     Public Sub ConnettiReadsACE64IntoANewPlantAgainAfterClose()
@@ -128,11 +129,13 @@ Public Class PanelExchangeTests
             doc.trvwCentrale.SelectedNode = Nodo(doc, "A01").Nodes(0).Nodes(0).Nodes(0)
             doc.IFR_Sen_HA.Text = "12AB34-64"
             GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(doc.IFR_Sen_HA, {EventArgs.Empty})
+            AggiungiArea(doc)
             RunAction(Main.mnuDownLoad)
             CloseDocuments(Main)
             PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
             Connect(PanelCode)
             doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Assert.Equal({"A01", "A02"}, doc.trvwCentrale.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Name))
             doc.trvwCentrale.SelectedNode = Nodo(doc, "A01").Nodes(0).Nodes(0)
             Assert.Equal("12AB34-64", doc.ListaSensoriWL.Rows(0).Cells(1).Value)
         End Using
