@@ -2332,7 +2332,9 @@ Friend Class CCentrale
         n.Presente = b(3)
         If b.Length = 164 Then
             n.SMS = GetTesto(b, 4, 160)
-        ElseIf b.Length >= 20 Then
+        ElseIf b.Length >= 20 AndAlso (b.Length <> 103 OrElse b(1) = 0) Then
+            ' An AD record that tells another type holds no name of it (ScriviCanaleAD writes AD
+            ' channels alone): that channel's name comes in its module's names table (4).
             n.Nome = Trim(GetTesto(b, 4, LEN_NOME))
         End If
         Return b.Length <> 103
@@ -2697,7 +2699,8 @@ Friend Class CCentrale
 
     ''' <summary>
     ''' The elements of a short name table (Tipi_nomi): keypads, input and output modules, external
-    ''' modules, the channels and connections of the CT-BUS module at Indirizzo; the rest as TabellaNomi.
+    ''' modules, the actions (area 1's, then area 2's ...), the channels and connections of the CT-BUS
+    ''' module at Indirizzo; the rest as TabellaNomi.
     ''' </summary>
     Private Function TabellaNomiShort(ByVal Tabella As Integer, ByVal Indirizzo As Integer) As Collection
         Select Case Tabella
@@ -2707,6 +2710,7 @@ Friend Class CCentrale
             Case Tipi_nomi.Mod_Ingresso : Return mModuliInput
             Case Tipi_nomi.Mod_Uscita : Return mModuliOutput
             Case Tipi_nomi.MPE : Return mModuliEsterni
+            Case Tipi_nomi.Azioni : Return mAzioni
             Case Else : Return TabellaNomi(Tabella)
         End Select
     End Function

@@ -184,6 +184,7 @@ Module SM_Scarico
             New ScaricoStepStruct(0, 11, Tipi_nomi.Mod_Ingresso, NMAXs.NomiModuliInput, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 11, Tipi_nomi.Mod_Uscita, NMAXs.NomiModuliOutput, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 11, Tipi_nomi.MPE, NMAXs.NomiMPE, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
+            New ScaricoStepStruct(0, 11, Tipi_nomi.Azioni, NMAXs.NomiAzioni, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(1, 11, Tipi_nomi.Canali, NMAXs.NomiCanali, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(1, 11, Tipi_nomi.Connessioni, NMAXs.NomiConnessioni, NMAXs.None, AddressOf f.ScaricaNomiShort, AddressOf LeggiNomiShort, DRV_NOMI_LINEE_FILE, 1642),
             New ScaricoStepStruct(0, 116, 0, 0, NMAXs.Areas, AddressOf f.ScaricaAreaNP, AddressOf AggiornaAreaDaCentraleNP, DRV_AREA_FILE, 1650),
@@ -1668,7 +1669,8 @@ Module SM_Scarico
             Case NMAXs.NomiUtenti
                 Return CInt(Math.Ceiling(Costanti.NMAX_UTENTI / 8))
             Case NMAXs.NomiAzioni
-                Return CInt(Math.Ceiling(Costanti.NMAX_AZIONI / 8))
+                ' One table for the panel: every area's actions, numbered across areas as CAzione's.
+                Return CInt(Math.Ceiling(Costanti.NMAX_AZIONI * Costanti.NMAX_AREE / 8))
             Case NMAXs.NomiMPE
                 Return CInt(Math.Ceiling(Costanti.NMAX_MPE / 8))
             Case NMAXs.NomiCanali

@@ -76,6 +76,7 @@ Module SM_invio
             AddNomi(c, Tipi_nomi.Mod_Ingresso, SM_Scarico.NMAXs.NomiModuliInput)
             AddNomi(c, Tipi_nomi.Mod_Uscita, SM_Scarico.NMAXs.NomiModuliOutput)
             AddNomi(c, Tipi_nomi.MPE, SM_Scarico.NMAXs.NomiMPE)
+            AddNomi(c, Tipi_nomi.Azioni, SM_Scarico.NMAXs.NomiAzioni)
             AddTastiere(c)
             AddModuli(c)
             AddCanali(c)

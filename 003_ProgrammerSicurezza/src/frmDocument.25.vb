@@ -8,7 +8,7 @@ Partial Friend Class frmDocument
 
 
     ''' <summary>
-    ''' Only the F208 family takes the name from the box. Other families still relabel the node,
+    ''' Only the DEFENDER family takes the name from the box. Other families still relabel the node,
     ''' using the name already stored.
     ''' </summary>
     Private Sub txtAzione_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAzione.TextChanged
@@ -23,7 +23,7 @@ Partial Friend Class frmDocument
         Dim Nome As String
         Dim NodoAzione As System.Windows.Forms.TreeNode
 
-        If (fmainform.FamigliaCentrale = PanelFamily.F208) Then
+        If (fmainform.FamigliaCentrale = PanelFamily.DEFENDER) Then
             LclAzione.Nome = Trim(txtAzione(Index).Text)
         End If
 
@@ -187,7 +187,7 @@ Partial Friend Class frmDocument
                             txtCanale(Index).Focus()
                         End If
                 End Select
-            Case PanelFamily.F208
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 1
                         LclCanale.Nome = Trim(txtCanale(Index).Text)
@@ -195,8 +195,8 @@ Partial Friend Class frmDocument
                         NodoCorrente.Text = "N" & VB6.Format(LclCanale.Numero, "00") & "-" & VB6.Format(LclCanale.ModuloEsterno, "0") & ": " & Trim(LclCanale.Nome)
                     Case 3
                         If IsNumeric(txtCanale(Index).Text) Then
-                            ' For F208 the delay fills the whole byte with no bit packing, unlike
-                            ' F200.
+                            ' For the DEFENDER the delay fills the whole byte with no bit packing,
+                            ' unlike F200.
                             If txtCanale(Index).Text >= 0 And txtCanale(Index).Text <= 255 Then
                                 Appo = CByte(txtCanale(Index).Text)     ' legge il numero
                                 LclCanale.RitardoAttivazione = Appo
@@ -260,7 +260,7 @@ Partial Friend Class frmDocument
                         End If
                     Case 7
                         If IsNumeric(txtCanale(Index).Text) Then
-                            ' F208 accepts 0..127 here, while F200 accepts 0..255. Negative or
+                            ' The DEFENDER accepts 0..127 here, while F200 accepts 0..255. Negative or
                             ' non-numeric input puts back the stored interval.
                             If txtCanale(Index).Text >= 0 And txtCanale(Index).Text <= 127 Then   ' intervallo di test
                                 Appo = CByte(txtCanale(Index).Text)
@@ -346,8 +346,8 @@ Partial Friend Class frmDocument
         ' viene eseguito il codice per edittare l'oggetto se lo stesso è stato inizializzato
         If Not mInitialized Then Exit Sub
 
-        ' This box writes the same RitardoAttivazione field as txtCanale(3) does for F208, over
-        ' the full 0..255 range.
+        ' This box writes the same RitardoAttivazione field as txtCanale(3) does for the DEFENDER,
+        ' over the full 0..255 range.
         If IsNumeric(txtCanaleSMS.Text) Then
             If CShort(txtCanaleSMS.Text) >= 0 And CShort(txtCanaleSMS.Text) <= 255 Then
                 LclCanale.RitardoAttivazione = CShort(txtCanaleSMS.Text)

@@ -210,6 +210,8 @@ Partial Friend Class frmDocument
                     If Not LclAzione Is Nothing Then
                         lblAzione(0).Text = LclAzione.Numero.ToString("00")
                         txtAzione(1).Text = Trim(LclAzione.Nome)
+                        ' The name box (the designer's disabled) takes a name on a DEFENDER, whose names its handler stores.
+                        txtAzione(1).Enabled = fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.DEFENDER
                         optTipoAzione(LclAzione.Tipo).Checked = True
                         optAzioni(LclAzione.TipoProg).Checked = True
                         For Each Casella As CheckBox In chkAzioneWeek

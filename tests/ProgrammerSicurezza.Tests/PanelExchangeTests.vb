@@ -749,7 +749,7 @@ Public Class PanelExchangeTests
 
     ''' <summary>
     ''' The same panel read for an administrator: an action added from the area's "Admin di
-    ''' area(Senza Chiave)" popup and made Inserimento on its page is sent and read back.
+    ''' area(Senza Chiave)" popup, made Inserimento and named on its page is sent and read back.
     ''' </summary>
     <Fact>
     Public Sub AreaActionSurvivesSendAndReadBack()
@@ -762,6 +762,8 @@ Public Class PanelExchangeTests
                                 Main.mnuAddElement(0).PerformClick()
                                 Doc.trvwCentrale.SelectedNode = Nodo(Doc, "Z101")
                                 Doc.optTipoAzione(1).Checked = True
+                                Assert.True(Doc.txtAzione(1).Enabled)
+                                Doc.txtAzione(1).Text = "Apertura"
                                 RunAction(Main.mnuDownLoad)
 
                                 ReadIntoNewPlant()
@@ -770,6 +772,7 @@ Public Class PanelExchangeTests
                                 Assert.NotNull(Azione)
                                 Doc.trvwCentrale.SelectedNode = Azione
                                 Assert.True(Doc.optTipoAzione(1).Checked)
+                                Assert.Equal("Apertura", Doc.txtAzione(1).Text)
                             End Sub)
         End Using
         File.Delete(Memoria)
@@ -777,9 +780,9 @@ Public Class PanelExchangeTests
 
     ''' <summary>
     ''' A CT-BUS dialler read from the panel, whose memory holds its first three channels in area 1:
-    ''' on their pages they are made Vocale, SMS (with its text) and Telecomando, sent and read back
-    ''' once File, Chiudi and Connetti have read the panel again: each page shows its type, the SMS
-    ''' channel's its text.
+    ''' on their pages they are made Vocale, SMS (with its text and a name) and Telecomando, sent and
+    ''' read back once File, Chiudi and Connetti have read the panel again: each page shows its type,
+    ''' the SMS channel's its text and name.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelTypesSurviveSendAndReadBack()
@@ -793,6 +796,7 @@ Public Class PanelExchangeTests
             Next
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Doc.txtSMS.Text = "Allarme ingresso"
+            Doc.txtCanale(1).Text = "Vigilanza"
             RunAction(Main.mnuDownLoad)
 
             CloseDocuments(Main)
@@ -805,6 +809,7 @@ Public Class PanelExchangeTests
             Next
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Assert.Equal("Allarme ingresso", Doc.txtSMS.Text)
+            Assert.Equal("Vigilanza", Doc.txtCanale(1).Text)
         End Using
         File.Delete(Memoria)
     End Sub
