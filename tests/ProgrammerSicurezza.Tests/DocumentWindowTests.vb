@@ -246,6 +246,7 @@ Public Class DocumentWindowTests
         For Each Cartella As String In {"I", "I", "T", "T", "O", "C", "C", "H", "W", "W"}
             NodoHW(Doc, Cartella & Doc.trvwHardWare.Nodes(0).Name)
             ClickNode(Doc.trvwHardWare, Doc.trvwHardWare.SelectedNode, MouseButtons.Right)
+            If Cartella = "C" Then Assert.Equal("Aggiungi Inseritore", Main.mnuAddElement(0).Text)
             Main.mnuAddElement(If(Cartella = "I", 1, 0)).PerformClick()
         Next
         For Each Atteso As String() In {"C C00 C01", "H H00", "W W00 W01 W02"}.Select(Function(a) a.Split(" "c))
