@@ -161,6 +161,7 @@ Public Class DocumentWindowTests
         Dim Azione As String = Assert.Single(Nodo(Doc, "GA01").Nodes).Name
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
         Assert.True(Doc.chkAzioneWeek(0).Enabled)
+        Assert.Equal({"Lunedì", "Mercoledì", "Festivi"}, {Doc.chkAzioneWeek(0).Text, Doc.chkAzioneWeek(2).Text, Doc.chkAzioneWeek(7).Text})
         Doc.chkAzioneWeek(0).CheckState = CheckState.Checked
         Doc.chkAzioneWeek(2).CheckState = CheckState.Checked
         Doc.dtpDataAzione(2).Value = Today.AddHours(7.5)
