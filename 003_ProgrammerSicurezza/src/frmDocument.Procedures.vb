@@ -261,6 +261,11 @@ Partial Friend Class frmDocument
                         TabControlChannelType.SelectedIndex = LclCanale.Tipo
                         txtSMS.Text = LclCanale.SMS
                         txtSMSCONT.Text = Format(160 - Len(txtSMS.Text), "000") & "/160"
+                        ' The boxes txtCanale_TextChanged stores: delay, test interval, plant code and delay type (bits 5-7).
+                        txtCanale(3).Text = CStr(LclCanale.RitardoAttivazione)
+                        txtCanale(7).Text = CStr(LclCanale.IntervalloTest)
+                        txtCanale(11).Text = LclCanale.CodiceImpianto
+                        txtCanale(13).Text = CStr(LclCanale.Opzioni \ 32)
                         InitComboCanaleVocabolario()
                         InitTreeEventiCanale()
                         ImpostaEventiCanale()

@@ -179,6 +179,7 @@ Public Class DocumentWindowTests
         Assert.True(Doc.picDocument(17).Visible)
         Assert.Equal(C(1)("N01").Nome, Doc.txtCanale(1).Text)
         Assert.Equal("01", Doc.lblcanale(0).Text)
+        Doc.txtCanale(7).Text = "30"   ' its test interval
         ' The alarm of the area's line 1 (Chr(3), line - 1) becomes one of the channel's events.
         Dim Evento As TreeNode = modCE64.FindNode(Doc.trvwEvCanale.Nodes, Chr(3) & Chr(0), True)
         C.Modificato = False
@@ -328,6 +329,8 @@ Public Class DocumentWindowTests
         Doc.trvwCentrale.SelectedNode = Nodo(Doc, Azione)
         Assert.Equal({True, False, True}, {Doc.chkAzioneWeek(0).Checked, Doc.chkAzioneWeek(1).Checked, Doc.chkAzioneWeek(2).Checked})
         Assert.Equal("07:30", Doc.dtpDataAzione(2).Value.ToString("HH:mm"))
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
+        Assert.Equal("30", Doc.txtCanale(7).Text)
         NodoHW(Doc, "I00")
         Assert.False(modCE64.CentraleCorrente.Modificato)   ' the pages shown, then the hardware tree, change nothing
         For Each Atteso As String() In {"I I00 I01", "T T01", "C C00", "H", "W W01 W02"}.Select(Function(a) a.Split(" "c))
