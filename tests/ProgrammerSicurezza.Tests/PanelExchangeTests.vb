@@ -68,10 +68,7 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "0")
             PointAt(Main, panel)
             For i As Integer = 1 To 3
-                CloseDocuments(Main)
-                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-                Connect(PanelCode)
-                Dim doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                Dim doc As frmDocument = ReadAgain()
                 Dim c As CCentrale = modCE64.CentraleCorrente
                 Assert.Equal(Pelromex.Utils.PanelFamily.CE64, Main.FamigliaCentrale)
                 Assert.Equal({8, 32, 65, 74}, {c.Aree.Count, c.Partizioni.Count, c.Linee.Count, c.Utenti.Count})
@@ -119,10 +116,7 @@ Public Class PanelExchangeTests
         End Using
         Using panel As New StandInPanel(PanelCode, "--model", "7")
             PointAt(Main, panel)
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
-            Dim doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Dim doc As frmDocument = ReadAgain()
             Popup(doc, Nodo(doc, "A01").Nodes(0).Nodes(0))
             Main.mnuAddElement(0).PerformClick()
             Assert.Equal(1, doc.ListaSensoriWL.RowCount)
@@ -131,10 +125,7 @@ Public Class PanelExchangeTests
             GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(doc.IFR_Sen_HA, {EventArgs.Empty})
             AggiungiArea(doc)
             RunAction(Main.mnuDownLoad)
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
-            doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            doc = ReadAgain()
             Assert.Equal({"A01", "A02"}, doc.trvwCentrale.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Name))
             doc.trvwCentrale.SelectedNode = Nodo(doc, "A01").Nodes(0).Nodes(0)
             Assert.Equal("12AB34-64", doc.ListaSensoriWL.Rows(0).Cells(1).Value)
@@ -152,10 +143,7 @@ Public Class PanelExchangeTests
         Dim Doc As frmDocument
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--memory", Memoria)
             PointAt(Main, panel)
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
-            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc = ReadAgain()
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
             Doc.txtArea(1).Text = "Casa"
             Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -328,6 +316,14 @@ Public Class PanelExchangeTests
         Return Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
     End Function
 
+    ''' <summary>File, Chiudi and Connetti: the plant closed, the link let go and the panel read again; the plant's window.</summary>
+    Private Function ReadAgain() As frmDocument
+        CloseDocuments(Main)
+        PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
+        Connect(PanelCode)
+        Return Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+    End Function
+
     <Fact>
     Public Sub ChangedLineAndOutputEventAloneAreSentAndReadBack()
         Using panel As New StandInPanel(PanelCode, "--model", "3")
@@ -488,10 +484,7 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "0", "--module", "keypad:1", "--module", "input:2", "--module", "output:3")
             PointAt(Main, panel)
             AsAdministrator(Sub()
-                                CloseDocuments(Main)
-                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-                                Connect(PanelCode)
-                                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                                Dim Doc As frmDocument = ReadAgain()
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "I02", True)
                                 Assert.True(Doc.picDocument(4).Visible)
@@ -605,11 +598,8 @@ Public Class PanelExchangeTests
             Doc.txtOptTelegest(0).Text = "3"
             RunAction(Main.mnuDownLoad)
 
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
+            Doc = ReadAgain()
             Assert.Equal(Chr(3) & Chr(0), modCE64.CentraleCorrente(2)("N01").GetEventiCanale(0))
-            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, Dialler)
             Assert.Equal("7", Doc.txtDialler(1).Text)
             Assert.Equal(CheckState.Checked, Doc.chkOptTelegest(2).CheckState)
@@ -699,10 +689,7 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "7", "--memory", Memoria)
             PointAt(Main, panel)
             For Lettura As Integer = 1 To 2
-                CloseDocuments(Main)
-                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-                Connect(PanelCode)
-                Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+                Dim Doc As frmDocument = ReadAgain()
                 Assert.Equal("k01w0", Assert.Single(Nodo(Doc, "kA01w0").Nodes.Cast(Of TreeNode)()).Name)
                 If Lettura = 1 Then
                     Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
@@ -765,10 +752,7 @@ Public Class PanelExchangeTests
             Doc.cmdAddFesta(0).PerformClick()
             RunAction(Main.mnuDownLoad)
 
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
-            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc = ReadAgain()
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
             Assert.Equal({16, 12}, {Doc.dtpProgOr(1).Value.Day, Doc.dtpProgOr(1).Value.Month})
             Assert.Equal("25", Doc.grdFeste.Rows(0).Cells(0).Value)
@@ -828,10 +812,7 @@ Public Class PanelExchangeTests
             Doc.txtCanale(1).Text = "Vigilanza"
             RunAction(Main.mnuDownLoad)
 
-            CloseDocuments(Main)
-            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
-            Connect(PanelCode)
-            Doc = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
+            Doc = ReadAgain()
             For Tipo As Integer = 1 To 3
                 Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N0" & Tipo & "-1")
                 Assert.True(Doc.optTipoCanale(Tipo).Checked, "N0" & Tipo & "-1")
