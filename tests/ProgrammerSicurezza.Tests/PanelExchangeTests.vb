@@ -515,6 +515,7 @@ Public Class PanelExchangeTests
             FromCommandLine(Main, panel, PanelCode, "ADMIN",
                             Sub()
                                 CloseDocuments(Main)
+                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                                 Connect(Nothing)
                                 Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
