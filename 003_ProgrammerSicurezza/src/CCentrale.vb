@@ -1205,7 +1205,8 @@ Friend Class CCentrale
         fn = FreeFile()
         FileOpen(fn, mNomeFile, OpenMode.Binary, OpenAccess.Read)
         Lunghezza = CInt(LOF(fn))
-        FileGet(fn, Testata, pos)
+        ' A file shorter than the header is read as an empty one (model 0), which Apri refuses.
+        If Lunghezza >= LEN_TESTATA Then FileGet(fn, Testata, pos)
         LeggiTestata(Testata)
         pos += LEN_TESTATA
         AggiornaModello(mModello, mFirmWare)
@@ -2164,8 +2165,8 @@ Friend Class CCentrale
         Dim Anno As Integer = Now.Year
         mProgOrario.Opzioni = b(0)
         mProgOrario.SincronizzaOra = b(1) <> 0
-        If b(2) > 0 And b(3) > 0 Then mProgOrario.DataOraLegale = New Date(Anno, Math.Min(b(3), 12), Math.Min(b(2), 28), Math.Min(b(4), 23), 0, 0)
-        If b(5) > 0 And b(6) > 0 Then mProgOrario.DataOraSolare = New Date(Anno, Math.Min(b(6), 12), Math.Min(b(5), 28), Math.Min(b(7), 23), 0, 0)
+        If b(2) > 0 And b(3) > 0 Then mProgOrario.DataOraLegale = New Date(Anno, Math.Min(b(3), 12), Math.Min(b(2), Date.DaysInMonth(Anno, Math.Min(b(3), 12))), Math.Min(b(4), 23), 0, 0)
+        If b(5) > 0 And b(6) > 0 Then mProgOrario.DataOraSolare = New Date(Anno, Math.Min(b(6), 12), Math.Min(b(5), Date.DaysInMonth(Anno, Math.Min(b(6), 12))), Math.Min(b(7), 23), 0, 0)
         Return True
     End Function
 

@@ -162,6 +162,10 @@ Partial Friend Class frmDocument
                     If Not LclInseritore Is Nothing Then
                         txtInseritore(0).Text = LclInseritore.Numero.ToString("00")
                         txtInseritore(1).Text = Trim(LclInseritore.Nome)
+                        chkEscluso(7).CheckState = IIf(LclInseritore.Escluso, CheckState.Checked, CheckState.Unchecked)
+                        For Each Casella As CheckBox In chkAreeInseritore
+                            Casella.Checked = (LclInseritore.Area And 2 ^ chkAreeInseritore.GetIndex(Casella)) <> 0
+                        Next
                     End If
                 Case "H"
                     LclModuloAudio = CentraleCorrente.ModuliAudio(Chiave)
@@ -266,6 +270,7 @@ Partial Friend Class frmDocument
                         txtCanale(7).Text = CStr(LclCanale.IntervalloTest)
                         txtCanale(11).Text = LclCanale.CodiceImpianto
                         txtCanale(13).Text = CStr(LclCanale.Opzioni \ 32)
+                        txtCanaleSMS.Text = CStr(LclCanale.RitardoAttivazione)   ' the SMS tab's delay, as txtCanaleSMS_TextChanged stores it
                         InitComboCanaleVocabolario()
                         InitTreeEventiCanale()
                         ImpostaEventiCanale()
@@ -904,7 +909,8 @@ Partial Friend Class frmDocument
     ''' Removes the element of the selected node as ImpostaAddDelete allows: the last area is
     ''' emptied, a line or output leaves its area or partition, a user is no longer active nor
     ''' of an area, a module, keypad, inserter or audio module of the hardware tree is no longer
-    ''' present (a module's lines or outputs freed for the next module), an action no longer defined.
+    ''' present (a module's lines or outputs freed for the next module), an action no longer defined,
+    ''' a wireless device taken off its receiver.
     ''' The parent's node is then selected in the node's tree.
     ''' </summary>
     Public Sub EliminaElemento()
@@ -922,6 +928,7 @@ Partial Friend Class frmDocument
         Dim ModuloAudio As CMicrofono
         Dim ModuloEsterno As CModuloEsterno
         Dim Azione As CAzione
+        Dim Dispositivo As CWLDevice
         Dim Padre As String
 
         If CentraleCorrente Is Nothing Or Nodo Is Nothing Or Nodo.TreeView Is Nothing Then Exit Sub
@@ -1002,6 +1009,13 @@ Partial Friend Class frmDocument
                 Azione = CentraleCorrente.Azioni(Nodo.Name)
                 Azione.EliminaNodo(Nodo.TreeView, Nodo)
                 Azione.Definita = False
+            Case "k", "s", "t", "u"
+                ' A wireless device: RemoveDevice frees a sensor's line or a siren's output, whose nodes go first.
+                Dispositivo = GetWLDeviceFromNodoCorrente(Nodo.Name)
+                If Dispositivo Is Nothing Then Exit Sub
+                If Dispositivo.Famiglia = ModWLDevFamilies.Sensor Then EliminaNodoLinea(Dispositivo.LineaAssociata)
+                If Dispositivo.Famiglia = ModWLDevFamilies.Siren Then EliminaNodoUscita(Dispositivo.UscitaAssociata)
+                CType(CentraleCorrente.GetMPE(CInt(Strings.Right(Nodo.Name, 1))), CModuloWL).RemoveDevice(Dispositivo)
             Case Else
                 Exit Sub
         End Select

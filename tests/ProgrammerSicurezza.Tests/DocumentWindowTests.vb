@@ -276,6 +276,9 @@ Public Class DocumentWindowTests
         Assert.True(Doc.optNUscite(1).Checked)
         NodoHW(Doc, "T01")
         Doc.chkAreeTastiera(1).CheckState = CheckState.Checked
+        NodoHW(Doc, "C00")
+        Doc.chkAreeInseritore(1).CheckState = CheckState.Checked
+        Doc.chkEscluso(7).CheckState = CheckState.Checked
         Doc = SalvaERiapri(Doc)
         Assert.Equal(CByte(Pelromex.Utils.PanelModel.DEFENDER64), modCE64.CentraleCorrente.ModelloCentrale)
         Assert.Equal(65, modCE64.CentraleCorrente.Linee.Count)   ' the model's lines and the one after them
@@ -339,6 +342,9 @@ Public Class DocumentWindowTests
         ' The keypad's page: its number and address, areas 1 (a new keypad's) and 2, LED and buzzer (a new keypad's).
         NodoHW(Doc, "T01")
         Assert.Equal({"01", "1", "True", "True", "False", "True", "True"}, {Doc.txtTastiera(0).Text, CStr(Doc.DipSwitch(6).Indirizzo), CStr(Doc.chkAreeTastiera(0).Checked), CStr(Doc.chkAreeTastiera(1).Checked), CStr(Doc.chkAreeTastiera(2).Checked), CStr(Doc.optRLLED(1).Checked), CStr(Doc.chkBZTastiera(4).Checked)})
+        ' The inserter's page: area 2 and Modulo Escluso, as ticked there.
+        NodoHW(Doc, "C00")
+        Assert.Equal({True, True}, {Doc.chkAreeInseritore(1).Checked, Doc.chkEscluso(7).Checked})
         Doc.Close()
     End Sub
 
@@ -447,7 +453,20 @@ Public Class DocumentWindowTests
         Doc.IFR_Sen_HA.Text = "12AB34-64"
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.IFR_Sen_HA, {EventArgs.Empty})
         Assert.Equal(Nomi, {Doc.IFR_sen_Nome.Text, Doc.IFR_Usc_nome.Text, Doc.IFR_TC_Nome.Text})
+        ' A second sensor taken off by its popup's Elimina frees its line: the next one added takes it.
+        Dim Sensori As TreeNode = Nodo(Doc, "A01").Nodes(0).Nodes(0)
+        Dim Linee As New List(Of String)
+        For i As Integer = 1 To 2
+            Popup(Doc, Sensori)
+            Main.mnuAddElement(0).PerformClick()
+            Linee.Add(CStr(Doc.ListaSensoriWL.Rows(1).Cells(3).Value))
+            Popup(Doc, Sensori.Nodes(1))
+            Main.mnuDelElement.PerformClick()
+            Assert.Single(Sensori.Nodes)
+        Next
+        Assert.Equal(Linee(0), Linee(1))
         Doc = SalvaERiapri(Doc)
+        Assert.Single(Nodo(Doc, "A01").Nodes(0).Nodes(0).Nodes)
         For Each Cartella As TreeNode In Nodo(Doc, "A01").Nodes(0).Nodes
             Doc.trvwCentrale.SelectedNode = Cartella
             Assert.Equal(Nomi(Cartella.Index), Riga(Cartella))

@@ -679,7 +679,8 @@ Public Class PanelExchangeTests
     ''' A DEFENDER HYBRID whose receiver has 4 wireless keypads, the first defined with its address
     ''' (the stand-in's memory: configuration 144, map of devices 145, keypad 146 3 0): read by the
     ''' installer, the keypad is listed in the receiver's "Tastiere" folder; the receiver, sent with
-    ''' Invia, still lists it once File, Chiudi and Connetti have read the panel again.
+    ''' Invia, still lists it once File, Chiudi and Connetti have read the panel again. Taken off by its
+    ''' popup's Elimina and sent, the next read lists none.
     ''' </summary>
     <Fact>
     Public Sub AHybridsWirelessKeypadIsReadAndSentBack()
@@ -689,10 +690,18 @@ Public Class PanelExchangeTests
                                      "W0 146 3 0 : 03000A0012AB34FFFF0003" & New String("0"c, 12)})
         Using panel As New StandInPanel(PanelCode, "--model", "7", "--memory", Memoria)
             PointAt(Main, panel)
-            For Lettura As Integer = 1 To 2
+            For Lettura As Integer = 1 To 3
                 Dim Doc As frmDocument = ReadAgain()
-                Assert.Equal("k01w0", Assert.Single(Nodo(Doc, "kA01w0").Nodes.Cast(Of TreeNode)()).Name)
-                If Lettura = 1 Then
+                If Lettura = 3 Then
+                    Assert.Empty(Nodo(Doc, "kA01w0").Nodes)
+                Else
+                    Dim Tastiera As TreeNode = Assert.Single(Nodo(Doc, "kA01w0").Nodes.Cast(Of TreeNode)())
+                    Assert.Equal("k01w0", Tastiera.Name)
+                    If Lettura = 2 Then
+                        Popup(Doc, Tastiera)
+                        Main.mnuDelElement.PerformClick()
+                        Assert.Empty(Nodo(Doc, "kA01w0").Nodes)
+                    End If
                     Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
                     RunAction(Main.mnuDownLoad)
                 End If
@@ -737,8 +746,9 @@ Public Class PanelExchangeTests
 
     ''' <summary>
     ''' A DEFENDER whose panel record tells an RTC board (122 in the stand-in's memory): on the area's
-    ''' "Utente standard di Area" page (the installer's) the summer time's date is set and 25 December
-    ''' added to the holidays; sent, both are there once File, Chiudi and Connetti have read the panel.
+    ''' "Utente standard di Area" page (the installer's) the summer and winter times' dates are set to
+    ''' 29 March and 31 October and 25 December added to the holidays; sent, all are there once File,
+    ''' Chiudi and Connetti have read the panel.
     ''' </summary>
     <Fact>
     Public Sub TimeProgrammeAndHolidaysSurviveSendAndReadBack()
@@ -747,7 +757,8 @@ Public Class PanelExchangeTests
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--memory", Memoria)
             Dim Doc As frmDocument = ReadPanel(panel)
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
-            Doc.dtpProgOr(1).Value = New Date(Now.Year, 12, 16)
+            Doc.dtpProgOr(1).Value = New Date(Now.Year, 3, 29)
+            Doc.dtpProgOr(2).Value = New Date(Now.Year, 10, 31)
             Doc.grdFeste.CurrentCell = Doc.grdFeste.Rows(0).Cells(0)
             Doc.mvwProgOr.SetDate(New Date(Now.Year, 12, 25))
             Doc.cmdAddFesta(0).PerformClick()
@@ -755,7 +766,7 @@ Public Class PanelExchangeTests
 
             Doc = ReadAgain()
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "GY")
-            Assert.Equal({16, 12}, {Doc.dtpProgOr(1).Value.Day, Doc.dtpProgOr(1).Value.Month})
+            Assert.Equal({29, 3, 31, 10}, {Doc.dtpProgOr(1).Value.Day, Doc.dtpProgOr(1).Value.Month, Doc.dtpProgOr(2).Value.Day, Doc.dtpProgOr(2).Value.Month})
             Assert.Equal("25", Doc.grdFeste.Rows(0).Cells(0).Value)
         End Using
         File.Delete(Memoria)
@@ -796,7 +807,7 @@ Public Class PanelExchangeTests
     ''' A CT-BUS dialler read from the panel, whose memory holds its first three channels in area 1:
     ''' on their pages they are made Vocale, SMS (with its text and a name) and Telecomando, sent and
     ''' read back once File, Chiudi and Connetti have read the panel again: each page shows its type,
-    ''' the SMS channel's its text and name.
+    ''' the SMS channel's its text and name. The SMS tab's delay is each channel's own.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelTypesSurviveSendAndReadBack()
@@ -811,6 +822,11 @@ Public Class PanelExchangeTests
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Doc.txtSMS.Text = "Allarme ingresso"
             Doc.txtCanale(1).Text = "Vigilanza"
+            Doc.txtCanaleSMS.Text = "20"
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N03-1")
+            Assert.Equal("0", Doc.txtCanaleSMS.Text)
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
+            Assert.Equal("20", Doc.txtCanaleSMS.Text)
             RunAction(Main.mnuDownLoad)
 
             Doc = ReadAgain()

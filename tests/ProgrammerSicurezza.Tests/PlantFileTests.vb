@@ -199,14 +199,22 @@ Public Class PlantFileTests
         Return messaggi
     End Function
 
-    ''' <summary>With a DEFENDER plant open, after the refusals its pages and Salva are its own.</summary>
+    ''' <summary>
+    ''' With a DEFENDER plant open, after the refusals (and File, Apri of a .dat shorter than a plant's
+    ''' header, refused alike) its pages and Salva are its own.
+    ''' </summary>
     <Fact>
     Public Sub RefusedFilesLeaveTheOpenPlantCurrent()
         NewPlant()
         Dim doc As frmDocument = Main.frmChildren.Item(CStr(modCE64.CentraleCorrente.Numero))
         doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
         doc.txtArea(1).Text = "Garage"
-        Assert.Equal(Enumerable.Repeat("Il file non è di un modello supportato", 2), RefuseCE64Files())
+        Dim Messaggi As List(Of String) = RefuseCE64Files()
+        File.WriteAllBytes(Path.Combine(Folder, "corto.dat"), New Byte(15) {})
+        Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "corto.dat"))
+            WithDialogs(Nothing, Nothing, Messaggi, Nothing, AddressOf Main.mnuApri.PerformClick)
+        End Using
+        Assert.Equal(Enumerable.Repeat("Il file non è di un modello supportato", 3), Messaggi)
         doc.trvwCentrale.SelectedNode = doc.trvwCentrale.Nodes(0)
         doc.trvwCentrale.SelectedNode = Nodo(doc, "A01")
         Assert.Equal("Garage", doc.txtArea(1).Text)
