@@ -464,6 +464,7 @@ Public Class DocumentWindowTests
             Main.mnuDelElement.PerformClick()
             Assert.Single(Sensori.Nodes)
         Next
+        ChiudiPopup()
         Assert.Equal(Linee(0), Linee(1))
         Doc = SalvaERiapri(Doc)
         Assert.Single(Nodo(Doc, "A01").Nodes(0).Nodes(0).Nodes)

@@ -700,6 +700,7 @@ Public Class PanelExchangeTests
                     If Lettura = 2 Then
                         Popup(Doc, Tastiera)
                         Main.mnuDelElement.PerformClick()
+                        ChiudiPopup()
                         Assert.Empty(Nodo(Doc, "kA01w0").Nodes)
                     End If
                     Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
