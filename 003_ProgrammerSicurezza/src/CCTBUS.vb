@@ -122,7 +122,7 @@ Friend Class CCTBUS
         Class_Initialize_Renamed()
     End Sub
 
-    Private Sub Class_Initialize_Renamed()
+    Friend Sub Class_Initialize_Renamed()
         Dim i As Integer
         Dim cnl As CCanale
         Dim Conn As CConnessione

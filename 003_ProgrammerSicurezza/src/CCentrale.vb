@@ -1287,17 +1287,23 @@ Friend Class CCentrale
                 Case ID_CANALE
                     Dim n As New CCanale(Me)
                     pos += n.Carica(fn, pos)
-                    If CT Is Nothing Then Sostituisci(mCanali, Chiave("N", n.Numero), n) Else CT.AddCanale(n, Chiave("N", n.Numero))
+                    If CT Is Nothing Then Sostituisci(mCanali, Chiave("N", n.Numero), n) Else Sostituisci(CT.Canali, Chiave("N", n.Numero), n)
                 Case ID_RUBRICA
                     Dim r As New CConnessione(Me)
                     pos += r.Carica(fn, pos)
-                    If CT Is Nothing Then Sostituisci(mConnessioni, Chiave("R", r.Numero), r) Else CT.AddConnessione(r, Chiave("R", r.Numero))
+                    If CT Is Nothing Then Sostituisci(mConnessioni, Chiave("R", r.Numero), r) Else Sostituisci(CT.Connessioni, Chiave("R", r.Numero), r)
                 Case ID_MOD_AUX
                     Base = New CModuloEsterno(Me)
                     pos += Base.Carica(fn, pos)
                     Select Case Base.Tipo
                         Case 0, 1, 4
+                            ' With the defaults the constructor gives on a change of type only, as a read's
+                            ' module has them (the type's limits, the names flags, its channels not present);
+                            ' its receivers are those the file holds. The file's channels and receivers
+                            ' take their numbers' places, which the names tables go by.
                             CT = New CCTBUS(Base, Me, Base.Tipo)
+                            CT.Class_Initialize_Renamed()
+                            For Each r As CConnessione In CT.Connessioni : r.Definita = False : Next
                             Sostituisci(mModuliEsterni, Chiave("W", Base.Numero), CT)
                         Case Else
                             Sostituisci(mModuliEsterni, Chiave("W", Base.Numero), Base)

@@ -517,6 +517,8 @@ Public Class PanelExchangeTests
                                 CloseDocuments(Main)
                                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                                 Connect(Nothing)
+                                ' Connect may return before the session is under way: the read's window, the read over.
+                                PumpUntil(Function() Main.MdiChildren.OfType(Of frmDocument)().Any() AndAlso modCE64.AzioneSelezionata = 0, 60000)
                                 Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W00", True)
@@ -808,12 +810,15 @@ Public Class PanelExchangeTests
     ''' A CT-BUS dialler read from the panel, whose memory holds its first three channels in area 1:
     ''' on their pages they are made Vocale, SMS (with its text and a name) and Telecomando, sent and
     ''' read back once File, Chiudi and Connetti have read the panel again: each page shows its type,
-    ''' the SMS channel's its text and name. The SMS tab's delay is each channel's own.
+    ''' the SMS channel's its text and name. The SMS tab's delay is each channel's own. The plant,
+    ''' saved with Salva con nome, closed and opened again, takes the names typed for channel N01-1
+    ''' and receiver R01-1 (defined in the panel's memory) and sends them.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelTypesSurviveSendAndReadBack()
         Dim Memoria As String = Path.GetTempFileName()
-        File.WriteAllLines(Memoria, {0, 1, 2}.Select(Function(i) "W1 129 " & i & " : 0" & i & "000101" & New String("0"c, 198)))
+        File.WriteAllLines(Memoria, {0, 1, 2}.Select(Function(i) "W1 129 " & i & " : 0" & i & "000101" & New String("0"c, 198)).Append("W1 127 0 : 000101" & New String("0"c, 66)))
+        Dim Impianto As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
         Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:1", "--memory", Memoria)
             Dim Doc As frmDocument = ReadPanel(panel)
             For Tipo As Integer = 1 To 3
@@ -829,17 +834,38 @@ Public Class PanelExchangeTests
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Assert.Equal("20", Doc.txtCanaleSMS.Text)
             RunAction(Main.mnuDownLoad)
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Impianto)
+                Main.mnuSaveAs.PerformClick()
+            End Using
+            Assert.True(PumpUntil(Function() modCE64.AzioneSelezionata = 0 And Not modCE64.LclOptions.UploadInProgress, 30000))
+            Disconnect(Main)
+            CloseDocuments(Main)
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Impianto)
+                Main.mnuApri.PerformClick()
+            End Using
+            Connect(PanelCode)
+            Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
+            Doc.txtCanale(1).Text = "Portineria"
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
+            Doc.txtConnessione(1).Text = "Questura"
+            RunAction(Main.mnuDownLoad)
 
             Doc = ReadAgain()
             For Tipo As Integer = 1 To 3
                 Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N0" & Tipo & "-1")
                 Assert.True(Doc.optTipoCanale(Tipo).Checked, "N0" & Tipo & "-1")
             Next
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
+            Assert.Equal("Portineria", Doc.txtCanale(1).Text)
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Assert.Equal("Allarme ingresso", Doc.txtSMS.Text)
             Assert.Equal("Vigilanza", Doc.txtCanale(1).Text)
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
+            Assert.Equal("Questura", Doc.txtConnessione(1).Text)
         End Using
         File.Delete(Memoria)
+        File.Delete(Impianto)
     End Sub
 
 End Class
