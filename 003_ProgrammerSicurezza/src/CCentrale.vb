@@ -1287,11 +1287,11 @@ Friend Class CCentrale
                 Case ID_CANALE
                     Dim n As New CCanale(Me)
                     pos += n.Carica(fn, pos)
-                    If CT Is Nothing Then Sostituisci(mCanali, Chiave("N", n.Numero), n) Else Sostituisci(CT.Canali, Chiave("N", n.Numero), n)
+                    Sostituisci(If(CT Is Nothing, mCanali, CT.Canali), Chiave("N", n.Numero), n)
                 Case ID_RUBRICA
                     Dim r As New CConnessione(Me)
                     pos += r.Carica(fn, pos)
-                    If CT Is Nothing Then Sostituisci(mConnessioni, Chiave("R", r.Numero), r) Else Sostituisci(CT.Connessioni, Chiave("R", r.Numero), r)
+                    Sostituisci(If(CT Is Nothing, mConnessioni, CT.Connessioni), Chiave("R", r.Numero), r)
                 Case ID_MOD_AUX
                     Base = New CModuloEsterno(Me)
                     pos += Base.Carica(fn, pos)
