@@ -1008,7 +1008,10 @@ Friend Class CCentrale
         For Each w As CModuloEsterno In mModuliEsterni
             w.ToBeSent = Valore
             If TypeOf w Is CCTBUS Then
-                For Each n As CCanale In CType(w, CCTBUS).Canali : n.ToBeSend = Valore : Next
+                With CType(w, CCTBUS)
+                    For Each n As CCanale In .Canali : n.ToBeSend = Valore : Next
+                    For i = 0 To UBound(.TobeSent_Nomi) : .TobeSent_Nomi(i) = Valore : Next i
+                End With
             End If
         Next
         For Each z As CAzione In mAzioni : z.ToBeSend = Valore : Next
@@ -1325,6 +1328,7 @@ Friend Class CCentrale
                 Case ID_MOD_LAN
                     Dim lan As New CModuloLAN(Base, Me)
                     pos += lan.Carica(fn, pos)
+                    lan.loadIP()
                     Sostituisci(mModuliEsterni, Chiave("W", lan.Numero), lan)
                 Case Else
                     Exit Do

@@ -810,16 +810,18 @@ Public Class PanelExchangeTests
     ''' A CT-BUS dialler read from the panel, whose memory holds its first three channels in area 1:
     ''' on their pages they are made Vocale, SMS (with its text and a name) and Telecomando, sent and
     ''' read back once File, Chiudi and Connetti have read the panel again: each page shows its type,
-    ''' the SMS channel's its text and name. The SMS tab's delay is each channel's own. The plant,
-    ''' saved with Salva con nome, closed and opened again, takes the names typed for channel N01-1
-    ''' and receiver R01-1 (defined in the panel's memory) and sends them.
+    ''' the SMS channel's its text and name. The SMS tab's delay is each channel's own. Receiver R01-1
+    ''' (defined in the panel's memory) named and the LAN module's page set after that send, the plant
+    ''' saved with Salva con nome, closed and opened again, takes the name typed for channel N01-1;
+    ''' Invia sends it with the file's receiver name and network settings, which the LAN page was not
+    ''' opened for.
     ''' </summary>
     <Fact>
     Public Sub DiallerChannelTypesSurviveSendAndReadBack()
         Dim Memoria As String = Path.GetTempFileName()
         File.WriteAllLines(Memoria, {0, 1, 2}.Select(Function(i) "W1 129 " & i & " : 0" & i & "000101" & New String("0"c, 198)).Append("W1 127 0 : 000101" & New String("0"c, 66)))
         Dim Impianto As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".dat")
-        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:1", "--memory", Memoria)
+        Using panel As New StandInPanel(PanelCode, "--model", "3", "--module", "dialler:1", "--module", "lan:2", "--memory", Memoria)
             Dim Doc As frmDocument = ReadPanel(panel)
             For Tipo As Integer = 1 To 3
                 Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N0" & Tipo & "-1")
@@ -834,6 +836,13 @@ Public Class PanelExchangeTests
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N02-1")
             Assert.Equal("20", Doc.txtCanaleSMS.Text)
             RunAction(Main.mnuDownLoad)
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
+            Doc.txtConnessione(1).Text = "Questura"
+            Dim Lan As Action = Sub() Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "2", True)
+            Lan()
+            Doc.chkDMCD.Checked = False
+            Doc.txtIP.Text = "192.168.1.50"
+            Doc.txtApp.Text = "50100"
             Using Risposta As Timer = Dialogs.AnswerFileDialog(Impianto)
                 Main.mnuSaveAs.PerformClick()
             End Using
@@ -847,8 +856,6 @@ Public Class PanelExchangeTests
             Doc = Main.frmChildren(CStr(modCE64.CentraleCorrente.Numero))
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "N01-1")
             Doc.txtCanale(1).Text = "Portineria"
-            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
-            Doc.txtConnessione(1).Text = "Questura"
             RunAction(Main.mnuDownLoad)
 
             Doc = ReadAgain()
@@ -863,6 +870,8 @@ Public Class PanelExchangeTests
             Assert.Equal("Vigilanza", Doc.txtCanale(1).Text)
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
             Assert.Equal("Questura", Doc.txtConnessione(1).Text)
+            Lan()
+            Assert.Equal({"192.168.1.50", "False", "50100"}, {Doc.txtIP.Text, CStr(Doc.chkDMCD.Checked), Doc.txtApp.Text})
         End Using
         File.Delete(Memoria)
         File.Delete(Impianto)
