@@ -518,7 +518,7 @@ Public Class PanelExchangeTests
                                 PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                                 Connect(Nothing)
                                 ' Connect may return before the session is under way: the read's window, the read over.
-                                PumpUntil(Function() Main.MdiChildren.OfType(Of frmDocument)().Any() AndAlso modCE64.AzioneSelezionata = 0, 60000)
+                                Assert.True(PumpUntil(Function() Main.MdiChildren.OfType(Of frmDocument)().Any() AndAlso modCE64.AzioneSelezionata = 0, 60000), "no read: " & String.Join(" | ", Messages) & " " & Main.sbStatusBar.Items(2).Text & " " & panel.ErrorLog)
                                 Dim Doc As frmDocument = Assert.Single(Main.MdiChildren.OfType(Of frmDocument)())
                                 Doc.TabControlTrees.SelectedTab = Doc.TabPageHardware
                                 Doc.trvwHardWare.SelectedNode = modCE64.FindNode(Doc.trvwHardWare.Nodes, "W00", True)
