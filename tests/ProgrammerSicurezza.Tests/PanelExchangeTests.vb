@@ -838,7 +838,7 @@ Public Class PanelExchangeTests
             RunAction(Main.mnuDownLoad)
             Doc.trvwCentrale.SelectedNode = Nodo(Doc, "R01-1")
             Doc.txtConnessione(1).Text = "Questura"
-            Dim Lan As Action = Sub() Doc.trvwCentrale.SelectedNode = modCE64.FindNode(Doc.trvwCentrale.Nodes, "l" & Doc.trvwCentrale.Nodes(0).Name & "2", True)
+            Dim Lan As Action = Sub() Doc.trvwCentrale.SelectedNode = Nodo(Doc, "l" & Doc.trvwCentrale.Nodes(0).Name & "2")
             Lan()
             Doc.chkDMCD.Checked = False
             Doc.txtIP.Text = "192.168.1.50"
