@@ -203,10 +203,10 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 
 		If Not IsNothing(LclSettings) Then
 			For i As Short = LBound(LclSettings) To UBound(LclSettings)
-				mOperatore.Livello = CShort(GetSetting(NomeApp, LclSettings(i, 1), "Livello", 5))
-				mOperatore.Password = GetSetting(NomeApp, LclSettings(i, 1), "Password")
-				mOperatore.Opzioni = GetSetting(NomeApp, LclSettings(i, 1), "Opzioni", 0)
 				If mOperatore.Nome = LclSettings(i, 1) Then
+					mOperatore.Livello = CShort(GetSetting(NomeApp, LclSettings(i, 1), "Livello", 5))
+					mOperatore.Password = GetSetting(NomeApp, LclSettings(i, 1), "Password")
+					mOperatore.Opzioni = GetSetting(NomeApp, LclSettings(i, 1), "Opzioni", 0)
 					Esiste = True
 					Exit For
 				End If
