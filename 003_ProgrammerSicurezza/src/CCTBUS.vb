@@ -391,19 +391,20 @@ Friend Class CCTBUS
     End Sub
 
     ''' <summary>
-    ''' Each loop only repeats the corresponding Imposta call. With an empty collection, that call
-    ''' never runs.
+    ''' Marks every channel absent and every receiver undefined, so Salva writes none of them.
+    ''' With an empty collection, nothing changes.
     ''' </summary>
     Public Sub CancellaCanaliEConnessioni()
 
         Dim Canale As CCanale
         Dim Conn As CConnessione
         For Each Canale In mCanali
-            ImpostaCanali()
+            Canale.Presente = 0
         Next
 
         For Each Conn In mConnessioni
-            ImpostaConnessioni()
+            Conn.Definita = False
+            Conn.Area = 0
         Next
 
     End Sub
