@@ -89,9 +89,9 @@ Friend Class CLinUsc
         End Get
         Set(ByVal Value As String)
             If Not IsNothing(lin) Then
-                lin.Definita = Value
+                lin.Nome = Value
             ElseIf Not IsNothing(usc) Then
-                usc.Definita = Value
+                usc.Nome = Value
             End If
         End Set
     End Property
