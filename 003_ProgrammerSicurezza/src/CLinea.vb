@@ -236,6 +236,10 @@ Friend Class CLinea
             xchild.InnerText = Nome.ToString
             xDeserialization.AppendChild(xchild)
 
+            xchild = xDeserialization.OwnerDocument.CreateNode(XmlNodeType.Element, "Descrizione", "")
+            xchild.InnerText = Descrizione.ToString
+            xDeserialization.AppendChild(xchild)
+
             xchild = xDeserialization.OwnerDocument.CreateNode(XmlNodeType.Element, "ModuloIngressi", "")
             xchild.InnerText = ModuloIngressi.ToString
             xDeserialization.AppendChild(xchild)
@@ -388,6 +392,8 @@ Friend Class CLinea
                             IDChar = xchild.InnerText
                         Case "Nome"
                             Nome = xchild.InnerText
+                        Case "Descrizione"
+                            Descrizione = xchild.InnerText
                         Case "ModuloIngressi"
                             ' A value too large for the Short or Byte field throws, and the load
                             ' returns False.
@@ -1326,7 +1332,7 @@ Friend Class CLinea
         ' Radice is the line's own node, not its parent. Selection is matched by Name, and it is
         ' cleared before the node is removed.
         If Not tvwCorr.SelectedNode Is Nothing Then
-            If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+            If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
                 tvwCorr.SelectedNode = Nothing
             End If
         End If
