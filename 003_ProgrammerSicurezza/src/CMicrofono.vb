@@ -117,6 +117,10 @@ Friend Class CMicrofono
                 xTemp.InnerText = Escluso.ToString
                 xchildMicro.AppendChild(xTemp)
 
+                xTemp = xchildMicro.OwnerDocument.CreateNode(XmlNodeType.Element, "VolumeAuto", "")
+                xTemp.InnerText = VolumeAuto.ToString
+                xchildMicro.AppendChild(xTemp)
+
 
             End If
         End Sub
@@ -418,7 +422,7 @@ Friend Class CMicrofono
 
     Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
         ' The selection is cleared before removal when the node being removed is the selected one.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
         If mMicro.Presente Then
