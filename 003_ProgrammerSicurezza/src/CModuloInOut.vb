@@ -627,8 +627,7 @@ Friend Class CModuloInOut
     ''' <param name="tvwCorr">The treeview.</param>
     ''' <param name="Radice">The Node.</param>
     Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As TreeNode)
-        ' Expects tvwCorr to have a selected node.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
         If mMod.Presente Then
@@ -686,7 +685,7 @@ Friend Class CModuloInOut
             mMod.Presente = CBool(IIf(Stringa.Value = Falso.Value, False, True))
             GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1281)), "", mMod.Nome, Len(mMod.Nome) + 1, NomeProFile)
             GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1282)), "", mMod.Descrizione, Len(mMod.Descrizione), NomeProFile)
-            mMod.NMorsetti = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(1283)), 8, NomeProFile))
+            mMod.NMorsetti = CShort(GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(1287)), 8, NomeProFile))
             GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1241)) & " : ", "", Stringa.Value, Len(Stringa.Value) + 1, NomeProFile)
             mMod.Escluso = CBool(IIf(Stringa.Value = Falso.Value, False, True))
             GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1284)), "", Stringa.Value, Len(Stringa.Value) + 1, NomeProFile)

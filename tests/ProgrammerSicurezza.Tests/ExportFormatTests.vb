@@ -30,4 +30,27 @@ Public Class ExportFormatTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnInputModuleImportsTheTerminalCountItsExportWrote()
+        ' Two plants as File, New builds them; the first's input module 1 exported, the second's imported.
+        Dim plants(1) As CCentrale
+        For i As Integer = 0 To 1
+            plants(i) = New CCentrale With {.Numero = 97 + i, .Nuovo = True, .ModelloCentrale = 3}
+            modCE64.AggiornaModello(3, "")
+            plants(i).CreaStruttura()
+        Next
+        Dim exported As CModuloInOut = CType(plants(0).ModuliInput(2), CModuloInOut)
+        Dim imported As CModuloInOut = CType(plants(1).ModuliInput(2), CModuloInOut)
+        exported.NMorsetti = 4
+
+        Dim file As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".ini")
+        Try
+            exported.Esporta(file)
+            imported.Importa(file)
+            Assert.Equal(CShort(4), imported.NMorsetti)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
