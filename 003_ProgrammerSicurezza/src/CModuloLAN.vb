@@ -378,7 +378,9 @@ Friend Class CModuloLAN
         FilePut(FileNr, mRk, parentPos)
 
         parentPos += Len(mRk)
-        Me.mModProLAN.SaveBaseXml(xmlParentNode, Me.xmlBaseNode)
+        If Not (Me.xmlBaseNode Is Nothing) Then
+            Me.mModProLAN.SaveBaseXml(xmlParentNode, Me.xmlBaseNode)
+        End If
         Me.xmlBaseNode = Nothing
         retVal = parentPos - pos
 
@@ -442,7 +444,7 @@ Friend Class CModuloLAN
             r("IP1") = Me.mModProLAN.IPaddress(0) & "." & Me.mModProLAN.IPaddress(1) & "." & Me.mModProLAN.IPaddress(2) & "." & Me.mModProLAN.IPaddress(3)
             r("IP2") = Me.mModProLAN.netMask(0) & "." & Me.mModProLAN.netMask(1) & "." & Me.mModProLAN.netMask(2) & "." & Me.mModProLAN.netMask(3)
             r("IP3") = Me.mModProLAN.gateWay(0) & "." & Me.mModProLAN.gateWay(1) & "." & Me.mModProLAN.gateWay(2) & "." & Me.mModProLAN.gateWay(3)
-            r("IP3") = Me.mModProLAN.dns(0) & "." & Me.mModProLAN.dns(1) & "." & Me.mModProLAN.dns(2) & "." & Me.mModProLAN.dns(3)
+            r("IP4") = Me.mModProLAN.dns(0) & "." & Me.mModProLAN.dns(1) & "." & Me.mModProLAN.dns(2) & "." & Me.mModProLAN.dns(3)
             r("DHCP") = Me.mModProLAN.DHCPenabled
             r("Port1") = Me.mModProLAN.appPort
 

@@ -286,4 +286,34 @@ Public Class PlantFileTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Module 1 made a LAN module on its page (the hardware tree, an administrator's), then File,
+    ''' Salva with no panel address set, so no repository key and no XML with the plant file: the
+    ''' save ends and clears Modificato.
+    ''' </summary>
+    <Fact>
+    Public Sub APlantWithALanModuleIsSavedWithoutItsXml()
+        NewPlant()
+        Dim c As CCentrale = modCE64.CentraleCorrente
+        Dim doc As frmDocument = Main.frmChildren.Item(CStr(c.Numero))
+        Dim Livello As UserCE64T.COperatore.CE64TLivelli = modCE64.OperatoreCorrente.Livello
+        modCE64.OperatoreCorrente.Livello = UserCE64T.COperatore.CE64TLivelli.CE64TAmministratore
+        doc.TabControlTrees.SelectedTab = doc.TabPageHardware
+        modCE64.OperatoreCorrente.Livello = Livello
+        doc.trvwHardWare.SelectedNode = modCE64.FindNode(doc.trvwHardWare.Nodes, "W01", True)
+        doc.optMPE(3).Checked = True
+        Assert.IsType(Of CModuloLAN)(c.GetMPE(1))
+        Assert.True(c.Modificato)
+        Dim Indirizzo = Main.IpEndPoint
+        Try
+            Main.IpEndPoint = New CE64TDriver.CE64TDrv.LclIpEndPoint()
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "lan.dat"))
+                Main.mnuSalva.PerformClick()
+            End Using
+        Finally
+            Main.IpEndPoint = Indirizzo
+        End Try
+        Assert.False(c.Modificato)
+    End Sub
+
 End Class
