@@ -232,6 +232,7 @@ Friend Class CSerials
         End Get
         Set(ByVal Value As Byte)
             If mSerials.Byte2 <> Value Then
+                Call AzzeraCRC()
             End If
             mSerials.Byte2 = Value
         End Set
