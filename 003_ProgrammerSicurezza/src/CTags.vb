@@ -126,7 +126,7 @@ Friend Class CTags
 			.Codice = ""
 			Dim i As Short
 			For i = 1 To 4
-				.Codice = .Codice & 255
+				.Codice = .Codice & Chr(255)
 			Next i
 		End with
 	End Sub
@@ -184,6 +184,7 @@ Friend Class CTags
         End Get
         Set(ByVal Value As String)
             If StrComp(mTag.Codice, Value, CompareMethod.Binary) <> 0 Then
+                Call AzzeraCRC()
             End If
             mTag.Codice = Value
         End Set
