@@ -359,14 +359,14 @@ Friend Class CTastiera
                         Case "Contrasto"
                             Contrasto = System.Convert.ToInt32(cNode.InnerText)
                         Case "AzioneTasto"
-                            For i = 0 To cNode.ChildNodes.Count
+                            For i = 0 To cNode.ChildNodes.Count - 1
                                 ' Children beyond the array length are ignored, so an XML with
                                 ' more entries than the record holds still loads.
                                 If i > AzioneTasto.Length - 1 Then Exit For
                                 AzioneTasto(i) = System.Convert.ToByte(cNode.ChildNodes(i).InnerText)
                             Next
                         Case "UscitaTasto"
-                            For i = 0 To cNode.ChildNodes.Count
+                            For i = 0 To cNode.ChildNodes.Count - 1
                                 If i > UscitaTasto.Length - 1 Then Exit For
                                 UscitaTasto(i) = System.Convert.ToInt32(cNode.ChildNodes(i).InnerText)
                             Next
@@ -375,17 +375,17 @@ Friend Class CTastiera
                         Case "UscitaTasto_3"
                             UscitaTasto_3 = System.Convert.ToInt32(cNode.InnerText)
                         Case "SecondaAzioneTasto"
-                            For i = 0 To cNode.ChildNodes.Count
+                            For i = 0 To cNode.ChildNodes.Count - 1
                                 If i > SecondaAzioneTasto.Length - 1 Then Exit For
                                 SecondaAzioneTasto(i) = System.Convert.ToByte(cNode.ChildNodes(i).InnerText)
                             Next
                         Case "SecondaUscitaTasto"
-                            For i = 0 To cNode.ChildNodes.Count
+                            For i = 0 To cNode.ChildNodes.Count - 1
                                 If i > SecondaUscitaTasto.Length - 1 Then Exit For
                                 SecondaUscitaTasto(i) = System.Convert.ToInt32(cNode.ChildNodes(i).InnerText)
                             Next
                         Case "AbilitazioneSuperTasti"
-                            For i = 0 To cNode.ChildNodes.Count
+                            For i = 0 To cNode.ChildNodes.Count - 1
                                 If i > AbilitazioneSuperTasti.Length - 1 Then Exit For
                                 AbilitazioneSuperTasti(i) = System.Convert.ToInt32(cNode.ChildNodes(i).InnerText)
                             Next
@@ -874,7 +874,7 @@ Friend Class CTastiera
     ''' a removed node selected. The node itself is removed only when the keypad is present.
     ''' </summary>
     Public Sub EliminaNodo(ByRef tvwCorr As TreeView, ByRef Radice As TreeNode)
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
+        If Not tvwCorr.SelectedNode Is Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
 
         With mKeyPad
             If .Presente = False Then Exit Sub
@@ -1087,16 +1087,16 @@ Friend Class CTastiera
                                 drt.Item("UscitaTasto1") = ""
                             End If
                         Case 5, 6
-                            If mKeyPad.UscitaTasto(0) > 1 Or mKeyPad.UscitaTasto(0) <= NMAX_UTENTI Then
+                            If mKeyPad.UscitaTasto(0) >= 0 And mKeyPad.UscitaTasto(0) < NMAX_UTENTI Then
                                 If Not mParent Is Nothing Then
                                     ' Users are looked up by XU plus the one-based number padded
-                                    ' to two digits; the next branch uses the same numbering with
-                                    ' the prefix XM.
+                                    ' to two digits; the next branch looks up the masters that
+                                    ' follow them as XM1 to XM8.
                                     drt.Item("UscitaTasto1") = mParent.Utenti.Item("XU" & VB6.Format(mKeyPad.UscitaTasto(0) + 1, "00")).Nome
                                 End If
-                            ElseIf mKeyPad.UscitaTasto(0) > NMAX_UTENTI Or mKeyPad.UscitaTasto(0) <= NMAX_UTENTI + 8 Then
+                            ElseIf mKeyPad.UscitaTasto(0) >= NMAX_UTENTI And mKeyPad.UscitaTasto(0) < NMAX_UTENTI + 8 Then
                                 If Not mParent Is Nothing Then
-                                    drt.Item("UscitaTasto1") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(0) + 1, "00")).Nome
+                                    drt.Item("UscitaTasto1") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(0) + 1 - NMAX_UTENTI, "0")).Nome
                                 End If
                             Else
                                 drt.Item("UscitaTasto1") = ""
@@ -1121,13 +1121,13 @@ Friend Class CTastiera
                                 drt.Item("UscitaTasto2") = ""
                             End If
                         Case 5, 6
-                            If mKeyPad.UscitaTasto(1) > 1 Or mKeyPad.UscitaTasto(1) <= NMAX_UTENTI Then
+                            If mKeyPad.UscitaTasto(1) >= 0 And mKeyPad.UscitaTasto(1) < NMAX_UTENTI Then
                                 If Not mParent Is Nothing Then
                                     drt.Item("UscitaTasto2") = mParent.Utenti.Item("XU" & VB6.Format(mKeyPad.UscitaTasto(1) + 1, "00")).Nome
                                 End If
-                            ElseIf mKeyPad.UscitaTasto(1) > NMAX_UTENTI Or mKeyPad.UscitaTasto(1) <= NMAX_UTENTI + 8 Then
+                            ElseIf mKeyPad.UscitaTasto(1) >= NMAX_UTENTI And mKeyPad.UscitaTasto(1) < NMAX_UTENTI + 8 Then
                                 If Not mParent Is Nothing Then
-                                    drt.Item("UscitaTasto2") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(1) + 1, "00")).Nome
+                                    drt.Item("UscitaTasto2") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(1) + 1 - NMAX_UTENTI, "0")).Nome
                                 End If
                             Else
                                 drt.Item("UscitaTasto2") = ""
@@ -1152,13 +1152,13 @@ Friend Class CTastiera
                                 drt.Item("UscitaTasto3") = ""
                             End If
                         Case 5, 6
-                            If mKeyPad.UscitaTasto(2) > 1 Or mKeyPad.UscitaTasto(2) <= NMAX_UTENTI Then
+                            If mKeyPad.UscitaTasto(2) >= 0 And mKeyPad.UscitaTasto(2) < NMAX_UTENTI Then
                                 If Not mParent Is Nothing Then
                                     drt.Item("UscitaTasto3") = mParent.Utenti.Item("XU" & VB6.Format(mKeyPad.UscitaTasto(2) + 1, "00")).Nome
                                 End If
-                            ElseIf mKeyPad.UscitaTasto(2) > NMAX_UTENTI Or mKeyPad.UscitaTasto(2) <= NMAX_UTENTI + 8 Then
+                            ElseIf mKeyPad.UscitaTasto(2) >= NMAX_UTENTI And mKeyPad.UscitaTasto(2) < NMAX_UTENTI + 8 Then
                                 If Not mParent Is Nothing Then
-                                    drt.Item("UscitaTasto3") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(2) + 1, "00")).Nome
+                                    drt.Item("UscitaTasto3") = mParent.Utenti.Item("XM" & VB6.Format(mKeyPad.UscitaTasto(2) + 1 - NMAX_UTENTI, "0")).Nome
                                 End If
                             Else
                                 drt.Item("UscitaTasto3") = ""
