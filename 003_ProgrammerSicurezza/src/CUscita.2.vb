@@ -234,6 +234,7 @@ Partial Friend Class CUscita
                 For k = 0 To 7
                     For o = 0 To 7
                         If (mUscita.EvLinee(k) And 2 ^ o) = 2 ^ o Then
+                            Aggiungi = False
 
                             If RsUsciteEventi.Rows.Count = 0 Then
                                 NuovaRiga = RsUsciteEventi.NewRow
@@ -271,6 +272,7 @@ Partial Friend Class CUscita
                 ' falls in none of the ranges below.
                 For k = 0 To UBound(mUscita.EvAnomalie)
                     If mUscita.EvAnomalie(k) <> 0 Then
+                        Aggiungi = False
                         If RsUsciteEventi.Rows.Count = 0 Then
                             NuovaRiga = RsUsciteEventi.NewRow
                             Aggiungi = True
@@ -792,10 +794,12 @@ Partial Friend Class CUscita
                                         mUtente = mParent.Utenti("XU" & VB6.Format(Asc(Right$(EvUscita(k), 1)) + 1, "00"))
                                     ElseIf (Asc(Right$(EvUscita(k), 1)) = NMAX_UTENTI_PROTOCOLLO) Then
                                         mUtente = mParent.Utenti("XM" & VB6.Format(Asc(Right$(EvUscita(k), 1)) + 1 - NMAX_UTENTI_PROTOCOLLO, "0"))
+                                    Else
+                                        mUtente = Nothing
                                     End If
-                                    ' Reading Nome requires one of the two branches above to have
-                                    ' matched; mUtente starts as Nothing.
-                                    NuovaRiga.Item("Descrizione") = Trim(GetLocaleString(IDLingua, "str" & CStr(1167))) & " - " & Trim(GetLocaleString(IDLingua, "str" & CStr(1478))) & ":" & mUtente.Nome
+                                    ' Nome is read only when one of the two branches above
+                                    ' matched; otherwise no description is written.
+                                    If Not mUtente Is Nothing Then NuovaRiga.Item("Descrizione") = Trim(GetLocaleString(IDLingua, "str" & CStr(1167))) & " - " & Trim(GetLocaleString(IDLingua, "str" & CStr(1478))) & ":" & mUtente.Nome
                                 End If
 
                             ' Same user mapping as code 39, with the str1168 prefix.
@@ -806,8 +810,10 @@ Partial Friend Class CUscita
                                         mUtente = mParent.Utenti("XU" & VB6.Format(Asc(Right$(EvUscita(k), 1)) + 1, "00"))
                                     ElseIf (Asc(Right$(EvUscita(k), 1)) = NMAX_UTENTI_PROTOCOLLO) Then
                                         mUtente = mParent.Utenti("XM" & VB6.Format(Asc(Right$(EvUscita(k), 1)) + 1 - NMAX_UTENTI_PROTOCOLLO, "0"))
+                                    Else
+                                        mUtente = Nothing
                                     End If
-                                    NuovaRiga.Item("Descrizione") = Trim(GetLocaleString(IDLingua, "str" & CStr(1168))) & " - " & Trim(GetLocaleString(IDLingua, "str" & CStr(1478))) & ":" & mUtente.Nome
+                                    If Not mUtente Is Nothing Then NuovaRiga.Item("Descrizione") = Trim(GetLocaleString(IDLingua, "str" & CStr(1168))) & " - " & Trim(GetLocaleString(IDLingua, "str" & CStr(1478))) & ":" & mUtente.Nome
                                 End If
 
                             Case 29 ' #define A_FORC  	0x1d	/* Forzatura uscita */
