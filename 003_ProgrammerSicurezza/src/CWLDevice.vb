@@ -1222,7 +1222,7 @@ Friend Class CWLDevice
                 ' Key 5 arms with Param 0 only when user XU01 exists and is active. The report
                 ' maps Param 0 to user number 1.
                 u = mParent.GetPanel.Utenti("XU" & VB6.Format(1, "00"))
-                If Not (u Is Nothing) And u.Attivo Then
+                If Not (u Is Nothing) AndAlso u.Attivo Then
                     mModPro.Tasti(4).Action = TipoAzioni.Arm
                     mModPro.Tasti(4).Param = 0
                 Else
@@ -1236,7 +1236,7 @@ Friend Class CWLDevice
                 mModPro.Tasti(1).Param = Costanti.NMAX_UTENTI_PROTOCOLLO
                 'se l'utente 1 è attivo imposta il parametro a 0
                 u = mParent.GetPanel.Utenti("XU" & VB6.Format(1, "00"))
-                If Not (u Is Nothing) And u.Attivo Then
+                If Not (u Is Nothing) AndAlso u.Attivo Then
                     mModPro.Tasti(2).Action = TipoAzioni.Arm
                     mModPro.Tasti(2).Param = 0
                 Else
@@ -1566,7 +1566,7 @@ Friend Class CWLDevice
     Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
         ' If this node is selected (matched by Name), the selection is cleared first. The node is
         ' removed only while the device is defined.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        If Not tvwCorr.SelectedNode Is Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
         If mModPro.Definito Then Radice.Remove()
