@@ -72,9 +72,10 @@ Friend Class DBConnection
             Try
                 If Not cs.Equals(ConnectionState.Open) Then Connection.Open()
                 result.Fill(dataTable)
-                If Not cs.Equals(ConnectionState.Open) Then Connection.Close()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "GetDataView", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Finally
+                If Not cs.Equals(ConnectionState.Open) Then Connection.Close()
             End Try
             
         End If
