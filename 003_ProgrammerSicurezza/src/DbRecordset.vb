@@ -95,12 +95,12 @@ Public Class DbRecordset
         'fix bug sulla sql di select che presenta [..] per i campi con spazi
         If (adapter.SelectCommand.CommandText.Contains("[")) Then
             Dim campoConSpazi As String
-            ' The match is greedy, from the first [ to the last ]. For example, "Select * from
+            ' Each bracketed name is matched in turn. For example, "Select * from
             ' [Moduli Ingressi]" gives "[Moduli Ingressi]", and every plain "Moduli Ingressi" in
             ' the three commands gets bracketed.
-            Dim regex As Regex = New Regex("\[.*\]")
+            Dim regex As Regex = New Regex("\[[^\]]*\]")
             Dim match As Match = regex.Match(dataAdapter.SelectCommand.CommandText)
-            If (match.Length > 0) Then
+            While (match.Success)
 
                 campoConSpazi = match.Value
                 Dim campoSenzaSpaziEParentesi As String = campoConSpazi.Substring(1, campoConSpazi.Length - 2)
@@ -109,7 +109,8 @@ Public Class DbRecordset
                 dataAdapter.DeleteCommand.CommandText = dataAdapter.DeleteCommand.CommandText.Replace(campoSenzaSpaziEParentesi, campoConSpazi)
                 dataAdapter.InsertCommand.CommandText = dataAdapter.InsertCommand.CommandText.Replace(campoSenzaSpaziEParentesi, campoConSpazi)
 
-            End If
+                match = match.NextMatch()
+            End While
         End If
 
         'This adapter should always use the stored insert command.
@@ -131,9 +132,10 @@ Public Class DbRecordset
             ' caller's open connection stays open.
             If Not cs.Equals(ConnectionState.Open) Then DBConnection.Connection.Open()
             m_Adapter.Fill(m_Table)
-            If Not cs.Equals(ConnectionState.Open) Then DBConnection.Connection.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "DbRecordset.FillTable <" & m_SqlSelect & ">", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            If Not cs.Equals(ConnectionState.Open) Then DBConnection.Connection.Close()
         End Try
 
     End Sub
