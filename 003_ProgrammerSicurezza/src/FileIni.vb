@@ -76,8 +76,8 @@ Public Class FileIni
                     Me.Add(gruppo)
                 Else
                     'dal testo della riga cava chiave e argomento
-                    strappi = readLine.Split(CChar("="))
-                    ' Text after a second "=" is dropped: "a=b=c" gives key "a" and value "b". A
+                    strappi = readLine.Split(New Char() {CChar("=")}, 2)
+                    ' The value keeps any further "=": "a=b=c" gives key "a" and value "b=c". A
                     ' line without "=", an entry before any header, or a repeated key in a group
                     ' throws.
                     key = strappi(0)
