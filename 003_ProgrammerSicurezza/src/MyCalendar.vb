@@ -10,13 +10,13 @@ Public Class MyCalendar
     ''' Starting one double-click interval back keeps the very first click from counting as a
     ''' double-click.
     ''' </summary>
-    Private lastClickTick As Integer = Environment.TickCount - SystemInformation.DoubleClickTime
+    Private lastClickTick As Integer = CInt(((CLng(Environment.TickCount) - SystemInformation.DoubleClickTime + &H80000000L) And &HFFFFFFFFL) - &H80000000L)
     Public Delegate Sub DoubleClickExEventHandler(ByVal sender As Object)
     Public Event DoubleClickEx As DoubleClickExEventHandler
 
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim NewClickTick As Integer = Environment.TickCount
-        Dim deltaClickTicks As Integer = NewClickTick - lastClickTick
+        Dim deltaClickTicks As Long = (CLng(NewClickTick) - lastClickTick) And &HFFFFFFFFL
         If deltaClickTicks <= SystemInformation.DoubleClickTime Then
             ' The second press neither reaches MonthCalendar nor moves lastClickTick.
             RaiseEvent DoubleClickEx(Me)
