@@ -75,8 +75,8 @@ Friend Class ReportForm
         Me.Location = New Point(0, 0)
 
         Me.crptViewer.ShowExportButton = False
-        Me.crptViewer.DisplayGroupTree = False
-        Me.crptViewer.ShowGroupTreeButton = False
+        Me.crptViewer.DisplayGroupTree = showReportGroupTree
+        Me.crptViewer.ShowGroupTreeButton = showReportGroupTree
         Me.crptViewer.EnableDrillDown = False
 
         Me.crptViewer.ReportSource = ReportDocument
