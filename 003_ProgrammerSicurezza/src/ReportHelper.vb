@@ -151,10 +151,12 @@ Partial Class ReportHelper
         If SetDataSource(reportDocument, currentReportType, paramValue) Then
             If preview Then
                 Dim currentForm As ReportForm
+                Dim oldDocument As ReportDocument = Nothing
                 ' An open window for this key is reused: only its document and title change, so
                 ' the user never gets two windows for one report.
                 If CallerForm.RptChildren.ContainsKey(currentKey) Then
                     currentForm = TryCast(pCallerForm.RptChildren.Item(currentKey), ReportForm)
+                    oldDocument = currentForm.ReportDocument
                     currentForm.ReportDocument = reportDocument
                     currentForm.FormTitle = formTitle
                 Else
@@ -162,10 +164,22 @@ Partial Class ReportHelper
                 End If
                 currentForm.ShowReport(False)
                 currentForm.Show()
+                If oldDocument IsNot Nothing AndAlso oldDocument IsNot reportDocument Then
+                    oldDocument.Close()
+                    oldDocument.Dispose()
+                End If
             Else 'preview false
                 ' This prints one copy, uncollated; a start and end page of 0 prints every page.
-                reportDocument.PrintToPrinter(1, False, 0, 0)
+                Try
+                    reportDocument.PrintToPrinter(1, False, 0, 0)
+                Finally
+                    reportDocument.Close()
+                    reportDocument.Dispose()
+                End Try
             End If
+        Else
+            reportDocument.Close()
+            reportDocument.Dispose()
         End If
     End Sub
 #End Region

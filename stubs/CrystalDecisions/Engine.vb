@@ -31,6 +31,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         ''' <summary>
+        ''' Lets go of the bound rows; the document is not used again.
+        ''' </summary>
+        Public Sub Close()
+            DataSource = Nothing
+        End Sub
+
+        ''' <summary>
         ''' Prints the column names, then one line per row. Page numbers of 0 print every page,
         ''' which is all 003 asks for; other numbers are not honoured.
         ''' </summary>
