@@ -449,7 +449,7 @@ Partial Friend Class frmDocument
             Cnodo = NodoCorrente.Parent
             LclPartizione.EliminaNodo(trvwCentrale, NodoCorrente)
             lclTarget = FindNode(trvwCentrale.Nodes, "PA" & Microsoft.VisualBasic.Compatibility.VB6.Format(LclPartizione.Area, "00"), True)
-            LclPartizione.AggiungiNodo(trvwCentrale, NodoCorrente, CPartizione.Relationship.Child)
+            LclPartizione.AggiungiNodo(trvwCentrale, lclTarget, CPartizione.Relationship.Child)
             NodoCorrente = Cnodo
             InitTreeCentrale("")
             trvwCentrale.SelectedNode = FindNode(trvwCentrale.Nodes, Cnodo.Name, True)
