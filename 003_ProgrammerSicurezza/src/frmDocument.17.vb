@@ -130,7 +130,7 @@ Partial Friend Class frmDocument
 
                 If Strings.Left(TargetKey, 2) = "LA" Then
                     ' A target in the line's current area changes nothing and returns False.
-                    If CDbl(Strings.Right(TargetKey, 1)) <> Linea.Area Then
+                    If CDbl(Strings.Right(TargetKey, 2)) <> Linea.Area Then
                         ' Modifica le propriet? dell'oggetto CLinea
                         Linea.EliminaNodo(SourceTree, FindNode(SourceTree.Nodes, SourceKey, True))
                         If Linea.Partizione <> 0 Then
@@ -157,7 +157,7 @@ Partial Friend Class frmDocument
                     ' accumulates partitions and appears once under each of them.
                     If Partizione.Area = Linea.Area Then
                         If CShort(Strings.Right(TargetKey, 2)) = 32 Then
-                            Linea.Partizione = Linea.Partizione Or 2147483647
+                            Linea.Partizione = Linea.Partizione Or &H80000000L
                         Else
                             Linea.Partizione = Linea.Partizione Or CLng(2 ^ (CShort(Strings.Right(TargetKey, 2)) - 1))
                         End If
@@ -281,13 +281,13 @@ Partial Friend Class frmDocument
     Public Sub InitPicDocument()
         Dim IndexTemp As Short
 
+        'In this case, keep current shown control because this call is not due to the change of the selected node
+        If mMainTreeInitInProgress Then Exit Sub
+
         ' Every panel is hidden first, so at most one page is visible afterwards.
         For Each obj As System.Windows.Forms.Panel In picDocument
             obj.Visible = False
         Next
-
-        'In this case, keep current shown control because this call is not due to the change of the selected node
-        If mMainTreeInitInProgress Then Exit Sub
 
         Dim EnableCommand As Boolean = True
 

@@ -659,4 +659,26 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    <Fact>
+    Public Sub LineDraggedOntoPartition32JoinsThatPartitionAlone()
+        Dim Doc As frmDocument = NuovoImpianto()
+        For i As Integer = 1 To 32   ' the Insert key on the area's partitions adds the next one
+            Doc.trvwCentrale.SelectedNode = Nodo(Doc, "PA01")
+            Tasto(Doc, Keys.Insert)
+        Next
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "LA01")
+        Main.mnuAddElement(0).PerformClick()
+        Dim Linea As TreeNode = Nodo(Doc, "LA01").Nodes(0)
+        Dim Verso As TreeNode = Nodo(Doc, "P32")
+        Verso.EnsureVisible()
+        Dim Punto As Drawing.Point = Doc.trvwCentrale.PointToScreen(Verso.Bounds.Location + New Drawing.Size(2, 2))
+        Dim Dati As New DataObject(Linea)
+        For Each Passo As String In {"OnDragOver", "OnDragDrop"}
+            GetType(Control).GetMethod(Passo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.trvwCentrale, {New DragEventArgs(Dati, 0, Punto.X, Punto.Y, DragDropEffects.Move, DragDropEffects.None)})
+        Next
+        Assert.Equal(CLng(2 ^ 31), modCE64.CentraleCorrente.Linee(Linea.Name).Partizione)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
 End Class
