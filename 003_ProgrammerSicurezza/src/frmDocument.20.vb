@@ -460,6 +460,7 @@ AltraUscita:
         frm1.fraPorts.Width = VB6.TwipsToPixelsY(5000)
 
 
+        If frm1.portNote IsNot Nothing Then frm1.portNote.Dispose()
         frm1.portNote = New Label
         frm1.fraPorts.Controls.Add(frm1.portNote)
         frm1.portNote.AutoSize = True
@@ -476,6 +477,7 @@ AltraUscita:
 
         frm1.grpLan.Height = frm1.fraPorts.Top + frm1.fraPorts.Height + VB6.TwipsToPixelsY(100)
 
+        If frm1.lanNote IsNot Nothing Then frm1.lanNote.Dispose()
         frm1.lanNote = New Label
         frm1.grpLan.Controls.Add(frm1.lanNote)
         frm1.lanNote.AutoSize = True
