@@ -52,7 +52,7 @@ Partial Class frmDocument
         Me._txtcliente_6.TabIndex = 7
         Me._txtcliente_6.Visible = False
         Me.TabPage31.Controls.Add(Me._picDocument_21)
-        Me.picDocument.SetIndex(Me.TabPage31, CType(21, Short))
+        Me.picDocument.SetIndex(Me._picDocument_21, CType(21, Short))
         Me.TabPage31.Location = New System.Drawing.Point(4, 23)
         Me.TabPage31.Name = "TabPage31"
         Me.TabPage31.Padding = New System.Windows.Forms.Padding(3)
