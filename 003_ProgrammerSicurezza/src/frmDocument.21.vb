@@ -35,6 +35,7 @@ Partial Friend Class frmDocument
                 ' Modello is 0.
                 Me.IFR_Sen_Tipo.Enabled = (Device.HasBeenRead = False) And (Device.Modello = 0)
                 MEW.SetLineeItems(Me.IFR_Sen_LineaAssociata, Device)
+                Me.IFR_Sen_LineaAssociata.Enabled = True
                 ' Once a line is associated, the combo is locked on it.
                 If Not .LineaAssociata Is Nothing Then
                     Me.IFR_Sen_LineaAssociata.SelectedValue = .LineaAssociata.Numero.ToString
@@ -218,6 +219,7 @@ Partial Friend Class frmDocument
                 Me.IFR_Usc_tipo.ForeColor = Color.White     'Evito che il valore cambiando colore diventi obsoleto
 
                 MEW.SetUsciteItems(Me.IFR_Usc_UscitaAssociata, Device)
+                Me.IFR_Usc_UscitaAssociata.Enabled = True
                 If Not .UscitaAssociata Is Nothing Then
                     Me.IFR_Usc_UscitaAssociata.SelectedValue = .UscitaAssociata.Numero.ToString
                     Me.IFR_Usc_UscitaAssociata.Enabled = False
