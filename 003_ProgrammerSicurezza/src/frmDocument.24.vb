@@ -135,8 +135,12 @@ Partial Friend Class frmDocument
                                         ' match leaves the loop without adding it.
                                         For cp = 1 To nPartizione - 1
                                             'Prevenire duplicazioni 
-                                            newPartizione = CentraleCorrente.Partizioni("P" & VB6.Format(LclUtente.OrdinePartizioni(cp) + 1, "00"))
-                                            If Partizione.Numero = newPartizione.Numero Then
+                                            Try
+                                                newPartizione = CentraleCorrente.Partizioni("P" & VB6.Format(LclUtente.OrdinePartizioni(cp) + 1, "00"))
+                                            Catch exp As Exception
+                                                newPartizione = Nothing
+                                            End Try
+                                            If newPartizione IsNot Nothing AndAlso Partizione.Numero = newPartizione.Numero Then
                                                 newPartizione = Nothing
                                                 Exit For
                                             End If
