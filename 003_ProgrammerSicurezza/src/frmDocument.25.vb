@@ -282,7 +282,7 @@ Partial Friend Class frmDocument
                             ' any bit above 7. Of the values txtCanale(4) accepts, only 8 and 9
                             ' take this branch.
                             If (LclCanale.Opzioni And -250) = 0 Then
-                                If CByte(txtCanale(Index).Text) < 9 Then
+                                If txtCanale(Index).Text >= 0 And txtCanale(Index).Text <= 255 AndAlso CByte(txtCanale(Index).Text) < 9 Then
                                     Appo = CByte(txtCanale(Index).Text)
                                     ' cmdAggEvento_Click runs only after a typed key and only once
                                     ' per key, because the flag is cleared here.
