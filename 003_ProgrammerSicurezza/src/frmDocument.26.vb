@@ -30,7 +30,7 @@ Partial Friend Class frmDocument
         ' Index 2 accepts 0 to 16 and stores the number itself, not a character code.
         If Index = 2 Then
             If IsNumeric(Valore) Then
-                Dim TmpV As Byte = CByte(Valore)
+                Dim TmpV As Double = CDbl(Valore)
                 If TmpV >= 0 And TmpV <= 16 Then
                     LclDialler.IndCentrale = CByte(Valore)
                     Exit Sub
