@@ -84,7 +84,7 @@ Partial Friend Class frmDocument
                 End If
 
                 Select Case Cella
-                    Case 1 : txtRitAtt(Cella).Text = VB6.Format(LclUscita.RitardoAttivazione Mod 3600 \ 60, "00")
+                    Case 1 : txtRitAtt(Cella).Text = VB6.Format((LclUscita.RitardoAttivazione Mod 3600) \ 60, "00")
                     Case 2 : txtRitAtt(Cella).Text = VB6.Format(LclUscita.RitardoAttivazione Mod 60, "00")
                 End Select
 
@@ -115,7 +115,7 @@ Partial Friend Class frmDocument
                         If LclUscita.Durata < 3 Then
                             LclUscita.Durata = 3
                             txtRitAtt(5).Text = VB6.Format(LclUscita.Durata \ 3600, "00")
-                            txtRitAtt(4).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                            txtRitAtt(4).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                             txtRitAtt(3).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
                         End If
                         txtRitAtt(Cella).SelectionStart = 2
@@ -156,7 +156,7 @@ Partial Friend Class frmDocument
                         If LclUscita.Durata < 3 Then
                             LclUscita.Durata = 3
                             txtRitAtt(5).Text = VB6.Format(LclUscita.Durata \ 3600, "00")
-                            txtRitAtt(4).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                            txtRitAtt(4).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                             txtRitAtt(3).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
                         End If
                         txtRitAtt(Cella).SelectionStart = 2
@@ -166,7 +166,7 @@ Partial Friend Class frmDocument
 
                 Select Case Cella
                     Case 3 : txtRitAtt(Cella).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
-                    Case 4 : txtRitAtt(Cella).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                    Case 4 : txtRitAtt(Cella).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                 End Select
 
                 txtRitAtt(Cella).Focus()
@@ -250,7 +250,7 @@ Partial Friend Class frmDocument
                 If IsNumeric(txtTempoAllarme(Cella).Text) Then
                     ''tempo indicato compreso tra 00:00 e 00:59    
                     If CShort(txtTempoAllarme(Cella).Text) >= 0 And CShort(txtTempoAllarme(Cella).Text) <= 59 Then
-                        LclLinea.TAllarme = LclLinea.TAllarme \ 60 * 60 + CShort(txtTempoAllarme(Cella).Text)
+                        LclLinea.TAllarme = (LclLinea.TAllarme \ 60) * 60 + CShort(txtTempoAllarme(Cella).Text)
                         txtTempoAllarme(Cella).Text = LclLinea.TAllarme Mod 60
                         Exit Sub
                         ''tempo indicato superiore a 00:59

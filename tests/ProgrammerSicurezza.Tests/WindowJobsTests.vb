@@ -164,4 +164,22 @@ Public Class WindowJobsTests
         Assert.True(Main.Visible)
     End Sub
 
+    <Fact>
+    Public Sub AlarmSecondsTypedOnALinePageKeepItsMinutes()
+        Try
+            NewPlant(0)
+            Dim d As frmDocument = CType(Main.ActiveMdiChild, frmDocument)
+            Popup(d, Nodo(d, "LA01"))
+            Main.mnuAddElement(0).PerformClick()
+            ChiudiPopup()
+            Dim Linea As TreeNode = Nodo(d, "LA01").Nodes(0)
+            d.trvwCentrale.SelectedNode = Linea
+            d.txtTempoAllarme(0).Text = "5"
+            d.txtTempoAllarme(1).Text = "10"
+            Assert.Equal(310, CInt(modCE64.CentraleCorrente.Linee(Linea.Name).TAllarme))
+        Finally
+            CloseDocuments(Main)
+        End Try
+    End Sub
+
 End Class
