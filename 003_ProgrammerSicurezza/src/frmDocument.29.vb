@@ -363,6 +363,7 @@ Partial Friend Class frmDocument
                             End If
                         Else
                             Me.txtUtenti(Index).Text = CStr(LclUtente.NUsciteRem)
+                            Exit Sub
                         End If
                     Case PanelModel.SiRio4, PanelModel.SiRio5
                         If IsNumeric(Testo) Then
@@ -377,6 +378,7 @@ Partial Friend Class frmDocument
                             End If
                         Else
                             Me.txtUtenti(Index).Text = CStr(LclUtente.NUsciteRem)
+                            Exit Sub
                         End If
                 End Select
                 Me.txtUtenti(Index).Text = "0"
