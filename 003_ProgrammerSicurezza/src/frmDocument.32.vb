@@ -61,6 +61,8 @@ Partial Friend Class frmDocument
                             cmbUtenteChiave.Items.Add("XU" & VB6.Format(LclUtente.Numero, "00") & " : " & LclUtente.Nome)
                         ElseIf LclUtente.Numero = (Costanti.NMAX_UTENTI_PROTOCOLLO + 1) Then
                             cmbUtenteChiave.Items.Add("XM" & VB6.Format(LclUtente.Numero - Costanti.NMAX_UTENTI_PROTOCOLLO, "00") & " : " & LclUtente.Nome)
+                        Else
+                            Continue For
                         End If
                         Try
                             VB6.SetItemData(cmbUtenteChiave, i, LclUtente.Numero)
