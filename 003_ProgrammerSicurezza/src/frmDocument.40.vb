@@ -180,7 +180,8 @@ Partial Friend Class frmDocument
                         lblOptDialler(1).Enabled = True
                         lblOptDialler(0).Visible = True
                     End If
-                    cmbOptDialler(1).Visible = True
+                    cmbOptDialler(0).Visible = True
+                    lblOptDialler(1).Visible = True
                     ' Bit 7 only says whether the combo is shown. The low seven bits are the
                     ' selected index, so &H83 selects index 3.
                     opt = LclDialler.Item(3) And (Not 128)
