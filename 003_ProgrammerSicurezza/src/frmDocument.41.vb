@@ -96,6 +96,7 @@ Partial Friend Class frmDocument
 	End Sub
 
 	Private Sub grdFeste_SelChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdFeste.SelectionChanged
+		If grdFeste.CurrentRow Is Nothing Then Exit Sub
 		Dim iii As Integer = grdFeste.CurrentRow.Index
 		' Keeps the selected holiday row index for other handlers.
 		indexRowFesta = iii
