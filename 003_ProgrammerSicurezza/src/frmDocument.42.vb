@@ -35,7 +35,7 @@ Partial Friend Class frmDocument
         ListUte.Enabled = False
         If Not (CentraleCorrente Is Nothing) Then cCentralina = CentraleCorrente.Tastiere.Item(NodoCorrente.Name)
 
-        If ListUte.Items.Count Then
+        If ListUte.Items.Count > 0 AndAlso Not (cCentralina Is Nothing) Then
             For n As Byte = 0 To ListUte.Items.Count - 1
                 If ListUte.GetItemChecked(n) And Not (cCentralina Is Nothing) Then
                     AbilitazioneCh = cCentralina.AbilitazioneSuperTasti(lstSupertasto.SelectedIndex)
@@ -317,7 +317,7 @@ Partial Friend Class frmDocument
         lclDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
         If Not IsNothing(lclDevice) Then
             lclOldFiltro = lclDevice.Filtro
-            lclOldImpulsi = Val(IFR_Sen_Filtro_impulsi.Text)
+            lclOldImpulsi = Math.Max(0, Math.Min(255, Val(IFR_Sen_Filtro_impulsi.Text)))
             ' On leaving the field the full pulse-filter range applies: 2 to 12 for the wired
             ' filter, 1 for NC and 0 for standard. For example, 15 becomes 12 and 1 becomes 2.
             If lclOldFiltro = 2 Then
@@ -332,7 +332,7 @@ Partial Friend Class frmDocument
             lclDevice.Impulsi = lclOldImpulsi
             ' The text is written back only if it differs, so the TextChanged handler does not
             ' loop.
-            If CByte(Val(IFR_Sen_Filtro_impulsi.Text)) <> lclDevice.Impulsi Then
+            If Val(IFR_Sen_Filtro_impulsi.Text) <> lclDevice.Impulsi Then
                 IFR_Sen_Filtro_impulsi.Text = lclDevice.Impulsi.ToString()
             End If
 
@@ -348,7 +348,7 @@ Partial Friend Class frmDocument
         lclDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
         If Not IsNothing(lclDevice) Then
             lclOldFiltro = lclDevice.Filtro
-            lclOldImpulsi = Val(IFR_Sen_Filtro_impulsi.Text)
+            lclOldImpulsi = Math.Max(0, Math.Min(255, Val(IFR_Sen_Filtro_impulsi.Text)))
             If lclOldFiltro = 2 Then
                 If lclOldImpulsi = 0 Then
                     lclOldImpulsi = 2
@@ -362,7 +362,7 @@ Partial Friend Class frmDocument
             End If
 
             lclDevice.Impulsi = lclOldImpulsi
-            If CByte(Val(IFR_Sen_Filtro_impulsi.Text)) <> lclDevice.Impulsi Then
+            If Val(IFR_Sen_Filtro_impulsi.Text) <> lclDevice.Impulsi Then
                 IFR_Sen_Filtro_impulsi.Text = lclDevice.Impulsi.ToString()
             End If
         End If
