@@ -242,7 +242,8 @@ Partial Friend Class frmDocument
             Else
                 bit = 2 ^ Index
             End If
-            Dim famiglia As Pelromex.Utils.PanelFamily = Pelromex.Utils.GetFamigliaCentrale(modCE64.CentraleCorrente.ModelloCentrale)
+            Dim famiglia As Pelromex.Utils.PanelFamily
+            If Not modCE64.CentraleCorrente Is Nothing Then famiglia = Pelromex.Utils.GetFamigliaCentrale(modCE64.CentraleCorrente.ModelloCentrale)
             If famiglia = Pelromex.Utils.PanelFamily.CE64 AndAlso Not modCE64.CentraleCorrente Is Nothing Then
                 ' Channels are keyed by the box index itself, not index+1: box 2 looks up "N02".
                 ' This is done only on CE64.
