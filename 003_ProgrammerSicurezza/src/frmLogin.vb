@@ -9,6 +9,7 @@ Friend Class frmLogin
     Dim I As Short
     Dim closeByOk As Boolean = False
     Dim TipoInterfaccia As Short
+    Dim TipoInterfacciaLetta As Short
     Dim TipoSessione As Short
 
     Dim CodiceSessione As String
@@ -55,6 +56,7 @@ Friend Class frmLogin
 
 
         TipoInterfaccia = fMainForm.TipoInterfacciaSessione
+        TipoInterfacciaLetta = TipoInterfaccia
 
         CloseWithValidCodes = False
 
@@ -89,9 +91,9 @@ Friend Class frmLogin
 
         End Select
 
-        ' TipoInterfaccia must index an item just added. For type 4 the list is empty, and only -1
-        ' is accepted.
-        cmbTipoInterfaccia.SelectedIndex = TipoInterfaccia
+        ' TipoInterfaccia is limited to the last item just added. For type 4 the list is empty, and
+        ' -1 is set.
+        cmbTipoInterfaccia.SelectedIndex = Math.Min(CInt(TipoInterfaccia), cmbTipoInterfaccia.Items.Count - 1)
 
         If CodiceSessione <> "" Then txtLogin.Text = CodiceSessione
 
@@ -115,7 +117,7 @@ Friend Class frmLogin
             If CloseWithValidCodes = False Then
                 fMainForm.CodiceUtenteSessione = CodiceSessione
                 fMainForm.TipoUtenteSessione = TipoSessione
-                fMainForm.TipoInterfacciaSessione = TipoInterfaccia
+                fMainForm.TipoInterfacciaSessione = TipoInterfacciaLetta
 
                 CodiceOperatoreAttivo = False
 
@@ -240,7 +242,7 @@ Friend Class frmLogin
     Private Sub txtLogin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLogin.KeyDown
         If e.KeyData = Keys.Enter Then
 
-            ' Enter repeats the OK logic, except the code is not passed to mIpEndPoint.
+            ' Enter repeats the OK logic.
             If OperatoreCorrente.Livello = 1 And Microsoft.VisualBasic.Left(txtLogin.Text, 1) = "9" Then
                 If Not Riconnessione Then
                     CodiceOperatoreAttivo = True
@@ -258,6 +260,13 @@ Friend Class frmLogin
                     CodiceOperatoreAttivo = True
                     fMainForm.CodiceUtenteSessione = txtLogin.Text
                     fMainForm.TipoUtenteSessione = cmbTipoUSer.SelectedIndex
+                    Try
+                        If fMainForm.standAloneMode = False Then
+                            fMainForm.mIpEndPoint.AuthenticationCode = txtLogin.Text
+                        End If
+                    Catch ex As Exception
+
+                    End Try
                 End If
 
                 fMainForm.TipoInterfacciaSessione = Microsoft.VisualBasic.Left(cmbTipoInterfaccia.Text, 1)
