@@ -251,6 +251,7 @@ Partial Friend Class frmMain
                         ' stops at the first missing file.
                         StrAppo = NEW_BCK_PATH & "EEPR" & VB6.Format(i, "00") & ".dat"
                         If Not File.Exists(StrAppo) Then
+                            AppoCont = False
                             Exit Do
                         End If
                         i = i + 1
@@ -261,6 +262,7 @@ Partial Friend Class frmMain
                         ' DEFENDER backups use three-digit names from EEPR000 to EEPR511.
                         StrAppo = NEW_BCK_PATH & "EEPR" & VB6.Format(i, "000") & ".dat"
                         If Not File.Exists(StrAppo) Then
+                            AppoCont = False
                             Exit Do
                         End If
                         i = i + 1
