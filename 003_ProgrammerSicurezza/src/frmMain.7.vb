@@ -664,9 +664,25 @@ Partial Friend Class frmMain
         ' Visualizza il popup associato al menu come menu di toolbar
         mnuVisToolBarPopup.Hide()
         mnuVisToolBarPopup.Items.Clear()
+        For Each srcItem As System.Windows.Forms.ToolStripItem In mnuStrip.DropDownItems
+            If TypeOf srcItem Is System.Windows.Forms.ToolStripSeparator Then
+                mnuVisToolBarPopup.Items.Add(New System.Windows.Forms.ToolStripSeparator())
+            Else
+                Dim newItem As New System.Windows.Forms.ToolStripMenuItem(srcItem.Text, srcItem.Image)
+                newItem.Tag = srcItem
+                newItem.Enabled = srcItem.Enabled
+                newItem.Checked = CType(srcItem, System.Windows.Forms.ToolStripMenuItem).Checked
+                newItem.Available = srcItem.Available
+                AddHandler newItem.Click, AddressOf PopupItem_Click
+                mnuVisToolBarPopup.Items.Add(newItem)
+            End If
+        Next
         If mnuStrip.DropDownItems.Count > 0 Then
-            mnuVisToolBarPopup.Show()
+            mnuVisToolBarPopup.Show(System.Windows.Forms.Cursor.Position)
         End If
+    End Sub
+    Private Sub PopupItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        CType(CType(sender, System.Windows.Forms.ToolStripItem).Tag, System.Windows.Forms.ToolStripItem).PerformClick()
     End Sub
     Private Sub EnableDisableControls()
         If Not (cmbPort.SelectedItem Is Nothing) Then
