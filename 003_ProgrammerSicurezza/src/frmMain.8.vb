@@ -360,7 +360,7 @@ Partial Friend Class frmMain
         Call BloccaChildForm(True)
         fmainform.SetAllMenu(True)
 
-        If e.Cancelled = False Then
+        If e.Cancelled = False AndAlso e.Error Is Nothing Then
             Dim bAnt As Boolean
 
             bAnt = CBool(e.Result)
@@ -555,15 +555,15 @@ Partial Friend Class frmMain
                                     ' for every module.
                                     If mod_ext.Presente And mod_ext.IsCombinatore And Not mod_ext.Escluso Then
 
-                                        ' No Exit For here, so this shows one report per
-                                        ' connection of every present, non-excluded combinator
-                                        ' module. For example, two such modules with 3 connections
-                                        ' each show it 6 times, and a module with no connections
-                                        ' shows none. Modules with IsCombinatore set must be
-                                        ' CCTBUS, or the DirectCast throws InvalidCastException.
-                                        For Each connes As CConnessione In DirectCast(mod_ext, CCTBUS).Connessioni
+                                        ' The report is shown once, for the first present,
+                                        ' non-excluded combinator module that has connections;
+                                        ' with none it is not shown. Modules with IsCombinatore
+                                        ' set must be CCTBUS, or the DirectCast throws
+                                        ' InvalidCastException.
+                                        If DirectCast(mod_ext, CCTBUS).Connessioni.Count > 0 Then
                                             ReportHelper.ShowReport(ReportHelper.ReportType.CentraleAreaRubrica, Me, bAnt)
-                                        Next
+                                            Exit For
+                                        End If
                                     End If
                                 Next
                             End If
