@@ -61,7 +61,7 @@ Partial Friend Class frmMonitor
         For Cont = MinContatore To MaxContatore
             ' Global number from the sub-page. On page 2 with sub-page 1, Cont = 5 gives 1 * 64 +
             ' 5 = 69.
-            Oggetto = SubPaginaAttiva * MaxContatore + Cont
+            Oggetto = SubPaginaAttiva * (MaxContatore - MinContatore + 1) + Cont
             If Oggetto = OggettoAttivo Then
                 ' The frame index is rebased to start at 0, so MaxContatore - MinContatore must
                 ' stay below the number of ObjFrame elements.
