@@ -41,7 +41,7 @@ Partial Friend Class frmMonitor
 
         ' Hides the key indicators beyond the number of areas the selected panel supports.
         If Costanti.NMAX_AREE <> Costanti.NMAX_AREE_PROTOCOLLO Then
-            For i = Costanti.NMAX_AREE - 1 To Costanti.NMAX_AREE_PROTOCOLLO - 1
+            For i = Costanti.NMAX_AREE To Costanti.NMAX_AREE_PROTOCOLLO - 1
                 shpAllChiave(i).Visible = False
                 lblAllChiavi(i).Visible = False
             Next i
