@@ -91,6 +91,7 @@ Partial Friend Class frmMonitor
                         ' IndiceStato reach 2 * NMAX_AREE - 1, which is the start of the last
                         ' area's pair.
                         BloccoStato(0) = modCE64.fmainform.MonitorCentraleStatoAree()
+                        BloccoStato(9) = modCE64.fmainform.MonitorCentraleStatoAree()
 
                     Case Pelromex.Utils.PanelFamily.CE64TN
 
