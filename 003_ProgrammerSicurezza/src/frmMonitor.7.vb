@@ -270,13 +270,6 @@ Partial Friend Class frmMonitor
                             Case Else
                                 AreaSelezionataAttiva = 1
                         End Select
-                        If AreaSelezionataAttiva > 0 Then
-                            CentraleXMonitor.ScriviComandoArea(CByte(AreaSelezionataAttiva - 1), CByte(Index))
-                            StrA = NEW_DRV_PATH & "ComArea.dat"
-                            If System.IO.File.Exists(StrA) Then
-                                fmainform.InviaCmdArea(CByte(AreaSelezionataAttiva - 1), StrA)
-                            End If
-                        End If
                         If LineaSelezionataAttiva > 0 Then
                         End If
                         If AreaSelezionataAttiva > 0 Then
