@@ -39,18 +39,17 @@ Partial Friend Class frmMonitor
 
                         Call SelezionaOggetto(AreaSelezionataAttiva)
 
-                    ' The expander family reads its sub-page from SubPaginaGAttiva, the same field
-                    ' page 6 uses. A sub-page chosen on page 6 therefore also moves this page's
-                    ' numbering.
+                    ' The expander family reads its sub-page from SubPaginaBAttiva, the field
+                    ' where the sub-page chosen on this page is stored.
                     Case Pelromex.Utils.PanelFamily.XLinkExpander
                         TastoPremuto = Costanti.NMAX_MPE
 
-                        If ModuloAusiliareSelezionatoAttivo = ((SubPaginaGAttiva * TastoPremuto) + Index + 1) Then
+                        If ModuloAusiliareSelezionatoAttivo = ((SubPaginaBAttiva * TastoPremuto) + Index + 1) Then
                             ModuloAusiliareSelezionatoAttivo = 0
 
                             fraStato(4).Text = modMain.GetLocaleString(IDLingua, "str" & 5100)
                         Else
-                            ModuloAusiliareSelezionatoAttivo = (SubPaginaGAttiva * TastoPremuto) + Index + 1
+                            ModuloAusiliareSelezionatoAttivo = (SubPaginaBAttiva * TastoPremuto) + Index + 1
 
                             fraStato(4).Text = modMain.GetLocaleString(IDLingua, "str" & 5101) & VB6.Format((ModuloAusiliareSelezionatoAttivo) - 1, "00") & " - " & CentraleXMonitor.ModuliEsterni.Item("W" & VB6.Format((ModuloAusiliareSelezionatoAttivo) - 1, "00")).Nome
                         End If
