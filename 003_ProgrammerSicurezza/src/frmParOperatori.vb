@@ -51,7 +51,7 @@ Friend Class frmParOperatori
                 cmbOpzioni.Items.RemoveAt(NMAX_AREE)
             End If
             If COp.Opzioni = 0 Then
-                cmbOpzioni.SelectedIndex = NMAX_AREE
+                If cmbOpzioni.Items.Count > NMAX_AREE Then cmbOpzioni.SelectedIndex = NMAX_AREE
             Else
                 cmbOpzioni.SelectedIndex = COp.Opzioni - 1
             End If
