@@ -11,8 +11,9 @@ Friend Class frmVerifica
 
         Select Case Index
             Case 0
-                Authenticate(UCase(txtOperatore(0).Text), txtOperatore(1).Text, True)
-                Me.Close()
+                If Authenticate(UCase(txtOperatore(0).Text), txtOperatore(1).Text, True) Then
+                    Me.Close()
+                End If
             Case 1
                 VerOK = False
                 Me.Close()
