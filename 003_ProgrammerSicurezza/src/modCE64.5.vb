@@ -291,6 +291,7 @@ Partial Module modCE64
         End If
 
 
+        On Error Resume Next
         FileOpen(7, NFileBinSrc, OpenMode.Binary)
         If Err.Number = 0 Then
             ' Binary positions start at 1; reading into a Short takes bytes 1 and 2 as the number
@@ -324,7 +325,7 @@ Partial Module modCE64
                     'La cooordinata di FilePut è logica.
                     FilePut(8, B, I - 2)
                 Next
-                NomeFile = NFileBinDest
+                If Err.Number = 0 Then NomeFile = NFileBinDest
             Else
                 FileClose(8)
                 Kill(NFileBinDest)
@@ -355,6 +356,7 @@ EndF:
         End If
 
 
+        On Error Resume Next
         FileOpen(7, NFileBinSrc, OpenMode.Binary)
         If Err.Number = 0 Then
             FileGet(7, Anno, 1)
@@ -382,7 +384,7 @@ EndF:
                     'La cooordinata di FilePut è logica.
                     FilePut(8, B, I - 2)
                 Next
-                NomeFile = NFileBinDest
+                If Err.Number = 0 Then NomeFile = NFileBinDest
             Else
                 FileClose(8)
                 Kill(NFileBinDest)
