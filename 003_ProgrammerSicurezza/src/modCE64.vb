@@ -241,31 +241,36 @@ Partial Module modCE64
             AccessCodeSpecified = False
             For i = 1 To Environment.GetCommandLineArgs().Length - 1
                 arg = Environment.GetCommandLineArgs().GetValue(i).ToString()
-                If arg.Substring(0, 2) = "-o" Then
+                If arg.Length < 2 Then
+                ElseIf arg.Substring(0, 2) = "-o" Then
                     LclLanConnectionInfo.HostAddress = arg.Substring(2, arg.Length - 2)
                     If LclLanConnectionInfo.HostAddress.Length > 0 Then
                         ConnectionInfoDefined = True
                     End If
                 ElseIf arg.Substring(0, 2) = "-i" Then
                     Strarr = arg.Substring(2, arg.Length - 2).Split(New Char() {"."c})
-                    If Strarr.Length > 0 Then
-                        LclLanConnectionInfo.IpAddress1 = Convert.ToUInt16(Strarr(0))
-                    End If
-                    If Strarr.Length > 1 Then
-                        LclLanConnectionInfo.IpAddress2 = Convert.ToUInt16(Strarr(1))
-                    End If
-                    If Strarr.Length > 2 Then
-                        LclLanConnectionInfo.IpAddress3 = Convert.ToUInt16(Strarr(2))
-                    End If
-                    If Strarr.Length > 3 Then
-                        LclLanConnectionInfo.IpAddress4 = Convert.ToUInt16(Strarr(3))
-                    End If
-                    If Strarr.Length > 4 Then
-                        LclLanConnectionInfo.IpAddress5 = Convert.ToUInt16(Strarr(4))
-                    End If
-                    If Strarr.Length > 5 Then
-                        LclLanConnectionInfo.IpAddress6 = Convert.ToUInt16(Strarr(5))
-                    End If
+                    Try
+                        If Strarr.Length > 0 Then
+                            LclLanConnectionInfo.IpAddress1 = Convert.ToUInt16(Strarr(0))
+                        End If
+                        If Strarr.Length > 1 Then
+                            LclLanConnectionInfo.IpAddress2 = Convert.ToUInt16(Strarr(1))
+                        End If
+                        If Strarr.Length > 2 Then
+                            LclLanConnectionInfo.IpAddress3 = Convert.ToUInt16(Strarr(2))
+                        End If
+                        If Strarr.Length > 3 Then
+                            LclLanConnectionInfo.IpAddress4 = Convert.ToUInt16(Strarr(3))
+                        End If
+                        If Strarr.Length > 4 Then
+                            LclLanConnectionInfo.IpAddress5 = Convert.ToUInt16(Strarr(4))
+                        End If
+                        If Strarr.Length > 5 Then
+                            LclLanConnectionInfo.IpAddress6 = Convert.ToUInt16(Strarr(5))
+                        End If
+                    Catch ex As FormatException
+                    Catch ex As OverflowException
+                    End Try
                 ElseIf arg.Substring(0, 2) = "-p" Then
                     LclLanConnectionInfo.AuthenticationPort = Convert.ToInt32(arg.Substring(2, arg.Length - 2))
                 ElseIf arg.Substring(0, 2) = "-t" Then
@@ -280,6 +285,7 @@ Partial Module modCE64
                 ElseIf arg.Substring(0, 2) = "-s" Then
                     LclLanConnectionInfo.LocalPassword = arg.Substring(2, arg.Length - 2)
 
+                ElseIf arg.Length < 4 Then
                 ElseIf arg.Substring(0, 4) = "-SOT" Then
                     LclSelectObj.TypeOfObject = arg.Substring(4, arg.Length - 4)
                     If LclSelectObj.TypeOfObject = "PLANT" Then

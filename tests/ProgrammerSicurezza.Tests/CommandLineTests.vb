@@ -55,4 +55,10 @@ Public Class CommandLineTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyArgumentIsPassedOver()
+        ' A calling program that leaves an option out may pass it empty: the others still count.
+        Assert.Equal(129, Run("-uINST """" -OPC"))
+    End Sub
+
 End Class
