@@ -40,8 +40,16 @@ Public Class TableConnections
         connessioniPars.Clear()
         eventi.Clear()
         eventiPars.Clear()
-        panelTable.Controls.Clear()
+        clearPanel()
         ControlsMatch.Clear()
+    End Sub
+    Private Sub clearPanel()
+        Dim old(panelTable.Controls.Count - 1) As Control
+        panelTable.Controls.CopyTo(old, 0)
+        panelTable.Controls.Clear()
+        For Each c As Control In old
+            If c IsNot txtboxCell Then c.Dispose()
+        Next
     End Sub
     ''' <summary>
     ''' Call clearAll before rebuilding. ControlsMatch is not emptied here, and Collection.Add
@@ -54,7 +62,7 @@ Public Class TableConnections
         ' Read here as well as in Load so a build before Load still has a cell size.
         SizeCell = txtboxCell.Size
         offsetColoumn = lLeft
-        panelTable.Controls.Clear()
+        clearPanel()
 
         For i As Byte = 1 To colsType1
             createColoumnType1(i - 1)
