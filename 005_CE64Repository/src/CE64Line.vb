@@ -419,6 +419,8 @@ Public Class CE64Line
                         Me.IDChar = Node.InnerText
                     Case "Nome"
                         Me.Nome = Node.InnerText
+                    Case "Descrizione"
+                        Me.Descrizione = Node.InnerText
                     Case "ModuloIngressi"
                         Me.ModuloIngressi = Convert.ToInt32(Node.InnerText)
                     Case "Ingresso"
