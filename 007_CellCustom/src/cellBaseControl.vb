@@ -16,7 +16,7 @@ Public Class cellBaseControl
     ''' </summary>
     Dim enEvent As Boolean = True
     ''' <summary>
-    ''' Once True, fillCombo adds nothing more, so the lists keep the first arrays passed in.
+    ''' Once True, fillCombo adds nothing more until clearCombo empties the lists.
     ''' </summary>
     Dim yetComboFilled = False
     ' Déclaration de l'événement
@@ -81,13 +81,13 @@ Public Class cellBaseControl
                     Dim val() As String = Split(value, "-")
                     If val.Length = 5 Then
 
-                        ' FindString takes the first item starting with the part, ignoring case.
+                        ' FindStringExact takes the first item equal to the part, ignoring case.
                         ' With no match it returns -1 and the list shows no selection.
-                        ComboBox5.SelectedIndex = ComboBox5.FindString(val(0))
-                        ComboBox1.SelectedIndex = ComboBox1.FindString(val(1))
-                        ComboBox2.SelectedIndex = ComboBox2.FindString(val(2))
-                        ComboBox3.SelectedIndex = ComboBox3.FindString(val(3))
-                        ComboBox4.SelectedIndex = ComboBox4.FindString(val(4))
+                        ComboBox5.SelectedIndex = ComboBox5.FindStringExact(val(0))
+                        ComboBox1.SelectedIndex = ComboBox1.FindStringExact(val(1))
+                        ComboBox2.SelectedIndex = ComboBox2.FindStringExact(val(2))
+                        ComboBox3.SelectedIndex = ComboBox3.FindStringExact(val(3))
+                        ComboBox4.SelectedIndex = ComboBox4.FindStringExact(val(4))
                     Else
                         ' Any other shape, an empty string included (one part), resets every list
                         ' to its first item. The lists must not be empty.
@@ -107,12 +107,14 @@ Public Class cellBaseControl
 
     ' remplissage combo box phrase
     Public Sub clearCombo()
-        ' Only the four word lists are emptied. The phrase list keeps its items.
+        ' All lists are emptied, and the next fillCombo fills them again.
         enEvent = False
         ComboBox1.Items.Clear()
         ComboBox2.Items.Clear()
         ComboBox3.Items.Clear()
         ComboBox4.Items.Clear()
+        ComboBox5.Items.Clear()
+        yetComboFilled = False
         enEvent = True
     End Sub
     Public Sub fillCombo(ByRef st() As String, ByRef st2() As String)

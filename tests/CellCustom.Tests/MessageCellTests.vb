@@ -69,4 +69,12 @@ Public Class MessageCellTests
         Assert.Equal("Nessuna voce-UNO-Nessuna voce-TRE-Nessuna voce", v)
     End Sub
 
+    <Fact>
+    Public Sub PickingOneWordLeavesAListWithNoWordAsItWas()
+        ' The second list shows no word (the stored one was in no list); the user picks DUE last.
+        Dim v = Modifica(cellBaseControl.MODE_COMBO, "Nessuna voce--DUE-TRE-UNO",
+            Sub(ed) ed.Controls.OfType(Of ComboBox)().Single(Function(c) c.Name = "ComboBox4").SelectedIndex = 2)
+        Assert.Equal("Nessuna voce--DUE-TRE-DUE", v)
+    End Sub
+
 End Class
