@@ -84,6 +84,9 @@ Public Class ContainerPartizioni
     End Sub
 
     Public Sub clearAll() 'SVUOTA LE LISTE
+        For Each lvOld As ListView In ListViewCollection
+            lvOld.Dispose()
+        Next
         PanelPartizioni.Controls.Clear()
         Partizioni.Clear()
         ListItems.Clear()
@@ -120,6 +123,7 @@ Public Class ContainerPartizioni
         For i As Integer = ListItems.Count To 1 Step -1
             If lv.Items.Contains(ListItems(i)) Then ListItems.Remove(i)
         Next
+        lv.Dispose()
         Call UpdateGUI()
     End Sub
 
