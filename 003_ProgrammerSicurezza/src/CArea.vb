@@ -1572,7 +1572,7 @@ Friend Class CArea
         Dim ParentNode As System.Windows.Forms.TreeNode
 
         ParentNode = Radice.Parent
-        If (tvwCorr.SelectedNode.Name.Equals(Radice.Name)) Then
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
         Radice.Remove()

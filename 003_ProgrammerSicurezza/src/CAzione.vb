@@ -602,8 +602,7 @@ Friend Class CAzione
     End Sub
 
     Sub EliminaNodo(ByRef tvwCorr As TreeView, ByRef Radice As TreeNode)
-        ' tvwCorr must have a selected node, because its Name is read without a check.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
         ' Only defined actions have a tree node (see AggiungiNodo), so undefined ones remove
         ' nothing.
         If mAzione.Definita = True Then Radice.Remove()

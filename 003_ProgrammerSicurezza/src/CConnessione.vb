@@ -715,7 +715,7 @@ Friend Class CConnessione
 	
 	Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
 		' The selection is cleared first when it is the node being removed.
-		If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+		If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
 			tvwCorr.SelectedNode = Nothing
 		End If
 		Radice.Remove()

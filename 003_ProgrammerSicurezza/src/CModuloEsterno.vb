@@ -461,9 +461,9 @@ Friend Class CModuloEsterno
     End Property
     Public Overridable Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
 
-        ' A node must be selected. The selection is cleared first when it is the module's own
-        ' node, and that node is removed only if the module is present.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        ' The selection is cleared first when it is the module's own node, and that node is
+        ' removed only if the module is present.
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
 

@@ -487,11 +487,11 @@ Friend Class CPartizione
     End Sub
 
     ''' <summary>
-    ''' The tree must have a selected node. The selection is cleared before removal when it is the
+    ''' The selection is cleared before removal when it is the
     ''' node being removed. Unassigned partitions leave the tree unchanged.
     ''' </summary>
     Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then tvwCorr.SelectedNode = Nothing
 
         Dim Rad As System.Windows.Forms.TreeNode
         Dim MaskNuc As Integer
