@@ -310,27 +310,27 @@ Friend Class CProgOrario
     End Sub
 
     Public Sub Importa(ByRef NomeProFile As String)
-        Dim kkk1 As New VB6.FixedLengthString(5)
-        Dim kkk5 As New VB6.FixedLengthString(20)
+        Dim strSincronizza As New VB6.FixedLengthString(5)
+        Dim strDataOra As New VB6.FixedLengthString(20)
 
         ' Writes mProgOr directly, bypassing the setters, so importing never sets ToBeSend.
-        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1347) & ":", "", kkk5.Value, Len(mProgOr.DataOraLegale) + 1, NomeProFile)
+        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1347) & ":", "", strDataOra.Value, Len(mProgOr.DataOraLegale) + 1, NomeProFile)
         ' A missing key leaves an empty string, which ParseExact rejects with an exception. The
         ' year has two digits.
-        mProgOr.DataOraLegale = Date.ParseExact(kkk5.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
-        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1348) & ":", "", kkk5.Value, Len(mProgOr.DataOraSolare) + 1, NomeProFile)
-        mProgOr.DataOraSolare = Date.ParseExact(kkk5.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
-        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1349) & ":", "", kkk5.Value, Len(mProgOr.DataOraCentrale) + 1, NomeProFile)
-        mProgOr.DataOraCentrale = Date.ParseExact(kkk5.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
+        mProgOr.DataOraLegale = Date.ParseExact(strDataOra.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
+        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1348) & ":", "", strDataOra.Value, Len(mProgOr.DataOraSolare) + 1, NomeProFile)
+        mProgOr.DataOraSolare = Date.ParseExact(strDataOra.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
+        GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1349) & ":", "", strDataOra.Value, Len(mProgOr.DataOraCentrale) + 1, NomeProFile)
+        mProgOr.DataOraCentrale = Date.ParseExact(strDataOra.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
 
         'EV20
         If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.CTE64 Then
             ' Opzioni falls back to 1 when the key is absent.
             mProgOr.Opzioni = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5609), 1, NomeProFile)
-            GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5097) & " :", "", kkk1.Value, Len(kkk1.Value) + 1, NomeProFile)
+            GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5097) & " :", "", strSincronizza.Value, Len(strSincronizza.Value) + 1, NomeProFile)
             ' Any text other than modCE64.Falso after trimming, including an empty value, turns
             ' sync on.
-            mProgOr.SincronizzaOra = IIf(modCE64.Falso.Value = Trim(kkk1.Value), False, True)
+            mProgOr.SincronizzaOra = IIf(modCE64.Falso.Value = Trim(strSincronizza.Value), False, True)
         End If
 
     End Sub
