@@ -97,9 +97,8 @@ Partial Friend Class frmDocument
 
 	Private Sub grdFeste_SelChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdFeste.SelectionChanged
 		If grdFeste.CurrentRow Is Nothing Then Exit Sub
-		Dim iii As Integer = grdFeste.CurrentRow.Index
 		' Keeps the selected holiday row index for other handlers.
-		indexRowFesta = iii
+		indexRowFesta = grdFeste.CurrentRow.Index
 	End Sub
 
 	Private Sub UpDownTastiera_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpDownTastiera.ValueChanged
