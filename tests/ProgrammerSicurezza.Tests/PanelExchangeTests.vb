@@ -157,6 +157,8 @@ Public Class PanelExchangeTests
             Connect(PanelCode)
             RunAction(Main.mnuDownLoad)
             Assert.True(PumpUntil(Function() Main.mnuDownLoad.Enabled, 10000))
+            ' Disconnetti before the panel goes, so no dropped link is left to the next test.
+            Disconnect(Main)
         End Using
         File.Delete(Memoria)
     End Sub
@@ -512,10 +514,10 @@ Public Class PanelExchangeTests
     <Fact>
     Public Sub TheHybridsReceiverShowsItsOwnPage()
         Using panel As New StandInPanel(PanelCode, "--model", "7")
+            CloseDocuments(Main)
+            PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
             FromCommandLine(Main, panel, PanelCode, "ADMIN",
                             Sub()
-                                CloseDocuments(Main)
-                                PumpUntil(Function() Not Main.LclCE64DRv.CE64TDrvConnessioneAbilitata, 10000)
                                 Connect(Nothing)
                                 ' Connect may return before the session is under way: the read's window, the read over.
                                 Assert.True(PumpUntil(Function() Main.MdiChildren.OfType(Of frmDocument)().Any() AndAlso modCE64.AzioneSelezionata = 0, 60000), "no read: " & String.Join(" | ", Messages) & " " & Main.sbStatusBar.Items(2).Text & " " & panel.ErrorLog)
