@@ -2515,7 +2515,7 @@ Friend Class CModuloWL
         modCE64.fmainform.LclCE64DRv.CE64TDrvInviaKeyStructIFR()
     End Sub
     ''' <summary>
-    ''' Takes the next slot, whose index is the current count, and links it to a free real module.
+    ''' Takes the first slot not in use and links it to a free real module.
     ''' Returns Nothing when all slots are used, no real address is free, or the panel has no free
     ''' line (inputs) or free output (outputs). The new module starts with 4 terminals, none active.
     ''' </summary>
@@ -2528,7 +2528,11 @@ Friend Class CModuloWL
                 f = rf_getVmFreeAddr(ModWLDevFamilies.Sensor)
 
                 If Not IsNothing(f) Then
-                    firstFree = ModulesInNum
+                    ' The first slot not in use: a module emptied before the last one leaves its slot free.
+                    firstFree = 0
+                    While firstFree < ModuliVirtualiIN.Count AndAlso CType(ModuliVirtualiIN.Item(CStr(firstFree)), CModuloVirtuale).Attivo
+                        firstFree += 1
+                    End While
 
                     If firstFree > ModuliVirtualiIN.Count - 1 Then 'non ci sono posti disponibili
                         Return Nothing
@@ -2563,7 +2567,11 @@ Friend Class CModuloWL
                 f = rf_getVmFreeAddr(ModWLDevFamilies.Siren)
 
                 If Not IsNothing(f) Then
-                    firstFree = ModulesOutNum
+                    ' The first slot not in use: a module emptied before the last one leaves its slot free.
+                    firstFree = 0
+                    While firstFree < ModuliVirtualiOUT.Count AndAlso CType(ModuliVirtualiOUT.Item(CStr(firstFree)), CModuloVirtuale).Attivo
+                        firstFree += 1
+                    End While
 
                     If firstFree > ModuliVirtualiOUT.Count() - 1 Then 'non ci sono posti disponibili
                         Return Nothing

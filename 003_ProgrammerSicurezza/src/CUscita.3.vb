@@ -433,6 +433,8 @@ Partial Friend Class CUscita
 
                     End If
                 Next
+                ' A value the list does not hold leaves it as it is.
+                If newevents Is Nothing Then Exit Sub
                 ' When the match was the last entry, k equals the reduced count, so only entries 0
                 ' to k - 1 are copied. Example: with count 4 and a match at 3, the count becomes 3
                 ' and entries 0 to 2 are kept.
@@ -467,8 +469,8 @@ Partial Friend Class CUscita
             ' aggiorno nella variabile globale
             EvUscita = VB6.CopyArray(newevents)
         End If
-        ' Reached on every add, and on a removal that runs through the loop, including one from an
-        ' empty list. Each of these marks the output to be sent and resets the parent CRC.
+        ' Reached on every add, on a removal that finds its value, and on one from an empty list.
+        ' Each of these marks the output to be sent and resets the parent CRC.
         If Not mParent Is Nothing Then
             mParent.AzzeraCRC(11)
         End If

@@ -375,8 +375,8 @@ Partial Friend Class CUscita
             If mUscita.Assegnata <> Value Then
                 mUscita.ToBeSend = True
                 If mParent IsNot Nothing Then
-                    ' Area 0 means no area, so there is nothing to flag.
-                    If (mUscita.Area <> 0) Then
+                    ' Area 0 means no area and 255 all areas (no area record), so there is nothing to flag.
+                    If (mUscita.Area <> 0) And (mUscita.Area <> 255) Then
                         Dim tmpArea As CArea = mParent.Aree.Item("A" & VB6.Format(mUscita.Area, "00"))
                         tmpArea.ToBeSend = True
                     End If

@@ -260,9 +260,8 @@ Partial Friend Class frmDocument
                             LclUtente.Attivo = True
                         End If
                     Else
-                        ' Same here: this acts on the LclUtente left in the form field, not on the
-                        ' entry that was double-clicked.
-                        LclUtente.Attivo = False
+                        ' The entry double-clicked, when it is a user (not a folder, as "XA01").
+                        If CentraleCorrente.Utenti.Contains(ItemCorr.Name) Then CType(CentraleCorrente.Utenti(ItemCorr.Name), CUtente).Attivo = False
                         Exit Sub
                     End If
                     ' Reached by both the XA and the XY branch.

@@ -41,6 +41,10 @@ Partial Friend Class frmDocument
                             End If
                         Else
                             Node.ImageIndex = -1
+                            ' The last ticked event takes the slot of the one unticked.
+                            For i = 1 To EvCanaleSel
+                                If LclCanale.Eventi(i) = CByte(Mid(Node.Name, 4)) Then LclCanale.Eventi(i) = LclCanale.Eventi(EvCanaleSel) : Exit For
+                            Next i
                             LclCanale.Eventi(EvCanaleSel) = 0
                             EvCanaleSel = EvCanaleSel - 1
                             ' The count is kept at or above zero even if it was already 0.

@@ -287,11 +287,13 @@ Partial Friend Class frmDocument
         ' are lost, which is why they are rebuilt from the lines and areas afterwards.
         LclNodo.Remove()
         'disattiva l'ordinamento dei nodi al fine dell'inserimento
+        Dim Ordinato As Boolean = trvwCentrale.Sorted
         trvwCentrale.Sorted = False
         ' Remove has already shifted the next node's Index down by one, so Index + 1 puts this
         ' node just after the node that followed it.
         LclNodo = TreeNodoSucc.Parent.Nodes.Insert(TreeNodoSucc.Index + 1, LclNodo.Name, LclNodo.Text, LclNodo.ImageIndex, LclNodo.SelectedImageIndex)
-        trvwCentrale.Sorted = True
+        ' Sorting is put back as it was (off, as the tree is built): turned on it would sort the moved node back.
+        trvwCentrale.Sorted = Ordinato
         'se  non trova la centrale esce per sicurezza
         If CentraleCorrente Is Nothing Then Exit Sub
         'trova la partizione da salvare
@@ -340,11 +342,13 @@ Partial Friend Class frmDocument
         If TreeNodoPrev Is Nothing Then Exit Sub
         LclNodo.Remove()
         'disattiva l'ordinamento dei nodi al fine dell'inserimento
+        Dim Ordinato As Boolean = trvwCentrale.Sorted
         trvwCentrale.Sorted = False
         ' After Remove the previous node keeps its Index, so inserting at that Index puts this
         ' node just before it.
         LclNodo = TreeNodoPrev.Parent.Nodes.Insert(TreeNodoPrev.Index, LclNodo.Name, LclNodo.Text, LclNodo.ImageIndex, LclNodo.SelectedImageIndex)
-        trvwCentrale.Sorted = True
+        ' Sorting is put back as it was (off, as the tree is built): turned on it would sort the moved node back.
+        trvwCentrale.Sorted = Ordinato
         'se  non trova la centrale esce per sicurezza
         If CentraleCorrente Is Nothing Then Exit Sub
         'trova la partizione da salvare

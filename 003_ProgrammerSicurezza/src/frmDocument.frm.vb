@@ -399,8 +399,12 @@ Partial Friend Class frmDocument
 		
 		LclDialler.GiornoSIM = CByte(dtpScadenzaSIM.Value.Day)
 		LclDialler.MeseSIM = CByte(dtpScadenzaSIM.Value.Month)
-		' The SIM year is stored as an offset from 2008, so 2015 is stored as 7. Years outside
-		' 2008..2263 do not fit a Byte, and CByte raises OverflowException.
+		' The SIM year is stored as an offset from 2008, so 2015 is stored as 7. An earlier year
+		' is refused and 2008 taken, as the other dates' pickers do.
+		If dtpScadenzaSIM.Value.Year < RStart Then
+			MsgBox(GetLocaleString(IDLingua, "str8098"))
+			dtpScadenzaSIM.Value = New DateTime(RStart, dtpScadenzaSIM.Value.Month, dtpScadenzaSIM.Value.Day)
+		End If
 		LclDialler.AnnoSIM = CByte(dtpScadenzaSIM.Value.Year - RStart)
 	End Sub
 	

@@ -689,8 +689,8 @@ Partial Friend Class frmMain
                             Next iIndex
                     End Select
 
-                    ' Unlike mnuBackUp(0), this item requires UpDownActivity to be False.
-                    mnuBackUp(1).Enabled = (UpDownActivity = False) And (AzioneSelezionata = 0) And ScaricabiliMemoria
+                    ' As mnuBackUp(0), this item needs the session; it also needs every block file.
+                    mnuBackUp(1).Enabled = UpDownActivity And (AzioneSelezionata = 0) And ScaricabiliMemoria
 
                     For iVisIndex = 0 To 3
                         tlbVisualizza.Items(iVisIndex).Enabled = Not UpDownActivity

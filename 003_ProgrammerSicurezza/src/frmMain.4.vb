@@ -79,7 +79,8 @@ Partial Friend Class frmMain
                 Dim sRealFileName As String = CentraleCorrente.NomeFile
                 ' In repository-only mode the panel is written to a temporary file rather than its
                 ' own file, so the user's file on disk is left untouched. The real name saved just
-                ' above is put back after the copy into the repository.
+                ' above is put back after the copy into the repository, or with no repository entry
+                ' after the save.
                 If RepositoryOnly Then CentraleCorrente.NomeFile = Path.GetTempFileName()
 
                 ' Write file to disk (Temp if RepositoryOnly)
@@ -100,10 +101,10 @@ Partial Friend Class frmMain
                     ' same path. File.Copy would throw if source and destination were the same
                     ' file.
                     If Not FileToCopy.Equals(CentraleCorrente.NomeFile, StringComparison.InvariantCultureIgnoreCase) Then IO.File.Copy(CentraleCorrente.NomeFile, FileToCopy, True)
-                    If RepositoryOnly Then
-                        File.Delete(CentraleCorrente.NomeFile)
-                        CentraleCorrente.NomeFile = sRealFileName
-                    End If
+                End If
+                If RepositoryOnly Then
+                    File.Delete(CentraleCorrente.NomeFile)
+                    CentraleCorrente.NomeFile = sRealFileName
                 End If
 
             End If

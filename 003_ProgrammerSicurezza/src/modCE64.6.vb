@@ -37,10 +37,10 @@ Partial Module modCE64
                                 z = 2
                             Case 2
                                 tmpNomeFileDrv = NEW_DRV_PATH & "OutPres.dat"
-                                z = 9
+                                z = 3
                             Case 3
                                 tmpNomeFileDrv = NEW_DRV_PATH & "GsmPres.dat"
-                                z = 9
+                                z = 4
                             Case 4
                                 tmpNomeFileDrv = NEW_DRV_PATH & "VideoPres.dat"
                                 z = 5
@@ -168,6 +168,7 @@ Partial Module modCE64
                         fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
                     Else
                         AzioneSelezionata = 0
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
                         fmainform.VisualizzaGaugeBar(False)
                         frmMonitor.Show()
                         fmainform.SetAllMenu(True)

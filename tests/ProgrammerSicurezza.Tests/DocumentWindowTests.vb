@@ -681,4 +681,48 @@ Public Class DocumentWindowTests
         Doc.Close()
     End Sub
 
+    ''' <summary>
+    ''' The area's users folder double-clicked in the list of the area's entries, after a user's page
+    ''' was shown: no user is taken out.
+    ''' </summary>
+    <Fact>
+    Public Sub TheUsersFolderDoubleClickedInTheAreasListLeavesItsUserActive()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Popup(Doc, Nodo(Doc, "XA01"))
+        Main.mnuAddElement(0).PerformClick()
+        ChiudiPopup()
+        Dim Utente As CUtente = modCE64.CentraleCorrente.Utenti(Nodo(Doc, "XA01").Nodes(0).Name)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "XA01").Nodes(0)
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "A01")
+        Doc.lsvwDocument.Items("XA01").Selected = True
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Doc.lsvwDocument, {EventArgs.Empty})
+        Assert.True(Utente.Attivo)
+        modCE64.CentraleCorrente.Modificato = False
+        Doc.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Module 1 made a dialler (as a read finds it) and its SIM expiry ticked on the dialler's page: a
+    ''' year before 2008 picked is refused with a message, and 2008 (stored as 0) taken.
+    ''' </summary>
+    <Fact>
+    Public Sub ASimExpiryBefore2008IsRefused()
+        Dim Doc As frmDocument = NuovoImpianto()
+        Dim C As CCentrale = modCE64.CentraleCorrente
+        C.GetMPE(1).Presente = True
+        NodoHW(Doc, "W01")
+        Doc.optMPE(1).Checked = True
+        Doc.TabControlTrees.SelectedTab = Doc.TabPageCentale
+        Doc.trvwCentrale.SelectedNode = Nodo(Doc, "D" & Doc.trvwCentrale.Nodes(0).Name & "1")
+        Doc.chkOptTelefono(1).CheckState = CheckState.Checked
+        Assert.True(Doc.dtpScadenzaSIM.Enabled)
+        Dim Messaggi As New List(Of String)
+        Dialogs.WithDialogs(Nothing, Nothing, Messaggi, Nothing, Sub() Doc.dtpScadenzaSIM.Value = New Date(2007, 6, 1))
+        Assert.Single(Messaggi)
+        Assert.Equal(New Date(2008, 6, 1), Doc.dtpScadenzaSIM.Value)
+        Assert.Equal(0, CInt(CType(C.GetMPE(1), CCTBUS).Dialler.AnnoSIM))
+        C.Modificato = False
+        Doc.Close()
+    End Sub
+
 End Class

@@ -209,6 +209,31 @@ Public Class MonitorAndEventsTests
     End Sub
 
     ''' <summary>
+    ''' The monitor's presence step (O_MODULI_STRUCT) asks next for the family of the file after the
+    ''' one read (Parametro0): after the input modules' come the output modules' (OutPres.dat), family 3.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorPresenceStepAsksForTheOutputModulesFamily()
+        Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
+        Dim reply As String = Path.GetTempFileName()
+        Try
+            Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
+            File.WriteAllBytes(reply, New Byte(9) {})
+            modCE64.LenFileAttesa = 10
+            Main.LclCE64DRv.CE64TDrvNomeFile = reply
+            Main.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT
+            Main.Parametro0 = 2
+            modCE64.ScaricaDatiXMonitor()
+            Assert.Equal(modCE64.NEW_DRV_PATH & "OutPres.dat", Main.NomeFile())
+            ' The family goes to the panel as the request's first parameter.
+            Assert.Equal(CByte(3), GetType(CE64TDriver.CE64TDrv).GetField("Par1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main.LclCE64DRv))
+        Finally
+            Main.LclCE64DRv = drv
+            File.Delete(reply)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The monitor of a DEFENDER panel (the stand-in as model 3), read through SM_Scarico. The plant
     ''' (lines 1 to 3 in area 1) is sent and read back first, so it holds the panel's CRC and model
     ''' and the monitor takes it for the panel's areas and lines. Its arm key (the third command key

@@ -361,7 +361,8 @@ Public Class PanelExchangeTests
     ''' <summary>
     ''' Backup (Connessioni, first item) reads the panel's 512 EEPROM pages into NEW_BCK_PATH; once a
     ''' changed line is sent, restore (second item) writes them back and a read shows the line as it
-    ''' was. A page takes a tick of CicloLocale (100 ms): about 53 seconds each way.
+    ''' was; disconnected, restore is not offered. A page takes a tick of CicloLocale (100 ms): about
+    ''' 53 seconds each way.
     ''' </summary>
     <Fact>
     Public Sub BackedUpMemoryIsRestoredOverAChangedPlant()
@@ -380,6 +381,10 @@ Public Class PanelExchangeTests
             ReadIntoNewPlant()
             Assert.Equal(tipo, modCE64.CentraleCorrente.Linee(linea).Tipo)
             Assert.Equal("Garage", modCE64.CentraleCorrente.Aree("A02").Nome)
+            ' Disconnected, a new plant shown: restore waits for the session, as backup does.
+            Disconnect(Main)
+            NewPlant()
+            Assert.False(Main.mnuBackUp(1).Enabled)
         End Using
     End Sub
 

@@ -316,4 +316,26 @@ Public Class PlantFileTests
         Assert.False(c.Modificato)
     End Sub
 
+    ''' <summary>
+    ''' A plant saved under its name, then saved as the end of a read from the panel saves it (for
+    ''' the repository alone) with no panel address set, so no repository entry: the plant keeps
+    ''' its own file.
+    ''' </summary>
+    <Fact>
+    Public Sub ARepositorySaveWithNoPanelAddressKeepsThePlantsFile()
+        NewPlant()
+        Dim c As CCentrale = modCE64.CentraleCorrente
+        Dim Indirizzo = Main.IpEndPoint
+        Try
+            Main.IpEndPoint = New CE64TDriver.CE64TDrv.LclIpEndPoint()
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "villa.dat"))
+                Main.mnuSalva.PerformClick()
+            End Using
+            Main.SalvaImpianto(False, False, True)
+        Finally
+            Main.IpEndPoint = Indirizzo
+        End Try
+        Assert.Equal(Path.Combine(Folder, "villa.dat"), c.NomeFile)
+    End Sub
+
 End Class
