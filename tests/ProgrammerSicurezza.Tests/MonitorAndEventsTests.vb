@@ -184,12 +184,11 @@ Public Class MonitorAndEventsTests
     End Function
 
     ''' <summary>
-    ''' The monitor's names step (ScaricaDatiXMonitor, O_NOMI) asks next for the family after the
-    ''' one just read, which the driver gives back in b(1) (Parametro0): after the UAT names
-    ''' (family 1) come the partitions' (NomiParca.dat).
+    ''' One step of the monitor's download (ScaricaDatiXMonitor) on a driver of its own: the answer to
+    ''' request (a reply of the length awaited) with the family Parametro0 the driver gives back in b(1);
+    ''' then check, before the program's driver is put back.
     ''' </summary>
-    <Fact>
-    Public Sub MonitorNamesStepAsksForTheFamilyAfterTheOneRead()
+    Private Sub MonitorStep(ByVal request As CE64TDriver.CE64TDrv.OpCodeConst, ByVal parametro0 As Byte, ByVal check As Action)
         Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
         Dim reply As String = Path.GetTempFileName()
         Try
@@ -197,11 +196,11 @@ Public Class MonitorAndEventsTests
             File.WriteAllBytes(reply, New Byte(9) {})
             modCE64.LenFileAttesa = 10
             Main.LclCE64DRv.CE64TDrvNomeFile = reply
-            Main.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI
-            Main.Parametro0 = 1
+            Main.ReqDaEvadereUp = request
+            Main.Parametro0 = parametro0
             Main.Parametro1 = 0
             modCE64.ScaricaDatiXMonitor()
-            Assert.Equal(modCE64.NEW_DRV_PATH & "NomiParca.dat", Main.NomeFile())
+            check()
         Finally
             Main.LclCE64DRv = drv
             File.Delete(reply)
@@ -209,28 +208,27 @@ Public Class MonitorAndEventsTests
     End Sub
 
     ''' <summary>
+    ''' The monitor's names step (O_NOMI) asks next for the family after the one just read: after the
+    ''' UAT names (family 1) come the partitions' (NomiParca.dat).
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorNamesStepAsksForTheFamilyAfterTheOneRead()
+        MonitorStep(CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI, 1,
+                    Sub() Assert.Equal(modCE64.NEW_DRV_PATH & "NomiParca.dat", Main.NomeFile()))
+    End Sub
+
+    ''' <summary>
     ''' The monitor's presence step (O_MODULI_STRUCT) asks next for the family of the file after the
-    ''' one read (Parametro0): after the input modules' come the output modules' (OutPres.dat), family 3.
+    ''' one read: after the input modules' come the output modules' (OutPres.dat), family 3.
     ''' </summary>
     <Fact>
     Public Sub MonitorPresenceStepAsksForTheOutputModulesFamily()
-        Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
-        Dim reply As String = Path.GetTempFileName()
-        Try
-            Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
-            File.WriteAllBytes(reply, New Byte(9) {})
-            modCE64.LenFileAttesa = 10
-            Main.LclCE64DRv.CE64TDrvNomeFile = reply
-            Main.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT
-            Main.Parametro0 = 2
-            modCE64.ScaricaDatiXMonitor()
-            Assert.Equal(modCE64.NEW_DRV_PATH & "OutPres.dat", Main.NomeFile())
-            ' The family goes to the panel as the request's first parameter.
-            Assert.Equal(CByte(3), GetType(CE64TDriver.CE64TDrv).GetField("Par1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main.LclCE64DRv))
-        Finally
-            Main.LclCE64DRv = drv
-            File.Delete(reply)
-        End Try
+        MonitorStep(CE64TDriver.CE64TDrv.OpCodeConst.O_MODULI_STRUCT, 2,
+                    Sub()
+                        Assert.Equal(modCE64.NEW_DRV_PATH & "OutPres.dat", Main.NomeFile())
+                        ' The family goes to the panel as the request's first parameter.
+                        Assert.Equal(CByte(3), GetType(CE64TDriver.CE64TDrv).GetField("Par1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main.LclCE64DRv))
+                    End Sub)
     End Sub
 
     ''' <summary>

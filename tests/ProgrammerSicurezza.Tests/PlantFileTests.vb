@@ -304,16 +304,25 @@ Public Class PlantFileTests
         doc.optMPE(3).Checked = True
         Assert.IsType(Of CModuloLAN)(c.GetMPE(1))
         Assert.True(c.Modificato)
+        SalvaSenzaIndirizzo("lan.dat")
+        Assert.False(c.Modificato)
+    End Sub
+
+    ''' <summary>
+    ''' File, Salva (the dialog answered with the file of this name in the test's folder) with no panel
+    ''' address set, so no repository key; then the step after, if any, before the address is put back.
+    ''' </summary>
+    Private Sub SalvaSenzaIndirizzo(ByVal nome As String, Optional ByVal poi As Action = Nothing)
         Dim Indirizzo = Main.IpEndPoint
         Try
             Main.IpEndPoint = New CE64TDriver.CE64TDrv.LclIpEndPoint()
-            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "lan.dat"))
+            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, nome))
                 Main.mnuSalva.PerformClick()
             End Using
+            If poi IsNot Nothing Then poi()
         Finally
             Main.IpEndPoint = Indirizzo
         End Try
-        Assert.False(c.Modificato)
     End Sub
 
     ''' <summary>
@@ -325,16 +334,7 @@ Public Class PlantFileTests
     Public Sub ARepositorySaveWithNoPanelAddressKeepsThePlantsFile()
         NewPlant()
         Dim c As CCentrale = modCE64.CentraleCorrente
-        Dim Indirizzo = Main.IpEndPoint
-        Try
-            Main.IpEndPoint = New CE64TDriver.CE64TDrv.LclIpEndPoint()
-            Using Risposta As Timer = Dialogs.AnswerFileDialog(Path.Combine(Folder, "villa.dat"))
-                Main.mnuSalva.PerformClick()
-            End Using
-            Main.SalvaImpianto(False, False, True)
-        Finally
-            Main.IpEndPoint = Indirizzo
-        End Try
+        SalvaSenzaIndirizzo("villa.dat", Sub() Main.SalvaImpianto(False, False, True))
         Assert.Equal(Path.Combine(Folder, "villa.dat"), c.NomeFile)
     End Sub
 
