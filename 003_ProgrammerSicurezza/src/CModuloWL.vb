@@ -1491,9 +1491,10 @@ Friend Class CModuloWL
 
     '' ********************** LETTURA ***************
     Public Function FixModType(ByVal modtype As Byte, ByVal numeroSensori As Byte) As Byte
-        If numeroSensori = 40 Then
+        ' An internal module (2) keeps its type: a new one is sent with 40 sensors, as a hybrid is.
+        If numeroSensori = 40 And modtype <> 2 Then
             modtype = 4
-        ElseIf numeroSensori = 16 Then
+        ElseIf numeroSensori = 16 And modtype <> 2 Then
             modtype = 1
         End If
         FixModType = modtype
@@ -3073,9 +3074,8 @@ Friend Class CModuloWL
             Case EvModWL.RT_WR_EVENT_RC_KEY 'telecomando premuto
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_RC))
                 Try
-                    ' An Integer index into a Collection is the 1-based position, not the device
-                    ' number. A position out of range leaves only the base text.
-                    myRC = mTelecomandi(Evento.Tipo(2) + 1)
+                    ' The device by its number (Tipo(2) + 1); a number not in the list leaves only the base text.
+                    myRC = GetDevice(ModWLDevFamilies.RemoteControl, Evento.Tipo(2))
                 Catch ex As Exception
                     myRC = Nothing
                 End Try
@@ -3089,7 +3089,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_BATTERIA_BASSA)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try
@@ -3100,7 +3100,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_BATTERIA_BASSA)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try
@@ -3111,7 +3111,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_DISP_PERSO)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try
@@ -3122,7 +3122,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_DISP_PERSO)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try
@@ -3133,7 +3133,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_ALLARME_TAMPER)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try
@@ -3144,7 +3144,7 @@ Friend Class CModuloWL
                 stringa = GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_RIPRISTINO_ALLARME_TAMPER)) & " " & GetLocaleString(IDLingua, "str" + CStr(CModuloWL.EN_MENU_STRING_EVENTO_SIRENA))
                 Dim myOutput As CWLDevice
                 Try
-                    myOutput = mUscite(Evento.Tipo(1) + 1)
+                    myOutput = GetDevice(ModWLDevFamilies.Siren, Evento.Tipo(1))
                 Catch ex As Exception
                     myOutput = Nothing
                 End Try

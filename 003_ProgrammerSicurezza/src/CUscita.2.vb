@@ -277,17 +277,17 @@ Partial Friend Class CUscita
                             NuovaRiga = RsUsciteEventi.NewRow
                             Aggiungi = True
                         Else
-                            ' Anomaly rows use the same key form as the line rows, Numero * 1000
+                            ' Anomaly rows are keyed after the 64 line rows, Numero * 1000 + 64
                             ' plus the code itself. For example, output 3 with code 140 gives
-                            ' 3140.
-                            NuovaRiga = RsUsciteEventi.Rows.Find(mUscita.Numero * 1000 + mUscita.EvAnomalie(k))
+                            ' 3204.
+                            NuovaRiga = RsUsciteEventi.Rows.Find(mUscita.Numero * 1000 + 64 + mUscita.EvAnomalie(k))
                             If NuovaRiga Is Nothing Then
                                 NuovaRiga = RsUsciteEventi.NewRow
                                 Aggiungi = True
                             End If
                         End If
 
-                        NuovaRiga.Item("UscitaCodice") = mUscita.Numero * 1000 + mUscita.EvAnomalie(k)
+                        NuovaRiga.Item("UscitaCodice") = mUscita.Numero * 1000 + 64 + mUscita.EvAnomalie(k)
                         NuovaRiga.Item("USCITA") = mUscita.Numero
                         NuovaRiga.Item("Codice") = mUscita.EvAnomalie(k)
 

@@ -150,7 +150,7 @@ Partial Module modCE64
                         N_Attempt = N_Attempt + 1
                         If N_Attempt <= 5 Then
                             AzioneSelezionata = 6
-                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
+                            fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_NOMI
                         Else
                             AzioneSelezionata = 0
                             fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY
@@ -165,7 +165,7 @@ Partial Module modCE64
                     N_Attempt = N_Attempt + 1
                     If N_Attempt <= 5 Then
                         AzioneSelezionata = 6
-                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_MODULI_STRUCT
+                        fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_NOMI
                     Else
                         AzioneSelezionata = 0
                         fmainform.ReqDaEvadereUp = CE64TDrv.OpCodeConst.O_EMPTY

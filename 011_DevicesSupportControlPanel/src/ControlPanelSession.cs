@@ -1222,7 +1222,7 @@ namespace DevicesSupport.ControlPanel
                 return EncryptDecrypt(v_PanelCode.Value);
             }
 
-            return DEFAULT_CONTROL_PANEL_CODE_KEY;
+            return EncryptDecrypt(DEFAULT_CONTROL_PANEL_CODE_KEY);
         }
 
         public static string EncryptDecrypt(string textToEncrypt)

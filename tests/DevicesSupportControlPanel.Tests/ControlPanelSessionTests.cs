@@ -193,6 +193,18 @@ namespace DevicesSupportControlPanel.Tests
         }
 
         [Fact]
+        public void WithNoSecurityCollectionTheDefaultCodeLogsIn()
+        {
+            using (StandInProcess panel = StandInProcess.Start("--code", "000000"))
+            {
+                ControlPanelSession session = new ControlPanelSession(panel.Endpoint, null);
+                Assert.True(session.StartCommandSession(null), session.ErrorString + Environment.NewLine + panel.Log);
+                Assert.NotNull(session.CommandSessionID);
+                session.Dispose();
+            }
+        }
+
+        [Fact]
         public void TheConfigurationSessionHandsOverItsConnection()
         {
             using (StandInProcess panel = StandInProcess.Start(PANEL))

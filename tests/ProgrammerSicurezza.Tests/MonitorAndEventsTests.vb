@@ -185,15 +185,17 @@ Public Class MonitorAndEventsTests
 
     ''' <summary>
     ''' One step of the monitor's download (ScaricaDatiXMonitor) on a driver of its own: the answer to
-    ''' request (a reply of the length awaited) with the family Parametro0 the driver gives back in b(1);
-    ''' then check, before the program's driver is put back.
+    ''' request (a reply of the length awaited, 10, unless length says) with the family Parametro0 the
+    ''' driver gives back in b(1); then check, before the program's driver and action are put back.
     ''' </summary>
-    Private Sub MonitorStep(ByVal request As CE64TDriver.CE64TDrv.OpCodeConst, ByVal parametro0 As Byte, ByVal check As Action)
+    Private Sub MonitorStep(ByVal request As CE64TDriver.CE64TDrv.OpCodeConst, ByVal parametro0 As Byte, ByVal check As Action, Optional ByVal length As Integer = 10)
         Dim drv As CE64TDriver.CE64TDrv = Main.LclCE64DRv
+        Dim azione As Short = modCE64.AzioneSelezionata
         Dim reply As String = Path.GetTempFileName()
         Try
             Main.LclCE64DRv = New CE64TDriver.CE64TDrv()
-            File.WriteAllBytes(reply, New Byte(9) {})
+            modCE64.N_Attempt = 0
+            File.WriteAllBytes(reply, New Byte(length - 1) {})
             modCE64.LenFileAttesa = 10
             Main.LclCE64DRv.CE64TDrvNomeFile = reply
             Main.ReqDaEvadereUp = request
@@ -203,18 +205,22 @@ Public Class MonitorAndEventsTests
             check()
         Finally
             Main.LclCE64DRv = drv
+            modCE64.AzioneSelezionata = azione
             File.Delete(reply)
         End Try
     End Sub
 
     ''' <summary>
     ''' The monitor's names step (O_NOMI) asks next for the family after the one just read: after the
-    ''' UAT names (family 1) come the partitions' (NomiParca.dat).
+    ''' UAT names (family 1) come the partitions' (NomiParca.dat). A names file that came short is
+    ''' asked for again.
     ''' </summary>
     <Fact>
     Public Sub MonitorNamesStepAsksForTheFamilyAfterTheOneRead()
         MonitorStep(CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI, 1,
                     Sub() Assert.Equal(modCE64.NEW_DRV_PATH & "NomiParca.dat", Main.NomeFile()))
+        MonitorStep(CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI, 1,
+                    Sub() Assert.Equal(CE64TDriver.CE64TDrv.OpCodeConst.O_NOMI, Main.ReqDaEvadereUp), 4)
     End Sub
 
     ''' <summary>

@@ -686,21 +686,23 @@ Public Class PanelExchangeTests
 
     ''' <summary>
     ''' A DEFENDER HYBRID whose receiver has 4 wireless keypads, the first defined with its address
-    ''' (the stand-in's memory: configuration 144, map of devices 145, keypad 146 3 0): read by the
-    ''' installer, the keypad is listed in the receiver's "Tastiere" folder; the receiver, sent with
+    ''' (the stand-in's memory: configuration 144, the internal receiver with 40 sensors as a new plant
+    ''' sends it, map of devices 145, keypad 146 3 0): read by the installer, the receiver is the
+    ''' panel's internal one and the keypad is listed in the receiver's "Tastiere" folder; the receiver, sent with
     ''' Invia, still lists it once File, Chiudi and Connetti have read the panel again. Taken off by its
     ''' popup's Elimina and sent, the next read lists none.
     ''' </summary>
     <Fact>
     Public Sub AHybridsWirelessKeypadIsReadAndSentBack()
         Dim Memoria As String = Path.GetTempFileName()
-        File.WriteAllLines(Memoria, {"W0 144 : 000238041004" & New String("0"c, 98),
+        File.WriteAllLines(Memoria, {"W0 144 : 000228041004" & New String("0"c, 98),
                                      "W0 145 : " & New String("0"c, 76) & "01" & New String("0"c, 62),
                                      "W0 146 3 0 : 03000A0012AB34FFFF0003" & New String("0"c, 12)})
         Using panel As New StandInPanel(PanelCode, "--model", "7", "--memory", Memoria)
             PointAt(Main, panel)
             For Lettura As Integer = 1 To 3
                 Dim Doc As frmDocument = ReadAgain()
+                Assert.True(CType(modCE64.CentraleCorrente.GetMPE(0), CModuloWL).InternalModule)
                 If Lettura = 3 Then
                     Assert.Empty(Nodo(Doc, "kA01w0").Nodes)
                 Else
